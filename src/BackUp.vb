@@ -1,0 +1,220 @@
+Public Class BackUp
+    Dim backuppath As String = Application.StartupPath & filepathspretor & "stybackup"
+    Dim folderdate As String
+    Dim fpath As String
+
+    Private Sub BackUp_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Try
+            If Not col Is Nothing Then
+                Me.BackgroundImage = col
+            End If
+            ' Backups made before 4 a.m. belong to the previous working day, so 03:59 opens
+            ' yesterday's folder and 04:00 opens today's. The folder name is six digits, ddMMyy.
+            If Now.Hour < 4 Then
+                folderdate = Today.AddDays(-1).ToString("ddMMyy")
+            Else
+                folderdate = Today.ToString("ddMMyy")
+            End If
+
+            ' bal1 selects the mode. True browses the dated backup folder and allows saving and
+            ' date picking. False lists the user's local saved files.
+            If bal1 = True Then
+                fpath = backuppath & filepathspretor & folderdate & filepathspretor & Empcode
+                Me.Text = "Backup"
+                savetoolbackup.Visible = True
+                DTPbackup.Visible = True
+            ElseIf bal1 = False Then
+                Me.Text = "Local saved files"
+                fpath = userfolder & filepathspretor & Empcode
+
+                savetoolbackup.Visible = False
+                DTPbackup.Visible = False
+
+            End If
+
+            ' A missing folder closes the form while it is still loading. Exit Sub stops the
+            ' listing from running on a disposed form.
+            If Not System.IO.Directory.Exists(fpath) Then
+                MsgBox(" Sorry,there are no files available", MsgBoxStyle.Information, "Galvevo")
+                Me.Dispose()
+                Exit Sub
+            Else
+                listbackup.Items.Clear()
+                Dim dirinfo As New System.IO.DirectoryInfo(fpath)
+                Dim flinfo() As System.IO.FileInfo
+                flinfo = dirinfo.GetFiles("*.*", IO.SearchOption.TopDirectoryOnly)
+                If flinfo.Length > 0 Then
+                    For i As Integer = 0 To flinfo.Length - 1
+                        listbackup.Items.Add(flinfo(i).Name)
+                    Next
+                End If
+            End If
+        Catch ex As Exception
+            MsgBox("BackUp_Load :" + ex.Message)
+            getfunction.createLogFile("BackUp_Load :" + ex.Message)
+        End Try
+    End Sub
+
+    Private Sub listbackup_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles listbackup.SelectedIndexChanged
+        Try
+            ' The file path is built from the shared fpath, so it follows whichever folder was
+            ' listed last.
+            Dim filepath As String = fpath & filepathspretor & listbackup.SelectedItem
+
+            If IO.File.Exists(filepath) Then
+                ' Stories are read as UTF-8 and shown as plain text.
+                Dim sr As New IO.StreamReader(filepath, System.Text.Encoding.UTF8)
+                RTBbackup.Text = sr.ReadToEnd()
+                sr.Close()
+                ' The regional font is applied after the text is loaded.
+                RTBbackup.Font = New Font(regionalfont, regionalfontsize, FontStyle.Regular)
+
+            Else
+                RTBbackup.Text = ""
+
+            End If
+        Catch ex As Exception
+            MsgBox("BackUp_listbackup_SelectedIndexChanged :" + ex.Message)
+            getfunction.createLogFile("BackUp_listbackup_SelectedIndexChanged :" + ex.Message)
+        End Try
+    End Sub
+
+
+    Private Sub DTPbackup_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DTPbackup.ValueChanged
+        Try
+
+            ' The picker's custom format is dd/MM/yy, so removing the slashes gives the same
+            ' ddMMyy folder name that BackUp_Load builds. Changing either format breaks the match.
+            folderdate = DTPbackup.Text
+            folderdate = Trim(folderdate.Replace("/", ""))
+
+            ' fpath changes before the folder checks. Empcode is added only once the date folder
+            ' is known to exist.
+            fpath = backuppath & filepathspretor & folderdate
+
+            If Not System.IO.Directory.Exists(fpath) Then
+                MsgBox(" Sorry,there are no backup available", MsgBoxStyle.Information, "Galvevo")
+                Exit Sub
+            Else
+
+                fpath = fpath & filepathspretor & Empcode
+                If Not System.IO.Directory.Exists(fpath) Then
+                    MsgBox(" Sorry,there are no backup available", MsgBoxStyle.Information, "Galvevo")
+                    Exit Sub
+                End If
+                ' The list is cleared only when the user's folder for that date exists, so a
+                ' failed pick leaves the previous names showing.
+                listbackup.Items.Clear()
+
+                Dim dirinfo As New System.IO.DirectoryInfo(fpath)
+                Dim flinfo() As System.IO.FileInfo
+                flinfo = dirinfo.GetFiles("*.*", IO.SearchOption.TopDirectoryOnly)
+                If flinfo.Length > 0 Then
+
+                    For i As Integer = 0 To flinfo.Length - 1
+                        listbackup.Items.Add(flinfo(i).Name)
+                    Next
+                End If
+
+            End If
+
+        Catch ex As Exception
+            MsgBox("BackUp_DTPbackup_ValueChanged :" + ex.Message)
+            getfunction.createLogFile("BackUp_DTPbackup_ValueChanged :" + ex.Message)
+        End Try
+    End Sub
+
+    Private Sub savetoolbackup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles savetoolbackup.Click
+        Dim sfd As New SaveFileDialog()
+        Try
+            Dim r As DialogResult = sfd.ShowDialog()
+            If r = Windows.Forms.DialogResult.Cancel Then
+                Exit Sub
+            End If
+            Dim filepath As String = sfd.FileName
+            ' The name chosen in the dialog always gets ".rtf" added, but the box's plain text is
+            ' what gets written.
+            Dim sw As New IO.StreamWriter(filepath & ".rtf")
+            sw.Write(RTBbackup.Text)
+            sw.Close()
+        Catch ex As Exception
+            MsgBox("BackUp_savetoolbackup_Click :" + ex.Message)
+            getfunction.createLogFile("BackUp_savetoolbackup_Click :" + ex.Message)
+        End Try
+
+    End Sub
+
+    Private Sub printtoolbackup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles printtoolbackup.Click
+        Try
+            Dim printcontrol As New PrintDialog
+            printcontrol.Document = PreparePrintDocument()
+            If printcontrol.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                printcontrol.Document.Print()
+            End If
+        Catch ex As Exception
+            MsgBox("BackUp_printtoolbackup_Click :" + ex.Message)
+            getfunction.createLogFile("BackUp_printtoolbackup_Click :" + ex.Message)
+        End Try
+    End Sub
+    Private Function PreparePrintDocument() As Printing.PrintDocument
+        Try
+            Dim doc As New Printing.PrintDocument
+            ' Each call creates a new document, so print and preview each get their own handler.
+            AddHandler doc.PrintPage, AddressOf Print_PrintPage
+            Return doc
+        Catch ex As Exception
+            MsgBox("BackUp_PreparePrintDocument :" + ex.Message)
+            getfunction.createLogFile("BackUp_PreparePrintDocument :" + ex.Message)
+        End Try
+    End Function
+    Private Sub Print_PrintPage(ByVal sender As Object, ByVal e As Printing.PrintPageEventArgs)
+        Try
+            Dim myString As String = RTBbackup.Text
+
+            ' The whole story is drawn at 50,50 on a single page. HasMorePages is False, so no
+            ' further pages follow.
+            e.Graphics.DrawString(myString, RTBbackup.Font, Brushes.Black, 50, 50)
+            e.HasMorePages = False
+        Catch ex As Exception
+            MsgBox("BackUp_Print_PrintPage :" + ex.Message)
+            getfunction.createLogFile("BackUp_Print_PrintPage :" + ex.Message)
+        End Try
+    End Sub
+
+    Private Sub btnclose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnclose.Click
+        Try
+            Me.Close()
+        Catch ex As Exception
+            MsgBox("BackUp_btnclose_Click :" + ex.Message)
+            getfunction.createLogFile("BackUp_btnclose_Click :" + ex.Message)
+        End Try
+    End Sub
+
+    Private Sub btncopy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btncopy.Click
+        Try
+            ' With an empty viewer nothing is copied and the form stays open.
+            If RTBbackup.TextLength > 0 Then
+                ' The story is kept in stybackup and replaces the editor's text.
+                stybackup = RTBbackup.Text
+                edit.txtstory.Text = stybackup
+                Me.Close()
+            End If
+        Catch ex As Exception
+            MsgBox("BackUp_btncopy_Click :" + ex.Message)
+            getfunction.createLogFile("BackUp_btncopy_Click :" + ex.Message)
+        End Try
+    End Sub
+
+    Private Sub preview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles preview.Click
+        Dim previewdia As New PrintPreviewDialog()
+        Try
+            previewdia.Document = PreparePrintDocument()
+            previewdia.WindowState = FormWindowState.Maximized
+            previewdia.ShowDialog()
+        Catch ex As Exception
+            MsgBox("BackUp_preview_Click :" + ex.Message)
+            getfunction.createLogFile("BackUp_preview_Click :" + ex.Message)
+        End Try
+
+    End Sub
+End Class

@@ -1,0 +1,4 @@
+Partial Class Deskinchargeform
+    Inherits System.Windows.Forms.Form
+
+End Class

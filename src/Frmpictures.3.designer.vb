@@ -1,0 +1,4 @@
+Partial Class Frmpictures
+    Inherits System.Windows.Forms.Form
+
+End Class

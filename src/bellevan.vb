@@ -1,0 +1,3 @@
+Public Class bellevan
+
+End Class

@@ -1,0 +1,9 @@
+Partial Class frmImage
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ToolStripButton14 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents DataGridViewCheckBoxColumn2 As System.Windows.Forms.DataGridViewCheckBoxColumn
+
+    Friend WithEvents Close As System.Windows.Forms.ToolStripButton
+
+End Class

@@ -1,0 +1,4 @@
+Partial Class frmImage
+    Inherits System.Windows.Forms.Form
+
+End Class
