@@ -67,8 +67,6 @@ Partial Public Class editor
     End Sub
     ' Esential to specify first char number on the page to print
 
-    ' Message constant needed for formating richtext and printing it
-    Private Const EM_FORMATRANGE As Int32 = &H439
 
     Private Sub PrintDocument1_PrintPage(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs)
         ' Print from the starting print character on page

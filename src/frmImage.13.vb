@@ -8,7 +8,6 @@ Imports System.Drawing.Printing
 Imports System.Drawing.Bitmap
 Imports System.Globalization.CultureInfo
 Imports System.Management
-Imports System.Threading.ThreadStart
 Imports System.Security
 Imports System.Security.AccessControl
 Imports Microsoft.Win32

@@ -1,0 +1,2 @@
+Public Class Class1
+End Class

@@ -1,0 +1,3 @@
+Public Class getslot
+    Inherits UserControl
+End Class
