@@ -1,0 +1,295 @@
+-- Galvevo seed data: one centre with a bureau, one publication, two desks,
+-- one edition, an editor who can log in (admin / admin) and a reporter
+-- (priya / priya), the main window's baskets, today's stories and photos.
+-- Load after schema.sql. Story and photo dates fall in the current news day
+-- (04:00 to 04:00), so they show in today's baskets.
+
+USE galvevo;
+SET NAMES utf8mb4;
+SET SESSION sql_mode = 'MSSQL,NO_BACKSLASH_ESCAPES';
+
+-- Start of the news day, and a time n minutes ago but not before it.
+SET @day = IF(HOUR(NOW()) < 4, CURDATE() - INTERVAL 1 DAY, CURDATE()) + INTERVAL 4 HOUR;
+SET @t20  = GREATEST(NOW() - INTERVAL  20 MINUTE, @day + INTERVAL 11 MINUTE);
+SET @t30  = GREATEST(NOW() - INTERVAL  30 MINUTE, @day + INTERVAL 10 MINUTE);
+SET @t40  = GREATEST(NOW() - INTERVAL  40 MINUTE, @day + INTERVAL  9 MINUTE);
+SET @t45  = GREATEST(NOW() - INTERVAL  45 MINUTE, @day + INTERVAL  8 MINUTE);
+SET @t60  = GREATEST(NOW() - INTERVAL  60 MINUTE, @day + INTERVAL  7 MINUTE);
+SET @t90  = GREATEST(NOW() - INTERVAL  90 MINUTE, @day + INTERVAL  6 MINUTE);
+SET @t120 = GREATEST(NOW() - INTERVAL 120 MINUTE, @day + INTERVAL  5 MINUTE);
+SET @t150 = GREATEST(NOW() - INTERVAL 150 MINUTE, @day + INTERVAL  4 MINUTE);
+SET @t170 = GREATEST(NOW() - INTERVAL 170 MINUTE, @day + INTERVAL  3 MINUTE);
+SET @t200 = GREATEST(NOW() - INTERVAL 200 MINUTE, @day + INTERVAL  2 MINUTE);
+-- Picture folder of the day: MAIN_PATH\ddMMyy\NAME.
+SET @pics = CONCAT('GALVEVO\CENTERSTORIES\', DATE_FORMAT(@day, '%d%m%y'), '\');
+
+-- ---------------------------------------------------------------------------
+-- Organisation. Codes are numeric text: the program often splices them unquoted.
+-- ---------------------------------------------------------------------------
+INSERT INTO centers (centercode, description, parentcentercode, isprintingcenter, storycount) VALUES
+  ('1', 'Head Office', '0', 1, 6),
+  ('2', 'North Bureau', '1', 0, 0);
+
+INSERT INTO publication (id, publication, agencylanguages, desks, languagecode, magazine_workflow) VALUES
+  ('1', 'Dainik Samachar', 'English', '1~2', '3', 'N');
+
+-- description is the 5th column: desks.xml is read by position.
+INSERT INTO desks (deskcode, centercode, publicationcode, deskincharge, description, default_desk) VALUES
+  ('1', '1', '1', 'E001', 'City', 'Y'),
+  ('2', '1', '1', 'E001', 'National', 'N');
+
+INSERT INTO editions (description, centercode, publicationcode, defaultpagecode, editioncode, edshortname, edsupcode) VALUES
+  ('City Edition', '1', '1', '1', '1', 'CTY', '1');
+INSERT INTO pagecodes (pagecode, noofpages) VALUES ('1', 12);
+INSERT INTO editionpages (editioncode, isdefault, pagecode) VALUES ('1', 'Y', '1');
+
+INSERT INTO language (languagecode, description, fontname, fontsize) VALUES
+  ('1', 'English', 'DejaVu Sans', 12),
+  ('3', 'Hindi', 'Lohit Devanagari', 14);
+
+INSERT INTO agency (agencycode, centercode, description) VALUES
+  ('1', '1', 'PTI'),
+  ('2', '1', 'UNI');
+
+INSERT INTO category (categorycode, description) VALUES
+  ('1', 'National'), ('2', 'City'), ('3', 'Business'), ('4', 'Sports');
+INSERT INTO subcategory (subcategorycode, categorycode, description) VALUES
+  ('1', '2', 'Civic'), ('2', '4', 'Cricket');
+-- storyinfo.category holds these names (the basket filter lists them).
+INSERT INTO wirecategory (category) VALUES
+  ('Business'), ('City'), ('National'), ('Sports');
+INSERT INTO photocategory (description) VALUES ('News'), ('Sports');
+INSERT INTO photographer (employeename) VALUES ('Ramesh Kumar');
+INSERT INTO picturestatusinfo (nextstatus, prioryty) VALUES
+  ('New', 1), ('Assigned', 2), ('Scanned', 3), ('Attached', 4);
+INSERT INTO mediastatusinfo (nextstatus, prioryty) VALUES ('New', 1), ('Approved', 2);
+
+-- ---------------------------------------------------------------------------
+-- People and rights. Group 1 = desk in-charge, group 2 = reporter.
+-- Passwords are plain text: the login compares them as typed.
+-- ---------------------------------------------------------------------------
+INSERT INTO employee (employeecode, usercode, password, firstname, middlename, lastname, displayname,
+                      designationcode, deskcode, centercode, groupcode, publicationcode, mobile, email) VALUES
+  ('E001', 'admin', 'admin', 'Anil', '', 'Mehta', 'Anil Mehta', '1', '1', '1', '1', '1', '', 'anil.mehta@example.com'),
+  ('E002', 'priya', 'priya', 'Priya', '', 'Nair', 'Priya Nair', '2', '1', '1', '2', '1', '', 'priya.nair@example.com');
+
+-- Buttons of the main window (assign, transfer, delete/reject, pending).
+INSERT INTO employeepermission (employeecode, assign_permission, transfer_permission, delete_permission, pending_permission) VALUES
+  ('1', 'Y', 'Y', 'Y', 'Y'),
+  ('2', 'N', 'N', 'N', 'N');
+
+-- Rights by code; criteria holds ~-separated desk or centre codes.
+INSERT INTO userpermissions (employeecode, permissioncode, criteria) VALUES
+  ('E001', 'Ee', ''),      -- change publication
+  ('E001', 'Ss', ''),      -- centre stories
+  ('E001', 'We', ''),      -- unlock page
+  ('E001', 'Bv', '1~2'),   -- employees of these desks in the assign lists
+  ('E001', 'Dg', '1~2'),   -- desks he assigns for
+  ('E001', 'Br', '1~2'),   -- desk change
+  ('E001', 'Wn', ''),
+  ('E001', 'Mn', ''),
+  ('E001', 'Wp', ''),      -- dictionary / Admin menu
+  ('E001', 'Ft', ''),      -- editor tools
+  ('E001', 'Eg', '1');     -- page preview centres
+
+INSERT INTO quarkcomposingright (cperson, edutitle, edorsupcode, pageno) VALUES
+  ('E001', 'City Edition', '1', '1');
+
+-- Defaults read at login by employee code, then by group code.
+INSERT INTO user_preference (employeecode, def_font_name, defkeybord, font_size) VALUES
+  ('1', 'Lohit Devanagari', 'Remington', '14'),
+  ('2', 'Lohit Devanagari', 'Remington', '14');
+
+-- ---------------------------------------------------------------------------
+-- Baskets of the main window. permissioncavar gives the tabs (first row by
+-- priorty is the opening tab); master_queries holds each tab's grid query.
+-- The program replaces the #$...$# placeholders, then appends filters
+-- (" and status='..'", author, category, sourcecode, heading/story) and
+-- " order by ...", so each query ends inside its WHERE clause.
+-- ---------------------------------------------------------------------------
+INSERT INTO permissioncavar (applicable_to, shortname, cavarname, priorty) VALUES
+  ('1', 'Str_Ass', 'Story Assigner', 1),
+  ('1', 'My_Bas', 'My Basket', 2),
+  ('1', 'Wir_bas', 'Wire Basket', 3),
+  ('1', 'App_bas', 'Approved Basket', 4),
+  ('1', 'Pho_Man', 'Photo Manager', 5),
+  ('2', 'My_Bas', 'My Basket', 1);
+
+-- Stories of the desk, latest version of each.
+INSERT INTO master_queries (name, applicable_to, query) VALUES ('Str_Ass', '1',
+'select if(exists(select 1 from storypictures x where x.storycode=b.storycode),''{'','''') as Pic,
+ '''' as Media,
+ ifnull((select max(t.take) from storytake t where t.storycode=b.storycode and t.version=b.version),''-'') as Take,
+ b.heading as Heading,
+ date_format(b.storydate,''%H:%i'') as Time,
+ b.storycode as StoryCode,
+ ifnull((select concat(e.firstname,'' '',e.lastname) from employee e where e.employeecode=b.author),'''') as Author,
+ ifnull((select concat(e.firstname,'' '',e.lastname) from storyassignmentdetails d, employee e where e.employeecode=d.assignedto and d.storycode=b.storycode and d.blocked=''N'' order by d.sno desc limit 1),'''') as Assigned_To,
+ concat(ifnull((select a.description from agency a where a.agencycode=b.sourcecode and b.source=''Agency''),''''),
+        ifnull((select c.description from centers c where c.centercode=b.sourcecode and b.source=''Center''),'''')) as Source,
+ ifnull(b.category,'''') as Category,
+ ifnull((select max(w.wordcount) from wordcount w where w.storycode=b.storycode),0) as Words,
+ b.status as Status,
+ b.version as Version,
+ ifnull(b.languagecode,''1'') as LanguageCode,
+ ifnull(b.assigned,''N'') as Assigned,
+ if(exists(select 1 from employeework o where o.storycode=b.storycode),''Yes'',''No'') as openstatus,
+ ifnull((select concat(e.firstname,'' '',e.lastname) from storypull p, employee e where e.employeecode=p.pulledby and p.storycode=b.storycode limit 1),'''') as PulledBy
+from storyinfo b
+where b.storydate between ''#$Datefrm$#'' and ''#$Dateto$#''
+ and b.deskcode=''#$Desk$#'' and b.centercode=''#$centercode$#'' and b.publicationcode=''#$publicationcode$#''
+ and b.version=(select max(x.version) from storyinfo x where x.storycode=b.storycode)
+ and b.status in (''New'',''Submit'',''Approved'',''Modify'',''Reject'',''Transfer'',''TempSave'',''Delete'',''Password'')');
+
+-- Stories written by or assigned to the user.
+INSERT INTO master_queries (name, applicable_to, query) VALUES ('My_Bas', '1',
+'select if(exists(select 1 from storypictures x where x.storycode=b.storycode),''{'','''') as Pic,
+ b.status as Status,
+ b.heading as Heading,
+ date_format(b.storydate,''%H:%i'') as Time,
+ b.storycode as StoryCode,
+ ifnull((select max(t.take) from storytake t where t.storycode=b.storycode and t.version=b.version),''-'') as Take,
+ ifnull((select concat(e.firstname,'' '',e.lastname) from employee e where e.employeecode=b.author),'''') as Author,
+ ifnull(b.category,'''') as Category,
+ b.version as Version,
+ ifnull(b.languagecode,''1'') as LanguageCode,
+ ifnull(b.assigned,''N'') as Assigned,
+ if(exists(select 1 from employeework o where o.storycode=b.storycode),''Yes'',''No'') as openstatus
+from storyinfo b
+where b.storydate between ''#$Datefrm$#'' and ''#$Dateto$#''
+ and b.centercode=''#$centercode$#'' and b.publicationcode=''#$publicationcode$#''
+ and b.version=(select max(x.version) from storyinfo x where x.storycode=b.storycode)
+ and b.status<>''Delete''
+ and (b.author=''#$empcode$#''
+      or exists(select 1 from storyassignmentdetails d where d.storycode=b.storycode and d.assignedto=''#$empcode$#'' and d.blocked=''N''))');
+INSERT INTO master_queries (name, applicable_to, query)
+  SELECT 'My_Bas', '2', query FROM master_queries WHERE name = 'My_Bas' AND applicable_to = '1';
+
+-- Agency copy not yet on a desk. Sta=1: already pulled to a desk; mark=1: urgent.
+INSERT INTO master_queries (name, applicable_to, query) VALUES ('Wir_bas', '1',
+'select if(exists(select 1 from storyinfo w where w.wire_id=b.storycode and w.centercode=b.centercode),''1'',''0'') as Sta,
+ if(b.priority=''High'',''1'',''0'') as mark,
+ b.heading as Heading,
+ date_format(b.storydate,''%H:%i'') as Time,
+ b.storycode as StoryCode,
+ ifnull((select a.description from agency a where a.agencycode=b.sourcecode),'''') as Agency,
+ ifnull(b.category,'''') as Category,
+ ifnull((select max(w.wordcount) from wordcount w where w.storycode=b.storycode),0) as Words,
+ b.status as Status,
+ b.version as Version,
+ ifnull(b.languagecode,''1'') as LanguageCode,
+ ifnull(b.assigned,''N'') as Assigned
+from storyinfo b
+where b.storydate between ''#$Datefrm$#'' and ''#$Dateto$#''
+ and b.source=''Agency'' and ifnull(b.wire_id,'''')='''' and b.centercode=''#$centercode$#''
+ and b.version=(select max(x.version) from storyinfo x where x.storycode=b.storycode)');
+
+-- Approved stories of the publication. Flow is 'Y' once the story is placed
+-- on a page of the chosen edition (#$editioncode$#), empty when it is not.
+-- Filters appended for this tab name approvedstory.author and storyinfo.heading.
+INSERT INTO master_queries (name, applicable_to, query) VALUES ('App_bas', '1',
+'select if(exists(select 1 from storypictures x where x.storycode=storyinfo.storycode),''{'','''') as Pic,
+ ifnull((select max(p.flow) from storypageassignmentdetails p where p.storycode=storyinfo.storycode and p.edsupcode=''#$editioncode$#''),'''') as Flow,
+ ifnull((select max(p.pageno) from storypageassignmentdetails p where p.storycode=storyinfo.storycode and p.edsupcode=''#$editioncode$#''),'''') as Page,
+ storyinfo.heading as Heading,
+ date_format(storyinfo.storydate,''%H:%i'') as Time,
+ storyinfo.storycode as StoryCode,
+ ifnull((select concat(e.firstname,'' '',e.lastname) from employee e where e.employeecode=approvedstory.author),'''') as Author,
+ ifnull((select concat(e.firstname,'' '',e.lastname) from employee e where e.employeecode=approvedstory.assignedby),'''') as ApprovedBy,
+ ifnull((select d.description from desks d where d.deskcode=approvedstory.deskcode and d.centercode=storyinfo.centercode and d.publicationcode=storyinfo.publicationcode),'''') as Desk,
+ ifnull(storyinfo.category,'''') as Category,
+ ifnull((select max(w.wordcount) from wordcount w where w.storycode=storyinfo.storycode),0) as Words,
+ storyinfo.status as Status,
+ storyinfo.version as Version,
+ ifnull(storyinfo.languagecode,''1'') as LanguageCode
+from storyinfo, approvedstory
+where approvedstory.storycode=storyinfo.storycode and approvedstory.version=storyinfo.version
+ and storyinfo.storydate between ''#$Datefrm$#'' and ''#$Dateto$#''
+ and storyinfo.centercode=''#$centercode$#'' and storyinfo.publicationcode=''#$publicationcode$#''
+ and storyinfo.version=(select max(x.version) from storyinfo x where x.storycode=storyinfo.storycode)');
+
+-- Default column widths per tab, one per grid column (column 0 is the tick
+-- box); 5 or less hides the column.
+INSERT INTO gridprep (employeecode, cavar, colsizes) VALUES
+  ('default', 'Str_Ass', '40,25,25,30,330,50,85,110,110,90,80,50,70,35,0,0,0,90'),
+  ('default', 'My_Bas',  '40,25,25,330,50,85,30,110,80,35,0,0,0'),
+  ('default', 'Wir_bas', '40,0,0,380,50,85,80,80,50,70,0,0,0'),
+  ('default', 'App_bas', '40,25,0,40,330,50,85,110,110,90,80,50,70,35,0');
+
+-- ---------------------------------------------------------------------------
+-- Today's stories (story codes C-<centre>-<n>; centers.storycount counts them).
+-- Line breaks in story text are stored as <VBCRLF>, as the editor saves them.
+-- ---------------------------------------------------------------------------
+INSERT INTO storyinfo (storycode, version, heading, slug, story, status, author, owner, source, sourcecode,
+                       priority, storydate, tdate, languagecode, assigned, deskcode, styfile, newstory, textfile,
+                       cols, depth, category, keywords, comments, publicationcode, centercode, wire_id) VALUES
+  ('C-1-1120', 1, 'City council approves new water supply scheme', 'WATER-SCHEME',
+   'The city council on Monday approved a water supply scheme for the eastern wards.<VBCRLF>The first phase will lay 40 km of new pipeline before the monsoon.',
+   'New', 'E002', 'E002', 'Center', '1', 'Low', @t150, @t150, '1', 'N', '1', '', 'Y', 'N', '2', '0', 'City', 'water, council', '', '1', '1', NULL),
+  ('C-1-2348', 1, 'Heavy rain disrupts traffic in old city', 'RAIN-TRAFFIC',
+   'Heavy rain since early morning flooded several roads in the old city.',
+   'New', 'E002', 'E002', 'Center', '1', 'High', @t120, @t120, '1', 'Y', '1', '', 'Y', 'N', '2', '0', 'City', 'rain, traffic', '', '1', '1', NULL),
+  ('C-1-2348', 2, 'Heavy rain disrupts traffic in old city', 'RAIN-TRAFFIC',
+   'Heavy rain since early morning flooded several roads in the old city.<VBCRLF>Traffic police diverted buses away from the market area until noon.',
+   'Submit', 'E002', 'E002', 'Center', '1', 'High', @t45, @t45, '1', 'Y', '1', '', 'N', 'N', '2', '0', 'City', 'rain, traffic', '', '1', '1', NULL),
+  ('C-1-3501', 1, 'State budget allots Rs 500 crore for rural roads', 'BUDGET-ROADS',
+   'The state budget presented on Monday allots Rs 500 crore for rural roads.<VBCRLF>Work on 1,200 km of village roads is to start this year.',
+   'Approved', 'E002', 'E001', 'Center', '1', 'Medium', @t200, @t200, '1', 'Y', '1', '', 'N', 'N', '2', '0', 'Business', 'budget, roads', '', '1', '1', NULL),
+  ('C-1-4077', 1, 'नगर निगम चुनाव की तारीखें घोषित', 'NIGAM-CHUNAV',
+   'राज्य निर्वाचन आयोग ने नगर निगम चुनाव की तारीखें घोषित कर दीं।<VBCRLF>मतदान अगले महीने दो चरणों में होगा।',
+   'Approved', 'E001', 'E001', 'Center', '1', 'Medium', @t170, @t170, '3', 'N', '1', '', 'N', 'N', '2', '0', 'City', 'चुनाव', '', '1', '1', NULL),
+  ('C-1-5263', 1, 'Local team wins inter-district cricket final', 'CRICKET-FINAL',
+   'The city eleven beat the visitors by six wickets in the inter-district final at the stadium.',
+   'Submit', 'E002', 'E002', 'Center', '1', 'Low', @t60, @t60, '1', 'N', '1', '', 'N', 'N', '2', '0', 'Sports', 'cricket', '', '1', '1', NULL),
+  ('C-1-6914', 1, 'Cyclone warning issued for coastal districts', 'CYCLONE',
+   'The weather office issued a cyclone warning for four coastal districts.',
+   'New', 'E002', 'E001', 'Agency', '2', 'High', @t30, @t30, '1', 'Y', '1', '', 'Y', 'N', '2', '0', 'National', 'cyclone', '', '1', '1', 'A-1-102'),
+  -- agency copy waiting in the wire basket (no desk yet)
+  ('A-1-101', 1, 'RBI keeps repo rate unchanged at 6.5 per cent', 'RBI-POLICY',
+   'The Reserve Bank of India kept the repo rate unchanged at 6.5 per cent.',
+   'New', '', '', 'Agency', '1', 'High', @t20, @t20, '1', 'N', '', '', 'Y', 'N', '2', '0', 'Business', 'RBI', '', '1', '1', NULL),
+  ('A-1-102', 1, 'Cyclone warning issued for coastal districts', 'CYCLONE',
+   'The weather office issued a cyclone warning for four coastal districts.',
+   'New', '', '', 'Agency', '2', 'Low', @t40, @t40, '1', 'N', '', '', 'Y', 'N', '2', '0', 'National', 'cyclone', '', '1', '1', NULL),
+  ('A-1-103', 1, 'सेंसेक्स 400 अंक चढ़ा', 'SENSEX',
+   'बंबई शेयर बाजार का सेंसेक्स आज 400 अंक चढ़ कर बंद हुआ।',
+   'New', '', '', 'Agency', '1', 'Low', @t90, @t90, '3', 'N', '', '', 'Y', 'N', '2', '0', 'Business', 'सेंसेक्स', '', '1', '1', NULL);
+
+INSERT INTO wordcount (storycode, wordcount)
+  SELECT storycode, CHAR_LENGTH(story) - CHAR_LENGTH(REPLACE(story, ' ', '')) + 1
+  FROM storyinfo s WHERE version = (SELECT MAX(version) FROM storyinfo x WHERE x.storycode = s.storycode);
+
+-- Assignments by the desk in-charge.
+INSERT INTO storyassignment (centercode, sno, assignedby, assigneddate) VALUES
+  ('1', 1, 'E001', @t150),
+  ('1', 2, 'E001', @t30);
+INSERT INTO storyassignmentdetails (storycode, assignedto, versioncode, blocked, comments, duedate, inchargepriority, sno) VALUES
+  ('C-1-2348', 'E002', 1, 'N', 'Get a word from the traffic police', NOW() + INTERVAL 2 HOUR, 'High', 1),
+  ('C-1-6914', 'E002', 1, 'N', 'Add local preparations', NOW() + INTERVAL 2 HOUR, 'High', 2);
+
+-- Approved copy and its place on page 1 of the City Edition.
+INSERT INTO approvedstory (storycode, version, assignedby, author, deskcode, filename, heading, publicationcode, tdate) VALUES
+  ('C-1-3501', 1, 'E001', 'E002', '1', '', 'State budget allots Rs 500 crore for rural roads', '1', @t90),
+  ('C-1-4077', 1, 'E001', 'E001', '1', '', 'नगर निगम चुनाव की तारीखें घोषित', '1', @t60);
+INSERT INTO storypageassignmentdetails (storycode, edsupcode, flow, pageno, eduadd, grouptitle, priority, storyflowtime, versioncode) VALUES
+  ('C-1-3501', '1', 'Y', '1', '', '', '1', @t60, 1);
+
+-- ---------------------------------------------------------------------------
+-- Today's photos: new, sent to the scanner, and scanned and attached to a story.
+-- ---------------------------------------------------------------------------
+INSERT INTO photoinfo (photocode, filepath, caption, filesize, format, deskcode, subject, photographer, comments,
+                       photodate, employeecode, source, sourcecode, keywords, converted, category, city,
+                       toscanner, photoopen, col, scanned, parentdeskcode, languagecode, place, event, resolution,
+                       publication, centercode) VALUES
+  (1, CONCAT(@pics, 'WATER_TANK_01.JPG'), 'New overhead tank in the eastern wards', '2.1 MB', 'JPG', '1', 'Water supply',
+   'Ramesh Kumar', '', @t150, 'E001', 'Center', '1', 'water, tank', '1', 'News', 'City',
+   '0', '0', '2', '0', '', '1', 'Eastern wards', '', '300', '1', '1'),
+  (2, CONCAT(@pics, 'RAIN_TRAFFIC_01.JPG'), 'Buses wade through a flooded road near the market', '3.4 MB', 'JPG', '1', 'Rain',
+   'Ramesh Kumar', '', @t120, 'E001', 'Center', '1', 'rain, traffic', '1', 'News', 'City',
+   '1', '0', '2', '0', '', '1', 'Old city', '', '300', '1', '1'),
+  (3, CONCAT(@pics, 'CRICKET_FINAL_01.JPG'), 'The city captain lifts the trophy after the final', '2.8 MB', 'JPG', '1', 'Cricket',
+   'Ramesh Kumar', '', @t60, 'E001', 'Center', '1', 'cricket, final', '1', 'Sports', 'City',
+   '1', '0', '2', '1', '', '1', 'Stadium', 'Inter-district final', '300', '1', '1');
+
+INSERT INTO storypictures (path, storycode, processimagepath, scan, deskcode, caption, col, currentdate, format, no, parentdeskcode, version) VALUES
+  (CONCAT(@pics, 'CRICKET_FINAL_01.JPG'), 'C-1-5263', '', '1', '1', 'The city captain lifts the trophy after the final', '2', @t60, 'JPG', 1, '', 1);

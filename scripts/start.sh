@@ -1,0 +1,12 @@
+#!/usr/bin/env bash
+# Builds Galvevo, starts MariaDB with db/ loaded and runs the program (on $DISPLAY, else under Xvfb).
+set -euo pipefail
+cd "$(dirname "$0")/.."
+dotnet build src/Galvevo.vbproj -v q -nologo
+scripts/db.sh start
+cd src/bin/Debug/net48
+if [ -n "${DISPLAY:-}" ]; then
+  MONO_IOMAP=all exec mono Galvevo.exe
+else
+  MONO_IOMAP=all exec xvfb-run -a -s "-screen 0 1280x1024x24" mono Galvevo.exe
+fi

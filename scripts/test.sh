@@ -1,0 +1,19 @@
+#!/usr/bin/env bash
+# Builds the program and its tests, starts MariaDB with db/ loaded, runs the tests under Xvfb and Mono.
+# Last line: "N passed, N failed".
+set -uo pipefail
+cd "$(dirname "$0")/.."
+dotnet build tests/Galvevo.Tests.vbproj -v q -nologo || exit 1
+scripts/db.sh start || exit 1
+out=tests/bin/Debug/net48
+runner=$(ls ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
+MONO_IOMAP=all xvfb-run -a -s "-screen 0 1280x1024x24" \
+  mono "$runner" "$out/Galvevo.Tests.dll" -noshadow -parallel none -xml .run/tests.xml
+rc=$?
+python3 - <<'PY'
+import xml.etree.ElementTree as ET
+a = ET.parse('.run/tests.xml').getroot().find('assembly')
+total, failed, skipped = int(a.get('total')), int(a.get('failed')) + int(a.get('errors', 0)), int(a.get('skipped'))
+print(f"{total - failed - skipped} passed, {failed} failed" + (f", {skipped} skipped" if skipped else ""))
+PY
+exit $rc
