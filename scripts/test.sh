@@ -6,14 +6,19 @@ cd "$(dirname "$0")/.."
 dotnet build tests/Galvevo.Tests.vbproj -v q -nologo || exit 1
 scripts/db.sh start || exit 1
 out=tests/bin/Debug/net48
-runner=$(ls ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
+# The runner runs from the test folder, so the program's own files land there, not in the package cache.
+cp ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.* "$out/"
+runner=$out/xunit.console.exe
+# No app domain (Mono's domain unload runs WinForms finalizers that hang), so the runner reads the tests' settings.
+cp "$out/Galvevo.Tests.dll.config" "$runner.config"
+rm -f .run/tests.xml
 MONO_IOMAP=all xvfb-run -a -s "-screen 0 1280x1024x24" \
-  mono "$runner" "$out/Galvevo.Tests.dll" -noshadow -parallel none -xml .run/tests.xml
-rc=$?
+  mono "$runner" "$out/Galvevo.Tests.dll" -noshadow -noappdomain -parallel none -xml .run/tests.xml
+# The verdict is the runner's report: Mono may still crash in GDI+ finalizers as the process exits.
 python3 - <<'PY'
-import xml.etree.ElementTree as ET
+import sys, xml.etree.ElementTree as ET
 a = ET.parse('.run/tests.xml').getroot().find('assembly')
 total, failed, skipped = int(a.get('total')), int(a.get('failed')) + int(a.get('errors', 0)), int(a.get('skipped'))
 print(f"{total - failed - skipped} passed, {failed} failed" + (f", {skipped} skipped" if skipped else ""))
+sys.exit(1 if failed or not total else 0)
 PY
-exit $rc

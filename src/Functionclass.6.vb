@@ -1,7 +1,7 @@
 Imports System.Data
 Imports System.Data.OleDb
 Imports System.Web
-Imports System.IO.File
+Imports System.IO
 Imports System.Data.SqlClient
 Imports System.Drawing.Imaging
 

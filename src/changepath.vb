@@ -10,7 +10,7 @@ Module changepath
             Else
                 Dim strxx As String
                 strxx = ""
-                strxx = callp.RunProcess1("ls", "/FINALNEWS/CENTERSTORIES")
+                strxx = callp.RunProcess1("ls", dlinuxpath)
                 ' An empty listing is treated the same as the "No such file" error, and either one
                 ' triggers the mount.
                 If InStr(strxx, "No such file") > 0 Or strxx = "" Then
@@ -40,6 +40,7 @@ Module changepath
                     Return (filepathspretor & filepathspretor & spath & filepathspretor & str1)
                 End If
             End If
+            Return (spath & filepathspretor & str1)
         Catch ex As Exception
             MsgBox("Add_ServerName" & ex.Message)
             getfunction.createLogFile("Add_ServerName :" & ex.Message)
@@ -56,6 +57,7 @@ Module changepath
                     Return (str1.Replace(filepathspretor & filepathspretor & spath & filepathspretor, ""))
                 End If
             End If
+            Return (str1.Replace(spath & filepathspretor, ""))
         Catch ex As Exception
             MsgBox("Remove_ServerName" & ex.Message)
             getfunction.createLogFile("Remove_ServerName :" & ex.Message)

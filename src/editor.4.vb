@@ -97,6 +97,7 @@ Partial Public Class editor
 
 
             frmReplace.Tag = "R"
+            edit = Me
             frmReplace.Show()
 
         Catch ex As Exception

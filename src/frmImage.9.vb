@@ -199,7 +199,7 @@ Partial Public Class frmImage
                     ' dated before today, are pulled.
                     If photodate < getfunction.fromdate() Then
                         If DataGridViewPicture.Rows(i).Cells(9).Value = deskcod Then
-                            If CDate(DataGridViewPicture.Rows(i).Cells(3).Value) < Today Then
+                            If CDate(DataGridViewPicture.Rows(i).Cells(3).Value) < Date.Today Then
                                 ' Checks run in this order, so a status containing both "new" and
                                 ' "scanned" takes the "new" branch. Only scanned and attached
                                 ' pictures use the user's answer. All the others are always pulled

@@ -105,7 +105,7 @@ Partial Public Class functionclass
             ' the same second overwrites it.
             Dim pth As String = Application.StartupPath & filepathspretor & "Logfile" & filepathspretor & System.DateTime.Today.DayOfYear.ToString() & "-" & System.DateTime.Today.Year.ToString() & System.DateTime.Now.Hour.ToString() & System.DateTime.Now.Minute.ToString() & System.DateTime.Now.Second.ToString() & ".txt"
             Dim sw As System.IO.StreamWriter
-            MsgBox(pth)
+            ' MsgBox(pth)
             sw = New System.IO.StreamWriter(changepath.pathchnage(pth), False)
 
             sw.WriteLine(Empcode & "::" & err & "::" & Now & vbNewLine)

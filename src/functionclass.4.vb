@@ -2,7 +2,7 @@ Option Explicit On
 
 Imports System
 Imports System.IO
-Imports System.String
+' Imports System.String
 Imports System.Data
 Imports System.Data.OleDb
 Imports System.Net.Mail

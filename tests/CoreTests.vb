@@ -42,6 +42,7 @@ Public Class CoreTests
     Public Sub Convert_becomes_cast()
         Assert.Equal("select cast(ifnull(resolution,'') as char(10)), cast(description as char), cast(Sno as decimal), cast(pageno as signed) from t",
                      Conv("select convert(varchar(10),isnull(resolution,'')), convert(nvarchar(max),description), convert(decimal,Sno), convert(int,pageno) from t"))
+        Assert.Equal("select cast((select count(*) from t) as char) as PageType from t", Conv("select cast((select count(*) from t) as varchar) as PageType from t"))
         Assert.Equal("select substring(date_format(b.storydate,'%b %d %Y %h:%i%p'),13,10) Time from storyinfo b", Conv("select substring(convert(varchar(255),b.storydate),13,10) Time from storyinfo b"))
     End Sub
 

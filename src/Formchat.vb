@@ -1,0 +1,97 @@
+''' <summary>
+''' The messenger: sends a line to a logged-in user and shows the day's conversation. Each
+''' sender/receiver pair has one SENDMESSAGE row per day that grows with every line (the row
+''' frmchathistory reads back). Incoming lines are found by polling and shown on the tray icon.
+''' </summary>
+Public Class Formchat
+
+    Dim lastincoming As Integer = -1
+
+    Private Sub Formchat_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Try
+            NotifyIcon1.Icon = System.Drawing.SystemIcons.Application
+            NotifyIcon1.Visible = True
+            FillUsers()
+            lastincoming = IncomingLength()
+            Timer1.Enabled = True
+        Catch ex As Exception
+            MsgBox("Formchat_Load " & ex.Message)
+            getfunction.createLogFile("Formchat_Load :" & ex.Message)
+        End Try
+    End Sub
+
+    ''' <summary>Full names of the users with a login record (same join as frmchathistory).</summary>
+    Public Sub FillUsers()
+        Dim ds As DataSet = conn.getqueryresult(convertquery.changequery("Select (firstname + ' ' + middlename + ' ' + lastname) as users from employee,LOGTRACK where employeecode=LOGIN_NAME order by firstname"))
+        comusers.Items.Clear()
+        For Each r As DataRow In ds.Tables(0).Rows
+            If Not comusers.Items.Contains(r(0).ToString) Then comusers.Items.Add(r(0).ToString)
+        Next
+    End Sub
+
+    Private Function Today1() As String
+        Return Format(Date.Today, dformat1)
+    End Function
+
+    Private Sub ShowChat()
+        RTBchat.Clear()
+        If comusers.Text = "" Then Exit Sub
+        Dim ds As DataSet = GetRows("select fromuser,message from SENDMESSAGE where ((fromuser=@p0 and touser=@p1) or (fromuser=@p1 and touser=@p0)) and tdate=@p2", EmployeeName, comusers.Text, Today1)
+        For Each r As DataRow In ds.Tables(0).Rows
+            RTBchat.AppendText(r("message").ToString)
+        Next
+    End Sub
+
+    Private Function IncomingLength() As Integer
+        Dim ds As DataSet = GetRows("select ifnull(sum(length(message)),0) from SENDMESSAGE where touser=@p0 and tdate=@p1", EmployeeName, Today1)
+        Return CInt(ds.Tables(0).Rows(0).Item(0))
+    End Function
+
+    Private Sub comusers_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles comusers.SelectedIndexChanged
+        ShowChat()
+    End Sub
+
+    Private Sub btnsend_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnsend.Click
+        Try
+            If comusers.Text = "" Or txtmessage.Text.Trim = "" Then Exit Sub
+            Dim line As String = EmployeeName & " (" & Now.ToShortTimeString & "): " & txtmessage.Text.Trim & vbCrLf
+            Dim ds As DataSet = GetRows("select message from SENDMESSAGE where fromuser=@p0 and touser=@p1 and tdate=@p2", EmployeeName, comusers.Text, Today1)
+            If ds.Tables(0).Rows.Count > 0 Then
+                Exec("update SENDMESSAGE set message=concat(message,@p3) where fromuser=@p0 and touser=@p1 and tdate=@p2", EmployeeName, comusers.Text, Today1, line)
+            Else
+                Exec("insert into SENDMESSAGE(fromuser,touser,message,tdate) values(@p0,@p1,@p3,@p2)", EmployeeName, comusers.Text, Today1, line)
+            End If
+            txtmessage.Clear()
+            ShowChat()
+        Catch ex As Exception
+            MsgBox("Formchat " & ex.Message)
+            getfunction.createLogFile("Formchat :" & ex.Message)
+        End Try
+    End Sub
+
+    Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
+        Try
+            Dim n As Integer = IncomingLength()
+            If n > lastincoming Then
+                lastincoming = n
+                NotifyIcon1.ShowBalloonTip(3000, "GalveVo Messenger", "New message", ToolTipIcon.Info)
+                ShowChat()
+            End If
+        Catch ex As Exception
+            getfunction.createLogFile("Formchat Timer1 :" & ex.Message)
+        End Try
+    End Sub
+
+    Private Sub NotifyIcon1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles NotifyIcon1.DoubleClick
+        Me.Show()
+        Me.Activate()
+    End Sub
+
+    ' Closing only hides the window, so the tray icon keeps receiving until the program ends.
+    Private Sub Formchat_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
+        If e.CloseReason = CloseReason.UserClosing Then
+            e.Cancel = True
+            Me.Hide()
+        End If
+    End Sub
+End Class

@@ -1,0 +1,6 @@
+Public Class FrmAbout
+
+    Private Sub FrmAbout_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        lblversion.Text = "Version " & Application.ProductVersion
+    End Sub
+End Class

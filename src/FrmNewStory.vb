@@ -1,0 +1,69 @@
+''' <summary>
+''' Creates version 1 of a new story on the user's desk, puts it in the user's basket and opens
+''' it in the editor (the editor can only save a story that already has a storyinfo row).
+''' </summary>
+Public Class FrmNewStory
+
+    Private Sub FrmNewStory_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Try
+            Dim ds As DataSet = GetRows("select languagecode,description from language order by languagecode")
+            cmblanguage.DisplayMember = "description"
+            cmblanguage.ValueMember = "languagecode"
+            cmblanguage.DataSource = ds.Tables(0)
+            ds = GetRows("select description from category order by description")
+            cmbcategory.Items.Clear()
+            For Each r As DataRow In ds.Tables(0).Rows
+                cmbcategory.Items.Add(r(0).ToString)
+            Next
+            If cmbcategory.Items.Count > 0 Then cmbcategory.SelectedIndex = 0
+            cmbpriority.Text = "Low"
+            cmbcols.Text = "1"
+        Catch ex As Exception
+            MsgBox("FrmNewStory_Load " & ex.Message)
+            getfunction.createLogFile("FrmNewStory_Load :" & ex.Message)
+        End Try
+    End Sub
+
+    Private Sub btncreate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btncreate.Click
+        Try
+            Dim heading As String = Trim(txtheading.Text)
+            If heading = "" Then
+                MsgBox("Please enter the heading", MsgBoxStyle.Information, "Galvevo")
+                Exit Sub
+            End If
+            Dim languagecode As String = CStr(cmblanguage.SelectedValue)
+
+            ' The story code as frmtoScanner makes it: C-centre-publication-employee-count-second.
+            Dim count As Integer = 0
+            Dim ds As DataSet = GetRows("select ifnull(storycount,0) from centers where centercode=@p0", usercentercode)
+            If ds.Tables(0).Rows.Count > 0 Then count = CInt(ds.Tables(0).Rows(0).Item(0))
+            count += 1
+            Exec("update centers set storycount=@p0 where centercode=@p1", count, usercentercode)
+            Dim code As String = "C-" & usercentercode & "-" & publicationcode & "-" & Empcode & "-" & count & "-" & Now.Second
+
+            Dim sty As String = Savestyfile(code, Empcode, heading, "", 1, cmbcols.Text, Empcode, 0, 0, Date.Today.ToString("yyyy/MM/dd"), "CENTER", "", "0", "0")
+            Exec("insert into StoryInfo(StoryCode,Version,Heading,Comments,source,Status,AUTHOR,OWNER,Priority,sourcecode,styfile,NewStory,FilePath,Assigned,STORY,LanguageCode,DeskCode,textfile,COLS,tdate,Publicationcode,centercode,storydate) " &
+                 "values(@p0,1,@p1,'','Center','New',@p2,@p2,@p3,@p4,@p5,'Y','','N','',@p6,@p7,'A',@p8,@p9,@p10,@p4,@p11)",
+                 code, heading, Empcode, cmbpriority.Text, usercentercode, sty, languagecode, userdeskcode, cmbcols.Text, Date.Today, publicationcode, Now)
+            If cmbcategory.Text <> "" Then
+                Exec("insert into STORYCATEGORIES(STORYCODE,VERSION,CATEGORY) values(@p0,1,@p1)", code, cmbcategory.Text)
+            End If
+            Exec("insert into wordcount(storycode,wordcount) values(@p0,0)", code)
+            getfunction.assignstory(code, Empcode, cmbpriority.Text, "no")
+
+            storycode = code
+            Sel_story_font = getdtafromxml1(Application.StartupPath & filepathspretor & "language.xml", "fontname", "languagecode", languagecode)
+            getfunction.Storylog(code, "-> Story created by " & EmployeeName & " at " & Date.Now.ToLongTimeString & vbNewLine)
+            Me.Close()
+            Deskinchargeform.comgo_Click(sender, e)
+            Deskinchargeform.showeditor(code)
+        Catch ex As Exception
+            MsgBox("FrmNewStory " & ex.Message)
+            getfunction.createLogFile("FrmNewStory :" & ex.Message)
+        End Try
+    End Sub
+
+    Private Sub btncancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btncancel.Click
+        Me.Close()
+    End Sub
+End Class

@@ -1,0 +1,52 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class frmColorlegend
+    Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.pnllegend = New System.Windows.Forms.FlowLayoutPanel()
+        Me.SuspendLayout()
+        '
+        'pnllegend
+        '
+        Me.pnllegend.FlowDirection = System.Windows.Forms.FlowDirection.TopDown
+        Me.pnllegend.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.pnllegend.AutoScroll = True
+        Me.pnllegend.WrapContents = False
+        Me.pnllegend.Name = "pnllegend"
+        Me.pnllegend.TabIndex = 0
+        '
+        'frmColorlegend
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(260, 420)
+        Me.Text = "Color Legend"
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.AutoScroll = True
+        Me.Controls.Add(Me.pnllegend)
+        Me.Name = "frmColorlegend"
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Friend WithEvents pnllegend As System.Windows.Forms.FlowLayoutPanel
+End Class

@@ -1,0 +1,52 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class frmphotoinformation
+    Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.txtphotoinfo = New System.Windows.Forms.RichTextBox()
+        Me.SuspendLayout()
+        '
+        'txtphotoinfo
+        '
+        Me.txtphotoinfo.Location = New System.Drawing.Point(6, 6)
+        Me.txtphotoinfo.Size = New System.Drawing.Size(413, 248)
+        Me.txtphotoinfo.Text = ""
+        Me.txtphotoinfo.ReadOnly = True
+        Me.txtphotoinfo.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) Or System.Windows.Forms.AnchorStyles.Left) Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.txtphotoinfo.Name = "txtphotoinfo"
+        Me.txtphotoinfo.TabIndex = 0
+        '
+        'frmphotoinformation
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(425, 260)
+        Me.Text = "Photo Information"
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.Controls.Add(Me.txtphotoinfo)
+        Me.Name = "frmphotoinformation"
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Friend WithEvents txtphotoinfo As System.Windows.Forms.RichTextBox
+End Class
