@@ -293,3 +293,160 @@ INSERT INTO photoinfo (photocode, filepath, caption, filesize, format, deskcode,
 
 INSERT INTO storypictures (path, storycode, processimagepath, scan, deskcode, caption, col, currentdate, format, no, parentdeskcode, version) VALUES
   (CONCAT(@pics, 'CRICKET_FINAL_01.JPG'), 'C-1-5263', '', '1', '1', 'The city captain lifts the trophy after the final', '2', @t60, 'JPG', 1, '', 1);
+
+-- issue 15: dictionary tools (words, autocorrect pairs, referred words per centre, questions)
+-- ---------------------------------------------------------------------------
+INSERT INTO tbl_word (wordid, word) VALUES
+  ('1', 'राज्य'), ('2', 'आयोग'), ('3', 'नगर'), ('4', 'निगम'), ('5', 'चुनाव'),
+  ('6', 'चुनावों'), ('7', 'तारीखें'), ('8', 'घोषित'), ('9', 'मतदान');
+INSERT INTO tbl_autocorrect_word (word, correctedword) VALUES
+  ('चुनाब', 'चुनाव'), ('घोसित', 'घोषित'), ('मतदाण', 'मतदान');
+-- word: the word the editor marks for the centre; referredword: the better word offered for it.
+INSERT INTO tbl_uni_referredword (centercode, word, referredword) VALUES
+  ('1', 'तारीखें', 'तिथियाँ'), ('1', 'मतदान', 'वोटिंग');
+INSERT INTO tbl_center (description) VALUES ('Head Office'), ('North Bureau');
+INSERT INTO tbl_dic (word, hindi, gender, meaning, comment) VALUES
+  ('election', 'चुनाव', 'masculine', 'choosing representatives by vote', 'civic news'),
+  ('budget', 'बजट', 'masculine', 'an estimate of income and spending', 'business desk'),
+  ('scheme', 'योजना', 'feminine', 'a plan of work', 'government news');
+INSERT INTO tbl_ques (empcode, question, comment, q_flag) VALUES
+  ('E001', 'Should repo rate be translated?', 'Keep it in English.', 'Y'),
+  ('E001', 'Is तिथियाँ preferred to तारीखें in headlines?', NULL, 'N'),
+  ('E002', 'What is the Hindi for cyclone?', NULL, 'N');
+
+-- issue 12: TV rundowns (frmtvad, frmCreateRundown, frmimportrundown)
+-- Approved TV copy on the National desk, dated just after midnight: the rundown console lists the
+-- latest version of today's stories when it is above 1 (C-1-7302's heading has a quote).
+INSERT INTO storyinfo (storycode, version, heading, slug, story, status, author, owner, source, sourcecode,
+                       priority, storydate, tdate, languagecode, assigned, deskcode, styfile, newstory, textfile,
+                       cols, depth, category, keywords, comments, publicationcode, centercode, wire_id) VALUES
+  ('C-1-7301', 1, 'Flood relief camps opened in low-lying areas', 'FLOOD-CAMPS', 'Relief camps opened in six low-lying areas.',
+   'New', 'E002', 'E002', 'Center', '1', 'High', CURDATE() + INTERVAL 1 MINUTE, CURDATE() + INTERVAL 1 MINUTE, '1', 'N', '2', '', 'Y', 'N', '2', '0', 'National', 'flood', '', '1', '1', NULL),
+  ('C-1-7301', 2, 'Flood relief camps opened in low-lying areas', 'FLOOD-CAMPS', 'Relief camps opened in six low-lying areas.<VBCRLF>Boats stand by in two wards.',
+   'Approved', 'E002', 'E001', 'Center', '1', 'High', CURDATE() + INTERVAL 1 MINUTE, CURDATE() + INTERVAL 1 MINUTE, '1', 'N', '2', '', 'N', 'N', '2', '0', 'National', 'flood', '', '1', '1', NULL),
+  ('C-1-7302', 1, 'Mayor''s review of drainage work', 'DRAINAGE', 'The mayor reviewed drainage work before the monsoon.',
+   'New', 'E002', 'E002', 'Center', '1', 'Medium', CURDATE() + INTERVAL 2 MINUTE, CURDATE() + INTERVAL 2 MINUTE, '1', 'N', '2', '', 'Y', 'N', '2', '0', 'National', 'drainage', '', '1', '1', NULL),
+  ('C-1-7302', 2, 'Mayor''s review of drainage work', 'DRAINAGE', 'The mayor reviewed drainage work before the monsoon.',
+   'Approved', 'E002', 'E001', 'Center', '1', 'Medium', CURDATE() + INTERVAL 2 MINUTE, CURDATE() + INTERVAL 2 MINUTE, '1', 'N', '2', '', 'N', 'N', '2', '0', 'National', 'drainage', '', '1', '1', NULL),
+  ('C-1-7303', 1, 'Metro line trial run begins', 'METRO-TRIAL', 'The trial run of the metro line began on Monday.',
+   'New', 'E002', 'E002', 'Center', '1', 'Low', CURDATE() + INTERVAL 3 MINUTE, CURDATE() + INTERVAL 3 MINUTE, '1', 'N', '2', '', 'Y', 'N', '2', '0', 'National', 'metro', '', '1', '1', NULL),
+  ('C-1-7303', 2, 'Metro line trial run begins', 'METRO-TRIAL', 'The trial run of the metro line began on Monday.',
+   'Approved', 'E002', 'E001', 'Center', '1', 'Low', CURDATE() + INTERVAL 3 MINUTE, CURDATE() + INTERVAL 3 MINUTE, '1', 'N', '2', '', 'N', 'N', '2', '0', 'National', 'metro', '', '1', '1', NULL);
+-- Today's rundowns and yesterday's (Import Run Order copies yesterday's to an empty tomorrow);
+-- C-1-7301 already runs in today's morning bulletin.
+INSERT INTO slot_master (slot_id, slot_description, slot_duration, slot_starttime, slot_endtime) VALUES
+  (1201, 'Morning Bulletin', '30', CURDATE() + INTERVAL 7 HOUR, CURDATE() + INTERVAL 450 MINUTE),
+  (1202, 'Nine O''Clock News', '30', CURDATE() + INTERVAL 21 HOUR, CURDATE() + INTERVAL 1290 MINUTE),
+  (1203, 'Morning Bulletin', '30', CURDATE() - INTERVAL 1 DAY + INTERVAL 7 HOUR, CURDATE() - INTERVAL 1 DAY + INTERVAL 450 MINUTE),
+  (1204, 'Evening News', '45', CURDATE() - INTERVAL 1 DAY + INTERVAL 19 HOUR, CURDATE() - INTERVAL 1 DAY + INTERVAL 1185 MINUTE);
+INSERT INTO runorder_info (program_id, refrence_id, content_format, description, flag, plan_duration, runorder_date, status, video_id) VALUES
+  ('1201', 'C-1-7301', 'STORY', 'Flood relief camps opened in low-lying areas', 'N', '', CURDATE() + INTERVAL 7 HOUR, 'New', NULL);
+
+-- issue 13: media (story audio/video, media basket, media status)
+-- The desk in-charge has the Audio/Video basket (Options menu item and the "Media Files" button).
+INSERT INTO permissioncavar (applicable_to, shortname, cavarname, priorty) VALUES
+  ('1', 'Aud_Bas', 'Audio/Video', 6);
+-- Two media versions of the rain story (Showvedio plays them; the grid's Media column shows an icon).
+INSERT INTO media (filename, filepath, employeename, imgname, status, version, flag, source, sourcecode, mediadate,
+                   deskcode, priority, storycode, description, duration, media_type) VALUES
+  ('rain_market.avi', 'media/C-1-2348_rain_market.avi', 'Anil  Mehta', '2140 KB', 'New', 1, 'Y', 'Center', '1', @t45,
+   '1', 'Medium', 'C-1-2348', 'Buses in the flooded market road', '00:00:42', '.avi'),
+  ('rain_police.mp3', 'media/C-1-2348_rain_police.mp3', 'Anil  Mehta', '512 KB', 'New', 2, 'Y', 'Center', '1', @t40,
+   '1', 'Medium', 'C-1-2348', 'Traffic police on the diversions', '00:01:05', '.mp3');
+-- Today's archived media files of desk 1 (the Audio/Video basket lists them).
+INSERT INTO mediainfo (filepath, thumbpath, filesize, fileduration, format, deskcode, photographer, mediadate, source,
+                       sourcecode, converted, status, filename, filetype, bitrate, screenrate, caption) VALUES
+  (CONCAT('GALVEVO\VIDEO\', DATE_FORMAT(@day, '%d%m%y'), '\Media\flood_camp.avi'), CONCAT('GALVEVO\VIDEO\', DATE_FORMAT(@day, '%d%m%y'), '\thumb\flood_camp.jpg'),
+   '4382710', ' 00:01:12.40', '.avi', '1', '', GREATEST(NOW() - INTERVAL 2 MINUTE, CURDATE()), '1', 'Centers', '1', 'New', 'flood_camp.avi', 'Audio/Video', ' 486 kb/s', ' 640x480', 'Relief camp in the eastern wards'),
+  (CONCAT('GALVEVO\VIDEO\', DATE_FORMAT(@day, '%d%m%y'), '\Media\mayor_speech.mp3'), CONCAT('GALVEVO\VIDEO\', DATE_FORMAT(@day, '%d%m%y'), '\thumb\mayor_speech.jpg'),
+   '1048576', ' 00:02:10.00', '.mp3', '1', '', GREATEST(NOW() - INTERVAL 3 MINUTE, CURDATE()), '1', 'Centers', '1', 'New', 'mayor_speech.mp3', 'Audio', ' 64 kb/s', '', 'The mayor on drainage work');
+
+-- issue 9: TV script editor (editortv)
+-- Language 5 is a TV script: the story grid opens it in the TV editor (Deskinchargeform.showeditor),
+-- and the TV editor saves its versions with it.
+INSERT INTO language (languagecode, description, fontname, fontsize) VALUES ('5', 'TV Script', 'DejaVu Sans', 14);
+-- The TV editor's style box, by priority.
+INSERT INTO galvevostylesheet (activeflag, publicationcode, priority, stylesheet) VALUES
+  ('Y', '1', '1', 'Heading'), ('Y', '1', '2', 'Sub Heading'), ('Y', '1', '3', 'Intro'),
+  ('Y', '1', '4', 'Comment'), ('Y', '1', '5', 'CG'), ('Y', '1', '6', 'VoiceHover');
+-- C-1-7901: plain TV script, not yet assigned (opens from the Story Assigner).
+-- C-1-7902: TV script in STY layout with a CG line (\CGPos) and a voice-over (\VOPos), written by the
+--           desk in-charge and assigned to the reporter (opens from My Basket); page_acquired is the
+--           planned duration. C-1-7911 / C-1-7912 are the same two for the tests.
+SET @tvsty = CONCAT('%StoryInfo<VBCRLF>\StoryCode{C-1-7902}\Author{E001}\Owner{E001}\Version{1}\Source{Center}\KeyWords{flood}\Refrences{}\Priority{High}\Categories{City}\SubCategories{Civic}\Center{1}\DateOfArrival{}<VBCRLF>',
+  '%StoryFormat<VBCRLF>\Template{0}\columns{2}\LinesPerColumn{3}\Depth{0}\Headlines{1}<VBCRLF>',
+  '%Headline1<VBCRLF>\Template{1}\lines{1}\Matter{\lFlood relief reaches villages}EndOfMatter<VBCRLF>',
+  '%Bodytext<VBCRLF>\Lines{3}\Characters{164}\Words{}\Matter{\lFLOOD RELIEF REACHES VILLAGES<VBCRLF>Relief boats reached twelve villages cut off by the flood on Tuesday.<VBCRLF>The district collector said food packets will be dropped by air.}EndOfMatter<VBCRLF>',
+  '\BoldPos{}\ItalicPos{}\SubScriptPos{}\SuperScriptPos{}\RomePos{}\CGPos{1,30:}\VOPos{101,165:}\COPos{}\MEPos{}\CGIndex{}\VOIndex{}\');
+INSERT INTO storyinfo (storycode, version, heading, slug, story, status, author, owner, source, sourcecode,
+                       priority, storydate, tdate, languagecode, assigned, deskcode, styfile, newstory, textfile,
+                       cols, depth, category, keywords, comments, publicationcode, centercode, page_acquired) VALUES
+  ('C-1-7901', 1, 'Metro trial run on the east line', 'METRO-TRIAL',
+   'The metro ran its first trial on the east line on Tuesday.<VBCRLF>Passenger service is to start next month.',
+   'New', 'E001', 'E001', 'Center', '1', 'Medium', @t40, @t40, '5', 'N', '1', '', 'Y', 'N', '2', '0', 'City', 'metro', '', '1', '1', '01:30'),
+  ('C-1-7902', 1, 'Flood relief reaches villages', 'FLOOD-RELIEF',
+   'FLOOD RELIEF REACHES VILLAGES<VBCRLF>Relief boats reached twelve villages cut off by the flood on Tuesday.<VBCRLF>The district collector said food packets will be dropped by air.',
+   'New', 'E001', 'E001', 'Center', '1', 'High', @t45, @t45, '5', 'Y', '1', @tvsty, 'Y', 'N', '2', '0', 'City', 'flood', '', '1', '1', '02:00'),
+  ('C-1-7911', 1, 'Metro trial run on the east line', 'METRO-TRIAL',
+   'The metro ran its first trial on the east line on Tuesday.<VBCRLF>Passenger service is to start next month.',
+   'New', 'E001', 'E001', 'Center', '1', 'Medium', @t40, @t40, '5', 'N', '1', '', 'Y', 'N', '2', '0', 'City', 'metro', '', '1', '1', '01:30'),
+  ('C-1-7912', 1, 'Flood relief reaches villages', 'FLOOD-RELIEF',
+   'FLOOD RELIEF REACHES VILLAGES<VBCRLF>Relief boats reached twelve villages cut off by the flood on Tuesday.<VBCRLF>The district collector said food packets will be dropped by air.',
+   'New', 'E001', 'E001', 'Center', '1', 'High', @t45, @t45, '5', 'Y', '1', REPLACE(@tvsty, 'C-1-7902', 'C-1-7912'), 'Y', 'N', '2', '0', 'City', 'flood', '', '1', '1', '02:00');
+INSERT INTO wordcount (storycode, wordcount) VALUES ('C-1-7901', 20), ('C-1-7902', 29), ('C-1-7911', 20), ('C-1-7912', 29);
+INSERT INTO durationcount (storycode, headingduration, storyduration) VALUES ('C-1-7902', '00:05', '00:06'), ('C-1-7912', '00:05', '00:06');
+INSERT INTO storyassignment (centercode, sno, assignedby, assigneddate) VALUES ('1', 9, 'E001', @t45);
+INSERT INTO storyassignmentdetails (storycode, assignedto, versioncode, blocked, comments, duedate, inchargepriority, sno) VALUES
+  ('C-1-7902', 'E002', 1, 'N', 'Cut the voice-over to 20 seconds', NOW() + INTERVAL 2 HOUR, 'High', 9),
+  ('C-1-7912', 'E002', 1, 'N', 'Cut the voice-over to 20 seconds', NOW() + INTERVAL 2 HOUR, 'High', 9);
+-- A word a script may not carry: saving it is refused.
+INSERT INTO bannedword (word) VALUES ('gruesome');
+
+-- issue 7: pictures (photo manager, picture view of the main window, picture library)
+-- ---------------------------------------------------------------------------
+-- Photos of today on the City desk, one per job that changes a photo's state: sent to the
+-- scanner (MARKET_FIRE), assigned to a page (BRIDGE_OPENING), new caption (SCHOOL_RESULT).
+-- The Bo right gives the desks whose pictures Frmpictures lists under "All".
+INSERT INTO photoinfo (photocode, filepath, caption, filesize, format, deskcode, subject, photographer, comments,
+                       photodate, employeecode, source, sourcecode, keywords, converted, category, city,
+                       toscanner, photoopen, col, scanned, parentdeskcode, languagecode, place, event, resolution,
+                       publication, centercode) VALUES
+  (71, CONCAT(@pics, 'MARKET_FIRE_01.JPG'), 'Fire tenders at the vegetable market', '1.2 MB', 'JPG', '1', 'Fire',
+   'Ramesh Kumar', '', @t45, 'E001', 'Center', '1', 'fire, market', '1', 'News', 'City',
+   '0', '0', '2', '0', '', '1', 'Vegetable market', '', '300', '1', '1'),
+  (72, CONCAT(@pics, 'BRIDGE_OPENING_01.JPG'), 'The new bridge over the canal opens to traffic', '1.5 MB', 'JPG', '1', 'Roads',
+   'Ramesh Kumar', '', @t40, 'E001', 'Center', '1', 'bridge', '1', 'News', 'City',
+   '0', '0', '2', '0', '', '1', 'Canal road', '', '300', '1', '1'),
+  (73, CONCAT(@pics, 'SCHOOL_RESULT_01.JPG'), 'Students check their board results', '0.9 MB', 'JPG', '1', 'Education',
+   'Ramesh Kumar', '', @t30, 'E001', 'Center', '1', 'school, results', '1', 'News', 'City',
+   '0', '0', '2', '0', '', '1', 'Model school', '', '300', '1', '1');
+INSERT INTO userpermissions (employeecode, permissioncode, criteria) VALUES ('E001', 'Bo', '1~2');
+
+-- issue 8: story editor (editor, MDIEDITOR, Submit, spell check, print, Roman view)
+-- C-1-8801: English story, New and not yet assigned, so its heading is white in the Story Assigner
+--           (the only colour a double-click there opens); word limit 100 (StoryLenght).
+-- C-1-8802: Hindi version 2 (TempSave, by the desk in-charge, My Basket) of an English version 1,
+--           which the editor's Roman button shows beside it.
+-- C-1-8803: TempSave story of today with an apostrophe: the editor saves it in place (update).
+INSERT INTO storyinfo (storycode, version, heading, slug, story, status, author, owner, source, sourcecode,
+                       priority, storydate, tdate, languagecode, assigned, deskcode, styfile, newstory, textfile,
+                       cols, depth, category, keywords, comments, publicationcode, centercode) VALUES
+  ('C-1-8801', 1, 'Bus fares to go up from next month', 'BUS-FARES',
+   'The transport corporation will raise bus fares by ten per cent from next month.<VBCRLF>Monthly passes keep their old price.',
+   'New', 'E002', 'E002', 'Center', '1', 'Medium', @t90, @t90, '1', 'N', '1', '', 'Y', 'N', '2', '0', 'City', 'bus, fares', '', '1', '1'),
+  ('C-1-8802', 1, 'Schools to reopen on Monday', 'SCHOOLS-REOPEN',
+   'All government schools will reopen on Monday after the flood holidays.',
+   'New', 'E002', 'E002', 'Center', '1', 'Medium', @t120, @t120, '1', 'Y', '1', '', 'Y', 'N', '2', '0', 'City', 'schools', '', '1', '1'),
+  ('C-1-8802', 2, 'स्कूल सोमवार से खुलेंगे', 'SCHOOLS-REOPEN',
+   'बाढ़ की छुट्टियों के बाद सभी सरकारी स्कूल सोमवार से खुलेंगे।',
+   'TempSave', 'E001', 'E001', 'Center', '1', 'Medium', @t60, @t60, '3', 'Y', '1', '', 'N', 'N', '2', '0', 'City', 'schools', '', '1', '1'),
+  ('C-1-8803', 1, 'Mayor''s office moves to the new civic centre', 'MAYOR-OFFICE',
+   'The mayor''s office moved to the new civic centre on Tuesday.',
+   'TempSave', 'E001', 'E001', 'Center', '1', 'Low', @t45, @t45, '1', 'Y', '1', '', 'N', 'N', '2', '0', 'City', 'mayor', '', '1', '1');
+INSERT INTO wordcount (storycode, wordcount) VALUES ('C-1-8801', 21), ('C-1-8802', 8), ('C-1-8803', 11);
+INSERT INTO storylenght (storycode, storylenght) VALUES ('C-1-8801', '100');
+-- A word the desk may not print: saving a story with it is refused.
+INSERT INTO bannedword (word) VALUES ('bloody');
+-- Picture library (frmSearchPic): one archived photo (asset type 2).
+INSERT INTO tbl_asset_general_details (asset_physical_location_path, asset_type_unique_id, asset_category_name, asset_event, asset_filename, asset_headline, asset_keywords, asset_place) VALUES
+  ('LIBRARY\PHOTOS\2019\LIGHTHOUSE_01.JPG', '2', 'City', 'Heritage walk', 'LIGHTHOUSE_01.JPG', 'The old lighthouse at dusk', 'lighthouse, heritage', 'Harbour');

@@ -269,9 +269,9 @@ Partial Public Class Deskinchargeform
                             If ucode = deskcod Then
                                 If status.ToLower = "assigned" Or status.ToLower = "attached" Then
                                 Else
-                                    ' Builds "~path~status" per picture. pageassignpath starts as
+                                    ' Builds "®path~status" per picture (the tool splits on "®"). pageassignpath starts as
                                     ' Nothing, which concatenates as empty.
-                                    pageassignpath = pageassignpath & "~" & DataGridViewPicture.Rows(i).Cells("filepath").Value _
+                                    pageassignpath = pageassignpath & "®" & DataGridViewPicture.Rows(i).Cells("filepath").Value _
                                     & "~" & DataGridViewPicture.Rows(i).Cells(4).Value
                                 End If
                             End If

@@ -13,7 +13,7 @@ Imports System.Drawing.Printing
 Partial Public Class Deskinchargeform
     Inherits System.Windows.Forms.Form
 
-    Private Sub TSMenuworkflow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TSMenuworkflow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TSMenuworkflow.Click
         Try
             Dim IsPulled As Boolean
             Dim agencyPath As String, DeskCenterPicturePath As String, PictureFolderName As String, dateto As String, pictureDate As String
@@ -124,7 +124,7 @@ Partial Public Class Deskinchargeform
     Private Sub ToolStripMenuItem1_Click(ByVal sender As Object, ByVal e As System.EventArgs)
         frmColorlegend.Show()
     End Sub
-    Private Sub Menunewfile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Menunewfile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Menunewfile.Click
         Try
             Dim filename As String, filepath As String
             ' Works on the row in rowi, not on ticked rows. Only image_url changes, and no file on
@@ -161,7 +161,7 @@ Partial Public Class Deskinchargeform
             getfunction.createLogFile("Menunewfile_Click :" + ex.Message)
         End Try
     End Sub
-    Private Sub comfontchange_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub comfontchange_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles comfontchange.SelectedIndexChanged
         Dim dslanguage As DataSet
         Dim sql As String
         sql = "Select * from language where description='" & comfontchange.Text.Replace("'", "''") & "'"
@@ -268,7 +268,7 @@ Partial Public Class Deskinchargeform
     Private Sub assigntool_ItemClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles assigntool.ItemClicked
 
     End Sub
-    Private Sub ts_picTure_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ts_picTure_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ts_picTure.Click
         ShowPictureGroup()
     End Sub
     Private Sub Timer3_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -278,7 +278,7 @@ Partial Public Class Deskinchargeform
 
     End Sub
 
-    Private Sub GalveVoRunDownToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub GalveVoRunDownToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GalveVoRunDownToolStripMenuItem.Click
         frmtvad.Show()
     End Sub
 

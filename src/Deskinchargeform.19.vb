@@ -368,7 +368,7 @@ BHv:        str = "Select firstname + ' ' + lastname as name,employeecode,dbo.Lo
 
     End Sub
 
-    Private Sub QueriesByUsersToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub QueriesByUsersToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles QueriesByUsersToolStripMenuItem.Click
         Try
             frmadminques.Show()
         Catch ex As Exception
@@ -376,7 +376,7 @@ BHv:        str = "Select firstname + ' ' + lastname as name,employeecode,dbo.Lo
         End Try
     End Sub
 
-    Private Sub AddWordsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub AddWordsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AddWordsToolStripMenuItem.Click
         Try
             Frmaddwrd.Show()
         Catch ex As Exception
@@ -385,7 +385,7 @@ BHv:        str = "Select firstname + ' ' + lastname as name,employeecode,dbo.Lo
 
     End Sub
 
-    Private Sub WordsRefrencesToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub WordsRefrencesToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles WordsRefrencesToolStripMenuItem.Click
         Try
             refrenceebtryform.Show()
         Catch ex As Exception
@@ -393,7 +393,7 @@ BHv:        str = "Select firstname + ' ' + lastname as name,employeecode,dbo.Lo
         End Try
     End Sub
 
-    Private Sub CenterWordDictionaryToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CenterWordDictionaryToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CenterWordDictionaryToolStripMenuItem.Click
         Try
             frmrightwrd.Show()
         Catch ex As Exception
@@ -402,7 +402,7 @@ BHv:        str = "Select firstname + ' ' + lastname as name,employeecode,dbo.Lo
 
     End Sub
 
-    Private Sub AddAutoCorrectedWordsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub AddAutoCorrectedWordsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AddAutoCorrectedWordsToolStripMenuItem.Click
         Try
             frmwordautocorrect.Show()
         Catch ex As Exception

@@ -161,7 +161,7 @@ Partial Class Deskinchargeform
         Me.AttechVedioToolStripMenuItem.Name = "AttechVedioToolStripMenuItem"
         Me.AttechVedioToolStripMenuItem.Size = New System.Drawing.Size(174, 22)
         Me.AttechVedioToolStripMenuItem.Text = "Attach Media File"
-        Me.AttechVedioToolStripMenuItem.Visible = False
+        Me.AttechVedioToolStripMenuItem.Visible = True
         '
         'MessAgeToolStripMenuItem
         '
@@ -361,7 +361,7 @@ Partial Class Deskinchargeform
         Me.RunDownToolStripMenuItem.Name = "RunDownToolStripMenuItem"
         Me.RunDownToolStripMenuItem.Size = New System.Drawing.Size(74, 20)
         Me.RunDownToolStripMenuItem.Text = "RunDown"
-        Me.RunDownToolStripMenuItem.Visible = False
+        Me.RunDownToolStripMenuItem.Visible = True
         '
         'GalveVoRunDownToolStripMenuItem
         '

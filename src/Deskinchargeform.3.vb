@@ -66,6 +66,12 @@ Partial Public Class Deskinchargeform
             ' Fetched once per call, before the loop, and limited to media dated on or after
             ' startingdate(). Stories whose media is older get no icon here.
             ds = conn.getqueryresult("select storycode,Media_Type from media where mediadate>='" & startingdate() & "'")
+            ' The icons go in the image column "vedio", which the bound grid does not have (empty
+            ' for a story without media).
+            If Not DataGridViewStory.Columns.Contains("vedio") Then
+                vedio.DefaultCellStyle.NullValue = New Bitmap(1, 1)
+                DataGridViewStory.Columns.Add(vedio)
+            End If
             For i = 0 To DataGridViewStory.Rows.Count - 1
                 row = New System.Windows.Forms.DataGridViewRow
                 ' Only the first tab and index 6 are coloured. On every other tab the heading

@@ -294,6 +294,35 @@ lop:
             getfunction.createLogFile("PicturesToolStripMenuItem_Click :" & ex.Message)
         End Try
     End Sub
+    ' The story's audio/video versions (Showvedio reads the global storycode and heading).
+    Private Sub VideosToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles VideosToolStripMenuItem.Click
+        Try
+            Dim currrow As Integer
+            currrow = getfunction.getgridrowid(DataGridViewStory)
+            storycode = getfunction.getgridval(DataGridViewStory, "Storycode", currrow)
+            heading = getfunction.getgridval(DataGridViewStory, "Heading", currrow)
+            Showvedio.Show()
+        Catch ex As Exception
+            MsgBox("VideosToolStripMenuItem_Click," & ex.Message)
+            getfunction.createLogFile("VideosToolStripMenuItem_Click :" & ex.Message)
+        End Try
+    End Sub
+    ' Attaches a video to the selected story (uplodevedio reads the global storycode).
+    Private Sub AttechVedioToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AttechVedioToolStripMenuItem.Click
+        Try
+            Dim currrow As Integer
+            currrow = getfunction.getgridrowid(DataGridViewStory)
+            storycode = getfunction.getgridval(DataGridViewStory, "Storycode", currrow)
+            uplodevedio.Show()
+        Catch ex As Exception
+            MsgBox("AttechVedioToolStripMenuItem_Click," & ex.Message)
+            getfunction.createLogFile("AttechVedioToolStripMenuItem_Click :" & ex.Message)
+        End Try
+    End Sub
+    ' "Media Files" opens the audio/video basket, as the Aud_Bas menu item does.
+    Private Sub btnmedia_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnmedia.Click
+        frmaudiovideo.Show()
+    End Sub
     Private Sub VersionDetailsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles VersionDetailsToolStripMenuItem.Click
         Try
             Dim currrow As Integer

@@ -328,6 +328,14 @@ Partial Public Class Deskinchargeform
     Public Sub showeditor(ByVal storycode As String)
         ' The MDI parent is shown before the child is attached to it.
         MDIEDITOR.Show()
+        ' A TV script (language code 5, the code editortv saves it with) opens in the TV editor.
+        If conn.getqueryresult("select languagecode from storyinfo where storycode=@p0 order by version desc limit 1", storycode).Tables(0).Select("languagecode='5'").Length > 0 Then
+            Module1.edittv = New editortv
+            Module1.edittv.MdiParent = MDIEDITOR
+            edittv.Name = "edittv" + storycode
+            Module1.edittv.Show()
+            Exit Sub
+        End If
         Module1.edit = New editor
         Module1.edit.MdiParent = MDIEDITOR
 

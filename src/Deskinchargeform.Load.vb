@@ -14,6 +14,8 @@ Partial Public Class Deskinchargeform
             DTPfromdate.Value = Date.Today.AddHours(definetime1)
             DTPtodate.Value = DTPfromdate.Value.AddDays(1)
             Gridmouseclick = True
+            ' Rows as tall as setGridFont makes the regional ones, so the 12-14 pt headings fit.
+            DataGridViewStory.RowTemplate.Height = 25
             If lefttreeview.Nodes.Count = 0 Then
                 Splittreeview.SplitterDistance = 2
             End If

@@ -4,6 +4,46 @@ Partial Public Class Deskinchargeform
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
+    ''' The picture view opens on the picture day of the release hour, as frmImage's Load does.
+    ''' </summary>
+    Private Sub Pictures_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Fill_DateTime(definetime1)
+    End Sub
+
+    ''' <summary>
+    ''' "Picture Library": the photo library search.
+    ''' </summary>
+    Private Sub bellevan_tool_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bellevan_tool.Click
+        frmSearchPic.Show()
+    End Sub
+
+    ''' <summary>
+    ''' "Story Library": the pictures of the stories (Frmpictures, "Photo Manager").
+    ''' </summary>
+    Private Sub btnstorylibrary_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnstorylibrary.Click
+        Frmpictures.Show()
+    End Sub
+
+    ''' <summary>
+    ''' Sets the picture range from the release hour (frmImage.Fill_DateTime): before that hour
+    ''' it covers yesterday to today; from that hour on it covers today to tomorrow.
+    ''' </summary>
+    Public Sub Fill_DateTime(ByVal Relese_time As Integer)
+        Try
+            If Hour(TimeOfDay) < Relese_time Then
+                Me.DTPpicturetodate.Value = Format(System.DateTime.Today, dformat1 & definetime)
+                Me.DTPpicturefromdate.Value = Format(System.DateTime.Today.AddDays(-1), dformat1 & definetime)
+            Else
+                Me.DTPpicturetodate.Value = Format(System.DateTime.Today.AddDays(1), dformat1 & definetime)
+                Me.DTPpicturefromdate.Value = Format(System.DateTime.Today, dformat1 & definetime)
+            End If
+        Catch ex As Exception
+            MsgBox("Fill_DateTime :" & ex.Message)
+            getfunction.createLogFile("Fill_DateTime :" & ex.Message)
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Lays out the metadata fields in splitPicview.Panel1 as rows of two label and textbox pairs.
     ''' Below them come full-width rows for the file name and the caption.
     ''' </summary>

@@ -46,6 +46,8 @@ Public Class FrmLogin
 
         ' The session rows that getfunction.exitcms closes at the end.
         Exec("insert into LOGININFO(EMPLOYEECODE,TIMEIN) values(@p0,@p1)", Empcode, Now)
+        ' One logtrack row per user: a row left by a session that did not exit is replaced.
+        Exec("delete from logtrack where LOGIN_NAME=@p0", Empcode)
         Exec("insert into logtrack(LOGIN_NAME,IPADD) values(@p0,@p1)", Empcode, LocalAddress())
 
         ' The local files the program reads from its own folder.

@@ -51,11 +51,12 @@ Public Class FrmNewStory
             Exec("insert into wordcount(storycode,wordcount) values(@p0,0)", code)
             getfunction.assignstory(code, Empcode, cmbpriority.Text, "no")
 
-            storycode = code
-            Sel_story_font = getdtafromxml1(Application.StartupPath & filepathspretor & "language.xml", "fontname", "languagecode", languagecode)
             getfunction.Storylog(code, "-> Story created by " & EmployeeName & " at " & Date.Now.ToLongTimeString & vbNewLine)
             Me.Close()
             Deskinchargeform.comgo_Click(sender, e)
+            ' Set after the refresh, which selects the first row and so changes storycode.
+            storycode = code
+            Sel_story_font = getdtafromxml1(Application.StartupPath & filepathspretor & "language.xml", "fontname", "languagecode", languagecode)
             Deskinchargeform.showeditor(code)
         Catch ex As Exception
             MsgBox("FrmNewStory " & ex.Message)

@@ -1090,7 +1090,7 @@ Public Class Frmaddwrd
             If Directory.Exists(dictfolder) Then
                 ' filepathspretor is placed between the folder and the file name. WriteAllText
                 ' replaces any existing file and writes UTF-8 without a byte order mark.
-                File.WriteAllText(dictfolder & filepathspretor & "dicthindi1.txt", FILESTR.ToString())
+                File.WriteAllText(dictfolder & filepathspretor & "dicthindi1.txt", FILESTR.ToString().Replace(Environment.NewLine, vbCrLf))
             End If
             ' This message is also reached when the folder does not exist, so it does not prove
             ' that a file was written.

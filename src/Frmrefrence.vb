@@ -5,9 +5,9 @@
 ''' </summary>
 Public Class Frmrefrence
 
-    ' The editor's context menu shows the default instance again for every word, so the list is
-    ' refilled on each activation.
-    Private Sub Frmrefrence_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
+    ' Filled when the form opens, and again on each activation: the editor's context menu shows
+    ' the default instance again for every word.
+    Private Sub FillList(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load, Me.Activated
         ListBox1.Items.Clear()
         txtword.Text = ""
         If edit Is Nothing OrElse edit.IsDisposed Then Exit Sub

@@ -5,8 +5,9 @@
 ''' </summary>
 Public Class Frmsynonyms
 
-    ' Refilled on each activation, because the editor shows the default instance for every word.
-    Private Sub Frmsynonyms_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
+    ' Filled when the form opens, and again on each activation, because the editor shows the
+    ' default instance for every word.
+    Private Sub FillList(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load, Me.Activated
         ListBox1.Items.Clear()
         txtword.Text = ""
         If edit Is Nothing OrElse edit.IsDisposed Then Exit Sub

@@ -215,8 +215,7 @@ Module Module1
         HeadingFont = AppSetting("HEADINGFONT", HeadingFont)
         LibraryServer = AppSetting("LibraryServerIP", "127.0.0.1")
         LocalFolder(AppSetting("Dictpath", "dict"))
-        LocalFolder(AppSetting("copyfilepath", "media/"))
-        For Each p As String In New String() {MAIN_PATH, Large_Path, Thumb_path, small_path, Processed_Image_path, Semiprocessed_Image_Path, userfolder, AppSetting("Video_path", "GALVEVO\VIDEO"), AppSetting("Video_ThumbPath", "GALVEVO\VIDEO\THUMB")}
+        For Each p As String In New String() {MAIN_PATH, Large_Path, Thumb_path, small_path, Processed_Image_path, Semiprocessed_Image_Path, userfolder, AppSetting("Video_path", "GALVEVO\VIDEO"), AppSetting("Video_ThumbPath", "GALVEVO\VIDEO\THUMB"), AppSetting("copyfilepath", "media/")}
             Directory.CreateDirectory(changepath.pathchnage(changepath.Add_ServerName(p)))
         Next
         col = My.Resources.blue_bg
@@ -373,7 +372,9 @@ Module Module1
     ' TV script: the words slot holds the duration; the CG/VO/comment/media runs are kept too.
     Public Function Savestyfile_New_Tv(ByVal storycode As String, ByVal author As String, ByVal headings As String, ByVal story As String, ByVal version As Integer, ByVal cols As Object, ByVal owner As String, ByVal words As Object, ByVal chars As Integer, ByVal storydate As String, ByVal source As String, ByVal subhead As String, ByVal intro As String, ByVal comment As String, ByVal depth As String, ByVal lines As Integer, ByVal cgIndex As String, ByVal voIndex As String) As String
         Dim tv As String = "\CGPos{" & CG_PosString & "}\VOPos{" & VO_PosString & "}\COPos{" & COM_PosString & "}\MEPos{" & MED_PosString & "}\CGIndex{" & cgIndex & "}\VOIndex{" & voIndex & "}"
-        Return StyText(storycode, author, headings, story, version, cols, owner, words, chars, storydate, source, subhead, intro, comment, depth, lines, tv)
+        ' Each matter opens with the left-align code \l: editortv.text3show parses a story as STY
+        ' only when "\Matter{\" is in it, and OpenSTYFile drops the \l.
+        Return StyText(storycode, author, headings, story, version, cols, owner, words, chars, storydate, source, subhead, intro, comment, depth, lines, tv).Replace("\Matter{", "\Matter{\l")
     End Function
 
     Private Function StyText(ByVal storycode As String, ByVal author As String, ByVal headings As String, ByVal story As String, ByVal version As Integer, ByVal cols As Object, ByVal owner As String, ByVal words As Object, ByVal chars As Integer, ByVal storydate As String, ByVal source As String, ByVal subhead As String, ByVal intro As String, ByVal comment As String, ByVal depth As String, ByVal lines As Object, ByVal tv As String) As String

@@ -248,7 +248,7 @@ Public Class Showvedio
             ' last loaded by Textver_SelectedIndexChanged. If none has been loaded it is empty,
             ' and FileInfo throws.
             conn.executenonquery1("delete from media where storycode='" + sqltext(storycode) + "' and version='" + sqltext(Textver.Text) + "'")
-            Dim df As New System.IO.FileInfo(file_path)
+            Dim df As New System.IO.FileInfo(changepath.Add_ServerName(file_path))
             df.Delete()
             MessageBox.Show("Vedio Successfully Delete", "Vedio Deletion", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Me.Refresh()

@@ -241,7 +241,7 @@ Partial Public Class Deskinchargeform
         End Try
     End Sub
 
-    Private Sub Searchpic_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Searchpic_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Searchpic.Click
         Try
             comcolunm.Text = ""
             fillpictures(Replace(txtsearch.Text, "'", "''"))

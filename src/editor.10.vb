@@ -5,7 +5,7 @@ Imports WindowsControlLibrary1.mainNews
 Partial Public Class editor
     Inherits System.Windows.Forms.Form
 
-    Private Sub HindiUniToolStripMenuItem_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub HindiUniToolStripMenuItem_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HindiUniToolStripMenuItem.CheckedChanged
         Try
             ' Checking this item applies the regional font and unchecks the other two. Unchecking
             ' it re-checks Hindi, so one layout item stays checked.
@@ -27,9 +27,11 @@ Partial Public Class editor
     End Sub
     Private Sub txttopheading_Enter1(ByVal sender As System.Object, ByVal e As System.EventArgs)
     End Sub
-    Private Sub txtstory_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtstory_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtstory.KeyDown
+        boolshift = e.Shift
+        If dicttyping = "1" Then getspellword(sender, e)
     End Sub
-    Private Sub txtstory_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtstory_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtstory.KeyPress
         Try
             Dim asc As Integer
             If ToolStripComboBox1.Text = "Phonatic" Then

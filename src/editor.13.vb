@@ -22,6 +22,7 @@ Partial Public Class editor
     End Sub
 
     Private Sub ToolStripButton11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton11.Click
+        edit = Me
         SendToWeb.Show()
     End Sub
     Private Sub ToolStripButton4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton4.Click
@@ -50,6 +51,7 @@ Partial Public Class editor
     End Sub
 
     Private Sub SuggestWordToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SuggestWordToolStripMenuItem1.Click
+        edit = Me
         Frmsynonyms.Show()
     End Sub
 
@@ -479,10 +481,12 @@ Partial Public Class editor
     End Function
 
     Private Sub ReferredWordToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReferredWordToolStripMenuItem.Click
+        edit = Me
         Frmrefrence.Show()
     End Sub
 
     Private Sub ReferredWordToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReferredWordToolStripMenuItem1.Click
+        edit = Me
         Frmrefrence.Show()
     End Sub
 
@@ -517,6 +521,7 @@ Partial Public Class editor
 
     Private Sub AddWordsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AddWordsToolStripMenuItem.Click
         Try
+            edit = Me
             addwords_r_click.Show()
         Catch ex As Exception
 

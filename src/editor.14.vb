@@ -95,4 +95,90 @@ Partial Public Class editor
         Return ""
     End Function
 
+    ''' <summary>
+    ''' The size combo acts through SelectedIndexChanged; a click alone changes nothing
+    ''' (as in editortv).
+    ''' </summary>
+    Private Sub TSCmbFntSize_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TSCmbFntSize.Click
+    End Sub
+
+    ''' <summary>
+    ''' Keeps the caret position and clears the style combo, so the same style can be chosen again
+    ''' for the next selection (as editortv's txtstory_Click does).
+    ''' </summary>
+    Private Sub txtstory_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtstory.Click
+        sel_cur_pos = txtstory.SelectionStart
+        ToolStripComboBox2.Text = ""
+    End Sub
+
+    ''' <summary>
+    ''' Shows or hides the Roman (English, language 1) first version of the story beside it,
+    ''' as editortv's ToolStripbtnRoman_Click does.
+    ''' </summary>
+    Private Sub ToolStripbtnRoman_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripbtnRoman.Click
+        If splitStoryBothLang.Panel1Collapsed = True Then
+            Dim ds As DataSet = conn.getqueryresult("select story from storyinfo where storycode=@p0 and version='1' and languagecode='1'", editorstorycode)
+            If ds.Tables(0).Rows.Count > 0 Then
+                txtRomanStory.Text = Replace(ds.Tables(0).Rows(0).Item("story").ToString, "<VBCRLF>", vbCrLf)
+                txtRomanStory.SelectionFont = New System.Drawing.Font(englishfont, englishfontsize, FontStyle.Regular)
+            End If
+            txtRomanStory.ReadOnly = False
+            splitStoryBothLang.Panel1Collapsed = False
+        Else
+            splitStoryBothLang.Panel1Collapsed = True
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Prints the headings and the story (editortv's ToolStripPrint_Click): the parts go into
+    ''' RichTextBoxPrintCtrl1 under their labels, then PrintDocument1 pages through it. Here the
+    ''' heading boxes are RichTextBoxes.
+    ''' </summary>
+    Private Sub ToolStripPrint_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripPrint.Click
+        Try
+            RichTextBoxPrintCtrl1.Text = ""
+            RichTextBoxPrintCtrl1.SelectionFont = New System.Drawing.Font("Arial", 14, FontStyle.Bold)
+            RichTextBoxPrintCtrl1.Text = "Print By " & EmployeeName & vbCrLf & vbCrLf
+            Dim parts(,) As String = {{"txttopheading", "Heading"}, {"txtsubheading", "Sub Heading"}, {"txtComment", "Comment"}, {"txtIntro", "Intro"}}
+            For i As Integer = 0 To parts.GetUpperBound(0)
+                Dim found() As Control = Me.Controls.Find(parts(i, 0), True)
+                If found.Length > 0 Then
+                    Dim box As TextBoxBase = CType(found(0), TextBoxBase)
+                    RichTextBoxPrintCtrl1.SelectionStart = RichTextBoxPrintCtrl1.Text.Length
+                    RichTextBoxPrintCtrl1.SelectionLength = 0
+                    RichTextBoxPrintCtrl1.SelectionFont = New System.Drawing.Font("Arial", 14, FontStyle.Bold)
+                    RichTextBoxPrintCtrl1.SelectedText = parts(i, 1) & vbCrLf
+                    RichTextBoxPrintCtrl1.SelectionStart = RichTextBoxPrintCtrl1.Text.Length
+                    RichTextBoxPrintCtrl1.SelectionFont = New System.Drawing.Font(box.Font.Name, 16, FontStyle.Bold)
+                    RichTextBoxPrintCtrl1.SelectedText = box.Text & vbCrLf
+                End If
+            Next
+            RichTextBoxPrintCtrl1.SelectionStart = RichTextBoxPrintCtrl1.Text.Length
+            RichTextBoxPrintCtrl1.SelectionLength = 0
+            RichTextBoxPrintCtrl1.SelectionFont = New System.Drawing.Font("Arial", 14, FontStyle.Bold)
+            RichTextBoxPrintCtrl1.SelectedText = "Story" & vbCrLf
+            RichTextBoxPrintCtrl1.SelectionStart = RichTextBoxPrintCtrl1.Text.Length
+            ' The story goes in as RTF, so its bold/italic runs and sizes are printed too.
+            RichTextBoxPrintCtrl1.SelectedRtf = txtstory.Rtf
+            If PrintDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                PrintDocument1.Print()
+            End If
+        Catch ex As Exception
+            MsgBox("Editor_ToolStripPrint_Click :" & ex.Message)
+            getfunction.createLogFile("Editor_ToolStripPrint_Click :" & ex.Message)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Creates the English spell checker that TSspellCheck_Click walks the story with: OpenOffice's
+    ''' checker, through its service manager, for US English.
+    ''' </summary>
+    Private Sub createspellchecker()
+        GetProcessServiceManager = CreateObject("com.sun.star.ServiceManager")
+        SpellChecker = GetProcessServiceManager.createInstance("com.sun.star.linguistic2.SpellChecker")
+        ObjectLocale = GetProcessServiceManager.Bridge_GetStruct("com.sun.star.lang.Locale")
+        ObjectLocale.Language = "en"
+        ObjectLocale.Country = "US"
+    End Sub
+
 End Class

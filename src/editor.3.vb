@@ -24,6 +24,7 @@ Partial Public Class editor
             frmspellcheck.Show()
         Else
 
+            If SpellChecker Is Nothing Then createspellchecker()
             ' setclosed is cleared here, so only a close during this run ends the loop at exit
             ' check below.
             setclosed = False
@@ -408,7 +409,7 @@ exitcurrentword:
 
     End Sub
 
-    Private Sub RichTextBox1_SelectionChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RichTextBox1_SelectionChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtstory.SelectionChanged
         Try
             If txtstory.SelectedText = "" Then
                 CutToolStripMenuItem.Enabled = False

@@ -361,7 +361,7 @@ Partial Public Class editor
 
     End Sub
 
-    Private Sub RichTextBox1_TextChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RichTextBox1_TextChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtstory.TextChanged
         Try
 
 

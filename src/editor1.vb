@@ -178,11 +178,12 @@ Partial Public Class editor
     End Sub
 
     ''' <summary>
-    ''' MySQL uses MySqlHelper.EscapeString. Other databases double each single quote, so "it's"
-    ''' becomes "it''s".
+    ''' Each single quote is doubled, so "it's" becomes "it''s". The MySQL server runs with
+    ''' NO_BACKSLASH_ESCAPES (db/my.cnf), where the backslash escapes of MySqlHelper.EscapeString
+    ''' would be kept as text and \' would end the literal, so MySQL takes the same escape.
     ''' </summary>
     Private Function EscapeSqlText(ByVal value As String) As String
-        If mysql AndAlso value IsNot Nothing Then Return MySqlHelper.EscapeString(value)
+        If mysql AndAlso value IsNot Nothing Then Return Replace(value, "'", "''")
         Return Replace(value, "'", "''")
     End Function
 

@@ -362,7 +362,7 @@ ExitSub:
 
     End Sub
 
-    Private Sub RichTextBox1_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub RichTextBox1_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtstory.SelectionChanged
         Try
             ' Cut and Copy are enabled only while text is selected.
             If txtstory.SelectedText = "" Then

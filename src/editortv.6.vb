@@ -530,7 +530,7 @@ Partial Public Class editortv
                         txtstory.SelectionLength = CLng(TmpSptArr1(1)) - CLng(TmpSptArr1(0))
                         cgselectedlength = CLng(TmpSptArr1(1)) - CLng(TmpSptArr1(0))
                         txtstory.SelectionColor = Color.Red
-                        txtstory.SelectionFont = New Font(txtstory.Text, 14, FontStyle.Regular)
+                        txtstory.SelectionFont = New Font(txtstory.Font.Name, 14, FontStyle.Regular)
                         txtstory.SelectionStart = 0
                     Next
                 End If
@@ -558,7 +558,7 @@ Partial Public Class editortv
                         txtstory.SelectionLength = CLng(TmpSptArr1(1)) - CLng(TmpSptArr1(0))
                         endpoint = CLng(TmpSptArr1(1))
                         txtstory.SelectionColor = Color.DarkBlue
-                        txtstory.SelectionFont = New Font(txtstory.Text, 14, FontStyle.Regular)
+                        txtstory.SelectionFont = New Font(txtstory.Font.Name, 14, FontStyle.Regular)
                         txtstory.SelectionStart = 0
                     Next
                 End If

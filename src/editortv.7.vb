@@ -150,7 +150,9 @@ sss:
                 icolor = txtstory.SelectionColor
                 ' Matching is by substring of the colour name, so any name containing "Red", such
                 ' as DarkRed, opens a CG run; the other colour checks below match the same way.
-                If InStr(icolor.Name, "Red") > 0 Then
+                ' On the first pass no character has been read yet (Mono gives the colour of the
+                ' first one for the whole story), so no run starts there.
+                If index > 0 And InStr(icolor.Name, "Red") > 0 Then
                     If e = False Then CG_start = index
                     e = True
                 Else
@@ -173,7 +175,7 @@ sss:
 
                 '''''''''''''''''''''' collecting voiceover postion '''''''''''''''''''''''
                 icolor = txtstory.SelectionColor
-                If InStr(icolor.Name, "DarkBlue") > 0 Then
+                If index > 0 And InStr(icolor.Name, "DarkBlue") > 0 Then
                     If r = False Then VO_start = index
                     r = True
                 Else
@@ -195,7 +197,7 @@ sss:
 
                 '''''''''''''''''''''' collecting com postion ''''''''''''''''''''''''''''''
                 icolor = txtstory.SelectionColor
-                If InStr(icolor.Name, "Green") > 0 Then
+                If index > 0 And InStr(icolor.Name, "Green") > 0 Then
                     If g = False Then COM_start = index
                     g = True
                 Else
@@ -210,7 +212,7 @@ sss:
 
                 '''''''''''''''''''''' collecting med postion ''''''''''''''''''
                 icolor = txtstory.SelectionColor
-                If InStr(icolor.Name, "Olive") > 0 Then
+                If index > 0 And InStr(icolor.Name, "Olive") > 0 Then
                     If d = False Then MED_start = index
                     d = True
                 Else

@@ -142,12 +142,12 @@ Partial Public Class editortv
     Private Sub txttopheading_Enter1(ByVal sender As Object, ByVal e As System.EventArgs)
     End Sub
 
-    Private Sub txtstory_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
-
+    Private Sub txtstory_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtstory.KeyDown
+        boolshift = e.Shift
     End Sub
 
     ' ------------------Keypress event for for phonetic and remington keyboard for converting english key code into unicode---------
-    Private Sub txtstory_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtstory_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtstory.KeyPress
         Try
             Dim _result As Integer
             ' The layout is picked by the exact combo text "Phonatic" or "Remington", and any
@@ -420,6 +420,10 @@ Partial Public Class editortv
             End If
             txtstory.SelectionColor = Color.DarkBlue
             txtstory.SelectedText = txtstory.SelectedText + " " + Environment.NewLine
+            ' Text put in through SelectedText keeps no colour under Mono: colour it again.
+            txtstory.Select(startpoint, selectedlength + 2)
+            txtstory.SelectionColor = Color.DarkBlue
+            txtstory.Select(startpoint + selectedlength + 2, 0)
             ' The colour change comes after the insertion, so the inserted text keeps dark blue
             ' and only the one character selected here is set to black.
             txtstory.SelectionStart = txtstory.SelectionStart + txtstory.SelectionLength - 2
@@ -439,9 +443,13 @@ Partial Public Class editortv
                 cglengthIndex(0) = cgselectedlength
                 cgindex = cgindex + 1
             End If
-            txtstory.SelectionFont = New System.Drawing.Font(txtstory.Text, 16, FontStyle.Regular)
-            txtstory.SelectionColor = Color.DarkGray
+            txtstory.SelectionFont = New System.Drawing.Font(txtstory.Font.Name, 16, FontStyle.Regular)
+            txtstory.SelectionColor = Color.Red
             txtstory.SelectedText = txtstory.SelectedText + Environment.NewLine
+            txtstory.Select(cgstartpoint, cgselectedlength + 1)
+            txtstory.SelectionFont = New System.Drawing.Font(txtstory.Font.Name, 16, FontStyle.Regular)
+            txtstory.SelectionColor = Color.Red
+            txtstory.Select(cgstartpoint + cgselectedlength + 1, 0)
         ElseIf ToolStripComboBox2.Text = "Comment" Then
             cgstartpoint = txtstory.SelectionStart
             cgselectedlength = txtstory.SelectionLength
@@ -460,6 +468,9 @@ Partial Public Class editortv
             ' Comment puts a line break on both sides of the selection, while CG adds one only
             ' after it.
             txtstory.SelectedText = Environment.NewLine & txtstory.SelectedText & Environment.NewLine
+            txtstory.Select(cgstartpoint, cgselectedlength + 2)
+            txtstory.SelectionColor = Color.Green
+            txtstory.Select(cgstartpoint + cgselectedlength + 2, 0)
         End If
     End Sub
 

@@ -253,7 +253,7 @@ Partial Public Class editortv
 
             End If
 
-            If (Me.Controls.Find("Intro", True).Length > 0) Then
+            If (Me.Controls.Find("txtIntro", True).Length > 0) Then
                 RichTextBoxPrintCtrl1.SelectionStart = RichTextBoxPrintCtrl1.Text.Length
                 RichTextBoxPrintCtrl1.SelectionLength = 0
                 RichTextBoxPrintCtrl1.SelectionFont = New System.Drawing.Font("Arial", 14, FontStyle.Bold)
@@ -261,7 +261,7 @@ Partial Public Class editortv
                 RichTextBoxPrintCtrl1.SelectionStart = RichTextBoxPrintCtrl1.Text.Length
                 RichTextBoxPrintCtrl1.SelectionLength = 0
 
-                Dim txt4 = CType(Me.Controls.Find("Intro", True)(0), TextBox)
+                Dim txt4 = CType(Me.Controls.Find("txtIntro", True)(0), TextBox)
 
                 RichTextBoxPrintCtrl1.SelectionFont = New System.Drawing.Font(txt4.Font.Name, 16, FontStyle.Bold)
                 RichTextBoxPrintCtrl1.SelectedText = txt4.Text

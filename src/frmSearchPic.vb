@@ -26,8 +26,8 @@ Partial Public Class frmSearchPic
     ''' before then throws NullReferenceException. The same holds for img, filenamearr and
     ''' ObjectName.
     ''' </summary>
-    Private lblfilename() As System.Windows.Forms.Label
-    Private img() As System.Windows.Forms.PictureBox
+    Private lblfilename(20) As System.Windows.Forms.Label
+    Private img(20) As System.Windows.Forms.PictureBox
     ''' <summary>
     ''' As Object this starts as Nothing, and any string or number work on it goes through
     ''' late-bound conversion.

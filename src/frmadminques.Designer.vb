@@ -34,6 +34,7 @@ Partial Class frmadminques
         Me.dgvques.AllowUserToAddRows = False
         Me.dgvques.AllowUserToDeleteRows = False
         Me.dgvques.ReadOnly = True
+        Me.dgvques.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.Fill
         Me.dgvques.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.dgvques.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.dgvques.Location = New System.Drawing.Point(10, 10)

@@ -31,7 +31,9 @@ Partial Class frmaudiovideo
         Me.btnstatus = New System.Windows.Forms.Button()
         Me.btnplay = New System.Windows.Forms.Button()
         Me.dgvmedia = New System.Windows.Forms.DataGridView()
+        Me.player = New AxWMPLib.AxWindowsMediaPlayer()
         CType(Me.dgvmedia, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.player, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
         '
         'lblfrom
@@ -115,13 +117,22 @@ Partial Class frmaudiovideo
         Me.dgvmedia.Name = "dgvmedia"
         Me.dgvmedia.TabIndex = 8
         '
+        'player
+        '
+        Me.player.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.player.Location = New System.Drawing.Point(720, 40)
+        Me.player.Size = New System.Drawing.Size(260, 370)
+        Me.player.Name = "player"
+        Me.player.TabIndex = 9
+        '
         'frmaudiovideo
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(720, 420)
+        Me.ClientSize = New System.Drawing.Size(990, 420)
         Me.Text = "Audio/Video"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.Controls.Add(Me.player)
         Me.Controls.Add(Me.dgvmedia)
         Me.Controls.Add(Me.btnplay)
         Me.Controls.Add(Me.btnstatus)
@@ -133,6 +144,7 @@ Partial Class frmaudiovideo
         Me.Controls.Add(Me.lblfrom)
         Me.Name = "frmaudiovideo"
         CType(Me.dgvmedia, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.player, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)
         Me.PerformLayout()
 
@@ -146,4 +158,5 @@ Partial Class frmaudiovideo
     Friend WithEvents btnstatus As System.Windows.Forms.Button
     Friend WithEvents btnplay As System.Windows.Forms.Button
     Friend WithEvents dgvmedia As System.Windows.Forms.DataGridView
+    Friend WithEvents player As AxWMPLib.AxWindowsMediaPlayer
 End Class

@@ -44,11 +44,17 @@ Public Class frmaudiovideo
         frmchangemediastatus.Show()
     End Sub
 
+    ' A status changed or a file saved in the forms opened from here shows on return.
+    Private Sub frmaudiovideo_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
+        ShowMedia()
+    End Sub
+
     Private Sub btnplay_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnplay.Click
         Dim p As String = SelectedPath()
         If p = "" Then Exit Sub
         Try
-            Process.Start(changepath.pathchnage(changepath.Add_ServerName(p)))
+            player.URL = changepath.pathchnage(changepath.Add_ServerName(p))
+            player.Ctlcontrols.play()
         Catch ex As Exception
             MsgBox("frmaudiovideo " & ex.Message)
             getfunction.createLogFile("frmaudiovideo :" & ex.Message)

@@ -63,9 +63,10 @@ Public Class frmimageprint
         Dim memoryGraphics As Graphics = Graphics.FromImage(memoryImage)
         Dim dc1 As IntPtr = myGraphics.GetHdc
         Dim dc2 As IntPtr = memoryGraphics.GetHdc
-        BitBlt(dc2, 0, 0, Me.Panel1.ClientRectangle.Width, Me.Panel1.ClientRectangle.Height, dc1, 0, 0, 13369376)
         myGraphics.ReleaseHdc(dc1)
         memoryGraphics.ReleaseHdc(dc2)
+        ' BitBlt of the screen copies nothing under Mono: the panel draws itself into the bitmap.
+        Me.Panel1.DrawToBitmap(memoryImage, Me.Panel1.ClientRectangle)
     End Sub
 
     Private Sub PrintDocument1_PrintPage(ByVal sender As System.Object, _

@@ -309,7 +309,7 @@ Public Class frmrightwrd
                 ' WriteAllText replaces any earlier file. For example, CenterCode "05" gives the
                 ' name dicthindiref-05.txt inside Dictpath. If that directory is missing, nothing
                 ' is written, yet the message below still appears.
-                System.IO.File.WriteAllText(path + filepathspretor + "dicthindiref-" + CenterCode + ".txt", sbuilder.ToString)
+                System.IO.File.WriteAllText(path + filepathspretor + "dicthindiref-" + CenterCode + ".txt", sbuilder.ToString.Replace(Environment.NewLine, vbCrLf))
             End If
             MsgBox("File Genrated", 0)
         Catch ex As Exception

@@ -1,6 +1,10 @@
 Partial Class frmSearchPic
     Inherits System.Windows.Forms.Form
 
+    Public Sub New()
+        InitializeComponent()
+    End Sub
+
     Friend WithEvents txtupdateplace As System.Windows.Forms.TextBox
     Friend WithEvents txtupdateevents As System.Windows.Forms.TextBox
     Friend WithEvents txtupdatepersonality As System.Windows.Forms.TextBox

@@ -7,7 +7,6 @@ Partial Friend Class frmtestvb
     ''' Savestyfile writes the position lists from Module1's copies, so they are handed over first.
     ''' </summary>
     Private Sub SaveFile()
-        Module1.RichMatterWithBoldTags = RichMatterWithBoldTags
         Module1.BoldPosString = BoldPosString
         Module1.italicPosString = italicPosString
         Module1.subPosString = subPosString

@@ -307,6 +307,8 @@ Public Class frmtvad
     End Sub
 
     Private Sub MaskedTextBox1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MaskedTextBox1.TextChanged
+        ' Mono raises TextChanged while the designer sets Mask, with the prompt characters in Text.
+        If MaskedTextBox1.Text.Contains(MaskedTextBox1.PromptChar) Then Exit Sub
         Dim timestring As String() = Split(MaskedTextBox1.Text, ":")
         If timestring.Length > 2 Then
             If timestring(0) <> "" And timestring(1) <> "" And timestring(2) <> "" Then

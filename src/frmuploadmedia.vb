@@ -14,7 +14,7 @@ Public Class frmuploadmedia
             TextBox1.Text = filepath
             ' If the path has no backslash, LastIndexOf gives -1, so the whole string is kept. A
             ' cancelled dialog gives "".
-            txtfilename.Text = filepath.Substring(filepath.LastIndexOf("\") + 1)
+            txtfilename.Text = filepath.Substring(filepath.LastIndexOf(filepathspretor) + 1)
             Dim mediacodec As String
             Dim mediathumb As String
             Dim tmbx As String
@@ -35,9 +35,9 @@ Public Class frmuploadmedia
 
             '4
             If (Not System.IO.Directory.Exists(changepath.Add_ServerName(sPath) & "\" & System.DateTime.Now.ToString("ddMMyy") & _
-                     "\" & "Thumb")) Then
+                     "\" & "thumb")) Then
 
-                System.IO.Directory.CreateDirectory(changepath.Add_ServerName(sPath) & "\" & System.DateTime.Now.ToString("ddMMyy") & "\" & "Thumb")
+                System.IO.Directory.CreateDirectory(changepath.Add_ServerName(sPath) & "\" & System.DateTime.Now.ToString("ddMMyy") & "\" & "thumb")
             End If
             '5th=photos corresponding folder
             If (Not System.IO.Directory.Exists(changepath.Add_ServerName(sPath) & "\" & System.DateTime.Now.ToString("ddMMyy") & _
@@ -71,7 +71,7 @@ Public Class frmuploadmedia
             Dim info As New Process ''declaring a variable of process  
             info.StartInfo.WindowStyle = ProcessWindowStyle.Hidden
             ' The path is quoted because the startup folder may contain spaces.
-            info.StartInfo.FileName = """" & Application.StartupPath & "\ffmpeg.exe"""
+            info.StartInfo.FileName = IIf(OpratingSystem = "Window", """" & Application.StartupPath & "\ffmpeg.exe""", "ffmpeg")
             info.StartInfo.UseShellExecute = False  ''shell execution is disabled  
 
             info.StartInfo.RedirectStandardError = True ''setting a standard error  
@@ -115,7 +115,7 @@ Public Class frmuploadmedia
                 positionst = RichTextBox1.Text.IndexOf("built on ")
                 positionst = positionst + "built on ".Length
                 positiondim = RichTextBox1.Text.IndexOf("with", positionst)
-                If (positionst > 0 And positiondim > 0 And positionst <> positiondim) Then
+                If (RichTextBox1.Text.IndexOf("built on ") >= 0 And positiondim > 0 And positionst <> positiondim) Then
                     Dates = Me.RichTextBox1.Text.Substring(positionst, positiondim - positionst)
                     ' A date that cannot be parsed throws here, and the outer Catch then closes
                     ' the form.
@@ -159,7 +159,7 @@ Public Class frmuploadmedia
                 info = New Process ''declaring a variable of process  
                 info.StartInfo.WindowStyle = ProcessWindowStyle.Hidden 'hidden window
                 ' Unlike the probe, this relies on ffmpeg.exe being found without a full path.
-                info.StartInfo.FileName = "ffmpeg.exe"  ''the executable file we are setting  
+                info.StartInfo.FileName = IIf(OpratingSystem = "Window", "ffmpeg.exe", "ffmpeg")  ''the executable file we are setting  
                 info.StartInfo.UseShellExecute = False  ''shell execution is disabled  
 
                 info.StartInfo.RedirectStandardError = True ''setting a standard error  
@@ -169,12 +169,12 @@ Public Class frmuploadmedia
                 ' The thumbnail is named from the text before the first dot, so "clip.v2.mp4"
                 ' becomes "clip.jpg". Files sharing that prefix on the same day share one
                 ' thumbnail.
-                Dim videosplitilepath As String() = filepath.Split("\")
+                Dim videosplitilepath As String() = filepath.Split(filepathspretor)
                 Dim FinalName As String = videosplitilepath(videosplitilepath.Length - 1)
                 Dim splitstra As String() = FinalName.Split(".")
                 Dim finalstr As String = splitstra(0) & ".jpg"
 
-                info.StartInfo.Arguments = "-i """ & tempvideofilepath & """" & " -r 1 -s 640x480 -f image2 -vframes 1 " & changepath.Add_ServerName(sPath) & "\" & System.DateTime.Now.ToString("ddMMyy") & "\" & "thumb" & "\" & finalstr 'file path is given   
+                info.StartInfo.Arguments = "-i """ & tempvideofilepath & """" & " -r 1 -s 640x480 -f image2 -vframes 1 " & changepath.pathchnage(changepath.Add_ServerName(sPath) & "\" & System.DateTime.Now.ToString("ddMMyy") & "\" & "thumb" & "\" & finalstr) 'file path is given   
 
                 ' Neither this run nor the .flv run is waited on.
                 info.Start() 'application start  

@@ -89,7 +89,7 @@ Public Class frmwordautocorrect
 
     Private Sub btnsrch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnsrch.Click
         If txtwrd.Text <> "" Then
-            Dim query As String = "select word,correctedword from tbl_autocorrect_word where correctedword like '" & txtcode.Text.Trim.Replace("'", "''") & "%'"
+            Dim query As String = "select word,correctedword from tbl_autocorrect_word where correctedword like '" & txtwrd.Text.Trim.Replace("'", "''") & "%'"
             dic.Clear()
             dic = conn.getqueryresult(query)
             If dic.Tables(0).Rows.Count > 0 Then
@@ -180,7 +180,7 @@ Public Class frmwordautocorrect
             ' Nothing is written if the Dictpath folder does not exist, yet the message below
             ' still shows.
             If Directory.Exists(path) Then
-                File.WriteAllText(path + filepathspretor + "dictautocorrect.txt", wordlist.ToString)
+                File.WriteAllText(path + filepathspretor + "dictautocorrect.txt", wordlist.ToString.Replace(Environment.NewLine, vbCrLf))
             End If
             MsgBox("File Genrated")
         Catch ex As Exception

@@ -29,7 +29,7 @@ Public Class getslot
     End Sub
 
     ' The selected panel is the one "Ready to Air" sends (frmtvad.btnstart compares the slot id).
-    Private Sub DataGridView1_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles DataGridView1.Enter, ToolStrip1.Click
+    Private Sub DataGridView1_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles DataGridView1.Enter, ToolStrip1.Click, lblslotname.Click
         ctrlname = deskcode
     End Sub
 
@@ -53,10 +53,7 @@ Public Class getslot
     End Sub
 
     Private Function outfolder() As String
-        Dim folder As String = AppSetting("playoutpath", "playout")
-        If Not Path.IsPathRooted(folder) Then folder = Application.StartupPath & filepathspretor & folder
-        Directory.CreateDirectory(folder)
-        Return folder
+        Return LocalFolder(AppSetting("playoutpath", "playout"))
     End Function
 
     Private Function rundown(ByVal slotdate As String, ByVal slotId As String) As DataTable
@@ -128,17 +125,17 @@ Public Class getslot
     End Function
 
     ''' <summary>
-    ''' Plain playlist of the rundown's media, one per line (today's running order of the slot).
+    ''' Plain playlist of the rundown's media, one per line (the running order of the slot on its own date).
     ''' </summary>
     Public Sub create_playlist(ByVal desc As String, ByVal slotId As String)
-        Dim today As String = Date.Today.ToString("yyyy-MM-dd")
-        Dim dt As DataTable = rundown(today, slotId)
+        Dim slotdate As String = Convert.ToDateTime(conn.getqueryresult("select slot_starttime from slot_master where slot_id=@p0", slotId).Tables(0).Rows(0)(0)).ToString("yyyy-MM-dd")
+        Dim dt As DataTable = rundown(slotdate, slotId)
         Dim lines As New System.Text.StringBuilder
         lines.AppendLine("# " & desc)
         For Each dr As DataRow In dt.Rows
             lines.AppendLine(If(dr("video_id").ToString <> "", dr("video_id").ToString, dr("refrence_id").ToString))
         Next
-        File.WriteAllText(filename(today, slotId, "playlist.m3u"), lines.ToString, System.Text.Encoding.UTF8)
+        File.WriteAllText(filename(slotdate, slotId, "playlist.m3u"), lines.ToString, System.Text.Encoding.UTF8)
     End Sub
 
 End Class

@@ -1,6 +1,9 @@
+Imports System.IO
+Imports System.Reflection
+
 ''' <summary>
-''' The story editor on the seeded stories: opened the way the story grid opens it
-''' (Deskinchargeform.showeditor), saved, and submitted.
+''' The story editor on its own seeded stories (db/seed.sql, issue 8): opened the way the story grid
+''' opens it (a double-click on the heading), then each job through the handler the user triggers.
 ''' </summary>
 Public Class EditorTests
 
@@ -8,20 +11,90 @@ Public Class EditorTests
         Module1.LoadSettings()
     End Sub
 
-    Private Shared Function Versions(ByVal code As String, ByVal status As String) As Integer
-        Return CInt(Module1.conn.getqueryresult("select count(*) from storyinfo where storycode=@p0 and status=@p1", code, status).Tables(0).Rows(0)(0))
+    ''' <summary>
+    ''' Answers the modal windows that a handler opens, while it runs: a message box's text is kept
+    ''' and the box closed with Answer; a program form shown modally goes to OnForm; any other dialog
+    ''' (print, file) is cancelled and its type name kept.
+    ''' </summary>
+    Private Class Modals
+        Implements IDisposable
+        Public ReadOnly Texts As New List(Of String)
+        Public Answer As DialogResult
+        Public OnForm As Action(Of Form)
+        Private ReadOnly t As New Timer With {.Interval = 30}
+
+        Public Sub New(Optional ByVal answer As DialogResult = DialogResult.OK)
+            Me.Answer = answer
+            AddHandler t.Tick, AddressOf Tick
+            t.Start()
+        End Sub
+
+        Private Sub Tick(ByVal sender As Object, ByVal e As EventArgs)
+            For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                If Not (f.Visible AndAlso f.Modal) Then Continue For
+                If f.GetType().Name = "MessageBoxForm" Then
+                    Texts.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
+                    f.DialogResult = Answer
+                ElseIf f.GetType().Assembly Is GetType(editor).Assembly AndAlso OnForm IsNot Nothing Then
+                    OnForm(f)
+                Else
+                    Texts.Add(f.GetType().Name)
+                    f.DialogResult = DialogResult.Cancel
+                End If
+            Next
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            t.Stop()
+            t.Dispose()
+        End Sub
+    End Class
+
+    Private Shared Function Count(ByVal sql As String, ByVal ParamArray values() As Object) As Integer
+        Return CInt(Module1.conn.getqueryresult(sql, values).Tables(0).Rows(0)(0))
     End Function
 
-    ' Logs in as admin and opens the story in the editor; the editor loads it on its first Timer2 tick.
-    Private Shared Function OpenStory(ByVal code As String) As editor
+    Private Shared Function Latest(ByVal code As String, ByVal column As String) As String
+        Return Module1.conn.getqueryresult("select " & column & " from storyinfo where storycode=@p0 order by version desc limit 1", code).Tables(0).Rows(0)(0).ToString
+    End Function
+
+    ' Back to the seeded state: the seeded versions only, not assigned, nobody working on it.
+    Private Shared Sub Reset(ByVal code As String, ByVal versions As Integer, ByVal assigned As String)
+        Module1.conn.getqueryresult("delete from storyinfo where storycode=@p0 and version>@p1", code, versions)
+        Module1.conn.getqueryresult("update storyinfo set assigned=@p1 where storycode=@p0", code, assigned)
+        Module1.conn.getqueryresult("delete from employeework where storycode=@p0", code)
+    End Sub
+
+    Private Shared Sub Login()
         Using l As New FrmLogin
             Assert.Equal("", l.Login("admin", "admin"))
         End Using
-        ' Back to the seeded state: only version 1 and nobody else working on it.
-        Module1.conn.getqueryresult("delete from storyinfo where storycode=@p0 and version>1", code)
-        Module1.conn.getqueryresult("delete from employeework where storycode=@p0", code)
-        Module1.storycode = code
-        Galvevo.My.MyProject.Forms.Deskinchargeform.showeditor(code)
+    End Sub
+
+    Private Shared Sub Invoke(ByVal target As Object, ByVal handler As String, ByVal ParamArray args() As Object)
+        target.GetType().GetMethod(handler, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).Invoke(target, args)
+    End Sub
+
+    ' The main window on the basket (tab caption), as after the login.
+    Private Shared Function MainWindow(ByVal basket As String) As Deskinchargeform
+        Dim f As Deskinchargeform = Galvevo.My.MyProject.Forms.Deskinchargeform
+        f.Show()
+        Application.DoEvents()
+        Dim i As Integer = Module1.Select_CustTabStory(f.CustTabStory, basket)
+        If f.CustTabStory.SelectedIndex <> i Then f.CustTabStory.SelectedIndex = i
+        Application.DoEvents()
+        Return f
+    End Function
+
+    ' Double-clicks the story's heading cell in the grid of the main window.
+    Private Shared Sub DoubleClickHeading(ByVal f As Deskinchargeform, ByVal code As String)
+        Dim row As DataGridViewRow = f.DataGridViewStory.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells("StoryCode").Value) = code)
+        f.DataGridViewStory.CurrentCell = row.Cells("Heading")
+        Invoke(f, "DataGridViewStory_CellDoubleClick", f.DataGridViewStory, New DataGridViewCellEventArgs(row.Cells("Heading").ColumnIndex, row.Index))
+    End Sub
+
+    ' The editor the double-click opened, once its first Timer2 tick has loaded the story.
+    Private Shared Function Loaded() As editor
         Dim ed As editor = Module1.edit
         Dim until As Date = Now.AddSeconds(10)
         Do While ed.Timer2.Enabled And Now < until
@@ -30,33 +103,349 @@ Public Class EditorTests
         Return ed
     End Function
 
+    ' Logs in as admin and opens the story from the basket of the main window.
+    Private Shared Function OpenStory(ByVal code As String, ByVal basket As String) As editor
+        Login()
+        Module1.edit = Nothing
+        DoubleClickHeading(MainWindow(basket), code)
+        Assert.NotNull(Module1.edit)
+        Return Loaded()
+    End Function
+
+    ' Closes every editor without saving, then the main window (disposed: closing it ends the session).
+    Private Shared Sub CloseAll()
+        Using m As New Modals(DialogResult.No)
+            Galvevo.My.MyProject.Forms.MDIEDITOR.Close()
+        End Using
+        Galvevo.My.MyProject.Forms.Deskinchargeform.Dispose()
+    End Sub
+
     <Fact>
-    Public Sub Opening_a_story_and_saving_it_adds_a_TempSave_version()
-        Dim ed As editor = OpenStory("C-1-1120")
-        Dim before As Integer = Versions("C-1-1120", "TempSave")
-        Assert.Equal("Editor-C-1-1120", ed.Text)
-        Assert.Equal("City council approves new water supply scheme", ed.txttopheading.Text)
-        Assert.Contains("eastern wards", ed.txtstory.Text)
-        ed.txtstory.AppendText(vbLf & "Work starts next week.")
-        ed.cmdsave.PerformClick()
-        Assert.Equal(before + 1, Versions("C-1-1120", "TempSave"))
-        Galvevo.My.MyProject.Forms.MDIEDITOR.Close()
-        Module1.conn.getqueryresult("delete from storyinfo where storycode='C-1-1120' and version>1")
+    Public Sub Double_click_on_a_white_heading_in_the_Story_Assigner_opens_the_story_and_locks_it()
+        Reset("C-1-8801", 1, "N")
+        Try
+            Dim ed As editor = OpenStory("C-1-8801", "Story Assigner")
+            Assert.Equal("Editor-C-1-8801", ed.Text)
+            Assert.Same(Galvevo.My.MyProject.Forms.MDIEDITOR, ed.MdiParent)
+            Assert.Equal("Bus fares to go up from next month", ed.txttopheading.Text)
+            Assert.Contains("Monthly passes", ed.txtstory.Text)
+            Assert.Contains("Total Left Words {", ed.lblleftword.Text)
+            Assert.Equal(1, Count("select count(*) from employeework where storycode='C-1-8801' and empcode='E001'"))
+        Finally
+            CloseAll()
+            Reset("C-1-8801", 1, "N")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Double_click_on_a_coloured_heading_in_the_Story_Assigner_is_refused()
+        Login()
+        Dim f As Deskinchargeform = MainWindow("Story Assigner")
+        Try
+            Module1.edit = Nothing
+            Using m As New Modals
+                ' C-1-5263 is submitted (yellow): the desk opens it from another basket.
+                DoubleClickHeading(f, "C-1-5263")
+                Assert.Equal("You can not edit this story in the Story Assigner", m.Texts.Last())
+            End Using
+            Assert.Null(Module1.edit)
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub A_story_open_by_another_user_is_not_loaded()
+        Reset("C-1-8803", 1, "Y")
+        Module1.conn.getqueryresult("insert into employeework (storycode,empcode) values ('C-1-8803','E002')")
+        Try
+            Using m As New Modals
+                Dim ed As editor = OpenStory("C-1-8803", "My Basket")
+                Assert.Contains(m.Texts, Function(t) t.StartsWith("Story is being used by Priya"))
+                Assert.Equal("", ed.txtstory.Text)
+            End Using
+        Finally
+            CloseAll()
+            Reset("C-1-8803", 1, "Y")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Save_writes_a_TempSave_version_with_the_edited_text()
+        Reset("C-1-8801", 1, "N")
+        Try
+            Dim ed As editor = OpenStory("C-1-8801", "Story Assigner")
+            ed.txtstory.AppendText(vbLf & "Students get half fare.")
+            ed.cmdsave.PerformClick()
+            Assert.Equal("TempSave", Latest("C-1-8801", "status"))
+            Assert.Contains("Students get half fare.", Latest("C-1-8801", "story"))
+            Assert.Equal("Y", Latest("C-1-8801", "assigned"))
+            Assert.Equal(26, Count("select wordcount from wordcount where storycode='C-1-8801'"))
+        Finally
+            CloseAll()
+            Reset("C-1-8801", 1, "N")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Save_in_place_keeps_an_apostrophe_in_the_story()
+        Reset("C-1-8803", 1, "Y")
+        Try
+            Dim ed As editor = OpenStory("C-1-8803", "My Basket")
+            ed.txtstory.Text = "The mayor's office moved on Tuesday. Visitors' passes are issued at the gate."
+            ed.txttopheading.Text = "Mayor's office moves"
+            Using m As New Modals
+                ed.cmdsave.PerformClick()
+                Assert.Empty(m.Texts)
+            End Using
+            Assert.Equal(1, Count("select count(*) from storyinfo where storycode='C-1-8803'"))
+            Assert.Contains("Visitors' passes", Latest("C-1-8803", "story"))
+            Assert.Equal("Mayor's office moves", Latest("C-1-8803", "heading"))
+        Finally
+            CloseAll()
+            Module1.conn.getqueryresult("update storyinfo set heading='Mayor''s office moves to the new civic centre', story='The mayor''s office moved to the new civic centre on Tuesday.', styfile='' where storycode='C-1-8803'")
+            Reset("C-1-8803", 1, "Y")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Save_refuses_an_empty_story_an_empty_heading_and_a_banned_word()
+        Reset("C-1-8801", 1, "N")
+        Try
+            Dim ed As editor = OpenStory("C-1-8801", "Story Assigner")
+            Dim versions As Integer = Count("select count(*) from storyinfo where storycode='C-1-8801'")
+            Dim story As String = ed.txtstory.Text
+            Using m As New Modals
+                ed.txtstory.Text = vbLf
+                ed.cmdsave.PerformClick()
+                ed.txtstory.Text = story
+                ed.txttopheading.Text = ""
+                ed.cmdsave.PerformClick()
+                ed.txttopheading.Text = "Bus fares to go up"
+                ed.txtstory.Text = story & vbLf & "A bloody row broke out at the depot."
+                ed.cmdsave.PerformClick()
+                Assert.Equal({"Please make story", "Plaeas make heading to save story", "The word bloody is a banned word.Please remove it."}, m.Texts)
+            End Using
+            Assert.Equal(versions, Count("select count(*) from storyinfo where storycode='C-1-8801'"))
+        Finally
+            CloseAll()
+            Reset("C-1-8801", 1, "N")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Closing_asks_to_save_and_unlocks_the_story_Cancel_keeps_it_open()
+        Reset("C-1-8801", 1, "N")
+        Try
+            Dim ed As editor = OpenStory("C-1-8801", "Story Assigner")
+            ed.txtstory.AppendText(" Fares rise.")
+            Using m As New Modals(DialogResult.Cancel)
+                ed.Close()
+                Assert.Equal({"Do you want to save file?"}, m.Texts)
+            End Using
+            Assert.False(ed.IsDisposed)
+            Dim versions As Integer = Count("select count(*) from storyinfo where storycode='C-1-8801'")
+            Using m As New Modals(DialogResult.Yes)
+                Invoke(ed, "ExitToolStripMenuItem_Click", ed, EventArgs.Empty)
+            End Using
+            Assert.True(ed.IsDisposed)
+            ' The last editor closes the MDI window.
+            Assert.False(Galvevo.My.MyProject.Forms.MDIEDITOR.Visible)
+            Assert.Equal(versions + 1, Count("select count(*) from storyinfo where storycode='C-1-8801'"))
+            Assert.Equal(0, Count("select count(*) from employeework where storycode='C-1-8801'"))
+        Finally
+            CloseAll()
+            Reset("C-1-8801", 1, "N")
+        End Try
     End Sub
 
     <Fact>
     Public Sub Submit_from_the_editor_adds_a_Submit_version()
-        Dim ed As editor = OpenStory("C-1-3501")
-        Dim before As Integer = Versions("C-1-3501", "Submit")
-        ed.cmdsubmit.PerformClick()
-        Dim s As Submit = Galvevo.My.MyProject.Forms.Submit
-        Assert.Equal("C-1-3501", s.txthedden.Text)
-        Assert.Contains("rural roads", CStr(s.Chlocalsave.Tag))
-        Assert.True(s.SubmitStory())
-        s.Close()
-        Galvevo.My.MyProject.Forms.MDIEDITOR.Close()
-        Assert.Equal(before + 1, Versions("C-1-3501", "Submit"))
-        Assert.Equal("E001", Module1.conn.getqueryresult("select author from storyinfo where storycode='C-1-3501' order by version desc limit 1").Tables(0).Rows(0)(0).ToString)
-        Module1.conn.getqueryresult("delete from storyinfo where storycode='C-1-3501' and version>1")
+        Reset("C-1-8803", 1, "Y")
+        Try
+            Dim ed As editor = OpenStory("C-1-8803", "My Basket")
+            ed.cmdsubmit.PerformClick()
+            Dim s As Submit = Galvevo.My.MyProject.Forms.Submit
+            Assert.Equal("C-1-8803", s.txthedden.Text)
+            Assert.Contains("civic centre on Tuesday", CStr(s.Chlocalsave.Tag))
+            Assert.True(s.SubmitStory())
+            s.Close()
+            Assert.Equal("Submit", Latest("C-1-8803", "status"))
+        Finally
+            CloseAll()
+            Reset("C-1-8803", 1, "Y")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Preview_saves_and_opens_the_preview_of_the_story()
+        Reset("C-1-8803", 1, "Y")
+        Try
+            Dim ed As editor = OpenStory("C-1-8803", "My Basket")
+            ed.btnstorypreview.PerformClick()
+            Dim p As frmstorypreview = Galvevo.My.MyProject.Forms.frmstorypreview
+            Assert.True(p.Visible)
+            Assert.Equal("C-1-8803", p.lblpreview.Text)
+            Assert.Contains("\Matter{", Latest("C-1-8803", "styfile"))
+            p.Close()
+        Finally
+            CloseAll()
+            Module1.conn.getqueryresult("update storyinfo set styfile='' where storycode='C-1-8803'")
+            Reset("C-1-8803", 1, "Y")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub English_spell_check_offers_suggestions_and_changes_the_word()
+        Reset("C-1-8801", 1, "N")
+        Try
+            Dim ed As editor = OpenStory("C-1-8801", "Story Assigner")
+            ed.txtstory.Text = "The city councl met on Monday."
+            Dim asked As New List(Of String)
+            Using m As New Modals
+                m.OnForm = Sub(f As Form)
+                               Dim s As frmspellnew = DirectCast(f, frmspellnew)
+                               asked.Add(s.txtword.Text)
+                               s.txtChangeTo.Text = s.lstSuggestion.Items(0).ToString
+                               s.btnchange.PerformClick()
+                           End Sub
+                ed.TSspellCheck.PerformClick()
+            End Using
+            Assert.Equal({"councl"}, asked)
+            Assert.Equal("The city council met on Monday.", ed.txtstory.Text)
+            Assert.True(ed.txtstory.Enabled)
+        Finally
+            CloseAll()
+            Reset("C-1-8801", 1, "N")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Spell_check_of_an_empty_story_gives_a_message()
+        Reset("C-1-8801", 1, "N")
+        Try
+            Dim ed As editor = OpenStory("C-1-8801", "Story Assigner")
+            ed.txtstory.Text = ""
+            Using m As New Modals
+                ed.TSspellCheck.PerformClick()
+                Assert.Equal({"No Story on Editor"}, m.Texts)
+            End Using
+        Finally
+            CloseAll()
+            Reset("C-1-8801", 1, "N")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Hindi_spell_check_stops_on_the_first_word_missing_from_the_dictionary()
+        Reset("C-1-8802", 2, "Y")
+        Dim dict As String = Path.Combine(Application.StartupPath, "dicthindi1.txt")
+        Dim had As Boolean = File.Exists(dict)
+        Dim old As String = If(had, File.ReadAllText(dict), "")
+        Try
+            ' The dictionary that Admin > Add Words > Generate writes: one word a line.
+            File.WriteAllText(dict, vbCrLf & String.Join(vbCrLf, {"बाढ़", "की", "छुट्टियों", "के", "बाद", "सभी", "स्कूल"}) & vbCrLf)
+            Dim ed As editor = OpenStory("C-1-8802", "My Basket")
+            Assert.Equal(Module1.regionalfont, ed.txtstory.Font.Name)
+            ed.TSspellCheck.PerformClick()
+            Dim s As frmspellcheck = Galvevo.My.MyProject.Forms.frmspellcheck
+            Assert.Equal("सरकारी", s.TxtWordto.Text)
+            Assert.Equal("सरकारी", ed.txtstory.SelectedText)
+            s.Close()
+        Finally
+            If had Then File.WriteAllText(dict, old) Else File.Delete(dict)
+            CloseAll()
+            Reset("C-1-8802", 2, "Y")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Roman_button_shows_the_English_first_version_beside_the_story()
+        Reset("C-1-8802", 2, "Y")
+        Try
+            Dim ed As editor = OpenStory("C-1-8802", "My Basket")
+            Assert.True(ed.splitStoryBothLang.Panel1Collapsed)
+            ed.ToolStripbtnRoman.PerformClick()
+            Assert.False(ed.splitStoryBothLang.Panel1Collapsed)
+            Assert.Equal("All government schools will reopen on Monday after the flood holidays.", ed.txtRomanStory.Text)
+            ed.ToolStripbtnRoman.PerformClick()
+            Assert.True(ed.splitStoryBothLang.Panel1Collapsed)
+        Finally
+            CloseAll()
+            Reset("C-1-8802", 2, "Y")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Print_puts_the_heading_and_the_story_in_the_print_box()
+        Reset("C-1-8801", 1, "N")
+        Try
+            Dim ed As editor = OpenStory("C-1-8801", "Story Assigner")
+            Using m As New Modals
+                ed.ToolStripPrint.PerformClick()
+                Assert.Equal(1, m.Texts.Count)
+            End Using
+            Dim printed As String = ed.RichTextBoxPrintCtrl1.Text
+            Assert.StartsWith("Print By Anil", printed)
+            Assert.Contains("Heading" & vbLf & "Bus fares to go up from next month", printed.Replace(vbCr, ""))
+            Assert.Contains("Monthly passes keep their old price.", printed)
+        Finally
+            CloseAll()
+            Reset("C-1-8801", 1, "N")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Typing_updates_the_counts_and_the_words_left()
+        Reset("C-1-8801", 1, "N")
+        Try
+            Dim ed As editor = OpenStory("C-1-8801", "Story Assigner")
+            ' A word counts once the space after it is typed.
+            ed.txtstory.Text = "one two three "
+            Assert.Equal("Total Left Words {97}", ed.lblleftword.Text.Trim)
+            Assert.Contains("Total Char {13}", ed.chartool.Text)
+        Finally
+            CloseAll()
+            Reset("C-1-8801", 1, "N")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Referred_words_are_taken_from_the_editor_whose_menu_was_used()
+        Reset("C-1-8801", 1, "N")
+        Reset("C-1-8803", 1, "Y")
+        Try
+            Dim first As editor = OpenStory("C-1-8801", "Story Assigner")
+            Dim second As editor = OpenStory("C-1-8803", "My Basket")
+            first.txtstory.Select(0, 3)
+            Invoke(first, "ReferredWordToolStripMenuItem_Click", first, EventArgs.Empty)
+            Dim r As Frmrefrence = Galvevo.My.MyProject.Forms.Frmrefrence
+            Assert.Same(first, Module1.edit)
+            Assert.Equal("The", r.txtword.Text)
+            r.Close()
+        Finally
+            CloseAll()
+            Reset("C-1-8801", 1, "N")
+            Reset("C-1-8803", 1, "Y")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Sharing_needs_a_selection_and_Twitter_at_most_140_characters()
+        Reset("C-1-8801", 1, "N")
+        Try
+            Dim ed As editor = OpenStory("C-1-8801", "Story Assigner")
+            Assert.True(ed.ToolStripButton6.Enabled)
+            Using m As New Modals
+                ed.txtstory.Select(0, 0)
+                ed.ToolStripButton6.PerformClick()
+                ed.txtstory.SelectAll()
+                ed.ToolStripButton6.PerformClick()
+                Assert.Equal({"Please select matter", "You can select only 140 character"}, m.Texts)
+            End Using
+        Finally
+            CloseAll()
+            Reset("C-1-8801", 1, "N")
+        End Try
     End Sub
 End Class

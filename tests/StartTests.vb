@@ -48,9 +48,10 @@ Public Class StartTests
         For Each r As DataGridViewRow In f.DataGridViewStory.Rows
             headings.Add(r.Cells("Heading").Value.ToString)
         Next
-        ' Hidden, not closed: closing ends the session and the process (exitcms).
-        f.Hide()
-        Assert.Equal("Story Assigner", f.CustTabStory.TabPages(0).Text)
+        Dim firsttab As String = f.CustTabStory.TabPages(0).Text
+        ' Disposed, not closed: closing ends the session and the process (exitcms).
+        f.Dispose()
+        Assert.Equal("Story Assigner", firsttab)
         Assert.Contains("City council approves new water supply scheme", headings)
     End Sub
 End Class

@@ -1,0 +1,359 @@
+Imports System.Drawing
+Imports System.IO
+
+''' <summary>
+''' The TV-script editor on the seeded TV scripts (language code 5, C-1-79xx): opened the way the
+''' story grid opens it (Deskinchargeform.showeditor), segments marked, saved, submitted, printed
+''' and closed. Message boxes and other modal dialogs are answered by a timer that keeps their text.
+''' </summary>
+Public Class EditorTvTests
+
+    Shared Sub New()
+        Module1.LoadSettings()
+    End Sub
+
+    Private Shared Function Cell(ByVal sql As String, ByVal ParamArray values() As Object) As String
+        Dim t As DataTable = Module1.conn.getqueryresult(sql, values).Tables(0)
+        If t.Rows.Count = 0 Then Return Nothing
+        Return t.Rows(0)(0).ToString
+    End Function
+
+    ''' <summary>
+    ''' While it lives, every modal dialog (message box, print dialog) is answered with the given
+    ''' button; the texts of the message boxes are kept.
+    ''' </summary>
+    Private Class Dialogs
+        Implements IDisposable
+        Public ReadOnly Texts As New List(Of String)
+        Private ReadOnly answer As DialogResult
+        Private WithEvents t As New Timer With {.Interval = 50}
+
+        Public Sub New(Optional ByVal answer As DialogResult = DialogResult.OK)
+            Me.answer = answer
+            t.Start()
+        End Sub
+
+        Private Sub t_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles t.Tick
+            For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                If f.Modal Then
+                    Dim fi As Reflection.FieldInfo = f.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                    Texts.Add(If(fi Is Nothing, f.Text, CStr(fi.GetValue(f))))
+                    f.DialogResult = answer
+                End If
+            Next
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            t.Stop()
+        End Sub
+    End Class
+
+    ' Logs in as admin and opens the TV script from the Story Assigner tab as the story grid does
+    ' (back to its seeded version first); the editor loads it on its first Timer2 tick.
+    Private Shared Function OpenScript(ByVal code As String, Optional ByVal reset As Boolean = True) As editortv
+        Using l As New FrmLogin
+            Assert.Equal("", l.Login("admin", "admin"))
+        End Using
+        If reset Then
+            Module1.conn.getqueryresult("delete from storyinfo where storycode=@p0 and version>1", code)
+            Module1.conn.getqueryresult("delete from durationcount where storycode=@p0", code)
+        End If
+        Module1.conn.getqueryresult("delete from employeework where storycode=@p0", code)
+        Module1.cavarcode = "Str_Ass"
+        Module1.storycode = code
+        Module1.savecheck = False
+        Module1.edittv = Nothing
+        Galvevo.My.MyProject.Forms.Deskinchargeform.showeditor(code)
+        Dim ed As editortv = Module1.edittv
+        Assert.NotNull(ed)
+        Dim until As Date = Now.AddSeconds(10)
+        Do While ed.Timer2.Enabled And Now < until
+            Application.DoEvents()
+        Loop
+        Return ed
+    End Function
+
+    ' Closes the editor, answering No to the save prompt.
+    Private Shared Function CloseScript(ByVal ed As editortv) As List(Of String)
+        Using d As New Dialogs(DialogResult.No)
+            ed.Close()
+            Galvevo.My.MyProject.Forms.MDIEDITOR.Close()
+            Return d.Texts
+        End Using
+    End Function
+
+    Private Shared Sub Invoke(ByVal ed As editortv, ByVal name As String, ByVal e As EventArgs)
+        GetType(editortv).GetMethod(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(ed, New Object() {ed, e})
+    End Sub
+
+    <Fact>
+    Public Sub A_TV_script_opens_in_the_TV_editor_with_its_segments_and_durations()
+        Dim ed As editortv = OpenScript("C-1-7912")
+        Try
+            Assert.Equal("Editor-C-1-7912", ed.Text)
+            Assert.Equal("Flood relief reaches villages", ed.txttopheading.Text)
+            Assert.StartsWith("FLOOD RELIEF REACHES VILLAGES", ed.txtstory.Text)
+            ed.txtstory.Select(0, 29)
+            Assert.Equal(Color.Red.ToArgb, ed.txtstory.SelectionColor.ToArgb)
+            ed.txtstory.Select(ed.txtstory.Text.IndexOf("The district"), 10)
+            Assert.Equal(Color.DarkBlue.ToArgb, ed.txtstory.SelectionColor.ToArgb)
+            Assert.Equal("Voice Over: 00:05 }", ed.lblhdduration.Text)
+            Assert.Equal("Story: 00:06", ed.lblstduration.Text)
+            Assert.Equal(New String() {"Heading", "Sub Heading", "Intro", "Comment", "CG", "VoiceHover"}, ed.ToolStripComboBox2.Items.Cast(Of Object).Select(Function(o) o.ToString).ToArray)
+            Assert.Equal("E001", Cell("select empcode from employeework where storycode='C-1-7912'"))
+        Finally
+            CloseScript(ed)
+        End Try
+        ' Closing asked to save and released the story.
+        Assert.Null(Cell("select empcode from employeework where storycode='C-1-7912'"))
+    End Sub
+
+    <Fact>
+    Public Sub A_print_story_still_opens_in_the_story_editor()
+        Using l As New FrmLogin
+            Assert.Equal("", l.Login("admin", "admin"))
+        End Using
+        Module1.edittv = Nothing
+        Using New Dialogs(DialogResult.No)
+            Galvevo.My.MyProject.Forms.Deskinchargeform.showeditor("C-1-3501")
+            Assert.Null(Module1.edittv)
+            Assert.IsType(Of editor)(Module1.edit)
+            Module1.savecheck = True
+            Galvevo.My.MyProject.Forms.MDIEDITOR.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Segments_marked_from_the_style_box_and_the_menu_are_saved_and_open_again()
+        Dim ed As editortv = OpenScript("C-1-7911")
+        Try
+            Assert.Equal("Metro trial run on the east line", ed.txttopheading.Text)
+            ed.txtstory.Select(0, 9)
+            ed.ToolStripComboBox2.Text = "CG"
+            ed.txtstory.Select(0, 9)
+            Assert.Equal(Color.Red.ToArgb, ed.txtstory.SelectionColor.ToArgb)
+            ed.txtstory.Select(ed.txtstory.Text.IndexOf("Passenger"), 9)
+            ed.InsertVideoToolStripMenuItem.PerformClick()
+            Assert.Equal(Color.Olive.ToArgb, ed.txtstory.SelectionColor.ToArgb)
+            Using d As New Dialogs()
+                ed.cmdsave.PerformClick()
+                Assert.Empty(d.Texts)
+            End Using
+            Assert.Equal("TempSave", Cell("select status from storyinfo where storycode='C-1-7911' and version=2"))
+            Assert.Equal("5", Cell("select languagecode from storyinfo where storycode='C-1-7911' and version=2"))
+            Dim sty As String = Cell("select styfile from storyinfo where storycode='C-1-7911' and version=2")
+            Assert.Contains("\CGPos{1,", sty)
+            Assert.DoesNotContain("\MEPos{}", sty)
+            Assert.StartsWith("Story: ", ed.lblstduration.Text)
+            Assert.NotNull(Cell("select storyduration from durationcount where storycode='C-1-7911'"))
+        Finally
+            CloseScript(ed)
+        End Try
+        Dim again As editortv = OpenScript("C-1-7911", False)
+        Try
+            Assert.Equal("Metro trial run on the east line", again.txttopheading.Text)
+            Assert.StartsWith("The metro", again.txtstory.Text)
+            again.txtstory.Select(0, 5)
+            Assert.Equal(Color.Red.ToArgb, again.txtstory.SelectionColor.ToArgb)
+            again.txtstory.Select(again.txtstory.Text.IndexOf("Passenger") + 1, 5)
+            Assert.Equal(Color.Olive.ToArgb, again.txtstory.SelectionColor.ToArgb)
+        Finally
+            CloseScript(again)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Update_and_delete_CG_and_delete_video_change_the_marks()
+        Dim ed As editortv = OpenScript("C-1-7911")
+        Try
+            ed.txtstory.Select(4, 5)
+            ed.UpdateCGToolStripMenuItem.PerformClick()
+            ed.txtstory.Select(4, 5)
+            Assert.Equal(Color.Red.ToArgb, ed.txtstory.SelectionColor.ToArgb)
+            ed.DeleteToolStripMenuItem.PerformClick()
+            ed.txtstory.Select(4, 5)
+            Assert.Equal(Color.Black.ToArgb, ed.txtstory.SelectionColor.ToArgb)
+            ed.InsertVideoToolStripMenuItem.PerformClick()
+            ed.DeleteVideoToolStripMenuItem.PerformClick()
+            ed.txtstory.Select(4, 5)
+            Assert.Equal(Color.Black.ToArgb, ed.txtstory.SelectionColor.ToArgb)
+            ' Nothing selected: the menu items and the style box refuse.
+            ed.txtstory.Select(0, 0)
+            Using d As New Dialogs()
+                ed.InsertCGToolStripMenuItem.PerformClick()
+                ed.InsertVideoToolStripMenuItem.PerformClick()
+                ed.ToolStripComboBox2.Text = "VoiceHover"
+                Assert.Equal(New String() {"Please select some text", "Please select some text", "Please select some text"}, d.Texts.ToArray)
+            End Using
+        Finally
+            CloseScript(ed)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub The_colour_legend_shows_the_segment_colours()
+        Dim ed As editortv = OpenScript("C-1-7911")
+        Try
+            ed.ColorLegendToolStripMenuItem.PerformClick()
+            Dim f As frmColorlegend = Application.OpenForms.OfType(Of frmColorlegend).Last
+            Assert.Equal(New String() {"CG", "Voice Over", "Comment", "Video"}, f.pnllegend.Controls.Cast(Of Control).Select(Function(c) c.Text).ToArray)
+            Assert.Equal(Color.Red.ToArgb, f.pnllegend.Controls(0).ForeColor.ToArgb)
+            f.Close()
+        Finally
+            CloseScript(ed)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Selected_text_moves_into_a_sub_heading_box_once()
+        Dim ed As editortv = OpenScript("C-1-7911")
+        Try
+            ed.txtstory.Select(0, 9)
+            ed.ToolStripComboBox2.Text = "Sub Heading"
+            Dim box As Control = ed.SplitContainer2.Panel2.Controls("txtsubheading")
+            Assert.Equal("The metro", box.Text)
+            Assert.StartsWith(" ran its first trial", ed.txtstory.Text)
+            Assert.NotNull(ed.SplitContainer2.Panel1.Controls("Lbl_Sub Heading"))
+            ed.txtstory.Select(0, 4)
+            Using d As New Dialogs()
+                ed.ToolStripComboBox2.Text = "Sub Heading"
+                Assert.Equal(New String() {"You have alredy added this style"}, d.Texts.ToArray)
+            End Using
+            Assert.Equal("The metro", box.Text)
+        Finally
+            CloseScript(ed)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Saving_checks_the_story_the_heading_and_the_banned_words()
+        Dim ed As editortv = OpenScript("C-1-7911")
+        Try
+            Using d As New Dialogs()
+                Dim heading As String = ed.txttopheading.Text
+                ed.txttopheading.Text = ""
+                ed.sf.PerformClick()
+                ed.txttopheading.Text = heading
+                ed.txtstory.AppendText(" A gruesome accident.")
+                ed.sf.PerformClick()
+                ed.txtstory.Text = ""
+                ed.cmdsave.PerformClick()
+                Assert.Equal(New String() {"Plaeas make heading to save story", "The word gruesome is a banned word.Please remove it.", "Please make story"}, d.Texts.ToArray)
+            End Using
+            Assert.Equal("1", Cell("select max(version) from storyinfo where storycode='C-1-7911'"))
+        Finally
+            CloseScript(ed)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Submitting_saves_and_hands_the_script_to_the_submit_window()
+        Dim ed As editortv = OpenScript("C-1-7911")
+        Dim s As Submittv = Galvevo.My.MyProject.Forms.Submittv
+        Try
+            Using d As New Dialogs()
+                ed.cmdsubmit.PerformClick()
+                Assert.Empty(d.Texts)
+            End Using
+            Assert.Equal("C-1-7911", s.txthedden.Text)
+            Assert.Equal("Metro trial run on the east line" & vbCrLf & ed.txtstory.Text, CStr(s.Chlocalsave.Tag))
+            Assert.Equal("Metro trial run on the east line", Module1.txtheading)
+            Assert.True(s.SubmitStory())
+            Assert.Equal("Submit", Cell("select status from storyinfo where storycode='C-1-7911' order by version desc limit 1"))
+            Assert.Equal("TempSave", Cell("select status from storyinfo where storycode='C-1-7911' and version=2"))
+        Finally
+            s.Close()
+            CloseScript(ed)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Print_puts_the_headings_and_story_in_the_print_buffer_and_agency_print_needs_the_right()
+        Dim ed As editortv = OpenScript("C-1-7911")
+        Try
+            ed.txtstory.Select(0, 9)
+            ed.ToolStripComboBox2.Text = "Intro"
+            Using d As New Dialogs(DialogResult.Cancel)
+                ed.ToolStripPrint.PerformClick()
+                Assert.Empty(d.Texts.Where(Function(t) t.StartsWith("Editor_")))
+            End Using
+            Dim buf As String = ed.RichTextBoxPrintCtrl1.Text
+            Assert.Contains("Heading" & vbLf & "Metro trial run on the east line", buf)
+            Assert.Contains("Intro" & vbLf & "The metro", buf)
+            Assert.Contains("Story" & vbLf & " ran its first trial", buf)
+            Using d As New Dialogs()
+                ed.PrintToolStripMenuItem.PerformClick()
+                Assert.Equal(New String() {"You have no permission to take print"}, d.Texts.ToArray)
+            End Using
+        Finally
+            CloseScript(ed)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Format_edit_and_keyboard_actions_work_on_the_script()
+        Dim ed As editortv = OpenScript("C-1-7911")
+        Try
+            ' Bold toggles on the selection; with nothing selected it toggles the heading.
+            ed.txtstory.Select(4, 5)
+            ed.Bold.PerformClick()
+            Assert.True(ed.txtstory.SelectionFont.Bold)
+            ed.Itelic.PerformClick()
+            Assert.True(ed.txtstory.SelectionFont.Bold And ed.txtstory.SelectionFont.Italic)
+            ed.Bold.PerformClick()
+            Assert.False(ed.txtstory.SelectionFont.Bold)
+            ed.txtstory.Select(0, 0)
+            Dim headbold As Boolean = ed.txttopheading.Font.Bold
+            ed.Bold.PerformClick()
+            Assert.NotEqual(headbold, ed.txttopheading.Font.Bold)
+            ' Replace all from the find box, then find.
+            ed.ComboBox1.Text = "metro"
+            ed.ComboBox2.Text = "tram"
+            ed.Button1.PerformClick()
+            Assert.StartsWith("The tram ran", ed.txtstory.Text)
+            ed.txtfind.Text = "trial"
+            ed.btfind.PerformClick()
+            Assert.Equal("trial", ed.txtstory.SelectedText)
+            ed.SelectAllToolStripMenuItem.PerformClick()
+            Assert.Equal(ed.txtstory.TextLength, ed.txtstory.SelectionLength)
+            ' Ctrl+T switches the keyboard between Roman and Remington.
+            ed.ToolStripComboBox1.Text = "Roman"
+            Invoke(ed, "editor_KeyDown", New KeyEventArgs(Keys.Control Or Keys.T))
+            Assert.Equal("Remington", ed.ToolStripComboBox1.Text)
+            ' English and Hindi: one of them stays checked.
+            ed.EnglishToolStripMenuItem.Checked = True
+            Assert.False(ed.HindiToolStripMenuItem.Checked)
+            ed.EnglishToolStripMenuItem.Checked = False
+            Assert.True(ed.HindiToolStripMenuItem.Checked)
+            ' The Roman pane (no English version of this script) and the status bar.
+            ed.ToolStripbtnRoman.PerformClick()
+            Assert.False(ed.splitStoryBothLang.Panel1Collapsed)
+            ed.ToolStripbtnRoman.PerformClick()
+            Assert.True(ed.splitStoryBothLang.Panel1Collapsed)
+            Invoke(ed, "lblexit_Click", EventArgs.Empty)
+            Assert.False(ed.StatusBarToolStripMenuItem1.Checked)
+        Finally
+            CloseScript(ed)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub The_backup_timer_writes_a_numbered_copy()
+        Dim ed As editortv = OpenScript("C-1-7911")
+        Dim day As String = If(Now.Hour < 4, Today.AddDays(-1), Today).ToString("ddMMyy")
+        Dim folder As String = Path.Combine(Application.StartupPath, "stybackup", day, "E001")
+        Try
+            If Directory.Exists(folder) Then
+                For Each f As String In Directory.GetFiles(folder, "C-1-7911~*")
+                    File.Delete(f)
+                Next
+            End If
+            Invoke(ed, "Timer1_Tick", EventArgs.Empty)
+            Invoke(ed, "Timer1_Tick", EventArgs.Empty)
+            Assert.True(File.Exists(Path.Combine(folder, "C-1-7911~02.rtf")))
+            Assert.Contains("Passenger service", File.ReadAllText(Path.Combine(folder, "C-1-7911~01.rtf")))
+        Finally
+            CloseScript(ed)
+        End Try
+    End Sub
+End Class

@@ -1,0 +1,413 @@
+Imports System.Drawing
+Imports System.Drawing.Imaging
+Imports System.IO
+Imports System.Reflection
+
+''' <summary>
+''' The picture desk: the main window's picture view (Options "Photo Manager"), the photo manager
+''' frmImage, the picture libraries (frmSearchPic, Frmpictures) and the forms they open.
+''' </summary>
+Public Class PictureTests
+
+    Shared Sub New()
+        Module1.LoadSettings()
+    End Sub
+
+    Private Shared Sub LoginAdmin()
+        Using l As New FrmLogin
+            Assert.Equal("", l.Login("admin", "admin"))
+        End Using
+    End Sub
+
+    ''' <summary>Records and closes the message boxes the code opens, on the test's own message loop.</summary>
+    Private Class Messages
+        Implements IDisposable
+        Public ReadOnly Texts As New List(Of String)
+        Private ReadOnly _timer As New Timer With {.Interval = 50}
+
+        Public Sub New()
+            AddHandler _timer.Tick, AddressOf Answer
+            _timer.Start()
+        End Sub
+
+        Private Sub Answer(ByVal sender As Object, ByVal e As EventArgs)
+            For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                If f.Modal AndAlso f.GetType().Name.Contains("MessageBox") Then
+                    Dim fld As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
+                    Texts.Add(If(fld Is Nothing, f.Text, CStr(fld.GetValue(f))))
+                    f.DialogResult = DialogResult.OK
+                End If
+            Next
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            _timer.Dispose()
+        End Sub
+    End Class
+
+    Private Shared Function Rows(ByVal sql As String, ByVal ParamArray values() As Object) As DataTable
+        Return Module1.conn.getqueryresult(sql, values).Tables(0)
+    End Function
+
+    ''' <summary>The server file of a register path (as the forms open it).</summary>
+    Private Shared Function ServerFile(ByVal registerPath As String) As String
+        Return CStr(changepath.pathchnage(changepath.Add_ServerName(registerPath)))
+    End Function
+
+    ''' <summary>
+    ''' Writes a small JPEG for a register photo into every folder the forms read it from: the
+    ''' original, the thumbnail, the large view, the semi-processed and the processed image.
+    ''' </summary>
+    Private Shared Sub MakeFiles(ByVal registerPath As String)
+        For Each folder As String In New String() {"CENTERSTORIES", "PICTURES\THUMB", "PICTURES\LARGE", "SEMIPROCESSEDIMAGE", "PROCESSEDIMAGE"}
+            Dim file As String = ServerFile(registerPath.ToUpper().Replace("CENTERSTORIES", folder))
+            Directory.CreateDirectory(Path.GetDirectoryName(file))
+            Using b As New Bitmap(160, 120)
+                Using g As Graphics = Graphics.FromImage(b)
+                    g.Clear(Color.SteelBlue)
+                    g.FillEllipse(Brushes.Orange, 40, 20, 80, 80)
+                End Using
+                b.Save(file, ImageFormat.Jpeg)
+            End Using
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' A new photo of today on the user's desk (status New), with its files, for tests that
+    ''' change a photo.
+    ''' </summary>
+    Private Shared Function NewPhoto(ByVal caption As String) As String
+        Dim registerPath As String = Module1.MAIN_PATH & "\" & Date.Now.AddHours(-Module1.definetime1).ToString("ddMMyy") & "\T_" & Guid.NewGuid().ToString("N").Substring(0, 8).ToUpper() & ".JPG"
+        Module1.conn.getqueryresult("insert into photoinfo (photocode,filepath,caption,filesize,format,deskcode,photographer,photodate,employeecode,source,sourcecode,converted,toscanner,scanned,col,parentdeskcode,languagecode,resolution,centercode) values (90,@p0,@p1,'1 MB','JPG','1','Ramesh Kumar',now(),'E001','Center','1','1','0','0','2','','1','300','1')", registerPath, caption)
+        MakeFiles(registerPath)
+        Return registerPath
+    End Function
+
+    ''' <summary>The main window after login, switched to its picture view (Options "Photo Manager").</summary>
+    Private Shared Function OpenPictureView() As Deskinchargeform
+        LoginAdmin()
+        For Each r As DataRow In Rows("select filepath from photoinfo where photodate>=@p0", getfunction.fromdate()).Rows
+            MakeFiles(r(0).ToString())
+        Next
+        Dim f As Deskinchargeform = Galvevo.My.MyProject.Forms.Deskinchargeform
+        f.Show()
+        Application.DoEvents()
+        f.ShowPictureGroup()
+        Application.DoEvents()
+        Return f
+    End Function
+
+    Private Shared Function RowOf(ByVal grid As DataGridView, ByVal registerPath As String) As Integer
+        For Each r As DataGridViewRow In grid.Rows
+            If String.Equals(CStr(r.Cells("filepath").Value), registerPath, StringComparison.OrdinalIgnoreCase) Then Return r.Index
+        Next
+        Return -1
+    End Function
+
+    Private Shared Function ListedFiles(ByVal grid As DataGridView) As List(Of String)
+        Dim names As New List(Of String)
+        For Each r As DataGridViewRow In grid.Rows
+            names.Add(Path.GetFileName(CStr(r.Cells("filepath").Value).Replace("\", "/")))
+        Next
+        Return names
+    End Function
+
+    Private Shared Sub Tick(ByVal grid As DataGridView, ByVal registerPath As String)
+        Dim i As Integer = RowOf(grid, registerPath)
+        Assert.True(i >= 0, registerPath & " is not listed")
+        grid.Rows(i).Cells(0).Value = True
+    End Sub
+
+    Private Shared Sub Invoke(ByVal target As Object, ByVal method As String)
+        target.GetType().GetMethod(method, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(target, New Object() {Nothing, EventArgs.Empty})
+    End Sub
+
+    Private Shared Sub Pump(ByVal until As Func(Of Boolean), Optional ByVal seconds As Integer = 5)
+        Dim stopAt As Date = Date.Now.AddSeconds(seconds)
+        While Not until() AndAlso Date.Now < stopAt
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        End While
+    End Sub
+
+    ' ---------------------------------------------------------------- main window: picture view
+
+    <Fact>
+    Public Sub Picture_view_lists_todays_photos_of_the_desk_with_status_and_thumbnail()
+        Dim f As Deskinchargeform = OpenPictureView()
+        Try
+            Dim names As List(Of String) = ListedFiles(f.DataGridViewPicture)
+            Assert.Contains("WATER_TANK_01.JPG", names)
+            Assert.Contains("CRICKET_FINAL_01.JPG", names)
+            Dim cricket As DataGridViewRow = f.DataGridViewPicture.Rows(names.IndexOf("CRICKET_FINAL_01.JPG"))
+            Assert.Equal("Attached", CStr(cricket.Cells("Status").Value))
+            Assert.IsAssignableFrom(Of Image)(cricket.Cells(1).Value)
+            Assert.Equal("City", f.cmddesk.Text)
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Picture_search_button_lists_the_photos_whose_caption_matches()
+        Dim f As Deskinchargeform = OpenPictureView()
+        Try
+            f.txtsearch.Text = "trophy"
+            f.Searchpic.PerformClick()
+            Assert.Equal(New List(Of String) From {"CRICKET_FINAL_01.JPG"}, ListedFiles(f.DataGridViewPicture))
+            ' Another desk lists none of the City desk's photos.
+            f.txtsearch.Text = ""
+            f.cmddesk.Text = "National"
+            f.Refresh.PerformClick()
+            Assert.DoesNotContain("WATER_TANK_01.JPG", ListedFiles(f.DataGridViewPicture))
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Selecting_a_picture_previews_it_with_its_metadata()
+        Dim f As Deskinchargeform = OpenPictureView()
+        Try
+            Dim i As Integer = RowOf(f.DataGridViewPicture, Rows("select filepath from photoinfo where photocode=1").Rows(0)(0).ToString())
+            f.DataGridViewPicture.CurrentCell = f.DataGridViewPicture.Rows(i).Cells(2)
+            Application.DoEvents()
+            Assert.Equal("New overhead tank in the eastern wards", f.txtcaption.Text)
+            Assert.Equal("City", f.txtcountry.Text & f.txtcity.Text)
+            Assert.Contains("PICTURES\LARGE", CStr(f.pbxPreview.Tag))
+            Pump(Function() f.pbxPreview.Image IsNot Nothing)
+            Assert.NotNull(f.pbxPreview.Image)
+            ' An attached photo shows the edition and page of its story.
+            i = RowOf(f.DataGridViewPicture, Rows("select filepath from photoinfo where photocode=3").Rows(0)(0).ToString())
+            f.DataGridViewPicture.CurrentCell = f.DataGridViewPicture.Rows(i).Cells(2)
+            Application.DoEvents()
+            Assert.Contains("PROCESSEDIMAGE", CStr(f.pbxPreview.Tag))
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Scanner_sends_the_ticked_new_photo_with_the_chosen_column()
+        Dim photo As String = NewPhoto("Scanner test photo")
+        Dim f As Deskinchargeform = OpenPictureView()
+        Try
+            Using m As New Messages
+                Tick(f.DataGridViewPicture, photo)
+                f.Scaner.PerformClick()
+                Assert.Equal(New List(Of String) From {"Select column first"}, m.Texts)
+            End Using
+            Tick(f.DataGridViewPicture, photo)
+            f.comcolunm.Text = "3"
+            f.Scaner.PerformClick()
+            Assert.Equal("1", Rows("select toscanner from photoinfo where filepath=@p0", photo).Rows(0)(0).ToString())
+            Dim sp As DataTable = Rows("select col, caption from storypictures where path=@p0", photo)
+            Assert.Equal(1, sp.Rows.Count)
+            Assert.Equal("3", sp.Rows(0)("col").ToString())
+            Assert.Equal("Scanner test photo", sp.Rows(0)("caption").ToString())
+            Assert.Contains("Image assigned by", Rows("select description from photolog where filepath=@p0", photo).Rows(0)(0).ToString())
+            Assert.Equal("Assigned", CStr(f.DataGridViewPicture.Rows(RowOf(f.DataGridViewPicture, photo)).Cells("Status").Value))
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Scanner_skips_photos_already_assigned_or_of_another_desk()
+        Dim assigned As String = NewPhoto("Assigned photo")
+        Dim other As String = NewPhoto("Other desk photo")
+        Module1.conn.getqueryresult("update photoinfo set toscanner='1' where filepath=@p0", assigned)
+        Module1.conn.getqueryresult("update photoinfo set deskcode='2' where filepath=@p0", other)
+        Dim f As Deskinchargeform = OpenPictureView()
+        Try
+            f.cmddesk.Text = "All"
+            f.Refresh.PerformClick()
+            Tick(f.DataGridViewPicture, assigned)
+            Tick(f.DataGridViewPicture, other)
+            f.comcolunm.Text = "2"
+            f.Scaner.PerformClick()
+            Assert.Equal(0, Rows("select * from storypictures where path in (@p0,@p1)", assigned, other).Rows.Count)
+            Assert.Equal("0", Rows("select toscanner from photoinfo where filepath=@p0", other).Rows(0)(0).ToString())
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Page_assign_attaches_the_ticked_photo_to_the_chosen_page()
+        Dim photo As String = NewPhoto("Page assign test photo")
+        Dim f As Deskinchargeform = OpenPictureView()
+        Try
+            Using m As New Messages
+                f.PageAssign.PerformClick()
+                Assert.Equal(New List(Of String) From {"Please select a valid picture"}, m.Texts)
+                m.Texts.Clear()
+                Tick(f.DataGridViewPicture, photo)
+                f.PageAssign.PerformClick()
+                Dim tool As Frm_Pageassign_Tool = Galvevo.My.MyProject.Forms.Frm_Pageassign_Tool
+                Assert.True(tool.Visible)
+                tool.Cmb_page_edition.SelectedItem = "City Edition"
+                tool.Cmb_page_no.SelectedIndex = 0
+                tool.Btn_pageassign_ok.PerformClick()
+                Assert.Equal(New List(Of String) From {"Picture Attached Sucessfully"}, m.Texts)
+            End Using
+            Dim sp As DataTable = Rows("select storycode from storypictures where path=@p0", photo)
+            Assert.Equal(1, sp.Rows.Count)
+            Dim story As String = sp.Rows(0)(0).ToString()
+            Assert.Equal("1", Rows("select pageno from storypageassignmentdetails where storycode=@p0", story).Rows(0)(0).ToString())
+            Assert.Equal("1", Rows("select toscanner from photoinfo where filepath=@p0", photo).Rows(0)(0).ToString())
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Transfer_moves_the_ticked_photo_to_the_chosen_desk()
+        Dim photo As String = NewPhoto("Transfer test photo")
+        Dim f As Deskinchargeform = OpenPictureView()
+        Try
+            Using m As New Messages
+                f.Transfer.PerformClick()
+                Assert.Equal(New List(Of String) From {"Select a valid picture for transfer"}, m.Texts)
+            End Using
+            Tick(f.DataGridViewPicture, photo)
+            f.Transfer.PerformClick()
+            Dim d As frmSelectdesk = Galvevo.My.MyProject.Forms.frmSelectdesk
+            Assert.True(d.Visible)
+            d.cmbdesk.Text = "National"
+            d.cmbdesk.SelectedIndex = d.cmbdesk.FindStringExact("National")
+            d.btntransfer.PerformClick()
+            Dim r As DataRow = Rows("select deskcode, parentdeskcode from photoinfo where filepath=@p0", photo).Rows(0)
+            Assert.Equal("2", r(0).ToString())
+            Assert.Equal("1", r(1).ToString())
+            Assert.Equal(-1, RowOf(f.DataGridViewPicture, photo))
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Caption_change_saves_the_new_caption_and_keeps_the_old_one_in_the_history()
+        Dim photo As String = NewPhoto("Old caption")
+        Dim f As Deskinchargeform = OpenPictureView()
+        Try
+            Using m As New Messages
+                f.pbxPreview.Tag = ""
+                f.Btn_Ccaption.PerformClick()
+                Assert.Equal(New List(Of String) From {"Select an image first"}, m.Texts)
+            End Using
+            f.DataGridViewPicture.CurrentCell = f.DataGridViewPicture.Rows(RowOf(f.DataGridViewPicture, photo)).Cells(2)
+            Application.DoEvents()
+            f.Btn_Ccaption.PerformClick()
+            f.comfontchange.Text = "English"
+            f.txtcaption.Text = "New caption"
+            f.Btn_cap_save.PerformClick()
+            Assert.Equal("New caption", Rows("select caption from photoinfo where filepath=@p0", photo).Rows(0)(0).ToString())
+            Dim v As DataTable = Rows("select caption, version from photoversion where photopath=@p0", photo)
+            Assert.Equal("Old caption", v.Rows(0)("caption").ToString())
+            Assert.Equal("1", v.Rows(0)("version").ToString())
+            ' The history lists the kept caption.
+            f.btn_history.PerformClick()
+            Dim h As Frm_photohistory = Galvevo.My.MyProject.Forms.Frm_photohistory
+            Application.DoEvents()
+            Assert.Equal(1, h.DGV_photohistory.Rows.Count)
+            Assert.Equal("Old caption", CStr(h.DGV_photohistory.Rows(0).Cells("Caption").Value))
+            h.Dispose()
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
+
+    ' ---------------------------------------------------------------- photo manager (frmImage)
+
+    <Fact>
+    Public Sub Photo_manager_window_lists_todays_photos()
+        LoginAdmin()
+        Dim f As frmImage = Galvevo.My.MyProject.Forms.frmImage
+        Try
+            f.Show()
+            Application.DoEvents()
+            Assert.Contains("WATER_TANK_01.JPG", ListedFiles(f.DataGridViewPicture))
+            Assert.Equal("City", f.cmddesk.Text)
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Photo_manager_prints_the_previewed_photo_with_its_caption()
+        Dim photo As String = NewPhoto("Printed caption")
+        LoginAdmin()
+        Dim f As frmImage = Galvevo.My.MyProject.Forms.frmImage
+        Try
+            f.Show()
+            Application.DoEvents()
+            f.DataGridViewPicture.CurrentCell = f.DataGridViewPicture.Rows(RowOf(f.DataGridViewPicture, photo)).Cells(2)
+            Application.DoEvents()
+            Pump(Function() f.pbxPreview.Image IsNot Nothing)
+            Dim printed As New List(Of Bitmap)
+            Dim p As frmimageprint = Galvevo.My.MyProject.Forms.frmimageprint
+            Dim doc As Printing.PrintDocument = CType(p.GetType().GetProperty("PrintDocument1", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(p), Printing.PrintDocument)
+            Dim preview As New Printing.PreviewPrintController
+            doc.PrintController = preview
+            f.Button1.PerformClick()
+            Pump(Function() p.IsDisposed OrElse Not p.Visible, 10)
+            Dim pages() As Printing.PreviewPageInfo = preview.GetPreviewPageInfo()
+            Assert.Equal(1, pages.Length)
+            ' The page holds the photo (its blue) and the caption text (dark pixels), not a blank.
+            Dim page As New Bitmap(pages(0).Image)
+            Dim blue As Boolean = False, dark As Boolean = False
+            For x As Integer = 0 To page.Width - 1 Step 2
+                For y As Integer = 0 To page.Height - 1 Step 2
+                    Dim c As Color = page.GetPixel(x, y)
+                    If c.B > 150 AndAlso c.R < 120 Then blue = True
+                    If c.R < 60 AndAlso c.G < 60 AndAlso c.B < 60 Then dark = True
+                Next
+            Next
+            Assert.True(blue, "photo missing on the printed page")
+            Assert.True(dark, "caption missing on the printed page")
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
+
+    ' ---------------------------------------------------------------- libraries
+
+    <Fact>
+    Public Sub Story_library_button_opens_the_photo_list_of_the_desks()
+        Dim f As Deskinchargeform = OpenPictureView()
+        Dim p As Frmpictures = Nothing
+        Try
+            Invoke(f, "btnstorylibrary_Click")
+            p = Galvevo.My.MyProject.Forms.Frmpictures
+            Application.DoEvents()
+            Assert.True(p.Visible)
+            Dim names As New List(Of String)
+            For Each r As DataGridViewRow In p.DataGridViewPicture.Rows
+                names.Add(Path.GetFileName(CStr(r.Cells("Filename").Value).Replace("\", "/")))
+            Next
+            Assert.Contains("WATER_TANK_01.JPG", names)
+        Finally
+            If p IsNot Nothing Then p.Dispose()
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Picture_library_button_opens_the_library_and_searches_it()
+        Dim f As Deskinchargeform = OpenPictureView()
+        Dim s As frmSearchPic = Nothing
+        Try
+            Invoke(f, "bellevan_tool_Click")
+            s = Galvevo.My.MyProject.Forms.frmSearchPic
+            Application.DoEvents()
+            Assert.True(s.Visible)
+            s.txtSearchText.Text = "lighthouse"
+            s.cmdsearch_Click(Nothing, EventArgs.Empty)
+            Assert.Equal("Total photos found  :  1", s.lblphotos.Text.Trim())
+        Finally
+            If s IsNot Nothing Then s.Dispose()
+            f.Dispose()
+        End Try
+    End Sub
+End Class
