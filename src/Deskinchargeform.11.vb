@@ -110,7 +110,7 @@ Partial Public Class Deskinchargeform
     End Sub
 
 
-    Private Sub cmdmultymarge_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdmultymarge_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdmultymarge.Click
         Dim ds As New DataSet
         Dim empName As String
         Dim employeecode As String

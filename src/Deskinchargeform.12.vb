@@ -474,7 +474,7 @@ Partial Public Class Deskinchargeform
 
     End Sub
 
-    Private Sub DGVmultyversionstory_CellEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub DGVmultyversionstory_CellEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DGVmultyversionstory.CellEnter
 
     End Sub
 

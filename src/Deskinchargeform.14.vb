@@ -203,7 +203,7 @@ Partial Public Class Deskinchargeform
 #End Region
 #Region "storyeditor"
 
-    Private Sub StoryEditorToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub StoryEditorToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles StoryEditorToolStripMenuItem.Click
         Dim str As String
         Try
 

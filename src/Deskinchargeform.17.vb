@@ -62,7 +62,7 @@ Partial Public Class Deskinchargeform
     Private Sub CloseEditorToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CloseEditorToolStripMenuItem.Click
     End Sub
 
-    Private Sub CreateSuchiToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CreateSuchiToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CreateSuchiToolStripMenuItem.Click
         Dim newsListForm As New frmNewslist
         newsListForm.Show()
     End Sub
@@ -265,11 +265,11 @@ Partial Public Class Deskinchargeform
         End Try
     End Sub
 
-    Private Sub RecoverRejectStoryToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RecoverRejectStoryToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RecoverRejectStoryToolStripMenuItem.Click
 
     End Sub
     'Rececover the news from reject basket
-    Private Sub RecoverRejectedStoryToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RecoverRejectedStoryToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RecoverRejectedStoryToolStripMenuItem.Click
         Try
             For Each cell As DataGridViewCell In DataGridViewStory.SelectedCells
                 mrow = cell.RowIndex
@@ -321,6 +321,6 @@ Partial Public Class Deskinchargeform
         StoryViewer.Text = ""
     End Sub
 
-    Private Sub MerageAssignToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MerageAssignToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MerageAssignToolStripMenuItem.Click
     End Sub
 End Class

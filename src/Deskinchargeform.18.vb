@@ -115,13 +115,13 @@ Partial Public Class Deskinchargeform
     Private Sub txtcaption_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles txtcaption.MouseUp
 
     End Sub
-    Private Sub menuenglish_Click(ByVal sender As Object, ByVal e As System.EventArgs)
-
+    Private Sub menuenglish_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles EnglishToolStripMenuItem.Click
+        fillLanuageOfControls("2Controlcaption.xml")
     End Sub
-    Private Sub menubangla_Click(ByVal sender As Object, ByVal e As System.EventArgs)
-
+    Private Sub menubangla_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles HindiToolStripMenuItem.Click
+        fillLanuageOfControls("1Controlcaption.xml")
     End Sub
-    Private Sub ToolStripMenuItem1_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem1.Click
         frmColorlegend.Show()
     End Sub
     Private Sub Menunewfile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Menunewfile.Click
@@ -175,7 +175,7 @@ Partial Public Class Deskinchargeform
             txtcaption.Font = New System.Drawing.Font("Arial", 10, FontStyle.Regular)
         End If
     End Sub
-    Private Sub Cut_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Cut_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cut.Click
         Dim Toolstrip1 As ToolStripMenuItem
         Toolstrip1 = CType(sender, System.Windows.Forms.ToolStripMenuItem)
         ' The menu must be a ContextMenuStrip opened over a RichTextBox, or the casts throw.
@@ -183,12 +183,12 @@ Partial Public Class Deskinchargeform
         ' Marks the text as changed. Copy leaves savecheck alone because it does not edit.
         savecheck = False
     End Sub
-    Private Sub Copy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Copy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Copy.Click
         Dim Toolstrip1 As ToolStripMenuItem
         Toolstrip1 = CType(sender, System.Windows.Forms.ToolStripMenuItem)
         DirectCast(DirectCast((Toolstrip1.Owner), System.Windows.Forms.ContextMenuStrip).SourceControl, System.Windows.Forms.RichTextBox).Copy()
     End Sub
-    Private Sub Paste_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Paste_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Paste.Click
         Dim Toolstrip1 As ToolStripMenuItem
         Toolstrip1 = CType(sender, System.Windows.Forms.ToolStripMenuItem)
         DirectCast(DirectCast((Toolstrip1.Owner), System.Windows.Forms.ContextMenuStrip).SourceControl, System.Windows.Forms.RichTextBox).Paste()
@@ -214,13 +214,13 @@ Partial Public Class Deskinchargeform
             dsdesk.Clear()
         End If
     End Sub
-    Private Sub comassign_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub comassign_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles comassign.Click
 
     End Sub
     Private Sub txtsearchtext_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtsearchtext.Click
 
     End Sub
-    Private Sub Print_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Print_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Print.Click
         agencyprint = configurationAppSettings.GetValue("agencyprint", GetType(String))
 
         ' Printing needs the agencyprint setting to be Y in any case. Any other value is refused.
@@ -248,12 +248,12 @@ Partial Public Class Deskinchargeform
             MsgBox("You do not have permission to take print", MsgBoxStyle.Information, "Galvevo")
         End If
     End Sub
-    Private Sub PrintDocument1_BeginPrint(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintEventArgs)
+    Private Sub PrintDocument1_BeginPrint(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintEventArgs) Handles PrintDocument1.BeginPrint
         ' Restarts from the first character so a second print does not resume where the last one
         ' stopped.
         checkPrint = 0
     End Sub
-    Private Sub PrintDocument1_PrintPage_1(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs)
+    Private Sub PrintDocument1_PrintPage_1(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
         ' Print returns the index of the first character that did not fit. That index becomes the
         ' start of the next page.
         checkPrint = RichTextBoxPrintCtrl1.Print(checkPrint, RichTextBoxPrintCtrl1.TextLength, e)
@@ -271,7 +271,7 @@ Partial Public Class Deskinchargeform
     Private Sub ts_picTure_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ts_picTure.Click
         ShowPictureGroup()
     End Sub
-    Private Sub Timer3_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Timer3_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer3.Tick
 
     End Sub
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
@@ -282,7 +282,7 @@ Partial Public Class Deskinchargeform
         frmtvad.Show()
     End Sub
 
-    Private Sub PasswordProtectToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub PasswordProtectToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PasswordProtectToolStripMenuItem.Click
         Dim status As String
         storycode = getfunction.getgridval(DataGridViewStory, "Storycode", mrow)
         ' Protection is only a status value. The grid is refreshed through comgo_Click.
@@ -291,7 +291,7 @@ Partial Public Class Deskinchargeform
         comgo_Click(sender, e)
     End Sub
 
-    Private Sub PasswordUnprotectToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub PasswordUnprotectToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PasswordUnprotectToolStripMenuItem.Click
         Dim status As String
         storycode = getfunction.getgridval(DataGridViewStory, "Storycode", mrow)
         ' Unprotecting always sets TempSave, whatever status the story had before.
@@ -300,7 +300,7 @@ Partial Public Class Deskinchargeform
         comgo_Click(sender, e)
     End Sub
 
-    Private Sub DGVmultyversionstory_CellContentClick_1(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub DGVmultyversionstory_CellContentClick_1(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DGVmultyversionstory.CellContentClick
 
         Try
             Dim rowindex As String
@@ -320,7 +320,7 @@ Partial Public Class Deskinchargeform
 
     End Sub
 
-    Private Sub DGVmultyversionstory_CellStateChanged1(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellStateChangedEventArgs)
+    Private Sub DGVmultyversionstory_CellStateChanged1(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellStateChangedEventArgs) Handles DGVmultyversionstory.CellStateChanged
         ' Static keeps the last previewed story across calls, so the preview reloads only when the
         ' story changes.
         Static oldstorycode As String

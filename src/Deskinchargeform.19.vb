@@ -64,17 +64,17 @@ Partial Public Class Deskinchargeform
 
     End Sub
 
-    Private Sub SetColumnToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub SetColumnToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SetColumnToolStripMenuItem.Click
         SaveColumnOrder()
     End Sub
 
-    Private Sub tmrloadpic_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub tmrloadpic_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrloadpic.Tick
 
         load_arr_pic()
 
     End Sub
 
-    Private Sub pbattachpic_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub pbattachpic_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pbattachpic.Click
         If arr_pic_load.Length > 1 Then
             If Not tmrloadpic.Enabled Then
                 tmrloadpic.Enabled = True
@@ -86,7 +86,7 @@ Partial Public Class Deskinchargeform
         End If
     End Sub
 
-    Private Sub PullStoryToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub PullStoryToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PullStoryToolStripMenuItem.Click
         Dim blnrowselect = False
         Dim strquery As String = ""
         Dim intversion As Integer
@@ -174,7 +174,7 @@ Partial Public Class Deskinchargeform
     Private Sub HelpTopicToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HelpTopicToolStripMenuItem.Click
 
     End Sub
-    Private Sub ToolStripMenuassign_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuassign_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripMenuassign.MouseEnter
         fill_emp_tree()
 
     End Sub
@@ -242,11 +242,11 @@ BHv:        str = "Select firstname + ' ' + lastname as name,employeecode,dbo.Lo
         Return String.Join(",", items)
     End Function
 
-    Private Sub ToolStripButton2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripButton2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton2.Click
         frm_online_users.Show()
     End Sub
 
-    Private Sub DeskInchargeToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub DeskInchargeToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DeskInchargeToolStripMenuItem.Click
         Dim temp As Integer
         Try
             If IO.File.Exists(Application.StartupPath & "\DeskIn.pdf") Then
@@ -257,7 +257,7 @@ BHv:        str = "Select firstname + ' ' + lastname as name,employeecode,dbo.Lo
         End Try
     End Sub
 
-    Private Sub ReporterToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ReporterToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReporterToolStripMenuItem.Click
         Dim temp As Integer
         Try
             If IO.File.Exists(Application.StartupPath & "\Reporter.pdf") Then
@@ -268,7 +268,7 @@ BHv:        str = "Select firstname + ' ' + lastname as name,employeecode,dbo.Lo
         End Try
     End Sub
 
-    Private Sub ToolStripprint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripprint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripprint.Click
         newpagev = True
         mRowv = 0
         PrintDialog2.Document = PrintDocument2
@@ -276,7 +276,7 @@ BHv:        str = "Select firstname + ' ' + lastname as name,employeecode,dbo.Lo
         PrintDialog2.ShowDialog()
         PrintDocument2.Print()
     End Sub
-    Private Sub PrintDocument2_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs)
+    Private Sub PrintDocument2_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument2.PrintPage
 
         Dim ds As New Data.DataSet
         Dim colsiz As String = ""
@@ -337,7 +337,7 @@ BHv:        str = "Select firstname + ' ' + lastname as name,employeecode,dbo.Lo
         End With
     End Sub
 
-    Private Sub ToolStripNewslist_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripNewslist_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripNewslist.Click
         If sty_code_for_com = "" Then
             MsgBox("Please select the story", MsgBoxStyle.Information, "Galvevo")
             Exit Sub
@@ -357,14 +357,14 @@ BHv:        str = "Select firstname + ' ' + lastname as name,employeecode,dbo.Lo
 
     End Sub
 
-    Private Sub ToolStripButton3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripButton3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton3.Click
 
         Dim intLibraryURL As String = fill_language.libraryURL & "?username=" & System.Net.WebUtility.UrlEncode(userlogin) & "&password=" & System.Net.WebUtility.UrlEncode(UserPass)
         System.Diagnostics.Process.Start(intLibraryURL)
 
     End Sub
 
-    Private Sub AdminToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub AdminToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AdminToolStripMenuItem.Click
 
     End Sub
 
@@ -410,7 +410,7 @@ BHv:        str = "Select firstname + ' ' + lastname as name,employeecode,dbo.Lo
         End Try
     End Sub
 
-    Private Sub StoryViewer_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub StoryViewer_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles StoryViewer.KeyDown
         Try
 
             If e.Control And e.KeyCode = Keys.Left Then
@@ -436,7 +436,7 @@ BHv:        str = "Select firstname + ' ' + lastname as name,employeecode,dbo.Lo
         End Try
     End Sub
 
-    Private Sub StoryViewer_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub StoryViewer_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles StoryViewer.TextChanged
 
     End Sub
 

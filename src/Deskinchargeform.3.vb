@@ -69,7 +69,7 @@ Partial Public Class Deskinchargeform
             ' The icons go in the image column "vedio", which the bound grid does not have (empty
             ' for a story without media).
             If Not DataGridViewStory.Columns.Contains("vedio") Then
-                vedio.DefaultCellStyle.NullValue = New Bitmap(1, 1)
+                vedio.DefaultCellStyle.NullValue = Nothing
                 DataGridViewStory.Columns.Add(vedio)
             End If
             For i = 0 To DataGridViewStory.Rows.Count - 1

@@ -444,6 +444,7 @@ Partial Class Frmpictures
         '
         'DataGridViewPicture
         '
+        Me.DataGridViewPicture.AllowUserToAddRows = False
         Me.DataGridViewPicture.BackgroundColor = System.Drawing.SystemColors.Control
         Me.DataGridViewPicture.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
         DataGridViewCellStyle13.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft

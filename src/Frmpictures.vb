@@ -79,23 +79,23 @@ Partial Public Class Frmpictures
                         ' ...\PICTURES\THUMB\a.JPG. Image.FromFile throws if the file is missing,
                         ' and the catch then ends the loop, so later rows get no thumbnail. The
                         ' file also stays locked while the image is held.
-                        CType(DataGridViewPicture.Rows(i).Cells(1), DataGridViewImageCell).Value = Image.FromFile(ds.Tables(0).Rows(i)("filename").ToString.Replace("SemiProcessedImage", "PICTURES\THUMB").Replace(phtypath, ".JPG"))
+                        CType(DataGridViewPicture.Rows(i).Cells(1), DataGridViewImageCell).Value = Image.FromFile(changepath.pathchnage(changepath.Add_ServerName(ds.Tables(0).Rows(i)("filename").ToString.Replace("SemiProcessedImage", "PICTURES\THUMB").Replace(phtypath, ".JPG"))))
                         DataGridViewPicture.Rows(i).Cells(2).Value = Path.GetFileName(ds.Tables(0).Rows(i)("filename").ToString.Replace(phtypath, ".jpg"))
                     ElseIf ds.Tables(0).Rows(i)("Status").ToString = "Scanned" And cmdadvsorting.Text = "Scanned" Or ds.Tables(0).Rows(i)("Status").ToString = "Scanned" And cmdsorting.Text = "Scanned" Then
                         phtypath = Path.GetExtension(ds.Tables(0).Rows(i)("filename").ToString)
                         DataGridViewPicture.Rows(i).Height = 50
-                        CType(DataGridViewPicture.Rows(i).Cells(1), DataGridViewImageCell).Value = Image.FromFile(ds.Tables(0).Rows(i)("filename").ToString.Replace("PROCESSEDIMAGE", "PICTURES\THUMB").Replace(phtypath, ".JPG"))
+                        CType(DataGridViewPicture.Rows(i).Cells(1), DataGridViewImageCell).Value = Image.FromFile(changepath.pathchnage(changepath.Add_ServerName(ds.Tables(0).Rows(i)("filename").ToString.Replace("PROCESSEDIMAGE", "PICTURES\THUMB").Replace(phtypath, ".JPG"))))
                         DataGridViewPicture.Rows(i).Cells(2).Value = Path.GetFileName(ds.Tables(0).Rows(i)("filename").ToString.Replace(phtypath, ".jpg"))
                     ElseIf ds.Tables(0).Rows(i)("Status").ToString = "Attached" And cmdadvsorting.Text = "Attached" Or ds.Tables(0).Rows(i)("Status").ToString = "Attached" And cmdsorting.Text = "Attached" Then
                         phtypath = Path.GetExtension(ds.Tables(0).Rows(i)("filename").ToString)
                         DataGridViewPicture.Rows(i).Height = 50
-                        CType(DataGridViewPicture.Rows(i).Cells(1), DataGridViewImageCell).Value = Image.FromFile(ds.Tables(0).Rows(i)("filename").ToString.Replace("PROCESSEDIMAGE", "PICTURES\THUMB").Replace(phtypath, ".JPG"))
+                        CType(DataGridViewPicture.Rows(i).Cells(1), DataGridViewImageCell).Value = Image.FromFile(changepath.pathchnage(changepath.Add_ServerName(ds.Tables(0).Rows(i)("filename").ToString.Replace("PROCESSEDIMAGE", "PICTURES\THUMB").Replace(phtypath, ".JPG"))))
                         DataGridViewPicture.Rows(i).Cells(2).Value = Path.GetFileName(ds.Tables(0).Rows(i)("filename").ToString.Replace(phtypath, ".jpg"))
                     Else
                         phtypath = Path.GetExtension(ds.Tables(0).Rows(i)("filename").ToString)
                         DataGridViewPicture.Rows(i).Height = 50
                         filepath = ds.Tables(0).Rows(i)("filename").ToString.Replace("CENTERSTORIES", "PICTURES\THUMB").Replace(phtypath, ".JPG")
-                        CType(DataGridViewPicture.Rows(i).Cells(1), DataGridViewImageCell).Value = Image.FromFile(ds.Tables(0).Rows(i)("filename").ToString.Replace("CENTERSTORIES", "PICTURES\THUMB").Replace(phtypath, ".JPG"))
+                        CType(DataGridViewPicture.Rows(i).Cells(1), DataGridViewImageCell).Value = Image.FromFile(changepath.pathchnage(changepath.Add_ServerName(ds.Tables(0).Rows(i)("filename").ToString.Replace("CENTERSTORIES", "PICTURES\THUMB").Replace(phtypath, ".JPG"))))
                         DataGridViewPicture.Rows(i).Cells(2).Value = Path.GetFileName(ds.Tables(0).Rows(i)("filename").ToString)
                     End If
                 Next

@@ -34,6 +34,7 @@ Public Class frmaudiovideo
     End Sub
 
     Private Sub btnupload_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnupload.Click
+        AddHandler frmuploadmedia.Disposed, AddressOf Reshow
         frmuploadmedia.Show()
     End Sub
 
@@ -41,12 +42,13 @@ Public Class frmaudiovideo
         Dim p As String = SelectedPath()
         If p = "" Then Exit Sub
         mediafilepath = p
+        AddHandler frmchangemediastatus.Disposed, AddressOf Reshow
         frmchangemediastatus.Show()
     End Sub
 
-    ' A status changed or a file saved in the forms opened from here shows on return.
-    Private Sub frmaudiovideo_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
-        ShowMedia()
+    ' A file saved or a status changed in the form opened from here shows when that form goes.
+    Private Sub Reshow(ByVal sender As Object, ByVal e As System.EventArgs)
+        If Not IsDisposed Then ShowMedia()
     End Sub
 
     Private Sub btnplay_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnplay.Click

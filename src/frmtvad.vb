@@ -265,7 +265,7 @@ Public Class frmtvad
                 Next
 
             Next
-            If no.Checked Then
+            If no.Checked And no.Name <> "" Then
                 getallslot(no.Text, no.Name, no.Parent.Text)
                 seresize()
             End If

@@ -184,7 +184,7 @@ Public Class frmuploadmedia
                 mediacodec = path & "\" & System.IO.Path.GetFileNameWithoutExtension(filepath) & ".flv"
 
 
-                info.StartInfo.Arguments = "-i """ & tempvideofilepath & """ " & path & "\" & System.IO.Path.GetFileNameWithoutExtension(filepath) & ".flv" 'file path is given   
+                info.StartInfo.Arguments = "-i """ & tempvideofilepath & """ " & changepath.pathchnage(changepath.Add_ServerName(path) & "\" & System.IO.Path.GetFileNameWithoutExtension(filepath) & ".flv") 'file path is given   
                 ' Start reuses the same StartInfo with new Arguments, launching a second ffmpeg.
                 info.Start() 'application start  
 

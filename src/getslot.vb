@@ -41,11 +41,12 @@ Public Class getslot
         End If
     End Sub
 
-    ' A story node (Name = story code) dropped on the grid joins the slot's running order.
+    ' A story node (Channel > date > desk > story, Name = story code) dropped on the grid joins the
+    ' slot's running order; date and desk nodes are ignored.
     Private Sub DataGridView1_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles DataGridView1.DragDrop
         Dim node As TreeNode = CType(e.Data.GetData(GetType(TreeNode)), TreeNode)
         treedraged = False
-        If node Is Nothing OrElse node.Name = "" Then Exit Sub
+        If node Is Nothing OrElse node.Level <> 3 Then Exit Sub
         Dim slotdate As Date = Convert.ToDateTime(fromdate).Add(Now.TimeOfDay)
         conn.getqueryresult("insert into runorder_info(program_id,refrence_id,content_format,description,flag,plan_duration,runorder_date,status) values(@p0,@p1,'STORY',@p2,'N','',@p3,'New')", deskcode, node.Name, node.Text, slotdate)
         ctrlname = deskcode

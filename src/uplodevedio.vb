@@ -185,9 +185,9 @@ Public Class uplodevedio
         Try
             ds = conn.getqueryresult("select Version from media where storycode='" & SqlText(storycode) & "'")
             If ds.Tables(0).Rows.Count > 0 Then
-                ' The next version is the first returned row's Version plus one, so a first row
-                ' holding 3 gives 4. A story with no media rows starts at 1.
-                version = CInt(ds.Tables(0).Rows(0).Item("Version")) + 1
+                ' The next version is the highest Version plus one, so rows holding 1 and 3 give
+                ' 4. A story with no media rows starts at 1.
+                version = CInt(ds.Tables(0).Compute("Max(Version)", "")) + 1
             Else
                 version = 1
             End If

@@ -321,10 +321,11 @@ Public Class MediaTests
     End Sub
 
     <Fact>
-    Public Sub Save_video_copies_the_file_and_adds_the_next_version()
+    Public Sub Save_video_copies_the_file_and_adds_the_version_after_the_highest()
         Dim story As String = NewStory()
         Module1.storycode = story
         AddMedia(story, 1, "old.avi")
+        AddMedia(story, 3, "older.avi")
         Dim clip As String = MakeClip("march.avi", 1)
         Using d As New Dialogs
             Dim up As New uplodevedio
@@ -338,7 +339,7 @@ Public Class MediaTests
             up.Dispose()
             Assert.Equal(New String() {"Vedio Successfully Saved On Server"}, d.Messages.ToArray())
         End Using
-        Dim t As DataTable = Rows("select filename,filepath,description,duration,media_type,employeename from media where storycode=@p0 and version=2", story)
+        Dim t As DataTable = Rows("select filename,filepath,description,duration,media_type,employeename from media where storycode=@p0 and version=4", story)
         Assert.Equal(1, t.Rows.Count)
         Assert.Equal(New Object() {"march.avi", "media/" & story & "_march.avi", "Students' march", "00:00:01", ".avi", Module1.EmployeeName}, t.Rows(0).ItemArray)
         Assert.Equal(New FileInfo(clip).Length, New FileInfo(changepath.Add_ServerName("media/" & story & "_march.avi")).Length)
@@ -452,28 +453,31 @@ Public Class MediaTests
     <Fact>
     Public Sub Basket_Status_and_Play_act_on_the_selected_file()
         LoginAdmin()
+        Dim file As String = NewArchivedFile()
         Using d As New Dialogs
             Dim b As New frmaudiovideo
             b.Show()
             Application.DoEvents()
-            Dim row As DataGridViewRow = b.dgvmedia.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells("filename").Value.ToString = "mayor_speech.mp3")
+            Dim row As DataGridViewRow = b.dgvmedia.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells("filepath").Value.ToString = file)
             b.dgvmedia.CurrentCell = row.Cells("filename")
-            Dim chosen As String = row.Cells("filepath").Value.ToString
             b.btnplay.PerformClick()
             Dim url As String = b.player.URL
             b.btnstatus.PerformClick()
             Dim st As frmchangemediastatus = Galvevo.My.MyProject.Forms.frmchangemediastatus
-            Dim shown As Boolean = st.Visible
-            st.Dispose()
+            Dim chosen As String = Module1.mediafilepath
+            DirectCast(st.Controls.Find("Grp_Status", True)(0), GroupBox).Controls.OfType(Of RadioButton).First(Function(r) r.Text = "Approved").Checked = True
+            st.cmdok.PerformClick()
+            ' The list shows the new status once the status window has gone.
+            Dim shown As String = b.dgvmedia.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells("filepath").Value.ToString = file).Cells("status").Value.ToString
             ' A day with no files: nothing to select.
             b.dtpfrom.Value = Date.Today.AddYears(-20)
             b.dtpto.Value = Date.Today.AddYears(-20)
             b.btnshow.PerformClick()
             b.btnstatus.PerformClick()
             b.Dispose()
-            Assert.EndsWith("mayor_speech.mp3", url)
-            Assert.True(shown)
-            Assert.Equal(chosen, Module1.mediafilepath)
+            Assert.Equal(changepath.pathchnage(changepath.Add_ServerName(file)), url)
+            Assert.Equal(file, chosen)
+            Assert.Equal("Approved", shown)
             Assert.Equal(New String() {"Please select a media file"}, d.Messages.ToArray())
         End Using
     End Sub

@@ -118,6 +118,18 @@ Public Class PictureTests
         grid.Rows(i).Cells(0).Value = True
     End Sub
 
+    ''' <summary>A click on a row's file name cell (the old selection goes first, as with the mouse).</summary>
+    Private Shared Sub SelectRow(ByVal grid As DataGridView, ByVal registerPath As String)
+        Dim i As Integer = RowOf(grid, registerPath)
+        Assert.True(i >= 0, registerPath & " is not listed")
+        Using m As New Messages
+            grid.ClearSelection()
+            grid.CurrentCell = grid.Rows(i).Cells(2)
+            Application.DoEvents()
+            Assert.Empty(m.Texts)
+        End Using
+    End Sub
+
     Private Shared Sub Invoke(ByVal target As Object, ByVal method As String)
         target.GetType().GetMethod(method, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(target, New Object() {Nothing, EventArgs.Empty})
     End Sub
@@ -167,21 +179,23 @@ Public Class PictureTests
 
     <Fact>
     Public Sub Selecting_a_picture_previews_it_with_its_metadata()
+        Dim attached As String = NewPhoto("Attached photo")
+        Module1.conn.getqueryresult("update photoinfo set toscanner='1', scanned='1' where filepath=@p0", attached)
+        Module1.conn.getqueryresult("insert into storypictures (path, storycode, scan, deskcode, caption, col, currentdate) values (@p0, 'C-1-3501', '1', '1', 'Attached photo', '2', now())", attached)
         Dim f As Deskinchargeform = OpenPictureView()
         Try
-            Dim i As Integer = RowOf(f.DataGridViewPicture, Rows("select filepath from photoinfo where photocode=1").Rows(0)(0).ToString())
-            f.DataGridViewPicture.CurrentCell = f.DataGridViewPicture.Rows(i).Cells(2)
-            Application.DoEvents()
+            SelectRow(f.DataGridViewPicture, Rows("select filepath from photoinfo where photocode=1").Rows(0)(0).ToString())
             Assert.Equal("New overhead tank in the eastern wards", f.txtcaption.Text)
             Assert.Equal("City", f.txtcountry.Text & f.txtcity.Text)
             Assert.Contains("PICTURES\LARGE", CStr(f.pbxPreview.Tag))
             Pump(Function() f.pbxPreview.Image IsNot Nothing)
             Assert.NotNull(f.pbxPreview.Image)
-            ' An attached photo shows the edition and page of its story.
-            i = RowOf(f.DataGridViewPicture, Rows("select filepath from photoinfo where photocode=3").Rows(0)(0).ToString())
-            f.DataGridViewPicture.CurrentCell = f.DataGridViewPicture.Rows(i).Cells(2)
-            Application.DoEvents()
+            ' An attached photo shows the processed image and the edition and page of its story.
+            f.Refresh.PerformClick()
+            SelectRow(f.DataGridViewPicture, attached)
             Assert.Contains("PROCESSEDIMAGE", CStr(f.pbxPreview.Tag))
+            Assert.Equal("City Edition", f.txtedition.Text)
+            Assert.Equal("1", f.txtpage.Text)
         Finally
             f.Dispose()
         End Try
@@ -296,8 +310,7 @@ Public Class PictureTests
                 f.Btn_Ccaption.PerformClick()
                 Assert.Equal(New List(Of String) From {"Select an image first"}, m.Texts)
             End Using
-            f.DataGridViewPicture.CurrentCell = f.DataGridViewPicture.Rows(RowOf(f.DataGridViewPicture, photo)).Cells(2)
-            Application.DoEvents()
+            SelectRow(f.DataGridViewPicture, photo)
             f.Btn_Ccaption.PerformClick()
             f.comfontchange.Text = "English"
             f.txtcaption.Text = "New caption"
@@ -342,20 +355,24 @@ Public Class PictureTests
         Try
             f.Show()
             Application.DoEvents()
-            f.DataGridViewPicture.CurrentCell = f.DataGridViewPicture.Rows(RowOf(f.DataGridViewPicture, photo)).Cells(2)
-            Application.DoEvents()
+            SelectRow(f.DataGridViewPicture, photo)
             Pump(Function() f.pbxPreview.Image IsNot Nothing)
-            Dim printed As New List(Of Bitmap)
             Dim p As frmimageprint = Galvevo.My.MyProject.Forms.frmimageprint
-            Dim doc As Printing.PrintDocument = CType(p.GetType().GetProperty("PrintDocument1", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(p), Printing.PrintDocument)
-            Dim preview As New Printing.PreviewPrintController
-            doc.PrintController = preview
             f.Button1.PerformClick()
+            Assert.Equal("Printed caption", p.rtfcaption.Text)
+            ' The timer snaps the panel and prints it, then closes the form. This machine has no
+            ' printer, so the page is drawn here by the form's own PrintPage handler.
             Pump(Function() p.IsDisposed OrElse Not p.Visible, 10)
-            Dim pages() As Printing.PreviewPageInfo = preview.GetPreviewPageInfo()
-            Assert.Equal(1, pages.Length)
+            Dim snap As Bitmap = CType(GetType(frmimageprint).GetField("memoryImage", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(p), Bitmap)
+            Assert.NotNull(snap)
+            snap.Save("/tmp/snap.png")
+            Dim page As New Bitmap(850, 1100)
+            Using g As Graphics = Graphics.FromImage(page)
+                g.Clear(Color.White)
+                Dim args As New Printing.PrintPageEventArgs(g, New Rectangle(0, 0, 850, 1100), New Rectangle(0, 0, 850, 1100), New Printing.PageSettings)
+                GetType(frmimageprint).GetMethod("PrintDocument1_PrintPage", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(p, New Object() {Nothing, args})
+            End Using
             ' The page holds the photo (its blue) and the caption text (dark pixels), not a blank.
-            Dim page As New Bitmap(pages(0).Image)
             Dim blue As Boolean = False, dark As Boolean = False
             For x As Integer = 0 To page.Width - 1 Step 2
                 For y As Integer = 0 To page.Height - 1 Step 2
@@ -378,9 +395,12 @@ Public Class PictureTests
         Dim f As Deskinchargeform = OpenPictureView()
         Dim p As Frmpictures = Nothing
         Try
-            Invoke(f, "btnstorylibrary_Click")
-            p = Galvevo.My.MyProject.Forms.Frmpictures
-            Application.DoEvents()
+            Using m As New Messages
+                Invoke(f, "btnstorylibrary_Click")
+                p = Galvevo.My.MyProject.Forms.Frmpictures
+                Application.DoEvents()
+                Assert.True(m.Texts.Count = 0, String.Join(" | ", m.Texts))
+            End Using
             Assert.True(p.Visible)
             Dim names As New List(Of String)
             For Each r As DataGridViewRow In p.DataGridViewPicture.Rows

@@ -113,6 +113,10 @@ Public Class RundownTests
     <Fact>
     Public Sub Checking_a_rundown_opens_its_panel_once_and_unchecking_closes_it()
         Dim f As frmtvad = OpenConsole()
+        ' Date and root nodes have check boxes too, but no rundown.
+        f.lststlot.Nodes(0).Nodes(0).Checked = True
+        f.lststlot.Nodes(0).Checked = True
+        Assert.Empty(Panels(f))
         Slot(f, "1201").Checked = True
         Application.DoEvents()
         Dim p As getslot = Assert.Single(Panels(f))
@@ -136,6 +140,9 @@ Public Class RundownTests
         Dim p As getslot = Assert.Single(Panels(f))
         Dim node As TreeNode = f.Desktrview.Nodes.Find("C-1-7302", True)(0)
         Dim drop As MethodInfo = GetType(getslot).GetMethod("DataGridView1_DragDrop", BindingFlags.NonPublic Or BindingFlags.Instance)
+        ' A desk node is no story.
+        drop.Invoke(p, New Object() {p.DataGridView1, New DragEventArgs(New DataObject(node.Parent), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy)})
+        Assert.Empty(Codes(p))
         drop.Invoke(p, New Object() {p.DataGridView1, New DragEventArgs(New DataObject(node), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy)})
         Assert.Equal({"C-1-7302"}, Codes(p).ToArray())
         Assert.Equal("1202", Module1.ctrlname)
@@ -194,7 +201,7 @@ Public Class RundownTests
     End Sub
 
     <Fact>
-    Public Sub View_menu_and_clock()
+    Public Sub View_menu_clock_and_clear_preview()
         Dim f As frmtvad = OpenConsole()
         f.RightTool.PerformClick()
         Assert.Equal(Orientation.Vertical, f.SplitContainer2.Orientation)
@@ -206,6 +213,9 @@ Public Class RundownTests
         Loop
         Assert.Matches("^\d\d:\d\d:\d\d$", f.lblcurrent.Text)
         Assert.Matches("^-?\d\d:\d\d:\d\d$", f.lblcurrentout.Text)
+        f.Textviewer.Text = "preview"
+        f.RefreshToolStripMenuItem.PerformClick()
+        Assert.Equal("", f.Textviewer.Text)
         f.Dispose()
     End Sub
 
