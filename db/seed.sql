@@ -450,3 +450,84 @@ INSERT INTO bannedword (word) VALUES ('bloody');
 -- Picture library (frmSearchPic): one archived photo (asset type 2).
 INSERT INTO tbl_asset_general_details (asset_physical_location_path, asset_type_unique_id, asset_category_name, asset_event, asset_filename, asset_headline, asset_keywords, asset_place) VALUES
   ('LIBRARY\PHOTOS\2019\LIGHTHOUSE_01.JPG', '2', 'City', 'Heritage walk', 'LIGHTHOUSE_01.JPG', 'The old lighthouse at dusk', 'lighthouse, heritage', 'Harbour');
+
+-- issue 6: story desk of the main window (Deskinchargeform)
+-- Stories the desk tests act on, one per job that changes a story: C-1-9601 is assigned, C-1-9602
+-- deleted, C-1-9603 (already assigned) moved to another date, C-1-9604 given another category.
+INSERT INTO storyinfo (storycode, version, heading, slug, story, status, author, owner, source, sourcecode,
+                       priority, storydate, tdate, languagecode, assigned, deskcode, styfile, newstory, textfile,
+                       cols, depth, category, keywords, comments, publicationcode, centercode, wire_id) VALUES
+  ('C-1-9601', 1, 'Ward office opens evening counter', 'WARD-COUNTER',
+   'The ward office will keep a counter open until 8 pm for property tax payments.',
+   'New', 'E002', 'E002', 'Center', '1', 'Low', @t60, @t60, '1', 'N', '1', '', 'Y', 'N', '2', '0', 'City', 'ward', '', '1', '1', NULL),
+  ('C-1-9602', 1, 'Central library extends reading hours', 'LIBRARY-HOURS',
+   'The central library will stay open until 10 pm during the examination season.',
+   'New', 'E002', 'E002', 'Center', '1', 'Low', @t60, @t60, '1', 'N', '1', '', 'Y', 'N', '2', '0', 'City', 'library', '', '1', '1', NULL),
+  ('C-1-9603', 1, 'Bus depot to shift to ring road', 'BUS-DEPOT',
+   'The city bus depot will move to the ring road by the end of the year.',
+   'New', 'E002', 'E002', 'Center', '1', 'Low', @t60, @t60, '1', 'Y', '1', '', 'Y', 'N', '2', '0', 'City', 'bus', '', '1', '1', NULL),
+  ('C-1-9604', 1, 'Night market gets new rules', 'NIGHT-MARKET',
+   'Stalls at the night market must close by midnight under the new rules.',
+   'New', 'E002', 'E002', 'Center', '1', 'Low', @t60, @t60, '1', 'N', '1', '', 'Y', 'N', '2', '0', 'City', 'market', '', '1', '1', NULL);
+INSERT INTO storyassignment (centercode, sno, assignedby, assigneddate) VALUES ('1', 96, 'E001', @t60);
+INSERT INTO storyassignmentdetails (storycode, assignedto, versioncode, blocked, comments, duedate, inchargepriority, sno) VALUES
+  ('C-1-9603', 'E002', 1, 'N', '', NOW() + INTERVAL 2 HOUR, 'Low', 96);
+INSERT INTO storycategories (storycode, version, category) VALUES ('C-1-9604', 1, '2');
+-- A saved search of the desk in-charge (the Story Assigner query of today, cricket only).
+INSERT INTO savesearch (empcode, application, deskcode, searchrefrence, serchcategory, serchstring)
+  SELECT 'E001', 'N', '1', 'Cricket today', 'Str_Ass',
+         CONCAT(REPLACE(REPLACE(REPLACE(REPLACE(REPLACE(query, '#$Datefrm$#', DATE_FORMAT(@day, '%Y-%m-%d %H:%i:%s')),
+                '#$Dateto$#', DATE_FORMAT(@day + INTERVAL 1 DAY, '%Y-%m-%d %H:%i:%s')), '#$Desk$#', '1'),
+                '#$centercode$#', '1'), '#$publicationcode$#', '1'), ' and b.heading like ''%cricket%''')
+  FROM master_queries WHERE name = 'Str_Ass' AND applicable_to = '1';
+
+-- issue 14: main window's other forms (story tools, sending, chat, preferences)
+-- C-1-1401: two versions, a log and comments (story log, versions, compare, comments; read only).
+-- C-1-1402: category change; C-1-1403: move to another date; C-1-1404: comment save;
+-- C-1-1405: send to another centre (centre 3 is a printing centre); C-1-1406: pulled from centre 3.
+-- Publication 2 with its default desk 3 (change publication); a chat of today and a news-list item.
+INSERT INTO centers (centercode, description, parentcentercode, isprintingcenter, storycount) VALUES
+  ('3', 'South Printing Centre', '1', 1, 0);
+INSERT INTO publication (id, publication, agencylanguages, desks, languagecode, magazine_workflow) VALUES
+  ('2', 'Weekly Magazine', 'English', '3', '1', 'Y');
+INSERT INTO desks (deskcode, centercode, publicationcode, deskincharge, description, default_desk) VALUES
+  ('3', '1', '2', 'E001', 'Magazine', 'Y');
+INSERT INTO storyinfo (storycode, version, heading, slug, story, status, author, owner, source, sourcecode,
+                       priority, storydate, tdate, languagecode, assigned, deskcode, styfile, newstory, textfile,
+                       cols, depth, category, keywords, comments, publicationcode, centercode) VALUES
+  ('C-1-1401', 1, 'Flyover work to finish by June', 'FLYOVER',
+   'The new flyover at the station crossing will open in June.', 'New', 'E002', 'E002', 'Center', '1', 'Low',
+   @t150, @t150, '1', 'Y', '1', '', 'Y', 'N', '2', '0', 'City', 'flyover', 'Check the date with the engineer', '1', '1'),
+  ('C-1-1401', 2, 'Flyover work to finish by June', 'FLYOVER',
+   'The new flyover at the station crossing will open in July.', 'Submit', 'E002', 'E002', 'Center', '1', 'Low',
+   @t120, @t120, '1', 'Y', '1', '', 'N', 'N', '2', '0', 'City', 'flyover', 'Check the date with the engineer', '1', '1'),
+  ('C-1-1402', 1, 'Stadium gets new floodlights', 'FLOODLIGHTS',
+   'The stadium will get new floodlights before the league.', 'New', 'E002', 'E002', 'Center', '1', 'Low',
+   @t90, @t90, '1', 'N', '1', '', 'Y', 'N', '2', '0', 'City', 'stadium', '', '1', '1'),
+  ('C-1-1403', 1, 'Book fair opens at the exhibition ground', 'BOOK-FAIR',
+   'The ten-day book fair opens at the exhibition ground.', 'New', 'E002', 'E002', 'Center', '1', 'Low',
+   @t90, @t90, '1', 'Y', '1', '', 'Y', 'N', '2', '0', 'City', 'books', '', '1', '1'),
+  ('C-1-1404', 1, 'Lake clean-up drive this Sunday', 'LAKE-CLEANUP',
+   'Volunteers will clean the lake shore this Sunday.', 'New', 'E002', 'E002', 'Center', '1', 'Low',
+   @t90, @t90, '1', 'N', '1', '', 'Y', 'N', '2', '0', 'City', 'lake', '', '1', '1'),
+  ('C-1-1405', 1, 'Metro trial run next week', 'METRO-TRIAL',
+   'The first metro trial run is set for next week.', 'Approved', 'E002', 'E001', 'Center', '1', 'Low',
+   @t90, @t90, '1', 'Y', '1', '', 'N', 'N', '2', '0', 'City', 'metro', '', '1', '1'),
+  ('C-3-1406', 1, 'Port handles record cargo', 'PORT-CARGO',
+   'The port handled a record cargo volume this month.', 'Approved', 'E002', 'E002', 'Center', '3', 'Low',
+   @t90, @t90, '1', 'N', '1', '', 'N', 'N', '2', '0', 'Business', 'port', '', '1', '3');
+INSERT INTO storycategories (storycode, version, category) VALUES ('C-1-1401', 1, '2'), ('C-1-1402', 1, '2');
+INSERT INTO storylog (storycode, centercode, description) VALUES
+  ('C-1-1401', '1', CONCAT('-> Priya  Nair Create story', CHAR(13), CHAR(10), '-> Priya  Nair Submit story', CHAR(13), CHAR(10)));
+INSERT INTO storycomments (storycode, version, description) VALUES
+  ('C-1-1401', 1, 'Check the date with the engineer');
+INSERT INTO storyassignment (centercode, sno, assignedby, assigneddate) VALUES ('1', 1401, 'E001', @t90);
+INSERT INTO storyassignmentdetails (storycode, assignedto, versioncode, blocked, comments, duedate, inchargepriority, sno) VALUES
+  ('C-1-1403', 'E002', 1, 'N', '', NOW() + INTERVAL 2 HOUR, 'Low', 1401);
+INSERT INTO wordcount (storycode, wordcount) VALUES ('C-1-1401', 12), ('C-1-1402', 9), ('C-1-1403', 9), ('C-1-1404', 8), ('C-1-1405', 9);
+INSERT INTO sendmessage (fromuser, touser, message, tdate) VALUES
+  ('Anil  Mehta', 'Priya  Nair', CONCAT('Anil  Mehta (09:10): Please file the flyover story', CHAR(13), CHAR(10)), DATE_FORMAT(CURDATE(), '%Y/%m/%d'));
+INSERT INTO tbl_newslist (heading, start_date, enddate, deskcode, empcode, langcode, category, subcategory, centercode, status, refrencecode) VALUES
+  ('Flyover work to finish by June~The new flyover', NOW(), NOW() + INTERVAL 1 DAY, '1', 'E001', '3', '', '', '1', 'New', '');
+INSERT INTO communicationinfo (storycode, version, centerby, centerto, publicationto, updated, deskby, deskto, filepath, heading, languagecode, publicationby, sendby, storydate) VALUES
+  ('C-1-1401', 2, '1', '3', '1', 'Y', '1', '', '', '', '1', '1', 'E001', @t60);

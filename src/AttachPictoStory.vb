@@ -127,9 +127,9 @@ Public Class attachPictoStory
             Dim ext As String
             ' Both copies overwrite existing files. If the large source is absent, nothing is
             ' copied, recorded or logged.
-            If System.IO.File.Exists(socpath) = True Then
-                System.IO.File.Copy(socpath, imgpath, True)
-                System.IO.File.Copy(socpath, socpath.ToUpper.Replace("\PICTURES\LARGE", "\SEMIPROCESSEDIMAGE"), True)
+            If System.IO.File.Exists(changepath.pathchnage(socpath)) = True Then
+                System.IO.File.Copy(changepath.pathchnage(socpath), changepath.pathchnage(imgpath), True)
+                System.IO.File.Copy(changepath.pathchnage(socpath), changepath.pathchnage(socpath.Replace("\PICTURES\LARGE", "\SEMIPROCESSEDIMAGE")), True)
             Else
 
                 Exit Function

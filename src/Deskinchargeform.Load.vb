@@ -21,6 +21,11 @@ Partial Public Class Deskinchargeform
             End If
 
             FillHeadertab()
+            ' The other tabs are keyed by their shortname; tab 0 takes the first one, so a tab
+            ' change can set cavarcode from the key.
+            CustTabStory.TabPages(0).Name = cavarcode
+            ' Cut/Copy/Paste/Print of the previewed story.
+            StoryViewer.ContextMenuStrip = ContextMenuStrip3
             Permissioncheck()
             fillEdition()
             fillPictureTools()

@@ -15,7 +15,7 @@ Public Class EventViewer
     Private Sub ShowEvents()
         Try
             Dim dayfrom As Date = dtpdate.Value.Date.AddHours(definetime1)
-            Dim ds As DataSet = GetRows("select l.storycode as StoryCode,(select s.heading from storyinfo s where s.storycode=l.storycode order by s.version desc limit 1) as Heading,l.description as Events " &
+            Dim ds As DataSet = conn.getqueryresult("select l.storycode as StoryCode,(select s.heading from storyinfo s where s.storycode=l.storycode order by s.version desc limit 1) as Heading,l.description as Events " &
                 "from storylog l where l.storycode in (select storycode from storyinfo where deskcode=@p0 and centercode=@p1 and storydate>=@p2 and storydate<@p3) order by l.storycode",
                 userdeskcode, usercentercode, dayfrom, dayfrom.AddDays(1))
             dgvevents.DataSource = ds.Tables(0)

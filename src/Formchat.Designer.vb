@@ -28,6 +28,8 @@ Partial Class Formchat
         Me.RTBchat = New System.Windows.Forms.RichTextBox()
         Me.txtmessage = New System.Windows.Forms.TextBox()
         Me.btnsend = New System.Windows.Forms.Button()
+        Me.btnhistory = New System.Windows.Forms.Button()
+        Me.btnreminder = New System.Windows.Forms.Button()
         Me.NotifyIcon1 = New System.Windows.Forms.NotifyIcon(Me.components)
         Me.Timer1 = New System.Windows.Forms.Timer(Me.components)
         Me.SuspendLayout()
@@ -78,6 +80,26 @@ Partial Class Formchat
         Me.btnsend.Name = "btnsend"
         Me.btnsend.TabIndex = 4
         '
+        'btnhistory
+        '
+        Me.btnhistory.Location = New System.Drawing.Point(330, 302)
+        Me.btnhistory.Size = New System.Drawing.Size(75, 23)
+        Me.btnhistory.Text = "History"
+        Me.btnhistory.UseVisualStyleBackColor = True
+        Me.btnhistory.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.btnhistory.Name = "btnhistory"
+        Me.btnhistory.TabIndex = 5
+        '
+        'btnreminder
+        '
+        Me.btnreminder.Location = New System.Drawing.Point(330, 329)
+        Me.btnreminder.Size = New System.Drawing.Size(75, 23)
+        Me.btnreminder.Text = "Reminder"
+        Me.btnreminder.UseVisualStyleBackColor = True
+        Me.btnreminder.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.btnreminder.Name = "btnreminder"
+        Me.btnreminder.TabIndex = 6
+        '
         'NotifyIcon1
         '
         Me.NotifyIcon1.Text = "GalveVo Messenger"
@@ -90,9 +112,11 @@ Partial Class Formchat
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(420, 340)
+        Me.ClientSize = New System.Drawing.Size(420, 362)
         Me.Text = "GalveVo Messenger"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.Controls.Add(Me.btnreminder)
+        Me.Controls.Add(Me.btnhistory)
         Me.Controls.Add(Me.btnsend)
         Me.Controls.Add(Me.txtmessage)
         Me.Controls.Add(Me.RTBchat)
@@ -108,6 +132,8 @@ Partial Class Formchat
     Friend WithEvents RTBchat As System.Windows.Forms.RichTextBox
     Friend WithEvents txtmessage As System.Windows.Forms.TextBox
     Friend WithEvents btnsend As System.Windows.Forms.Button
+    Friend WithEvents btnhistory As System.Windows.Forms.Button
+    Friend WithEvents btnreminder As System.Windows.Forms.Button
     Friend WithEvents NotifyIcon1 As System.Windows.Forms.NotifyIcon
     Friend WithEvents Timer1 As System.Windows.Forms.Timer
 End Class

@@ -36,14 +36,14 @@ Public Class Formchat
     Private Sub ShowChat()
         RTBchat.Clear()
         If comusers.Text = "" Then Exit Sub
-        Dim ds As DataSet = GetRows("select fromuser,message from SENDMESSAGE where ((fromuser=@p0 and touser=@p1) or (fromuser=@p1 and touser=@p0)) and tdate=@p2", EmployeeName, comusers.Text, Today1)
+        Dim ds As DataSet = conn.getqueryresult("select fromuser,message from SENDMESSAGE where ((fromuser=@p0 and touser=@p1) or (fromuser=@p1 and touser=@p0)) and tdate=@p2", EmployeeName, comusers.Text, Today1)
         For Each r As DataRow In ds.Tables(0).Rows
             RTBchat.AppendText(r("message").ToString)
         Next
     End Sub
 
     Private Function IncomingLength() As Integer
-        Dim ds As DataSet = GetRows("select ifnull(sum(length(message)),0) from SENDMESSAGE where touser=@p0 and tdate=@p1", EmployeeName, Today1)
+        Dim ds As DataSet = conn.getqueryresult("select ifnull(sum(length(message)),0) from SENDMESSAGE where touser=@p0 and tdate=@p1", EmployeeName, Today1)
         Return CInt(ds.Tables(0).Rows(0).Item(0))
     End Function
 
@@ -55,11 +55,11 @@ Public Class Formchat
         Try
             If comusers.Text = "" Or txtmessage.Text.Trim = "" Then Exit Sub
             Dim line As String = EmployeeName & " (" & Now.ToShortTimeString & "): " & txtmessage.Text.Trim & vbCrLf
-            Dim ds As DataSet = GetRows("select message from SENDMESSAGE where fromuser=@p0 and touser=@p1 and tdate=@p2", EmployeeName, comusers.Text, Today1)
+            Dim ds As DataSet = conn.getqueryresult("select message from SENDMESSAGE where fromuser=@p0 and touser=@p1 and tdate=@p2", EmployeeName, comusers.Text, Today1)
             If ds.Tables(0).Rows.Count > 0 Then
-                Exec("update SENDMESSAGE set message=concat(message,@p3) where fromuser=@p0 and touser=@p1 and tdate=@p2", EmployeeName, comusers.Text, Today1, line)
+                conn.getqueryresult("update SENDMESSAGE set message=concat(message,@p3) where fromuser=@p0 and touser=@p1 and tdate=@p2", EmployeeName, comusers.Text, Today1, line)
             Else
-                Exec("insert into SENDMESSAGE(fromuser,touser,message,tdate) values(@p0,@p1,@p3,@p2)", EmployeeName, comusers.Text, Today1, line)
+                conn.getqueryresult("insert into SENDMESSAGE(fromuser,touser,message,tdate) values(@p0,@p1,@p3,@p2)", EmployeeName, comusers.Text, Today1, line)
             End If
             txtmessage.Clear()
             ShowChat()
@@ -67,6 +67,16 @@ Public Class Formchat
             MsgBox("Formchat " & ex.Message)
             getfunction.createLogFile("Formchat :" & ex.Message)
         End Try
+    End Sub
+
+    Private Sub btnhistory_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnhistory.Click
+        frmchathistory.Show()
+        frmchathistory.Activate()
+    End Sub
+
+    Private Sub btnreminder_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnreminder.Click
+        reminder.Show()
+        reminder.Activate()
     End Sub
 
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick

@@ -6,11 +6,11 @@ Public Class FrmNewStory
 
     Private Sub FrmNewStory_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
-            Dim ds As DataSet = GetRows("select languagecode,description from language order by languagecode")
+            Dim ds As DataSet = conn.getqueryresult("select languagecode,description from language order by languagecode")
             cmblanguage.DisplayMember = "description"
             cmblanguage.ValueMember = "languagecode"
             cmblanguage.DataSource = ds.Tables(0)
-            ds = GetRows("select description from category order by description")
+            ds = conn.getqueryresult("select description from category order by description")
             cmbcategory.Items.Clear()
             For Each r As DataRow In ds.Tables(0).Rows
                 cmbcategory.Items.Add(r(0).ToString)
@@ -35,20 +35,20 @@ Public Class FrmNewStory
 
             ' The story code as frmtoScanner makes it: C-centre-publication-employee-count-second.
             Dim count As Integer = 0
-            Dim ds As DataSet = GetRows("select ifnull(storycount,0) from centers where centercode=@p0", usercentercode)
+            Dim ds As DataSet = conn.getqueryresult("select ifnull(storycount,0) from centers where centercode=@p0", usercentercode)
             If ds.Tables(0).Rows.Count > 0 Then count = CInt(ds.Tables(0).Rows(0).Item(0))
             count += 1
-            Exec("update centers set storycount=@p0 where centercode=@p1", count, usercentercode)
+            conn.getqueryresult("update centers set storycount=@p0 where centercode=@p1", count, usercentercode)
             Dim code As String = "C-" & usercentercode & "-" & publicationcode & "-" & Empcode & "-" & count & "-" & Now.Second
 
             Dim sty As String = Savestyfile(code, Empcode, heading, "", 1, cmbcols.Text, Empcode, 0, 0, Date.Today.ToString("yyyy/MM/dd"), "CENTER", "", "0", "0")
-            Exec("insert into StoryInfo(StoryCode,Version,Heading,Comments,source,Status,AUTHOR,OWNER,Priority,sourcecode,styfile,NewStory,FilePath,Assigned,STORY,LanguageCode,DeskCode,textfile,COLS,tdate,Publicationcode,centercode,storydate) " &
+            conn.getqueryresult("insert into StoryInfo(StoryCode,Version,Heading,Comments,source,Status,AUTHOR,OWNER,Priority,sourcecode,styfile,NewStory,FilePath,Assigned,STORY,LanguageCode,DeskCode,textfile,COLS,tdate,Publicationcode,centercode,storydate) " &
                  "values(@p0,1,@p1,'','Center','New',@p2,@p2,@p3,@p4,@p5,'Y','','N','',@p6,@p7,'A',@p8,@p9,@p10,@p4,@p11)",
                  code, heading, Empcode, cmbpriority.Text, usercentercode, sty, languagecode, userdeskcode, cmbcols.Text, Date.Today, publicationcode, Now)
             If cmbcategory.Text <> "" Then
-                Exec("insert into STORYCATEGORIES(STORYCODE,VERSION,CATEGORY) values(@p0,1,@p1)", code, cmbcategory.Text)
+                conn.getqueryresult("insert into STORYCATEGORIES(STORYCODE,VERSION,CATEGORY) values(@p0,1,@p1)", code, cmbcategory.Text)
             End If
-            Exec("insert into wordcount(storycode,wordcount) values(@p0,0)", code)
+            conn.getqueryresult("insert into wordcount(storycode,wordcount) values(@p0,0)", code)
             getfunction.assignstory(code, Empcode, cmbpriority.Text, "no")
 
             getfunction.Storylog(code, "-> Story created by " & EmployeeName & " at " & Date.Now.ToLongTimeString & vbNewLine)

@@ -10,12 +10,12 @@ Public Class Frmchange_pass
                 MsgBox("The new password and its confirmation differ", MsgBoxStyle.Information, "Galvevo")
                 Exit Sub
             End If
-            Dim ds As DataSet = GetRows("select employeecode from employee where employeecode=@p0 and password=@p1", Empcode, txtold.Text)
+            Dim ds As DataSet = conn.getqueryresult("select employeecode from employee where employeecode=@p0 and password=@p1", Empcode, txtold.Text)
             If ds.Tables(0).Rows.Count = 0 Then
                 MsgBox("The old password is wrong", MsgBoxStyle.Exclamation, "Galvevo")
                 Exit Sub
             End If
-            Exec("update employee set password=@p0 where employeecode=@p1", txtnew.Text, Empcode)
+            conn.getqueryresult("update employee set password=@p0 where employeecode=@p1", txtnew.Text, Empcode)
             UserPass = txtnew.Text
             MsgBox("Password changed", MsgBoxStyle.Information, "Galvevo")
             Me.Close()

@@ -3,8 +3,8 @@
 ''' </summary>
 Public Class Frmphotolog
 
-    ' Read again on every activation, because the caller reuses the same window.
-    Private Sub Frmphotolog_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
+    ' Read on opening and again on every activation, because the caller reuses the same window.
+    Private Sub Frmphotolog_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load, Me.Activated
         Try
             RTBLog.Text = ""
             Dim ds As DataSet = GetRows("select description from photolog where filepath=@p0", CStr(RTBLog.Tag))

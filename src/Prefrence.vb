@@ -6,14 +6,14 @@ Public Class Prefrence
 
     Private Sub Prefrence_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
-            Dim ds As DataSet = GetRows("select distinct fontname from language where fontname is not null")
+            Dim ds As DataSet = conn.getqueryresult("select distinct fontname from language where fontname is not null")
             cmbfont.Items.Clear()
             For Each r As DataRow In ds.Tables(0).Rows
                 cmbfont.Items.Add(r(0).ToString)
             Next
             ' The user's row, else the group's, else the defaults of CreateXmlUser_Preference.
-            ds = GetRows("select defkeybord,def_font_name,font_size from User_Preference where employeecode=@p0", Empcode)
-            If ds.Tables(0).Rows.Count = 0 Then ds = GetRows("select defkeybord,def_font_name,font_size from User_Preference where employeecode=@p0", GroupCode)
+            ds = conn.getqueryresult("select defkeybord,def_font_name,font_size from User_Preference where employeecode=@p0", Empcode)
+            If ds.Tables(0).Rows.Count = 0 Then ds = conn.getqueryresult("select defkeybord,def_font_name,font_size from User_Preference where employeecode=@p0", GroupCode)
             If ds.Tables(0).Rows.Count > 0 Then
                 cmbkeyboard.Text = ds.Tables(0).Rows(0).Item("defkeybord").ToString
                 cmbfont.Text = ds.Tables(0).Rows(0).Item("def_font_name").ToString
@@ -31,11 +31,11 @@ Public Class Prefrence
 
     Private Sub btnsave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnsave.Click
         Try
-            Dim ds As DataSet = GetRows("select employeecode from User_Preference where employeecode=@p0", Empcode)
+            Dim ds As DataSet = conn.getqueryresult("select employeecode from User_Preference where employeecode=@p0", Empcode)
             If ds.Tables(0).Rows.Count > 0 Then
-                Exec("update User_Preference set defkeybord=@p0,def_font_name=@p1,font_size=@p2 where employeecode=@p3", cmbkeyboard.Text, cmbfont.Text, cmbfontsize.Text, Empcode)
+                conn.getqueryresult("update User_Preference set defkeybord=@p0,def_font_name=@p1,font_size=@p2 where employeecode=@p3", cmbkeyboard.Text, cmbfont.Text, cmbfontsize.Text, Empcode)
             Else
-                Exec("insert into User_Preference(employeecode,defkeybord,def_font_name,font_size) values(@p3,@p0,@p1,@p2)", cmbkeyboard.Text, cmbfont.Text, cmbfontsize.Text, Empcode)
+                conn.getqueryresult("insert into User_Preference(employeecode,defkeybord,def_font_name,font_size) values(@p3,@p0,@p1,@p2)", cmbkeyboard.Text, cmbfont.Text, cmbfontsize.Text, Empcode)
             End If
             notset = False
             Dim objxml As New clsXML

@@ -13,7 +13,7 @@ Public Class SendToFacebook
     Private Sub btnPost_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPost.Click
         Try
             Dim query As String
-            If db_name = "sql" Then
+            If mysql = True Or db_name = "sql" Then
                 ' Single quotes are doubled so text with apostrophes stays inside its SQL literal;
                 ' the N prefix keeps heading and body as Unicode, and getdate() stamps the
                 ' database server's time.

@@ -218,7 +218,7 @@ Partial Public Class Deskinchargeform
                 fileExtn = System.IO.Path.GetExtension(fileName)
                 frmtoscanner.Text = fileName
                 'FOR VIEWING
-                frmtoscanner.PB_image.LoadAsync(CStr(changepath.pathchnage(CStr(changepath.Add_ServerName(str.Replace(fileExtn, ".jpg"))))))
+                frmtoscanner.PB_image.LoadAsync(CStr(changepath.pathchnage(CStr(changepath.Add_ServerName(str.Replace(fileExtn, ".JPG"))))))
                 frmtoscanner.PB_image.Tag = str & "~" & width & "~" & height
                 frmtoscanner.RTBCaption.Text = txtcaption.Text
                 frmtoscanner.Show()

@@ -401,6 +401,7 @@ Partial Public Class editor
         Try
             Dim fm As New BackUp
             bal1 = True
+            edit = Me
             fm.Show()
         Catch ex As Exception
             MsgBox("editor_TSBtnBackup_Click :" & ex.Message)

@@ -43,11 +43,9 @@ Partial Public Class editortv
         Dim oldposition As Long
         Try
             oldposition = txtstory.SelectionStart
+            ' As sf_Click: the text is not assigned again (editor's redraw for scripting fonts),
+            ' which would drop the segment colours.
             savefile()
-            If Trim(IsScriptingFont(publicationcode)) = "Y" Then
-                txtstory.Text = txtstory.Text & "ક્કक"
-                txtstory.Text = txtstory.Text.Replace("ક્કक", "")
-            End If
             txtstory.SelectionStart = oldposition
             txtstory.SelectionLength = 0
             txtstory.Focus()

@@ -421,7 +421,7 @@ Partial Public Class editortv
             txtstory.SelectionColor = Color.DarkBlue
             txtstory.SelectedText = txtstory.SelectedText + " " + Environment.NewLine
             ' Text put in through SelectedText keeps no colour under Mono: colour it again.
-            txtstory.Select(startpoint, selectedlength + 2)
+            txtstory.Select(startpoint, selectedlength)
             txtstory.SelectionColor = Color.DarkBlue
             txtstory.Select(startpoint + selectedlength + 2, 0)
             ' The colour change comes after the insertion, so the inserted text keeps dark blue
@@ -446,7 +446,7 @@ Partial Public Class editortv
             txtstory.SelectionFont = New System.Drawing.Font(txtstory.Font.Name, 16, FontStyle.Regular)
             txtstory.SelectionColor = Color.Red
             txtstory.SelectedText = txtstory.SelectedText + Environment.NewLine
-            txtstory.Select(cgstartpoint, cgselectedlength + 1)
+            txtstory.Select(cgstartpoint, cgselectedlength)
             txtstory.SelectionFont = New System.Drawing.Font(txtstory.Font.Name, 16, FontStyle.Regular)
             txtstory.SelectionColor = Color.Red
             txtstory.Select(cgstartpoint + cgselectedlength + 1, 0)
@@ -468,7 +468,7 @@ Partial Public Class editortv
             ' Comment puts a line break on both sides of the selection, while CG adds one only
             ' after it.
             txtstory.SelectedText = Environment.NewLine & txtstory.SelectedText & Environment.NewLine
-            txtstory.Select(cgstartpoint, cgselectedlength + 2)
+            txtstory.Select(cgstartpoint + 1, cgselectedlength)
             txtstory.SelectionColor = Color.Green
             txtstory.Select(cgstartpoint + cgselectedlength + 2, 0)
         End If

@@ -10,7 +10,7 @@ Public Class frmNewslist
 
     Private Sub ShowList()
         Try
-            Dim ds As DataSet = GetRows("select heading as Heading,start_date as StartDate,enddate as EndDate,status as Status,empcode as EmpCode from tbl_newslist " &
+            Dim ds As DataSet = conn.getqueryresult("select heading as Heading,start_date as StartDate,enddate as EndDate,status as Status,empcode as EmpCode from tbl_newslist " &
                 "where deskcode=@p0 and centercode=@p1 order by start_date desc", userdeskcode, usercentercode)
             dgvnewslist.DataSource = ds.Tables(0)
         Catch ex As Exception
@@ -22,7 +22,7 @@ Public Class frmNewslist
     Private Sub ChangeRow(ByVal sql As String)
         If dgvnewslist.CurrentRow Is Nothing Then Exit Sub
         Dim r As DataGridViewRow = dgvnewslist.CurrentRow
-        Exec(sql, r.Cells("Heading").Value.ToString, r.Cells("StartDate").Value, userdeskcode)
+        conn.getqueryresult(sql, r.Cells("Heading").Value.ToString, r.Cells("StartDate").Value, userdeskcode)
         ShowList()
     End Sub
 

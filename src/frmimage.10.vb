@@ -216,7 +216,7 @@ Partial Public Class frmImage
 
                 ' The viewer always loads the .jpg of the same name. LoadAsync returns before the
                 ' image arrives.
-                frmtoscanner.PB_image.LoadAsync(changepath.pathchnage(changepath.Add_ServerName(serverpath.Replace(extension, ".jpg"))))
+                frmtoscanner.PB_image.LoadAsync(changepath.pathchnage(changepath.Add_ServerName(serverpath.Replace(extension, ".JPG"))))
                 frmtoscanner.PB_image.Tag = ""
                 ' The tag joins path, width and height with ~, for example "...\a.tif~800~600".
                 frmtoscanner.PB_image.Tag = serverpath & "~" & width & "~" & height

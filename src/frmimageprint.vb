@@ -65,8 +65,10 @@ Public Class frmimageprint
         Dim dc2 As IntPtr = memoryGraphics.GetHdc
         myGraphics.ReleaseHdc(dc1)
         memoryGraphics.ReleaseHdc(dc2)
-        ' BitBlt of the screen copies nothing under Mono: the panel draws itself into the bitmap.
-        Me.Panel1.DrawToBitmap(memoryImage, Me.Panel1.ClientRectangle)
+        ' BitBlt of the screen copies nothing under Mono: the panel's controls draw themselves into the bitmap.
+        For Each c As Control In Me.Panel1.Controls
+            c.DrawToBitmap(memoryImage, c.Bounds)
+        Next
     End Sub
 
     Private Sub PrintDocument1_PrintPage(ByVal sender As System.Object, _

@@ -74,7 +74,7 @@ Public Class frmpicinfo
             gim.RunProcess("cd", Application.StartupPath)
             imageinfo1 = ""
             imageinfo1 = runidentify("identify", CStr(FileName), True)
-            mystr = imageinfo1
+            mystr = imageinfo1.Replace(vbCrLf, vbLf).Replace(vbLf, vbCrLf) ' identify on Linux ends its lines with LF only
 
         Else
 
@@ -715,14 +715,14 @@ a:
                            pathchnage(Add_ServerName(MAIN_PATH) & filepathspretor & foldername & filepathspretor & pictureinfiostr(ad).serverpath.ToUpper) & _
                            """ -resize " & root & "%% """ & _
                            pathchnage(Add_ServerName(Large_Path) & filepathspretor & foldername & _
-                                      filepathspretor & pictureinfiostr(ad).serverpath.ToUpper.Replace(ft, ".jpg") & "") _
+                                      filepathspretor & pictureinfiostr(ad).serverpath.ToUpper.Replace(ft, ".JPG") & "") _
                                       )
             gim.RunProcess("" + Application.StartupPath + "\convert", """" & _
                           pathchnage(Add_ServerName(MAIN_PATH) & filepathspretor & foldername & _
                                       filepathspretor & pictureinfiostr(ad).serverpath.ToUpper) & _
                            """ -resize " & rootold & "%% """ & _
                            pathchnage(Add_ServerName(Thumb_path) & filepathspretor & foldername & _
-                                       filepathspretor & pictureinfiostr(ad).serverpath.ToUpper.Replace(ft, ".jpg") & "") _
+                                       filepathspretor & pictureinfiostr(ad).serverpath.ToUpper.Replace(ft, ".JPG") & "") _
                                        )
             Dim inse As String
             ' The column list and the value list built over the next statements must stay in the

@@ -64,6 +64,7 @@ Public Class reminder
                 Else
                     alarmt = alarmtime.Text.ToString
                     Timer1.Enabled = True
+                    Timer1_Tick(sender, e)
                     Me.Visible = False
                 End If
             End If

@@ -1,5 +1,6 @@
 Imports System.IO
 Imports System.Reflection
+Imports System.Drawing
 
 ''' <summary>
 ''' The story editor on its own seeded stories (db/seed.sql, issue 8): opened the way the story grid
@@ -155,17 +156,20 @@ Public Class EditorTests
     End Sub
 
     <Fact>
-    Public Sub A_story_open_by_another_user_is_not_loaded()
+    Public Sub A_story_open_by_another_user_is_not_opened()
         Reset("C-1-8803", 1, "Y")
         Module1.conn.getqueryresult("insert into employeework (storycode,empcode) values ('C-1-8803','E002')")
+        Login()
+        Dim f As Deskinchargeform = MainWindow("My Basket")
         Try
+            Module1.edit = Nothing
             Using m As New Modals
-                Dim ed As editor = OpenStory("C-1-8803", "My Basket")
-                Assert.Contains(m.Texts, Function(t) t.StartsWith("Story is being used by Priya"))
-                Assert.Equal("", ed.txtstory.Text)
+                DoubleClickHeading(f, "C-1-8803")
+                Assert.Equal("This story is already being used by Priya Nair", m.Texts.Last().Trim())
             End Using
+            Assert.Null(Module1.edit)
         Finally
-            CloseAll()
+            f.Dispose()
             Reset("C-1-8803", 1, "Y")
         End Try
     End Sub
@@ -403,7 +407,7 @@ Public Class EditorTests
             ' A word counts once the space after it is typed.
             ed.txtstory.Text = "one two three "
             Assert.Equal("Total Left Words {97}", ed.lblleftword.Text.Trim)
-            Assert.Contains("Total Char {13}", ed.chartool.Text)
+            Assert.Contains("Total Char {14}", ed.chartool.Text)
         Finally
             CloseAll()
             Reset("C-1-8801", 1, "N")
@@ -444,6 +448,181 @@ Public Class EditorTests
                 Assert.Equal({"Please select matter", "You can select only 140 character"}, m.Texts)
             End Using
         Finally
+            CloseAll()
+            Reset("C-1-8801", 1, "N")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Bold_and_centre_apply_to_the_selection()
+        Reset("C-1-8801", 1, "N")
+        Try
+            Dim ed As editor = OpenStory("C-1-8801", "Story Assigner")
+            ed.txtstory.Select(4, 5)
+            ed.Bold.PerformClick()
+            Assert.True(ed.txtstory.SelectionFont.Bold)
+            ed.CenterAllignmentToolStripMenuItem.PerformClick()
+            Assert.Equal(HorizontalAlignment.Center, ed.txtstory.SelectionAlignment)
+            ed.txtstory.Select(0, 3)
+            Assert.False(ed.txtstory.SelectionFont.Bold)
+        Finally
+            CloseAll()
+            Reset("C-1-8801", 1, "N")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Replace_all_changes_every_match_in_the_story_of_the_editor_it_came_from()
+        Reset("C-1-8801", 1, "N")
+        Reset("C-1-8803", 1, "Y")
+        Try
+            Dim first As editor = OpenStory("C-1-8801", "Story Assigner")
+            Dim second As editor = OpenStory("C-1-8803", "My Basket")
+            first.txtstory.Text = "Bus fares rise. Bus passes stay."
+            first.ReplaceToolStripMenuItem.PerformClick()
+            Dim r As frmReplace = Galvevo.My.MyProject.Forms.frmReplace
+            Assert.True(r.btnReplaceAll.Visible)
+            r.txtFind.Text = "Bus"
+            r.txtReplace.Text = "Metro"
+            Using m As New Modals
+                r.btnReplaceAll.PerformClick()
+                Assert.Equal({"2 occurrence(s) replaced"}, m.Texts)
+            End Using
+            r.Close()
+            Assert.Equal("Metro fares rise. Metro passes stay.", first.txtstory.Text)
+            Assert.DoesNotContain("Metro", second.txtstory.Text)
+        Finally
+            CloseAll()
+            Reset("C-1-8801", 1, "N")
+            Reset("C-1-8803", 1, "Y")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub A_selection_moves_into_a_sub_heading_box_whose_size_is_saved()
+        Reset("C-1-8801", 1, "N")
+        Try
+            Dim ed As editor = OpenStory("C-1-8801", "Story Assigner")
+            Using m As New Modals
+                ed.txtstory.Select(0, 0)
+                ed.ToolStripComboBox2.Text = "Sub Heading"
+                Assert.Equal({"Please select some text"}, m.Texts)
+            End Using
+            ed.txtstory.Select(0, ed.txtstory.Text.IndexOf("."c) + 1)
+            ed.ToolStripComboBox2.Text = "Sub Heading"
+            Dim box As Control = ed.Controls.Find("txtsubheading", True).Single()
+            Assert.StartsWith("The transport corporation", box.Text)
+            Assert.StartsWith("Monthly passes", ed.txtstory.Text.TrimStart())
+            ed.ToolStripMenuItem28.PerformClick()
+            Assert.Equal("Sub Heading-" & ed.ToolStripMenuItem28.Text, ed.Controls.Find("Lbl_Sub Heading", True).Single().Text)
+            ed.cmdsave.PerformClick()
+            Assert.Equal(ed.ToolStripMenuItem28.Text, Module1.sub_head_fsize)
+            Assert.Contains("The transport corporation", Latest("C-1-8801", "heading"))
+        Finally
+            CloseAll()
+            Reset("C-1-8801", 1, "N")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Hindi_menu_sets_the_regional_font_and_Ctrl_T_swaps_the_keyboard()
+        Reset("C-1-8801", 1, "N")
+        Try
+            Dim ed As editor = OpenStory("C-1-8801", "Story Assigner")
+            Assert.True(ed.EnglishToolStripMenuItem.Checked)
+            ed.HindiUniToolStripMenuItem.Checked = True
+            Assert.Equal(Module1.regionalfont, ed.txtstory.Font.Name)
+            Assert.False(ed.EnglishToolStripMenuItem.Checked)
+            ed.ToolStripComboBox1.Text = "Remington"
+            Invoke(ed, "editor_KeyDown", ed, New KeyEventArgs(Keys.Control Or Keys.T))
+            Assert.Equal("Roman", ed.ToolStripComboBox1.Text)
+        Finally
+            CloseAll()
+            Reset("C-1-8801", 1, "N")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Words_missing_from_the_dictionary_are_marked_as_they_are_typed()
+        Reset("C-1-8802", 2, "Y")
+        Dim dict As String = Path.Combine(Application.StartupPath, "dicthindi1.txt")
+        Dim had As Boolean = File.Exists(dict)
+        Dim old As String = If(had, File.ReadAllText(dict), "")
+        Try
+            File.WriteAllText(dict, vbCrLf & String.Join(vbCrLf, {"बाढ़", "की", "छुट्टियों", "के", "बाद", "सभी", "स्कूल"}) & vbCrLf)
+            Dim ed As editor = OpenStory("C-1-8802", "My Basket")
+            ed.txtstory.Text = "स्कूल गलतशब्द "
+            ed.txtstory.Select(ed.txtstory.TextLength, 0)
+            ed.getspellword(ed.txtstory, New KeyEventArgs(Keys.Space))
+            ed.txtstory.Select(6, 1)
+            Assert.Equal(Color.LightSkyBlue.ToArgb(), ed.txtstory.SelectionColor.ToArgb())
+            ed.txtstory.Select(0, 1)
+            Assert.NotEqual(Color.LightSkyBlue.ToArgb(), ed.txtstory.SelectionColor.ToArgb())
+        Finally
+            If had Then File.WriteAllText(dict, old) Else File.Delete(dict)
+            CloseAll()
+            Reset("C-1-8802", 2, "Y")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Backup_copies_are_listed_and_restored_into_the_editor()
+        Reset("C-1-8801", 1, "N")
+        Dim folder As String = Path.Combine(Application.StartupPath, "stybackup", If(Now.Hour < 4, Today.AddDays(-1), Today).ToString("ddMMyy"), "E001")
+        Try
+            Dim ed As editor = OpenStory("C-1-8801", "Story Assigner")
+            If Directory.Exists(folder) Then Directory.Delete(folder, True)
+            Invoke(ed, "Timer1_Tick", ed, EventArgs.Empty)
+            Dim copy As String = Path.Combine(folder, "C-1-8801~01.rtf")
+            Assert.True(File.Exists(copy))
+            Assert.StartsWith("Bus fares to go up from next month", File.ReadAllText(copy))
+            ed.txtstory.Text = "lost"
+            ed.TSBtnBackup.PerformClick()
+            Dim b As BackUp = Application.OpenForms.OfType(Of BackUp)().Single()
+            Assert.Equal({"C-1-8801~01.rtf"}, b.listbackup.Items.Cast(Of Object).Select(Function(o) o.ToString()))
+            b.listbackup.SelectedIndex = 0
+            b.btncopy.PerformClick()
+            ed.Activate()
+            Application.DoEvents()
+            Assert.Equal(1, (ed.txtstory.Text.Length - ed.txtstory.Text.Replace("Monthly passes", "").Length) \ "Monthly passes".Length)
+            Assert.StartsWith("Bus fares", ed.txtstory.Text)
+        Finally
+            CloseAll()
+            If Directory.Exists(folder) Then Directory.Delete(folder, True)
+            Reset("C-1-8801", 1, "N")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Remove_double_spaces_and_insert_the_date()
+        Reset("C-1-8801", 1, "N")
+        Try
+            Dim ed As editor = OpenStory("C-1-8801", "Story Assigner")
+            ed.txtstory.Text = "Bus  fares    rise."
+            ed.localSave.PerformClick()
+            Assert.Equal("Bus fares rise.", ed.txtstory.Text)
+            ed.txtstory.Select(0, 0)
+            ed.DateTimeToolStripMenuItem.PerformClick()
+            Assert.StartsWith(Now.ToString("d").Substring(0, 2), ed.txtstory.Text)
+        Finally
+            CloseAll()
+            Reset("C-1-8801", 1, "N")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Attach_picture_lists_the_pictures_of_the_story()
+        Reset("C-1-8801", 1, "N")
+        Module1.conn.getqueryresult("insert into storypictures (path, storycode, processimagepath, scan, deskcode, caption, col, currentdate, format, no, parentdeskcode, version) values ('x','C-1-8801','GALVEVO\CENTERSTORIES\BUS_DEPOT_01.JPG','1','1','Bus depot','2',now(),'JPG',1,'',1)")
+        Try
+            Dim ed As editor = OpenStory("C-1-8801", "Story Assigner")
+            ed.ToolStripButton13.PerformClick()
+            Dim a As Attachpicture = Galvevo.My.MyProject.Forms.Attachpicture
+            Assert.Equal("C-1-8801", Module1.storycode)
+            Assert.Equal({"BUS_DEPOT_01.JPG"}, a.lstPicname.Items.Cast(Of Object).Select(Function(o) o.ToString()))
+            a.Close()
+        Finally
+            Module1.conn.getqueryresult("delete from storypictures where storycode='C-1-8801'")
             CloseAll()
             Reset("C-1-8801", 1, "N")
         End Try

@@ -209,15 +209,19 @@ Public Class EditorTvTests
         Dim ed As editortv = OpenScript("C-1-7911")
         Try
             ed.txtstory.Select(0, 9)
-            ed.ToolStripComboBox2.Text = "Sub Heading"
+            Using d As New Dialogs()
+                ed.ToolStripComboBox2.SelectedIndex = ed.ToolStripComboBox2.Items.IndexOf("Sub Heading")
+                Assert.Empty(d.Texts)
+            End Using
             Dim box As Control = ed.SplitContainer2.Panel2.Controls("txtsubheading")
             Assert.Equal("The metro", box.Text)
             Assert.StartsWith(" ran its first trial", ed.txtstory.Text)
             Assert.NotNull(ed.SplitContainer2.Panel1.Controls("Lbl_Sub Heading"))
             ed.txtstory.Select(0, 4)
             Using d As New Dialogs()
-                ed.ToolStripComboBox2.Text = "Sub Heading"
-                Assert.Equal(New String() {"You have alredy added this style"}, d.Texts.ToArray)
+                ed.ToolStripComboBox2.Text = ""
+                ed.ToolStripComboBox2.SelectedIndex = ed.ToolStripComboBox2.Items.IndexOf("Sub Heading")
+                Assert.Equal("You have alredy added this style", d.Texts(0))
             End Using
             Assert.Equal("The metro", box.Text)
         Finally

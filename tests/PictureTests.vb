@@ -2,6 +2,7 @@ Imports System.Drawing
 Imports System.Drawing.Imaging
 Imports System.IO
 Imports System.Reflection
+Imports System.Collections
 
 ''' <summary>
 ''' The picture desk: the main window's picture view (Options "Photo Manager"), the photo manager
@@ -114,7 +115,7 @@ Public Class PictureTests
 
     Private Shared Sub Tick(ByVal grid As DataGridView, ByVal registerPath As String)
         Dim i As Integer = RowOf(grid, registerPath)
-        Assert.True(i >= 0, registerPath & " is not listed")
+        If i < 0 Then Assert.True(False, registerPath & " is not listed in " & String.Join(",", ListedFiles(grid)))
         grid.Rows(i).Cells(0).Value = True
     End Sub
 
@@ -128,6 +129,22 @@ Public Class PictureTests
             Application.DoEvents()
             Assert.Empty(m.Texts)
         End Using
+    End Sub
+
+    ''' <summary>A right click on a row of the picture grid (it picks the row the context menu acts on).</summary>
+    Private Shared Sub RightClick(ByVal f As Deskinchargeform, ByVal registerPath As String)
+        Dim i As Integer = RowOf(f.DataGridViewPicture, registerPath)
+        Assert.True(i >= 0, registerPath & " is not listed")
+        Dim args As New DataGridViewCellMouseEventArgs(2, i, 5, 5, New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0))
+        GetType(Deskinchargeform).GetMethod("DataGridViewPicture_CellMouseDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, New Object() {f.DataGridViewPicture, args})
+    End Sub
+
+    ''' <summary>A double click on a row's file name: the press picks the row, then the double click runs.</summary>
+    Private Shared Sub DoubleClickRow(ByVal f As Deskinchargeform, ByVal registerPath As String)
+        Dim i As Integer = RowOf(f.DataGridViewPicture, registerPath)
+        Dim press As New DataGridViewCellMouseEventArgs(2, i, 5, 5, New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+        GetType(Deskinchargeform).GetMethod("DataGridViewPicture_CellMouseDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, New Object() {f.DataGridViewPicture, press})
+        GetType(Deskinchargeform).GetMethod("DataGridViewPicture_CellContentDoubleClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, New Object() {f.DataGridViewPicture, New DataGridViewCellEventArgs(2, i)})
     End Sub
 
     Private Shared Sub Invoke(ByVal target As Object, ByVal method As String)
@@ -331,19 +348,215 @@ Public Class PictureTests
         End Try
     End Sub
 
-    ' ---------------------------------------------------------------- photo manager (frmImage)
+    <Fact>
+    Public Sub Pull_back_returns_an_assigned_photo_to_new()
+        Dim photo As String = NewPhoto("Pull back test photo")
+        Module1.conn.getqueryresult("update photoinfo set toscanner='1' where filepath=@p0", photo)
+        Module1.conn.getqueryresult("insert into storypictures (path, storycode, scan, deskcode, caption, col, currentdate) values (@p0, '', '0', '1', 'Pull back test photo', '2', now())", photo)
+        Dim f As Deskinchargeform = OpenPictureView()
+        Try
+            Using m As New Messages
+                f.PullBack.PerformClick()
+                Assert.Equal(New List(Of String) From {"Select a valid picture to pullback"}, m.Texts)
+            End Using
+            Tick(f.DataGridViewPicture, photo)
+            f.PullBack.PerformClick()
+            Assert.Equal("0", Rows("select toscanner from photoinfo where filepath=@p0", photo).Rows(0)(0).ToString())
+            Assert.Equal(0, Rows("select * from storypictures where path=@p0", photo).Rows.Count)
+            Assert.Equal("New", CStr(f.DataGridViewPicture.Rows(RowOf(f.DataGridViewPicture, photo)).Cells("Status").Value))
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
 
     <Fact>
-    Public Sub Photo_manager_window_lists_todays_photos()
-        LoginAdmin()
-        Dim f As frmImage = Galvevo.My.MyProject.Forms.frmImage
+    Public Sub Release_frees_an_attached_photo_and_refuses_a_new_one()
+        Dim attached As String = NewPhoto("Release test photo")
+        Dim story As String = "T-PIC-" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Module1.conn.getqueryresult("update photoinfo set toscanner='1', scanned='1' where filepath=@p0", attached)
+        Module1.conn.getqueryresult("insert into storypictures (path, storycode, scan, deskcode, caption, col, currentdate) values (@p0, @p1, '1', '1', 'Release test photo', '2', now())", attached, story)
+        Dim fresh As String = NewPhoto("Not attached")
+        Dim f As Deskinchargeform = OpenPictureView()
         Try
-            f.Show()
+            Tick(f.DataGridViewPicture, attached)
+            Tick(f.DataGridViewPicture, fresh)
+            Using m As New Messages
+                f.Relese.PerformClick()
+                Assert.Equal(New List(Of String) From {"Sorry,picture cann't be released"}, m.Texts)
+            End Using
+            Assert.Equal("", Rows("select storycode from storypictures where path=@p0", attached).Rows(0)(0).ToString())
+            Assert.Contains("Image released by", Rows("select description from photolog where filepath=@p0", attached).Rows(0)(0).ToString())
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Pull_in_current_date_brings_a_photo_of_yesterday_into_today()
+        Dim photo As String = NewPhoto("Yesterday's photo")
+        Module1.conn.getqueryresult("update photoinfo set photodate=@p1 where filepath=@p0", photo, CDate(getfunction.fromdate()).AddHours(-6))
+        Dim f As Deskinchargeform = OpenPictureView()
+        Try
+            Assert.Equal(-1, RowOf(f.DataGridViewPicture, photo))
+            f.DTPpicturefromdate.Value = f.DTPpicturefromdate.Value.AddDays(-1)
+            f.Refresh.PerformClick()
+            RightClick(f, photo)
+            f.TSMenuPicPullCDNew.PerformClick()
+            Assert.True(CDate(Rows("select photodate from photoinfo where filepath=@p0", photo).Rows(0)(0)) >= CDate(getfunction.fromdate()))
+            Assert.Contains("Image pull in current date by", Rows("select description from photolog where filepath=@p0", photo).Rows(0)(0).ToString())
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Photo_log_shows_the_log_of_the_right_clicked_photo()
+        Dim photo As String = NewPhoto("Logged photo")
+        getfunction.photolog(photo, "-> Image assigned by Anil  Mehta at :10:00:00")
+        Dim f As Deskinchargeform = OpenPictureView()
+        Try
+            RightClick(f, photo)
+            f.TSMenuPhLog.PerformClick()
+            Dim log As Frmphotolog = Galvevo.My.MyProject.Forms.Frmphotolog
+            Pump(Function() log.RTBLog.Text <> "")
+            Assert.True(log.Visible)
+            Assert.Contains("Image assigned by Anil  Mehta", log.RTBLog.Text)
+            log.Dispose()
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Double_click_opens_a_new_photo_for_cropping_and_refuses_an_assigned_one()
+        Dim photo As String = NewPhoto("Crop test photo")
+        Dim assigned As String = NewPhoto("Assigned crop photo")
+        Module1.conn.getqueryresult("update photoinfo set toscanner='1' where filepath=@p0", assigned)
+        Dim f As Deskinchargeform = OpenPictureView()
+        Dim t As frmtoscanner = Nothing
+        Try
+            SelectRow(f.DataGridViewPicture, photo)
+            Pump(Function() f.pbxPreview.Image IsNot Nothing)
+            DoubleClickRow(f, photo)
+            t = Galvevo.My.MyProject.Forms.frmtoscanner
+            Assert.True(t.Visible)
+            Assert.Equal("Crop test photo", t.RTBCaption.Text)
+            Assert.StartsWith(photo.Replace("CENTERSTORIES", "PICTURES\LARGE") & "~160~120", CStr(t.PB_image.Tag))
+            Pump(Function() t.PB_image.Image IsNot Nothing)
+            Assert.NotNull(t.PB_image.Image)
+            t.Dispose()
+            Using m As New Messages
+                DoubleClickRow(f, assigned)
+                Assert.Equal(New List(Of String) From {"This picture is already assigned pull the picture and send again "}, m.Texts)
+            End Using
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Upload_saves_the_chosen_file_into_the_register_with_its_thumbnail()
+        Dim name As String = "UP_" & Guid.NewGuid().ToString("N").Substring(0, 8).ToUpper()
+        Dim dir As String = Path.Combine(Path.GetTempPath(), "galvevo-pic-" & name)
+        Directory.CreateDirectory(dir)
+        Dim file As String = Path.Combine(dir, name & ".jpg")
+        Using b As New Bitmap(640, 480)
+            Using g As Graphics = Graphics.FromImage(b)
+                g.Clear(Color.SteelBlue)
+            End Using
+            b.Save(file, ImageFormat.Jpeg)
+        End Using
+        LoginAdmin()
+        Module1.filenm = New String() {file}
+        Dim f As frmpicinfo = Galvevo.My.MyProject.Forms.frmpicinfo
+        Try
+            Using m As New Messages
+                f.Show()
+                Application.DoEvents()
+                Assert.Equal("640x480", f.txtFILESIZE.Text)
+                f.TxtCap.Text = "Uploaded caption"
+                f.Btnsave.PerformClick()
+                Assert.Equal(New List(Of String) From {"File has uploaded sucessfully"}, m.Texts)
+            End Using
+            Dim r As DataTable = Rows("select filepath, caption, deskcode from photoinfo where filepath like @p0", "%" & name & ".JPG")
+            Assert.Equal(1, r.Rows.Count)
+            Assert.Equal("Uploaded caption", r.Rows(0)("caption").ToString())
+            Dim registerPath As String = r.Rows(0)("filepath").ToString()
+            Assert.True(IO.File.Exists(ServerFile(registerPath)))
+            Assert.True(IO.File.Exists(ServerFile(registerPath.Replace("CENTERSTORIES", "PICTURES\THUMB"))))
+            Assert.True(IO.File.Exists(ServerFile(registerPath.Replace("CENTERSTORIES", "PICTURES\LARGE"))))
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Story_pictures_browse_attaches_a_scanned_photo_to_the_story()
+        Dim photo As String = NewPhoto("Scanned for a story")
+        Module1.conn.getqueryresult("update photoinfo set toscanner='1', scanned='1' where filepath=@p0", photo)
+        Module1.conn.getqueryresult("insert into storypictures (path, storycode, scan, deskcode, caption, col, currentdate) values (@p0, '', '1', '1', 'Scanned for a story', '2', now())", photo)
+        LoginAdmin()
+        Dim story As String = "T-PIC-" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Module1.storycode = story
+        Dim a As Attachpicture = Galvevo.My.MyProject.Forms.Attachpicture
+        Dim t As attachPictoStory = Nothing
+        Try
+            a.Show()
             Application.DoEvents()
+            a.Btnbrowse.PerformClick()
+            t = Galvevo.My.MyProject.Forms.attachPictoStory
+            Application.DoEvents()
+            Dim i As Integer = -1
+            Assert.True(False, "vis=" & a.Visible & " tvis=" & t.Visible & " rows=" & t.DgvScannedPic.Rows.Count & " sql=" & CStr(GetType(attachPictoStory).GetField("sqll", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(t)))
+            For Each r As DataGridViewRow In t.DgvScannedPic.Rows
+                If CStr(r.Cells("filepath").Value) = photo Then i = r.Index
+            Next
+            Assert.True(i >= 0)
+            Using m As New Messages
+                t.BtnAttach.PerformClick()
+                Assert.Equal(New List(Of String) From {"Sorry, you have not select any picture"}, m.Texts)
+                t.DgvScannedPic.Rows(i).Cells(0).Value = True
+                t.BtnAttach.PerformClick()
+                Assert.Empty(m.Texts)
+            End Using
+            Assert.Equal(story, Rows("select storycode from storypictures where path=@p0", photo).Rows(0)(0).ToString())
+            Assert.True(IO.File.Exists(ServerFile(photo.Replace("CENTERSTORIES", "PROCESSEDIMAGE").Replace(Path.GetFileName(photo), "THUMB\" & Path.GetFileName(photo)))))
+        Finally
+            If t IsNot Nothing Then t.Dispose()
+            a.Dispose()
+        End Try
+    End Sub
+
+    ' ---------------------------------------------------------------- photo manager (frmImage)
+
+    ''' <summary>Sets an application setting for this process (the settings collection is read-only).</summary>
+    Private Shared Sub SetAppSetting(ByVal key As String, ByVal value As String)
+        Dim ro As PropertyInfo = GetType(Specialized.NameObjectCollectionBase).GetProperty("IsReadOnly", BindingFlags.Instance Or BindingFlags.NonPublic)
+        ' The program reads them through its AppSettingsReader, which holds its own collection.
+        Dim held As FieldInfo = GetType(System.Configuration.AppSettingsReader).GetFields(BindingFlags.Instance Or BindingFlags.NonPublic).First(Function(x) GetType(Specialized.NameValueCollection).IsAssignableFrom(x.FieldType))
+        For Each settings As Specialized.NameValueCollection In New Specialized.NameValueCollection() {System.Configuration.ConfigurationManager.AppSettings, CType(held.GetValue(Module1.configurationAppSettings), Specialized.NameValueCollection)}
+            ro.SetValue(settings, False)
+            settings(key) = value
+            ro.SetValue(settings, True)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub Photo_manager_opens_in_its_own_window_when_the_setting_asks_for_it()
+        Dim main As Deskinchargeform = OpenPictureView()
+        Dim f As frmImage = Nothing
+        SetAppSetting("openpicinnewwindow", "1")
+        Try
+            main.ShowPictureGroup()
+            Application.DoEvents()
+            f = Galvevo.My.MyProject.Forms.frmImage
+            Assert.True(f.Visible)
             Assert.Contains("WATER_TANK_01.JPG", ListedFiles(f.DataGridViewPicture))
             Assert.Equal("City", f.cmddesk.Text)
         Finally
-            f.Dispose()
+            SetAppSetting("openpicinnewwindow", "0")
+            If f IsNot Nothing Then f.Dispose()
+            main.Dispose()
         End Try
     End Sub
 
@@ -365,7 +578,6 @@ Public Class PictureTests
             Pump(Function() p.IsDisposed OrElse Not p.Visible, 10)
             Dim snap As Bitmap = CType(GetType(frmimageprint).GetField("memoryImage", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(p), Bitmap)
             Assert.NotNull(snap)
-            snap.Save("/tmp/snap.png")
             Dim page As New Bitmap(850, 1100)
             Using g As Graphics = Graphics.FromImage(page)
                 g.Clear(Color.White)

@@ -1,0 +1,275 @@
+Imports System.Reflection
+
+''' <summary>
+''' The story desk of the main window (issue 6) on its own seeded stories (db/seed.sql, issue 6):
+''' the window is opened after the login as the program opens it, then each job runs through the
+''' handler that the user's tab, button, menu item or grid action triggers.
+''' </summary>
+Public Class MainWindowTests
+
+    Shared Sub New()
+        Module1.LoadSettings()
+    End Sub
+
+    ''' <summary>
+    ''' Answers the message boxes a handler shows while it runs (their text is kept) and closes any
+    ''' other modal window.
+    ''' </summary>
+    Private Class Modals
+        Implements IDisposable
+        Public ReadOnly Texts As New List(Of String)
+        Private ReadOnly t As New Timer With {.Interval = 30}
+
+        Public Sub New()
+            AddHandler t.Tick, AddressOf Tick
+            t.Start()
+        End Sub
+
+        Private Sub Tick(ByVal sender As Object, ByVal e As EventArgs)
+            For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                If Not (f.Visible AndAlso f.Modal) Then Continue For
+                If f.GetType().Name = "MessageBoxForm" Then
+                    Texts.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
+                    f.DialogResult = DialogResult.Yes
+                Else
+                    Texts.Add(f.GetType().Name)
+                    f.DialogResult = DialogResult.Cancel
+                End If
+            Next
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            t.Stop()
+            t.Dispose()
+        End Sub
+    End Class
+
+    ''' <summary>Logs in as the desk in-charge and shows the main window (disposed by the caller:
+    ''' closing it ends the session and the process).</summary>
+    Private Shared Function Open() As Deskinchargeform
+        Using l As New FrmLogin
+            Assert.Equal("", l.Login("admin", "admin"))
+        End Using
+        Dim f As Deskinchargeform = Galvevo.My.MyProject.Forms.Deskinchargeform
+        f.Show()
+        Application.DoEvents()
+        Return f
+    End Function
+
+    ''' <summary>Runs a handler of the window the way its event does, answering its message boxes.</summary>
+    Private Shared Function Run(ByVal f As Form, ByVal handler As String, Optional ByVal e As EventArgs = Nothing) As List(Of String)
+        Using m As New Modals
+            f.GetType().GetMethod(handler, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).Invoke(f, New Object() {f, If(e, EventArgs.Empty)})
+            Application.DoEvents()
+            Return m.Texts
+        End Using
+    End Function
+
+    Private Shared Function Headings(ByVal f As Deskinchargeform) As List(Of String)
+        Dim l As New List(Of String)
+        For Each r As DataGridViewRow In f.DataGridViewStory.Rows
+            l.Add(r.Cells("Heading").Value.ToString)
+        Next
+        Return l
+    End Function
+
+    Private Shared Function RowOf(ByVal f As Deskinchargeform, ByVal code As String) As Integer
+        For Each r As DataGridViewRow In f.DataGridViewStory.Rows
+            If r.Cells("StoryCode").Value.ToString = code Then Return r.Index
+        Next
+        Throw New Exception(code & " is not listed")
+    End Function
+
+    Private Shared Function Latest(ByVal code As String, ByVal column As String) As String
+        Return Module1.conn.getqueryresult("select " & column & " from storyinfo where storycode=@p0 order by version desc limit 1", code).Tables(0).Rows(0)(0).ToString
+    End Function
+
+    ''' <summary>Right-clicks a story's heading, as before the grid menu opens.</summary>
+    Private Shared Sub RightClick(ByVal f As Deskinchargeform, ByVal code As String)
+        Dim row As Integer = RowOf(f, code)
+        Dim col As Integer = f.DataGridViewStory.Columns("Heading").Index
+        Run(f, "DataGridViewStory_CellMouseDown", New DataGridViewCellMouseEventArgs(col, row, 5, 5, New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0)))
+    End Sub
+
+    <Fact>
+    Public Sub Switching_the_tab_loads_that_basket()
+        Dim f As Deskinchargeform = Open()
+        Try
+            Assert.Equal("Str_Ass", Module1.cavarcode)
+            Assert.True(f.DataGridViewStory.Columns.Contains("Assigned_To"))
+            Dim tab As Integer = Module1.Select_CustTabStory(f.CustTabStory, "Wire Basket")
+            f.CustTabStory.SelectedIndex = tab
+            Application.DoEvents()
+            Assert.Equal("Wir_bas", Module1.cavarcode)
+            Assert.Same(f.CustTabStory.TabPages(tab), f.DataGridViewStory.Parent)
+            Assert.Contains("RBI keeps repo rate unchanged at 6.5 per cent", Headings(f))
+            Assert.DoesNotContain("City council approves new water supply scheme", Headings(f))
+            f.CustTabStory.SelectedIndex = 0
+            Application.DoEvents()
+            Assert.Equal("Str_Ass", Module1.cavarcode)
+            Assert.Contains("City council approves new water supply scheme", Headings(f))
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Text_search_lists_the_matches_and_clear_search_lists_all_again()
+        Dim f As Deskinchargeform = Open()
+        Try
+            f.txtsearchtext.Text = "cricket"
+            Run(f, "comgo_Click")
+            Assert.Equal(New List(Of String) From {"Local team wins inter-district cricket final"}, Headings(f))
+            Run(f, "btnclearsearch_Click")
+            Assert.Equal("", f.txtsearchtext.Text)
+            Assert.Contains("City council approves new water supply scheme", Headings(f))
+
+            ' No match: an empty list, and the preview is cleared.
+            f.txtsearchtext.Text = "no such story"
+            Run(f, "comgo_Click")
+            Assert.Equal(0, f.DataGridViewStory.RowCount)
+            Assert.Equal("", f.StoryViewer.Text)
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Choosing_a_saved_search_runs_it()
+        Dim f As Deskinchargeform = Open()
+        Try
+            Assert.Contains("Cricket today", f.comsavesearch.Items.Cast(Of String)())
+            f.comsavesearch.SelectedItem = "Cricket today"
+            Application.DoEvents()
+            Assert.Equal(New List(Of String) From {"Local team wins inter-district cricket final"}, Headings(f))
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub A_start_date_after_today_is_refused_and_reset()
+        Dim f As Deskinchargeform = Open()
+        Try
+            Dim texts As List(Of String)
+            Using m As New Modals
+                f.DTPfromdate.Value = Date.Today.AddDays(3)
+                Application.DoEvents()
+                texts = m.Texts
+            End Using
+            Assert.Contains("Date cann't be greater then today's date", texts)
+            Assert.Equal(Date.Today, f.DTPfromdate.Value.Date)
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Assigning_a_ticked_story_to_an_employee()
+        Dim f As Deskinchargeform = Open()
+        Try
+            f.DataGridViewStory.Rows(RowOf(f, "C-1-9601")).Cells(0).Value = True
+            f.comassign.Text = "Priya Nair"
+            Dim texts As List(Of String) = Run(f, "Cmdassign_Click")
+            Assert.Contains("Story successfully assigned", texts)
+            Assert.Equal(1, Module1.conn.getqueryresult("select * from storyassignmentdetails where storycode=@p0 and assignedto='E002' and ifnull(blocked,'N')<>'Y'", "C-1-9601").Tables(0).Rows.Count)
+            Assert.Equal("Y", Latest("C-1-9601", "assigned"))
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Assigning_needs_a_known_employee()
+        Dim f As Deskinchargeform = Open()
+        Try
+            f.comassign.Text = ""
+            Assert.Contains("Please select an employee to assign/reassign story", Run(f, "Cmdassign_Click"))
+            f.comassign.Text = "Nobody Known"
+            Assert.Contains("This employee does not exist.", Run(f, "Cmdassign_Click"))
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Deleting_a_ticked_story_and_deleting_with_none_ticked()
+        Dim f As Deskinchargeform = Open()
+        Try
+            Assert.Contains("Please select the story which you want to delete", Run(f, "Cmddellete_Click"))
+            f.DataGridViewStory.Rows(RowOf(f, "C-1-9602")).Cells(0).Value = True
+            Run(f, "Cmddellete_Click")
+            Assert.Equal("Delete", Latest("C-1-9602", "status"))
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub A_right_click_picks_the_story_for_the_grid_menu_and_compare_version_opens_on_it()
+        Dim f As Deskinchargeform = Open()
+        Try
+            RightClick(f, "C-1-1120")
+            Assert.Equal("C-1-1120", Module1.storycode)
+            RightClick(f, "C-1-5263")
+            Assert.Equal("C-1-5263", Module1.storycode)
+            Run(f, "ToolStripMenuItem7_Click")
+            Assert.Equal("C-1-5263", Galvevo.My.MyProject.Forms.VersionCompare.lblstoryCode.Text)
+            Assert.True(Galvevo.My.MyProject.Forms.VersionCompare.Visible)
+            Galvevo.My.MyProject.Forms.VersionCompare.Close()
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Change_category_of_the_clicked_story()
+        Dim f As Deskinchargeform = Open()
+        Try
+            RightClick(f, "C-1-9604")
+            Run(f, "ChangeCategoryToolStripMenuItem_Click")
+            Dim c As frmchangecategory = Galvevo.My.MyProject.Forms.frmchangecategory
+            Assert.Equal("C-1-9604", c.txthidden_storycodes.Text)
+            Assert.Equal("1", c.txthiddenver.Text)
+            c.Listcategory.SelectedItem = "Sports"
+            Run(c, "btnok_Click")
+            Assert.Equal("4", Module1.conn.getqueryresult("select category from storycategories where storycode=@p0 order by version desc limit 1", "C-1-9604").Tables(0).Rows(0)(0).ToString)
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Move_ticked_story_to_another_date()
+        Dim f As Deskinchargeform = Open()
+        Try
+            f.DataGridViewStory.Rows(RowOf(f, "C-1-9603")).Cells(0).Value = True
+            Run(f, "MToolStripMenuItem_Click")
+            Dim m As frm_movenextdate = Galvevo.My.MyProject.Forms.frm_movenextdate
+            Assert.Equal("C-1-9603", m.txtstcode.Text)
+            Dim texts As List(Of String) = Run(m, "btnsearch_Click")
+            Assert.True(texts.Any(Function(t) t.StartsWith("Story successfully moved date")))
+            Assert.Equal(Date.Today.AddDays(1), CDate(Latest("C-1-9603", "storydate")).Date)
+            Assert.DoesNotContain("Bus depot to shift to ring road", Headings(f))
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub View_menu_hides_and_shows_the_preview_and_the_tree()
+        Dim f As Deskinchargeform = Open()
+        Try
+            Run(f, "PreviewToolStripMenuItem_Click")
+            Assert.True(f.Splitstoryview.Panel2Collapsed)
+            Run(f, "PreviewToolStripMenuItem_Click")
+            Assert.False(f.Splitstoryview.Panel2Collapsed)
+            Run(f, "TreeViewToolStripMenuItem_Click")
+            Assert.Equal(150, f.Splittreeview.SplitterDistance)
+            Run(f, "TreeViewToolStripMenuItem_Click")
+            Assert.Equal(2, f.Splittreeview.SplitterDistance)
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
+End Class
