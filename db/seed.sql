@@ -450,6 +450,11 @@ INSERT INTO bannedword (word) VALUES ('bloody');
 -- Picture library (frmSearchPic): one archived photo (asset type 2).
 INSERT INTO tbl_asset_general_details (asset_physical_location_path, asset_type_unique_id, asset_category_name, asset_event, asset_filename, asset_headline, asset_keywords, asset_place) VALUES
   ('LIBRARY\PHOTOS\2019\LIGHTHOUSE_01.JPG', '2', 'City', 'Heritage walk', 'LIGHTHOUSE_01.JPG', 'The old lighthouse at dusk', 'lighthouse, heritage', 'Harbour');
+-- An agency photo of today (Centers "Agency" in the picture view; "Send To Workflow" pulls it in).
+INSERT INTO photoinfo_agency (photocode, filepath, caption, filesize, format, deskcode, photographer, photodate, employeecode,
+                              source, sourcecode, converted, toscanner, scanned, languagecode, city, country_name) VALUES
+  (1, CONCAT('GALVEVO\AGENCY\CENTERSTORIES\', DATE_FORMAT(@day, '%d%m%y'), '\PTI_MONSOON_01.JPG'), 'Monsoon clouds over the coast',
+   '1.8 MB', 'JPG', '1', 'PTI', @t30, 'E001', 'Agency', '1', '1', '0', '0', '1', 'Mumbai', 'India');
 
 -- issue 6: story desk of the main window (Deskinchargeform)
 -- Stories the desk tests act on, one per job that changes a story: C-1-9601 is assigned, C-1-9602
@@ -531,3 +536,52 @@ INSERT INTO tbl_newslist (heading, start_date, enddate, deskcode, empcode, langc
   ('Flyover work to finish by June~The new flyover', NOW(), NOW() + INTERVAL 1 DAY, '1', 'E001', '3', '', '', '1', 'New', '');
 INSERT INTO communicationinfo (storycode, version, centerby, centerto, publicationto, updated, deskby, deskto, filepath, heading, languagecode, publicationby, sendby, storydate) VALUES
   ('C-1-1401', 2, '1', '3', '1', 'Y', '1', '', '', '', '1', '1', 'E001', @t60);
+
+-- issue 6: story desk of the main window (continued)
+-- C-1-9605 is transferred to the National desk, C-1-9606 (the desk in-charge's own, My Basket)
+-- marked pending, C-1-9607 (submitted) rejected from For Approval, C-1-9608 (rejected) recovered
+-- from the Rejected Basket, C-1-9609 made private and public again.
+INSERT INTO storyinfo (storycode, version, heading, slug, story, status, author, owner, source, sourcecode,
+                       priority, storydate, tdate, languagecode, assigned, deskcode, styfile, newstory, textfile,
+                       cols, depth, category, keywords, comments, publicationcode, centercode, wire_id) VALUES
+  ('C-1-9605', 1, 'Zoo adds two white tigers', 'ZOO-TIGERS',
+   'The city zoo received two white tigers from the national park.',
+   'New', 'E002', 'E002', 'Center', '1', 'Low', @t60, @t60, '1', 'N', '1', '', 'Y', 'N', '2', '0', 'City', 'zoo', '', '1', '1', NULL),
+  ('C-1-9606', 1, 'Editors meet on election coverage', 'ELECTION-PLAN',
+   'The desk will plan the election coverage on Friday.',
+   'New', 'E001', 'E001', 'Center', '1', 'Low', @t60, @t60, '1', 'N', '1', '', 'Y', 'N', '2', '0', 'City', 'election', '', '1', '1', NULL),
+  ('C-1-9607', 1, 'Hospital opens new cancer ward', 'CANCER-WARD',
+   'The district hospital opened a 40-bed cancer ward.',
+   'Submit', 'E002', 'E002', 'Center', '1', 'Low', @t60, @t60, '1', 'Y', '1', '', 'N', 'N', '2', '0', 'City', 'hospital', '', '1', '1', NULL),
+  ('C-1-9608', 1, 'Old fort walls to be repaired', 'FORT-WALLS',
+   'The archaeology department will repair the old fort walls.',
+   'Reject', 'E002', 'E002', 'Center', '1', 'Low', @t60, @t60, '1', 'Y', '1', '', 'N', 'N', '2', '0', 'City', 'fort', '', '1', '1', NULL),
+  ('C-1-9609', 1, 'Court reserves verdict in land case', 'LAND-CASE',
+   'The high court reserved its verdict in the land acquisition case.',
+   'New', 'E002', 'E002', 'Center', '1', 'Low', @t60, @t60, '1', 'N', '1', '', 'Y', 'N', '2', '0', 'City', 'court', '', '1', '1', NULL);
+-- For Approval (submitted copy of the desk) and Rejected Basket tabs of the desk in-charge.
+INSERT INTO permissioncavar (applicable_to, shortname, cavarname, priorty) VALUES
+  ('1', 'For_App', 'For Approval', 8),
+  ('1', 'Rej_bas', 'Rejected Basket', 9);
+INSERT INTO master_queries (name, applicable_to, query) VALUES ('For_App', '1',
+'select b.heading as Heading,
+ date_format(b.storydate,''%H:%i'') as Time,
+ b.storycode as StoryCode,
+ ifnull((select concat(e.firstname,'' '',e.lastname) from employee e where e.employeecode=b.author),'''') as Author,
+ ifnull(b.category,'''') as Category,
+ b.status as Status,
+ b.version as Version,
+ ifnull(b.languagecode,''1'') as LanguageCode,
+ ifnull(b.assigned,''N'') as Assigned
+from storyinfo b
+where b.storydate between ''#$Datefrm$#'' and ''#$Dateto$#''
+ and b.deskcode=''#$Desk$#'' and b.centercode=''#$centercode$#'' and b.publicationcode=''#$publicationcode$#''
+ and b.version=(select max(x.version) from storyinfo x where x.storycode=b.storycode)
+ and b.status=''Submit''');
+INSERT INTO master_queries (name, applicable_to, query)
+  SELECT 'Rej_bas', '1', REPLACE(query, 'b.status=''Submit''', 'b.status=''Reject''') FROM master_queries
+  WHERE name = 'For_App' AND applicable_to = '1';
+-- View > Language: captions by the caption now shown (1 = Hindi, 2 = English).
+INSERT INTO controlcaption (languageid, controlname, text) VALUES
+  ('1', 'File', 'फ़ाइल'), ('1', 'View', 'देखें'),
+  ('2', 'फ़ाइल', 'File'), ('2', 'देखें', 'View');

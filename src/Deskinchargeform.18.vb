@@ -49,14 +49,14 @@ Partial Public Class Deskinchargeform
                         mtime = Date.Today
                         PictureFolderName = mtime.ToString("ddMMyy")
                     End If
-                    If Not System.IO.Directory.Exists(changepath.Add_ServerName(Module1.MAIN_PATH) & "\" & PictureFolderName) Then
-                        System.IO.Directory.CreateDirectory(changepath.Add_ServerName(Module1.MAIN_PATH) & "\" & PictureFolderName)
+                    If Not System.IO.Directory.Exists(changepath.pathchnage(changepath.Add_ServerName(Module1.MAIN_PATH) & "\" & PictureFolderName)) Then
+                        System.IO.Directory.CreateDirectory(changepath.pathchnage(changepath.Add_ServerName(Module1.MAIN_PATH) & "\" & PictureFolderName))
                     End If
-                    If Not System.IO.Directory.Exists(changepath.Add_ServerName(Module1.MAIN_PATH) & "\" & PictureFolderName) Then
-                        System.IO.Directory.CreateDirectory(changepath.Add_ServerName(Module1.MAIN_PATH) & "\" & PictureFolderName)
+                    If Not System.IO.Directory.Exists(changepath.pathchnage(changepath.Add_ServerName(Module1.MAIN_PATH) & "\" & PictureFolderName)) Then
+                        System.IO.Directory.CreateDirectory(changepath.pathchnage(changepath.Add_ServerName(Module1.MAIN_PATH) & "\" & PictureFolderName))
                     End If
-                    If Not System.IO.Directory.Exists(changepath.Add_ServerName(Module1.MAIN_PATH) & "\" & PictureFolderName) Then
-                        System.IO.Directory.CreateDirectory(changepath.Add_ServerName(Module1.MAIN_PATH) & "\" & PictureFolderName)
+                    If Not System.IO.Directory.Exists(changepath.pathchnage(changepath.Add_ServerName(Module1.MAIN_PATH) & "\" & PictureFolderName)) Then
+                        System.IO.Directory.CreateDirectory(changepath.pathchnage(changepath.Add_ServerName(Module1.MAIN_PATH) & "\" & PictureFolderName))
                     End If
                     ' UCase lets the case-sensitive Replace match however the stored path is
                     ' cased. The grid holds the thumbnail path, and the centre copy is read from
@@ -69,13 +69,13 @@ Partial Public Class Deskinchargeform
                     ' Only the centre copy is checked. The LARGE and THUMB copies below also
                     ' refuse to overwrite, so an existing target throws and the Catch ends the
                     ' loop, leaving earlier rows already pulled.
-                    If Not System.IO.File.Exists(changepath.Add_ServerName(DeskCenterPicturePath)) Then
-                        System.IO.File.Copy(changepath.Add_ServerName(agencyPath), changepath.Add_ServerName(DeskCenterPicturePath), False)
+                    If Not System.IO.File.Exists(changepath.pathchnage(changepath.Add_ServerName(DeskCenterPicturePath))) Then
+                        System.IO.File.Copy(changepath.pathchnage(changepath.Add_ServerName(agencyPath)), changepath.pathchnage(changepath.Add_ServerName(DeskCenterPicturePath)), False)
                         ' This Replace is case-sensitive on a path that is not uppercased, so it
                         ' redirects only if the target path contains \CENTERSTORIES in exactly
                         ' that case.
-                        System.IO.File.Copy(changepath.Add_ServerName(agencyPath.Replace("\CENTERSTORIES", "\PICTURES\LARGE")), changepath.Add_ServerName(DeskCenterPicturePath).Replace("\CENTERSTORIES", "\PICTURES\LARGE"))
-                        System.IO.File.Copy(changepath.Add_ServerName(agencyPath.Replace("\CENTERSTORIES", "\PICTURES\THUMB")), changepath.Add_ServerName(DeskCenterPicturePath).Replace("\CENTERSTORIES", "\PICTURES\THUMB"))
+                        System.IO.File.Copy(changepath.pathchnage(changepath.Add_ServerName(agencyPath.Replace("\CENTERSTORIES", "\PICTURES\LARGE"))), changepath.pathchnage(changepath.Add_ServerName(DeskCenterPicturePath).Replace("\CENTERSTORIES", "\PICTURES\LARGE")))
+                        System.IO.File.Copy(changepath.pathchnage(changepath.Add_ServerName(agencyPath.Replace("\CENTERSTORIES", "\PICTURES\THUMB"))), changepath.pathchnage(changepath.Add_ServerName(DeskCenterPicturePath).Replace("\CENTERSTORIES", "\PICTURES\THUMB")))
                         ' Copies the agency row and overrides the desk, user, time, centre,
                         ' publication and source path. userdeskcode, usercentercode and
                         ' publicationcode go in unquoted, so they must be numeric text. If no

@@ -28,16 +28,17 @@ Public Class frm_change_Publication
         qry = "Select id,isnull(magazine_workflow,'') as magazine_workflow from publication where publication='" & Replace(cmb_pub.Text, "'", "''") & "' "
         dsmagzine = conn.getqueryresult(qry)
         If dsmagzine.Tables(0).Rows.Count > 0 Then
-            ' When the chosen publication is the user's default one, only the desk reverts to
-            ' default_DeskCode; publicationcode keeps its current value.
+            ' When the chosen publication is the user's default one, the desk reverts to
+            ' default_DeskCode and publicationcode to the default publication.
             If Trim(dsmagzine.Tables(0).Rows(0).Item("id").ToString) = Module1.default_Publicationcode Then
                 Module1.userdeskcode = default_DeskCode
+                Module1.publicationcode = Module1.default_Publicationcode
             Else
                 Dim str As String = ""
                 str = "select a.deskcode,b.desks from desks a,publication b where a.publicationcode=b.id and a.publicationcode='" & CStr(CType(cmb_pub.SelectedItem, ComboListData).ItemData) & "' and  a.default_desk='Y' and centercode='" & usercentercode & "'"
                 deskstring = conn.getqueryresult(str)
                 If deskstring.Tables(0).Rows.Count > 0 Then
-                    Module1.userdeskcode = deskstring.Tables(0).Rows(0).Item("desks")
+                    Module1.userdeskcode = deskstring.Tables(0).Rows(0).Item("deskcode")
                 Else
                     ' Exiting here leaves the dialog open and every module setting unchanged.
                     MsgBox("Please select the default desk for this publication first.")

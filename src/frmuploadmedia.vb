@@ -150,7 +150,7 @@ Public Class frmuploadmedia
                 positiondim = RichTextBox1.Text.IndexOf("x", positionst)
                 positionst = RichTextBox1.Text.LastIndexOf(" ", positiondim)
                 positiondim = RichTextBox1.Text.IndexOf(" ", positionst + 1)
-                If (positionst > 0 And positiondim > 0 And positionst <> positiondim) Then
+                If (RichTextBox1.Text.IndexOf("Video:") >= 0 And positionst > 0 And positiondim > 0 And positionst <> positiondim) Then
                     screen = Me.RichTextBox1.Text.Substring(positionst, positiondim - positionst)
 
                 End If

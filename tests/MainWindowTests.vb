@@ -272,4 +272,120 @@ Public Class MainWindowTests
             f.Dispose()
         End Try
     End Sub
+
+    Private Shared Sub SelectTab(ByVal f As Deskinchargeform, ByVal caption As String)
+        f.CustTabStory.SelectedIndex = Module1.Select_CustTabStory(f.CustTabStory, caption)
+        Application.DoEvents()
+    End Sub
+
+    <Fact>
+    Public Sub Transferring_a_ticked_story_to_another_desk()
+        Dim f As Deskinchargeform = Open()
+        Try
+            f.comtransfer.Text = ""
+            Assert.Contains("Please select a desk to transfer", Run(f, "cmdtransfer_Click"))
+            f.comtransfer.Text = "No Such Desk"
+            Assert.Contains("This desk does not exist", Run(f, "cmdtransfer_Click"))
+            f.DataGridViewStory.Rows(RowOf(f, "C-1-9605")).Cells(0).Value = True
+            f.comtransfer.Text = "National"
+            Run(f, "cmdtransfer_Click")
+            Assert.Equal("2", Latest("C-1-9605", "deskcode"))
+            Assert.DoesNotContain("Zoo adds two white tigers", Headings(f))
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Pending_is_marked_in_my_basket_only()
+        Dim f As Deskinchargeform = Open()
+        Try
+            Assert.Contains("This desk does not exist", Run(f, "cmdpending_Click"))
+            SelectTab(f, "My Basket")
+            f.DataGridViewStory.Rows(RowOf(f, "C-1-9606")).Cells(0).Value = True
+            Run(f, "cmdpending_Click")
+            Assert.Equal("Pending", Latest("C-1-9606", "status"))
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Rejecting_from_for_approval_and_recovering_from_the_rejected_basket()
+        Dim f As Deskinchargeform = Open()
+        Try
+            Assert.Contains("You can't reject this story", Run(f, "TsReject_Click"))
+            SelectTab(f, "For Approval")
+            Assert.Equal("For_App", Module1.cavarcode)
+            f.DataGridViewStory.Rows(RowOf(f, "C-1-9607")).Cells(0).Value = True
+            Run(f, "TsReject_Click")
+            Assert.Equal("Reject", Latest("C-1-9607", "status"))
+            Assert.DoesNotContain("Hospital opens new cancer ward", Headings(f))
+
+            SelectTab(f, "Rejected Basket")
+            RightClick(f, "C-1-9608")
+            Assert.Contains("Do you want to recover this article?", Run(f, "RecoverRejectedStoryToolStripMenuItem_Click"))
+            Assert.Equal("New", Latest("C-1-9608", "status"))
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Making_the_clicked_story_private_and_public_again()
+        Dim f As Deskinchargeform = Open()
+        Try
+            RightClick(f, "C-1-9609")
+            Run(f, "PasswordProtectToolStripMenuItem_Click")
+            Assert.Equal("Password", Latest("C-1-9609", "status"))
+            RightClick(f, "C-1-9609")
+            Run(f, "PasswordUnprotectToolStripMenuItem_Click")
+            Assert.Equal("TempSave", Latest("C-1-9609", "status"))
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Sending_the_previewed_story_to_the_news_list()
+        Dim f As Deskinchargeform = Open()
+        Try
+            Module1.sty_code_for_com = ""
+            Assert.Contains("Please select the story", Run(f, "ToolStripNewslist_Click"))
+            RightClick(f, "C-1-9604")
+            Assert.Equal("C-1-9604", Module1.sty_code_for_com)
+            Assert.Contains("Successfully Saved", Run(f, "ToolStripNewslist_Click"))
+            Assert.Equal(1, Module1.conn.getqueryresult("select * from tbl_newslist where heading like 'Night market gets new rules~Stalls at the night market%'").Tables(0).Rows.Count)
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Language_menu_relabels_the_menus()
+        Dim f As Deskinchargeform = Open()
+        Try
+            Run(f, "menubangla_Click")
+            Assert.Equal("फ़ाइल", f.MenuStrip1.Items(0).Text)
+            Run(f, "menuenglish_Click")
+            Assert.Equal("File", f.MenuStrip1.Items(0).Text)
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Local_save_lists_the_locally_saved_files()
+        Dim f As Deskinchargeform = Open()
+        Try
+            Module1.bal1 = True
+            Run(f, "cmdlocalsave_Click")
+            Dim b As BackUp = Galvevo.My.MyProject.Forms.BackUp
+            Assert.False(Module1.bal1)
+            Assert.True(b.Visible)
+            b.Close()
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
 End Class

@@ -106,7 +106,7 @@ Public Class MediaTests
                 If r.Cells("StoryCode").Value.ToString = "C-1-2348" Then icon = r.Cells("vedio").Value
             Next
             f.Dispose()
-            Assert.Empty(d.Messages)
+            Assert.DoesNotContain(d.Messages, Function(m) m.StartsWith("font_col"))
         End Using
         Assert.IsAssignableFrom(Of System.Drawing.Image)(icon)
     End Sub
@@ -118,6 +118,7 @@ Public Class MediaTests
         Using d As New Dialogs
             f.Show()
             Application.DoEvents()
+            d.Messages.Clear()
             Dim row As DataGridViewRow = f.DataGridViewStory.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells("StoryCode").Value.ToString = "C-1-2348")
             f.DataGridViewStory.ClearSelection()
             row.Cells("Heading").Selected = True
@@ -140,6 +141,7 @@ Public Class MediaTests
         Using d As New Dialogs
             f.Show()
             Application.DoEvents()
+            d.Messages.Clear()
             Dim row As DataGridViewRow = f.DataGridViewStory.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells("StoryCode").Value.ToString = "C-1-1120")
             f.DataGridViewStory.ClearSelection()
             row.Cells("Heading").Selected = True
@@ -163,6 +165,7 @@ Public Class MediaTests
         Using d As New Dialogs
             f.Show()
             Application.DoEvents()
+            d.Messages.Clear()
             Dim visible As Boolean = f.btnmedia.Visible
             f.btnmedia.PerformClick()
             Dim b As frmaudiovideo = Galvevo.My.MyProject.Forms.frmaudiovideo

@@ -501,13 +501,15 @@ Public Class PictureTests
         Dim a As Attachpicture = Galvevo.My.MyProject.Forms.Attachpicture
         Dim t As attachPictoStory = Nothing
         Try
+            ' As the story editor opens it (editor.13.vb ToolStripButton13): browse enabled.
+            a.Cmdremovepic.Enabled = True
+            a.Btnbrowse.Enabled = True
             a.Show()
             Application.DoEvents()
             a.Btnbrowse.PerformClick()
             t = Galvevo.My.MyProject.Forms.attachPictoStory
             Application.DoEvents()
             Dim i As Integer = -1
-            Assert.True(False, "vis=" & a.Visible & " tvis=" & t.Visible & " rows=" & t.DgvScannedPic.Rows.Count & " sql=" & CStr(GetType(attachPictoStory).GetField("sqll", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(t)))
             For Each r As DataGridViewRow In t.DgvScannedPic.Rows
                 If CStr(r.Cells("filepath").Value) = photo Then i = r.Index
             Next
@@ -515,6 +517,7 @@ Public Class PictureTests
             Using m As New Messages
                 t.BtnAttach.PerformClick()
                 Assert.Equal(New List(Of String) From {"Sorry, you have not select any picture"}, m.Texts)
+                m.Texts.Clear()
                 t.DgvScannedPic.Rows(i).Cells(0).Value = True
                 t.BtnAttach.PerformClick()
                 Assert.Empty(m.Texts)
@@ -524,6 +527,39 @@ Public Class PictureTests
         Finally
             If t IsNot Nothing Then t.Dispose()
             a.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Send_to_workflow_pulls_an_agency_photo_into_the_register_once()
+        Dim agency As String = "GALVEVO\AGENCY\CENTERSTORIES\" & Date.Now.AddHours(-Module1.definetime1).ToString("ddMMyy") & "\A_" & Guid.NewGuid().ToString("N").Substring(0, 8).ToUpper() & ".JPG"
+        Module1.conn.getqueryresult("insert into photoinfo_agency (photocode,filepath,caption,filesize,format,deskcode,photodate,employeecode,source,sourcecode,converted,toscanner,scanned,languagecode) values (1,@p0,'Agency caption','1 MB','JPG','1',now(),'E001','Agency','1','1','0','0','1')", agency)
+        MakeFiles(agency)
+        Dim f As Deskinchargeform = OpenPictureView()
+        Try
+            f.cmdcenter.SelectedItem = "Agency"
+            Assert.Equal("Agencyphoto", f.cmddesk.Text)
+            f.Refresh.PerformClick()
+            Using m As New Messages
+                Tick(f.DataGridViewPicture, agency)
+                f.TSMenuworkflow.PerformClick()
+                Assert.Equal(New List(Of String) From {"Picture send successfully"}, m.Texts)
+                m.Texts.Clear()
+                Dim r As DataTable = Rows("select filepath, caption, deskcode, source from photoinfo where agencypath=@p0", agency)
+                Assert.Equal(1, r.Rows.Count)
+                Assert.Equal("Agency caption", r.Rows(0)("caption").ToString())
+                Assert.Equal("Center", r.Rows(0)("source").ToString())
+                Assert.True(IO.File.Exists(ServerFile(r.Rows(0)("filepath").ToString())))
+                ' The same photo a second time is refused.
+                Tick(f.DataGridViewPicture, agency)
+                f.TSMenuworkflow.PerformClick()
+                Assert.Equal(New List(Of String) From {"This Picture Already Pulled..Please Check Version Detail.."}, m.Texts)
+                m.Texts.Clear()
+                f.TSMenuworkflow.PerformClick()
+                Assert.Equal(New List(Of String) From {"Kindly select the picture first"}, m.Texts)
+            End Using
+        Finally
+            f.Dispose()
         End Try
     End Sub
 
@@ -600,6 +636,48 @@ Public Class PictureTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub Photo_manager_sends_the_ticked_photo_to_the_scanner()
+        Dim photo As String = NewPhoto("Photo manager scanner photo")
+        LoginAdmin()
+        Dim f As frmImage = Galvevo.My.MyProject.Forms.frmImage
+        Try
+            f.Show()
+            Application.DoEvents()
+            Tick(f.DataGridViewPicture, photo)
+            f.comcolunm.Text = "4"
+            f.Scaner.PerformClick()
+            Assert.Equal("4", Rows("select col from storypictures where path=@p0", photo).Rows(0)(0).ToString())
+            Assert.Equal("Assigned", CStr(f.DataGridViewPicture.Rows(RowOf(f.DataGridViewPicture, photo)).Cells("Status").Value))
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Photo_manager_transfer_moves_the_ticked_photo_and_refreshes_its_list()
+        Dim photo As String = NewPhoto("Photo manager transfer photo")
+        LoginAdmin()
+        Dim f As frmImage = Galvevo.My.MyProject.Forms.frmImage
+        Try
+            f.Show()
+            Application.DoEvents()
+            Using m As New Messages
+                f.Transfer.PerformClick()
+                Assert.Equal(New List(Of String) From {"Select a valid picture to transfer"}, m.Texts)
+            End Using
+            Tick(f.DataGridViewPicture, photo)
+            f.Transfer.PerformClick()
+            Dim d As frmSelectdesk = Galvevo.My.MyProject.Forms.frmSelectdesk
+            d.cmbdesk.SelectedIndex = d.cmbdesk.FindStringExact("National")
+            d.btntransfer.PerformClick()
+            Assert.Equal("2", Rows("select deskcode from photoinfo where filepath=@p0", photo).Rows(0)(0).ToString())
+            Assert.Equal(-1, RowOf(f.DataGridViewPicture, photo))
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
+
     ' ---------------------------------------------------------------- libraries
 
     <Fact>
@@ -619,6 +697,14 @@ Public Class PictureTests
                 names.Add(Path.GetFileName(CStr(r.Cells("Filename").Value).Replace("\", "/")))
             Next
             Assert.Contains("WATER_TANK_01.JPG", names)
+            ' Selecting a row shows its caption.
+            Using m As New Messages
+                p.DataGridViewPicture.ClearSelection()
+                p.DataGridViewPicture.CurrentCell = p.DataGridViewPicture.Rows(names.IndexOf("WATER_TANK_01.JPG")).Cells(2)
+                Application.DoEvents()
+                Assert.Empty(m.Texts)
+            End Using
+            Assert.Equal("New overhead tank in the eastern wards", p.txtcaption.Text)
         Finally
             If p IsNot Nothing Then p.Dispose()
             f.Dispose()
