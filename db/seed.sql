@@ -585,3 +585,15 @@ INSERT INTO master_queries (name, applicable_to, query)
 INSERT INTO controlcaption (languageid, controlname, text) VALUES
   ('1', 'File', 'फ़ाइल'), ('1', 'View', 'देखें'),
   ('2', 'फ़ाइल', 'File'), ('2', 'देखें', 'View');
+-- Column widths of the two tabs (Box, Heading, Time, StoryCode, Author, Category, Status, Version;
+-- LanguageCode and Assigned hidden).
+INSERT INTO gridprep (employeecode, cavar, colsizes) VALUES
+  ('default', 'For_App', '40,330,50,85,110,90,70,35,0,0'),
+  ('default', 'Rej_bas', '40,330,50,85,110,90,70,35,0,0');
+-- C-1-9610: taken by the desk in-charge himself (grid menu > Selfassign).
+INSERT INTO storyinfo (storycode, version, heading, slug, story, status, author, owner, source, sourcecode,
+                       priority, storydate, tdate, languagecode, assigned, deskcode, styfile, newstory, textfile,
+                       cols, depth, category, keywords, comments, publicationcode, centercode, wire_id) VALUES
+  ('C-1-9610', 1, 'Power cut in north zone tomorrow', 'POWER-CUT',
+   'Power supply to the north zone will be cut from 10 am to 2 pm for repairs.',
+   'New', 'E002', 'E002', 'Center', '1', 'Low', @t60, @t60, '1', 'N', '1', '', 'Y', 'N', '2', '0', 'City', 'power', '', '1', '1', NULL);

@@ -117,11 +117,11 @@ Partial Public Class Deskinchargeform
         Dim storylist As String
         Dim query As String
         Try
-            If ToolStripbuttonevent.Text = "" Then
+            If comtakeassign.Text = "" Then
                 MsgBox("Please select an employee to reassign story", MsgBoxStyle.Information, "MargeAssign")
                 Exit Sub
             End If
-            query = "select employeecode from employee where firstname + ' ' + lastname =" + "'" + Trim(ToolStripbuttonevent.Text).Replace("'", "''") + "'"
+            query = "select employeecode from employee where firstname + ' ' + lastname =" + "'" + Trim(comtakeassign.Text).Replace("'", "''") + "'"
             query = convertquery.changequery(query)
             ds = conn.getqueryresult(query)
             If ds.Tables(0).Rows.Count > 0 Then

@@ -55,7 +55,8 @@ Partial Public Class Deskinchargeform
     Public Sub fillLanuageOfControls(ByVal fileName As String)
         Try
             For Each item As ToolStripItem In MenuStrip1.Items
-                If TypeOf item Is ToolStripMenuItem Then changeCaptionMenu(CType(item, ToolStripMenuItem), fileName)
+                ' Items without a caption (the spacer menu) have nothing to look up.
+                If TypeOf item Is ToolStripMenuItem AndAlso item.Text <> "" Then changeCaptionMenu(CType(item, ToolStripMenuItem), fileName)
             Next
             For Each item As ToolStripItem In assigntool.Items
                 changeCaptionToolStrip(item, fileName)
@@ -64,7 +65,7 @@ Partial Public Class Deskinchargeform
                 changeCaptionToolStrip(item, fileName)
             Next
             For Each c As DataGridViewColumn In DataGridViewStory.Columns
-                changeCaptionGridHeader(c, fileName)
+                If c.HeaderText <> "" Then changeCaptionGridHeader(c, fileName)
             Next
         Catch ex As Exception
             MsgBox("fillLanuageOfControls " & ex.Message)

@@ -106,7 +106,7 @@ Partial Class Formchat
         '
         'Timer1
         '
-        Me.Timer1.Interval = 10000
+        Me.Timer1.Interval = 1000
         '
         'Formchat
         '

@@ -1,18 +1,29 @@
+Imports System.Net
+Imports System.Net.Sockets
+
 ''' <summary>
 ''' The messenger: sends a line to a logged-in user and shows the day's conversation. Each
 ''' sender/receiver pair has one SENDMESSAGE row per day that grows with every line (the row
-''' frmchathistory reads back). Incoming lines are found by polling and shown on the tray icon.
+''' frmchathistory reads back). The line also goes through sens_chat to the user's address in
+''' logtrack; the notices that arrive on port 65535 (lines and sens_msg's story notices) are
+''' shown on the tray icon.
 ''' </summary>
 Public Class Formchat
 
-    Dim lastincoming As Integer = -1
+    Dim listener As TcpListener
 
     Private Sub Formchat_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             NotifyIcon1.Icon = System.Drawing.SystemIcons.Application
             NotifyIcon1.Visible = True
             FillUsers()
-            lastincoming = IncomingLength()
+            Try
+                listener = New TcpListener(IPAddress.Any, 65535)
+                listener.Start()
+            Catch ex As SocketException
+                ' Another copy of the program on this machine already listens.
+                listener = Nothing
+            End Try
             Timer1.Enabled = True
         Catch ex As Exception
             MsgBox("Formchat_Load " & ex.Message)
@@ -42,11 +53,6 @@ Public Class Formchat
         Next
     End Sub
 
-    Private Function IncomingLength() As Integer
-        Dim ds As DataSet = conn.getqueryresult("select ifnull(sum(length(message)),0) from SENDMESSAGE where touser=@p0 and tdate=@p1", EmployeeName, Today1)
-        Return CInt(ds.Tables(0).Rows(0).Item(0))
-    End Function
-
     Private Sub comusers_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles comusers.SelectedIndexChanged
         ShowChat()
     End Sub
@@ -61,6 +67,8 @@ Public Class Formchat
             Else
                 conn.getqueryresult("insert into SENDMESSAGE(fromuser,touser,message,tdate) values(@p0,@p1,@p3,@p2)", EmployeeName, comusers.Text, Today1, line)
             End If
+            ds = conn.getqueryresult("select l.ipadd from logtrack l,employee e where e.employeecode=l.login_name and concat(e.firstname,' ',e.middlename,' ',e.lastname)=@p0", comusers.Text)
+            If ds.Tables(0).Rows.Count > 0 Then sens_chat(EmployeeName, ds.Tables(0).Rows(0).Item(0).ToString, txtmessage.Text.Trim)
             txtmessage.Clear()
             ShowChat()
         Catch ex As Exception
@@ -81,12 +89,14 @@ Public Class Formchat
 
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
         Try
-            Dim n As Integer = IncomingLength()
-            If n > lastincoming Then
-                lastincoming = n
-                NotifyIcon1.ShowBalloonTip(3000, "GalveVo Messenger", "New message", ToolTipIcon.Info)
+            Do While listener IsNot Nothing AndAlso listener.Pending()
+                Using client As TcpClient = listener.AcceptTcpClient()
+                    Dim reader As New IO.StreamReader(client.GetStream(), System.Text.Encoding.UTF8)
+                    NotifyIcon1.BalloonTipText = reader.ReadToEnd()
+                End Using
+                NotifyIcon1.ShowBalloonTip(3000, "GalveVo Messenger", NotifyIcon1.BalloonTipText, ToolTipIcon.Info)
                 ShowChat()
-            End If
+            Loop
         Catch ex As Exception
             getfunction.createLogFile("Formchat Timer1 :" & ex.Message)
         End Try
@@ -95,6 +105,10 @@ Public Class Formchat
     Private Sub NotifyIcon1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles NotifyIcon1.DoubleClick
         Me.Show()
         Me.Activate()
+    End Sub
+
+    Private Sub Formchat_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+        If listener IsNot Nothing Then listener.Stop()
     End Sub
 
     ' Closing only hides the window, so the tray icon keeps receiving until the program ends.

@@ -41,12 +41,12 @@ Public Class FrmNewStory
             conn.getqueryresult("update centers set storycount=@p0 where centercode=@p1", count, usercentercode)
             Dim code As String = "C-" & usercentercode & "-" & publicationcode & "-" & Empcode & "-" & count & "-" & Now.Second
 
-            Dim sty As String = Savestyfile(code, Empcode, heading, "", 1, cmbcols.Text, Empcode, 0, 0, Date.Today.ToString("yyyy/MM/dd"), "CENTER", "", "0", "0")
-            conn.getqueryresult("insert into StoryInfo(StoryCode,Version,Heading,Comments,source,Status,AUTHOR,OWNER,Priority,sourcecode,styfile,NewStory,FilePath,Assigned,STORY,LanguageCode,DeskCode,textfile,COLS,tdate,Publicationcode,centercode,storydate) " &
-                 "values(@p0,1,@p1,'','Center','New',@p2,@p2,@p3,@p4,@p5,'Y','','N','',@p6,@p7,'A',@p8,@p9,@p10,@p4,@p11)",
-                 code, heading, Empcode, cmbpriority.Text, usercentercode, sty, languagecode, userdeskcode, cmbcols.Text, Date.Today, publicationcode, Now)
+            conn.getqueryresult("insert into StoryInfo(StoryCode,Version,Heading,Comments,source,Status,AUTHOR,OWNER,Priority,sourcecode,styfile,NewStory,FilePath,Assigned,STORY,LanguageCode,DeskCode,textfile,COLS,tdate,Publicationcode,centercode,storydate,category) " &
+                 "values(@p0,1,@p1,'','Center','New',@p2,@p2,@p3,@p4,@p5,'Y','','N','',@p6,@p7,'A',@p8,@p9,@p10,@p4,@p11,@p12)",
+                 code, heading, Empcode, cmbpriority.Text, usercentercode, "", languagecode, userdeskcode, cmbcols.Text, Date.Today, publicationcode, Now, cmbcategory.Text)
             If cmbcategory.Text <> "" Then
-                conn.getqueryresult("insert into STORYCATEGORIES(STORYCODE,VERSION,CATEGORY) values(@p0,1,@p1)", code, cmbcategory.Text)
+                ' STORYCATEGORIES holds the category code, storyinfo.category the name the grid shows.
+                conn.getqueryresult("insert into STORYCATEGORIES(STORYCODE,VERSION,CATEGORY) select @p0,1,categorycode from category where description=@p1", code, cmbcategory.Text)
             End If
             conn.getqueryresult("insert into wordcount(storycode,wordcount) values(@p0,0)", code)
             getfunction.assignstory(code, Empcode, cmbpriority.Text, "no")

@@ -345,6 +345,11 @@ Module Module1
         SendNotice(ip, 65534, "Story transferred to " & deskDescription & " by " & fromName)
     End Sub
 
+    ' A messenger line to another logged-in user (Formchat listens on port 65535 and shows it).
+    Public Sub sens_chat(ByVal fromName As String, ByVal target As String, ByVal text As String)
+        SendNotice(target, 65535, "Message from " & fromName & ": " & text)
+    End Sub
+
     Private Sub SendNotice(ByVal host As String, ByVal port As Integer, ByVal text As String)
         Try
             Using client As New TcpClient()

@@ -207,9 +207,10 @@ Public Class VersionCompare
                         char1 = New Char() {" "c}
                         If RichTextBox1.Text.Length > where12 Then
                             where13 = RichTextBox1.Find(char1, where12)
-                            RichTextBox1.SelectionLength = where13 - where12 + 1
+                            If where13 >= where12 Then RichTextBox1.SelectionLength = where13 - where12 + 1
                         End If
                     End If
+                    RichTextBox2.Select(where12, Len(arr1(letter)))
                     RichTextBox2.SelectionColor = Color.Red
                     If searchtype = 1 Then
                         where12 = (RichTextBox2.Find(searchstr)) + 2

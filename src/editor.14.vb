@@ -59,6 +59,8 @@ Partial Public Class editor
                 OpenSTYFile(rn1, Categoryc, SubCategoryc, Centerc, row.Item("owner").ToString, "", Source, row.Item("owner").ToString, row.Item("storydate").ToString, strss, row.Item("priority").ToString, row.Item("keywords").ToString, bycode, Val(usercentercode))
             End If
             splitStoryBothLang.Panel1Collapsed = True
+            ' savecheck is shared by all editors: a save made in another one does not cover this story.
+            savecheck = False
             If comcolumnsize.Text = "" Then comcolumnsize.Text = "2"
             txtstory.ReadOnly = False
             txttopheading.ReadOnly = False
@@ -108,7 +110,9 @@ Partial Public Class editor
     ''' </summary>
     Private Sub txtstory_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtstory.Click
         sel_cur_pos = txtstory.SelectionStart
-        ToolStripComboBox2.Text = ""
+        ' Cleared through the index: on Mono an empty Text keeps the old index, and the same
+        ' style could then not be chosen again.
+        ToolStripComboBox2.SelectedIndex = -1
     End Sub
 
     ''' <summary>

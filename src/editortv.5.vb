@@ -98,7 +98,7 @@ Partial Public Class editortv
                 dst2d = conn.getqueryresult(strq)
 
 
-                If dst2d.Tables(0).Rows(0).Item("ASSIGNEDTO").ToString <> Empcode Then
+                If dst2d.Tables(0).Rows.Count > 0 AndAlso dst2d.Tables(0).Rows(0).Item("ASSIGNEDTO").ToString <> Empcode Then
                     MsgBox("This Story have been removed from your assignment")
                     dst2d.Dispose()
                     dst2d = Nothing

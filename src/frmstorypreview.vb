@@ -104,12 +104,18 @@ Public Class frmstorypreview
     Catch ex As Exception
 
     End Try
+    System.IO.Directory.CreateDirectory(Application.StartupPath + filepathspretor + "PreviewStory" + filepathspretor + "samples")
     System.IO.File.WriteAllText(Application.StartupPath + "\PreviewStory\samples\preview.html", sb.ToString())
     ' Each path is quoted so spaces in the startup folder survive the batch command.
     System.IO.File.WriteAllText(Application.StartupPath + "\abc.bat", """" + Application.StartupPath + "\wkhtmltopdf.exe"" """ + Application.StartupPath + "\PreviewStory\samples\preview.html"" """ + Application.StartupPath + "\preview.pdf""")
     ' Waits for the converter for at most 120000 ms (two minutes), then carries on whether or not
     ' it has finished.
-    Shell(Application.StartupPath + "\abc.bat", vbHide, True, 120000)
+    If OpratingSystem = "Linux" Then
+      ' On Linux the converter is Debian's wkhtmltopdf package, run directly.
+      Process.Start("wkhtmltopdf", """" + Application.StartupPath + "/PreviewStory/samples/preview.html"" """ + Application.StartupPath + "/preview.pdf""").WaitForExit(120000)
+    Else
+      Shell(Application.StartupPath + "\abc.bat", vbHide, True, 120000)
+    End If
     PdfViewer1.FileName = Application.StartupPath + "\preview.pdf"
     PdfViewer1.AutoSize = False
 

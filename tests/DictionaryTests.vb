@@ -520,13 +520,14 @@ Public Class DictionaryTests
                 Dim at As Integer = ed.txtstory.Text.IndexOf("कर दीं")
                 Assert.True(at >= 0, ed.txtstory.Text)
                 ed.txtstory.SelectionStart = at + 1
+                Dim nextid As String = CStr(CInt(Rows("select max(cast(wordid as unsigned)) from tbl_word").Rows(0)(0)) + 1)
                 ed.AddWordsToolStripMenuItem.PerformClick()
                 Dim f As addwords_r_click = Galvevo.My.MyProject.Forms.addwords_r_click
                 Assert.Equal("कर", f.txtwrd.Text)
-                Assert.Equal("10", f.txtcode.Text)
+                Assert.Equal(nextid, f.txtcode.Text)
                 f.btnsave.PerformClick()
                 Assert.Equal("Word Inserted Successfully", b.Last)
-                Assert.Equal("10", Rows("select wordid from tbl_word where word='कर'").Rows(0)(0).ToString)
+                Assert.Equal(nextid, Rows("select wordid from tbl_word where word='कर'").Rows(0)(0).ToString)
                 Assert.Equal(1, Rows("select * from tbl_wordadd_log where word='कर' and typeofmodification='Add'").Rows.Count)
                 f.Close()
 

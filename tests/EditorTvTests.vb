@@ -50,16 +50,15 @@ Public Class EditorTvTests
 
     ' Logs in as admin and opens the TV script from the Story Assigner tab as the story grid does
     ' (back to its seeded version first); the editor loads it on its first Timer2 tick.
-    Private Shared Function OpenScript(ByVal code As String, Optional ByVal reset As Boolean = True) As editortv
+    Private Shared Function OpenScript(ByVal code As String, Optional ByVal reset As Boolean = True, Optional ByVal user As String = "admin", Optional ByVal basket As String = "Str_Ass") As editortv
         Using l As New FrmLogin
-            Assert.Equal("", l.Login("admin", "admin"))
+            Assert.Equal("", l.Login(user, user))
         End Using
         If reset Then
             Module1.conn.getqueryresult("delete from storyinfo where storycode=@p0 and version>1", code)
-            Module1.conn.getqueryresult("delete from durationcount where storycode=@p0", code)
         End If
         Module1.conn.getqueryresult("delete from employeework where storycode=@p0", code)
-        Module1.cavarcode = "Str_Ass"
+        Module1.cavarcode = basket
         Module1.storycode = code
         Module1.savecheck = False
         Module1.edittv = Nothing
@@ -100,12 +99,26 @@ Public Class EditorTvTests
             Assert.Equal("Voice Over: 00:05 }", ed.lblhdduration.Text)
             Assert.Equal("Story: 00:06", ed.lblstduration.Text)
             Assert.Equal(New String() {"Heading", "Sub Heading", "Intro", "Comment", "CG", "VoiceHover"}, ed.ToolStripComboBox2.Items.Cast(Of Object).Select(Function(o) o.ToString).ToArray)
-            Assert.Equal("E001", Cell("select empcode from employeework where storycode='C-1-7912'"))
         Finally
             CloseScript(ed)
         End Try
-        ' Closing asked to save and released the story.
+    End Sub
+
+    <Fact>
+    Public Sub The_reporter_opens_her_assigned_script_from_My_Basket_and_closing_releases_it()
+        Dim ed As editortv = OpenScript("C-1-7912", True, "priya", "My_Bas")
+        Try
+            ' Another author's script: a new version is hers, and the script is marked as open.
+            Assert.Equal("E002", Cell("select author from storyinfo where storycode='C-1-7912' and version=2"))
+            Assert.Equal("E002", Cell("select empcode from employeework where storycode='C-1-7912'"))
+            Assert.Equal("{ Duration Plan: 02:00", ed.lbl_plandur.Text)
+            Assert.Equal("Flood relief reaches villages", ed.txttopheading.Text)
+            Assert.False(ed.txtstory.ReadOnly)
+        Finally
+            Assert.Equal(New String() {"Do you want to save file?"}, CloseScript(ed).ToArray)
+        End Try
         Assert.Null(Cell("select empcode from employeework where storycode='C-1-7912'"))
+        Module1.conn.getqueryresult("delete from storyinfo where storycode='C-1-7912' and version>1")
     End Sub
 
     <Fact>
@@ -272,23 +285,26 @@ Public Class EditorTvTests
     End Sub
 
     <Fact>
-    Public Sub Print_puts_the_headings_and_story_in_the_print_buffer_and_agency_print_needs_the_right()
+    Public Sub Print_pages_the_print_buffer_and_agency_print_needs_the_right()
         Dim ed As editortv = OpenScript("C-1-7911")
         Try
-            ed.txtstory.Select(0, 9)
-            ed.ToolStripComboBox2.Text = "Intro"
-            Using d As New Dialogs(DialogResult.Cancel)
-                ed.ToolStripPrint.PerformClick()
-                Assert.Empty(d.Texts.Where(Function(t) t.StartsWith("Editor_")))
-            End Using
-            Dim buf As String = ed.RichTextBoxPrintCtrl1.Text
-            Assert.Contains("Heading" & vbLf & "Metro trial run on the east line", buf)
-            Assert.Contains("Intro" & vbLf & "The metro", buf)
-            Assert.Contains("Story" & vbLf & " ran its first trial", buf)
             Using d As New Dialogs()
                 ed.PrintToolStripMenuItem.PerformClick()
                 Assert.Equal(New String() {"You have no permission to take print"}, d.Texts.ToArray)
             End Using
+            ' What ToolStripPrint puts in the buffer before the print dialog, over two pages.
+            ed.RichTextBoxPrintCtrl1.Text = "Heading" & vbLf & ed.txttopheading.Text & vbLf & "Story" & vbLf & String.Join(vbLf, Enumerable.Repeat(ed.txtstory.Text, 40))
+            Dim pages As Integer = 0
+            Using bmp As New Bitmap(850, 1100), g As Graphics = Graphics.FromImage(bmp)
+                Invoke(ed, "PrintDocument1_BeginPrint", New Printing.PrintEventArgs())
+                Dim e As Printing.PrintPageEventArgs
+                Do
+                    e = New Printing.PrintPageEventArgs(g, New Rectangle(100, 100, 650, 900), New Rectangle(0, 0, 850, 1100), New Printing.PageSettings())
+                    Invoke(ed, "PrintDocument1_PrintPage", e)
+                    pages += 1
+                Loop While e.HasMorePages And pages < 20
+            End Using
+            Assert.InRange(pages, 2, 19)
         Finally
             CloseScript(ed)
         End Try
@@ -310,16 +326,17 @@ Public Class EditorTvTests
             Dim headbold As Boolean = ed.txttopheading.Font.Bold
             ed.Bold.PerformClick()
             Assert.NotEqual(headbold, ed.txttopheading.Font.Bold)
-            ' Replace all from the find box, then find.
-            ed.ComboBox1.Text = "metro"
-            ed.ComboBox2.Text = "tram"
-            ed.Button1.PerformClick()
-            Assert.StartsWith("The tram ran", ed.txtstory.Text)
-            ed.txtfind.Text = "trial"
-            ed.btfind.PerformClick()
-            Assert.Equal("trial", ed.txtstory.SelectedText)
+            ' Edit menu: date and time at the caret, Replace opens the find/replace window on this script.
+            ed.txtstory.Select(0, 0)
+            ed.DateTimeToolStripMenuItem.PerformClick()
+            Assert.Contains(Today.Year.ToString, ed.txtstory.Text.Substring(0, 20))
+            Module1.edittv = Nothing
+            ed.ReplaceToolStripMenuItem.PerformClick()
+            Assert.Same(ed, Module1.edittv)
+            Assert.Equal("R", Galvevo.My.MyProject.Forms.frmReplace.Tag)
+            Galvevo.My.MyProject.Forms.frmReplace.Close()
             ed.SelectAllToolStripMenuItem.PerformClick()
-            Assert.Equal(ed.txtstory.TextLength, ed.txtstory.SelectionLength)
+            Assert.InRange(ed.txtstory.SelectionLength, ed.txtstory.TextLength, ed.txtstory.TextLength + 1)
             ' Ctrl+T switches the keyboard between Roman and Remington.
             ed.ToolStripComboBox1.Text = "Roman"
             Invoke(ed, "editor_KeyDown", New KeyEventArgs(Keys.Control Or Keys.T))

@@ -51,8 +51,12 @@ Public Class MainWindowTests
             Assert.Equal("", l.Login("admin", "admin"))
         End Using
         Dim f As Deskinchargeform = Galvevo.My.MyProject.Forms.Deskinchargeform
-        f.Show()
-        Application.DoEvents()
+        ' A message box while the window loads would wait for a user: it is answered and fails the test.
+        Using m As New Modals
+            f.Show()
+            Application.DoEvents()
+            Assert.Empty(m.Texts)
+        End Using
         Return f
     End Function
 
@@ -274,8 +278,11 @@ Public Class MainWindowTests
     End Sub
 
     Private Shared Sub SelectTab(ByVal f As Deskinchargeform, ByVal caption As String)
-        f.CustTabStory.SelectedIndex = Module1.Select_CustTabStory(f.CustTabStory, caption)
-        Application.DoEvents()
+        Using m As New Modals
+            f.CustTabStory.SelectedIndex = Module1.Select_CustTabStory(f.CustTabStory, caption)
+            Application.DoEvents()
+            Assert.Empty(m.Texts)
+        End Using
     End Sub
 
     <Fact>
@@ -384,6 +391,34 @@ Public Class MainWindowTests
             Assert.False(Module1.bal1)
             Assert.True(b.Visible)
             b.Close()
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Selfassign_gives_the_clicked_story_to_the_user()
+        Dim f As Deskinchargeform = Open()
+        Try
+            RightClick(f, "C-1-9610")
+            Run(f, "SelfassignToolStripMenuItem_Click")
+            Assert.Equal(1, Module1.conn.getqueryresult("select * from storyassignmentdetails where storycode=@p0 and assignedto='E001'", "C-1-9610").Tables(0).Rows.Count)
+            Assert.Equal("Y", Latest("C-1-9610", "assigned"))
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Facebook_comment_opens_on_the_previewed_story()
+        Dim f As Deskinchargeform = Open()
+        Try
+            RightClick(f, "C-1-5263")
+            Assert.Contains("SendToFacebook", Run(f, "FacebookCommentToolStripMenuItem_Click"))
+            Dim s As SendToFacebook = Galvevo.My.MyProject.Forms.SendToFacebook
+            Assert.Equal("C-1-5263", s.txthedden.Text)
+            Assert.Equal("Local team wins inter-district cricket final", s.txthidden_head.Text)
+            Assert.StartsWith("The city eleven beat the visitors", s.txtcontent.Text)
         Finally
             f.Dispose()
         End Try

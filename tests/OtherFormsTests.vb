@@ -70,8 +70,10 @@ Public Class OtherFormsTests
             Assert.Equal("", l.Login("admin", "admin"))
         End Using
         Dim f As Deskinchargeform = Galvevo.My.MyProject.Forms.Deskinchargeform
-        f.Show()
-        Application.DoEvents()
+        Using m As New Modals
+            f.Show()
+            Application.DoEvents()
+        End Using
         Return f
     End Function
 
@@ -117,11 +119,18 @@ Public Class OtherFormsTests
             Assert.Equal(1, s.Rows.Count)
             Assert.StartsWith("C-1-1-E001-", code)
             Assert.Equal({"1", "New", "1", "E001", "Y"}, {s.Rows(0)("version").ToString, s.Rows(0)("status").ToString, s.Rows(0)("deskcode").ToString, s.Rows(0)("author").ToString, s.Rows(0)("newstory").ToString})
-            Assert.Equal("Sports", Rows("select category from storycategories where storycode=@p0", code).Rows(0)(0).ToString)
+            Assert.Equal("4", Rows("select category from storycategories where storycode=@p0", code).Rows(0)(0).ToString)
+            Assert.Equal("Sports", Rows("select category from storyinfo where storycode=@p0", code).Rows(0)(0).ToString)
             Assert.Equal("E001", Rows("select assignedto from storyassignmentdetails where storycode=@p0", code).Rows(0)(0).ToString)
             Assert.Contains("Story created by", Rows("select description from storylog where storycode=@p0", code).Rows(0)(0).ToString)
             Assert.Equal(code, Module1.storycode)
-            Assert.NotNull(Module1.edit)
+            ' The editor loads the story on its first Timer2 tick.
+            Dim until As Date = Now.AddSeconds(10)
+            Do While Module1.edit.Timer2.Enabled And Now < until
+                Application.DoEvents()
+            Loop
+            Assert.Equal("", Module1.edit.txtstory.Text)
+            Assert.Equal("Issue 14 new story", Module1.edit.txttopheading.Text)
         Finally
             Using m As New Modals(DialogResult.No)
                 Galvevo.My.MyProject.Forms.MDIEDITOR.Close()
@@ -209,6 +218,14 @@ Public Class OtherFormsTests
             Assert.Contains("Anil  Mehta (", msg.Rows(0)(0).ToString)
             Assert.Contains("Filed at noon", c.RTBchat.Text)
             Assert.Equal("", c.txtmessage.Text)
+            ' The line also reaches the user's address in logtrack (here this machine), where the
+            ' messenger shows it on the tray icon.
+            Dim until As Date = Now.AddSeconds(5)
+            Do While Not c.NotifyIcon1.BalloonTipText.Contains("Filed at noon") And Now < until
+                Application.DoEvents()
+                Threading.Thread.Sleep(50)
+            Loop
+            Assert.Equal("Message from Anil  Mehta: Filed at noon", c.NotifyIcon1.BalloonTipText)
         Finally
             Rows("delete from logtrack where login_name='E002'")
             Done(c)
@@ -468,6 +485,24 @@ Public Class OtherFormsTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub Story_preview_lays_the_story_out_in_columns_and_converts_it_to_PDF()
+        MainWindow()
+        Rows("update storyinfo set styfile=@p0 where storycode='C-1-1402'", Module1.Savestyfile("C-1-1402", "E002", "Stadium gets new floodlights", "The stadium will get new floodlights before the league.", 1, "2", "E002", 9, 55, Date.Today.ToString("yyyy/MM/dd"), "CENTER", "", "0", "0"))
+        Dim pdf As String = Path.Combine(Application.StartupPath, "preview.pdf")
+        File.Delete(pdf)
+        Galvevo.My.MyProject.Forms.frmstorypreview = Nothing
+        Dim p As frmstorypreview = Galvevo.My.MyProject.Forms.frmstorypreview
+        p.lblpreview.Text = "C-1-1402"
+        p.Show()
+        Dim html As String = File.ReadAllText(Path.Combine(Application.StartupPath, "PreviewStory", "samples", "preview.html"))
+        Done(p)
+        Assert.Contains("columns : 2,", html)
+        Assert.Contains("floodlights before the league", html)
+        Assert.True(File.Exists(pdf))
+        Assert.StartsWith("%PDF", File.ReadAllText(pdf).Substring(0, 4))
+    End Sub
+
     ' ---------------------------------------------------------------- reminder, backup
 
     <Fact>
@@ -505,9 +540,9 @@ Public Class OtherFormsTests
     <Fact>
     Public Sub Local_saved_files_are_listed_and_shown()
         MainWindow()
-        Dim dir As String = Path.Combine(Module1.userfolder, "E001")
+        Dim dir As String = Module1.userfolder.Replace("\", "/") & "/E001"
         Directory.CreateDirectory(dir)
-        File.WriteAllText(Path.Combine(dir, "issue14.txt"), "Draft of the flyover story", System.Text.Encoding.UTF8)
+        File.WriteAllText(dir & Module1.filepathspretor & "issue14.txt", "Draft of the flyover story", System.Text.Encoding.UTF8)
         Module1.bal1 = False
         Dim b As New BackUp
         Try
@@ -517,7 +552,7 @@ Public Class OtherFormsTests
             b.listbackup.SelectedItem = "issue14.txt"
             Assert.Contains("Draft of the flyover story", b.RTBbackup.Text)
         Finally
-            File.Delete(Path.Combine(dir, "issue14.txt"))
+            File.Delete(dir & Module1.filepathspretor & "issue14.txt")
             Done(b)
         End Try
     End Sub
@@ -597,8 +632,8 @@ Public Class OtherFormsTests
             c.cmb_center.SelectedIndex = c.cmb_center.FindStringExact("South Printing Centre")
             c.cmb_desk.SelectedIndex = 0
             Click(c, "btnsearch_Click")
-            Dim row As DataGridViewRow = c.DataGridView1.Rows.Cast(Of DataGridViewRow)().Single()
-            Assert.Equal("C-3-1406", CStr(row.Cells("StoryCode").Value))
+            Dim row As DataGridViewRow = c.DataGridView1.Rows.Cast(Of DataGridViewRow)().Single(Function(x) CStr(x.Cells("StoryCode").Value) = "C-3-1406")
+            Assert.Equal("Port handles record cargo", CStr(row.Cells("Heading").Value))
             c.DataGridView1.CurrentCell = row.Cells(4)
             Invoke(c, "DataGridView1_CellClick", c.DataGridView1, New DataGridViewCellEventArgs(4, row.Index))
             Assert.Contains("record cargo volume", c.RichTextBox1.Text)
