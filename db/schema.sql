@@ -823,7 +823,7 @@ CREATE TABLE `tbl_uni_referredword` (
 
 CREATE TABLE `tbl_word` (
   `word` text,
-  `wordid` varchar(255)
+  `wordid` int
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
 CREATE TABLE `tbl_wordadd_log` (

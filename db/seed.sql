@@ -488,9 +488,10 @@ INSERT INTO savesearch (empcode, application, deskcode, searchrefrence, serchcat
 
 -- issue 14: main window's other forms (story tools, sending, chat, preferences)
 -- C-1-1401: two versions, a log and comments (story log, versions, compare, comments; read only).
--- C-1-1402: category change; C-1-1403: move to another date; C-1-1404: comment save;
--- C-1-1405: send to another centre (centre 3 is a printing centre); C-1-1406: pulled from centre 3.
--- Publication 2 with its default desk 3 (change publication); a chat of today and a news-list item.
+-- C-1-1402: category change, preview; C-1-1403: move to another date; C-1-1404: comment save;
+-- C-1-1405: send to another centre (centre 3 is a printing centre); C-3-1406: a story of centre 3 (pulled).
+-- Publication 2 with its default desk 3 (change publication); a chat of today, a news-list item,
+-- and C-1-1401 sent to centre 3 (transmission report).
 INSERT INTO centers (centercode, description, parentcentercode, isprintingcenter, storycount) VALUES
   ('3', 'South Printing Centre', '1', 1, 0);
 INSERT INTO publication (id, publication, agencylanguages, desks, languagecode, magazine_workflow) VALUES
@@ -597,3 +598,34 @@ INSERT INTO storyinfo (storycode, version, heading, slug, story, status, author,
   ('C-1-9610', 1, 'Power cut in north zone tomorrow', 'POWER-CUT',
    'Power supply to the north zone will be cut from 10 am to 2 pm for repairs.',
    'New', 'E002', 'E002', 'Center', '1', 'Low', @t60, @t60, '1', 'N', '1', '', 'Y', 'N', '2', '0', 'City', 'power', '', '1', '1', NULL);
+
+-- issue 11: pages (page manager, page preview, full previews, ad plan)
+-- The desk in-charge has the Page Preview basket (Options menu item, opens the page manager;
+-- it also shows the "Page Progress" button). The page manager's date is tomorrow (from 04:00):
+-- its thumbnails are the previews of the day before (today), its full preview (double-click)
+-- reads the previews of the date itself (tomorrow), and the ad dummies are for the date.
+-- Preview paths are relative to the program folder (server folder); the images are not in git
+-- (the tests make them).
+INSERT INTO permissioncavar (applicable_to, shortname, cavarname, priorty) VALUES
+  ('1', 'Page_prev', 'Page Preview', 10);
+INSERT INTO pagepreview (pageno, editioncode, previewdate, previewimagepath) VALUES
+  (1, '1', CURDATE() + INTERVAL 10 HOUR, 'server/GALVEVO/PAGES/CTY01.jpg'),
+  (2, '1', CURDATE() + INTERVAL 11 HOUR, 'server/GALVEVO/PAGES/CTY02.jpg'),
+  (1, '1', CURDATE() + INTERVAL 1 DAY + INTERVAL 10 HOUR, 'server/GALVEVO/PAGES/CTY01.jpg'),
+  (2, '1', CURDATE() + INTERVAL 1 DAY + INTERVAL 11 HOUR, 'server/GALVEVO/PAGES/CTY02.jpg');
+-- Page 1 is out (green); page 2 is taken up on machine MAC-07 and still under process.
+INSERT INTO tbl_pageout (editioncode, empcode, filename, pagedate, pageno) VALUES
+  ('1', 'E001', 'CTY01.eps', CURDATE() + INTERVAL 12 HOUR, '1');
+INSERT INTO pagerelease (pageno, eduorsupcode, employeecode, machine, pagedate, pagestarttime, userid) VALUES
+  (1, '1', 'E001', 'MAC-03', CURDATE(), CURDATE() + INTERVAL 9 HOUR, 'E001'),
+  (2, '1', 'E002', 'MAC-07', CURDATE(), CURDATE() + INTERVAL 10 HOUR, 'E002');
+-- Ad dummies of the City Edition (short name CTY) for tomorrow: page 1 released in version 2 with
+-- one ad image (Mixed), page 2 received only (Editorial).
+INSERT INTO ad_ppi_info_multiple (status, pagedate, editionname, pageno, pagetitle, receivetime, releasedby, releasetime, version) VALUES
+  ('Received', CURDATE() + INTERVAL 1 DAY, 'CTY', '1', 'Front Page', CURDATE() + INTERVAL 8 HOUR, NULL, NULL, 1),
+  ('Released', CURDATE() + INTERVAL 1 DAY, 'CTY', '1', 'Front Page', CURDATE() + INTERVAL 9 HOUR, 'Anil Mehta', CURDATE() + INTERVAL 13 HOUR, 2),
+  ('Received', CURDATE() + INTERVAL 1 DAY, 'CTY', '2', 'City', CURDATE() + INTERVAL 8 HOUR, NULL, NULL, 1);
+INSERT INTO ad_ppi_info_image_multiple (editionname, pagedate, pageno, version) VALUES
+  ('CTY', CURDATE() + INTERVAL 1 DAY, '1', 2);
+INSERT INTO ad_edit_comparison (ad_space, editing_space, editioncode, page_date, pageno) VALUES
+  ('40', '60', 'CTY', CURDATE() + INTERVAL 1 DAY, '1');

@@ -36,9 +36,8 @@ Partial Public Class Deskinchargeform
         Try
             If e.Button = Windows.Forms.MouseButtons.Right And e.RowIndex >= 0 Then
                 rowi = e.RowIndex
-                DataGridViewStory.ClearSelection()
                 If e.ColumnIndex >= 0 Then
-                    DataGridViewStory.Rows(e.RowIndex).Cells(e.ColumnIndex).Selected = True
+                    DataGridViewStory.CurrentCell = DataGridViewStory.Rows(e.RowIndex).Cells(e.ColumnIndex)
                 End If
                 mrow = e.RowIndex
                 storycode = getfunction.getgridval(DataGridViewStory, "Storycode", e.RowIndex)
@@ -162,8 +161,9 @@ Partial Public Class Deskinchargeform
         Frm_Centers_News.Show()
     End Sub
 
-    ' "Page Progress" opens the page manager, as the Page_prev basket does.
+    ' "Page Progress" opens the page preview (the reporter page preview right 'Bi' keeps the button);
+    ' the Page_prev basket itself opens the page manager.
     Private Sub btnpageprogress_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnpageprogress.Click
-        frmpagemanager.Show()
+        frmpagepreview.Show()
     End Sub
 End Class

@@ -91,8 +91,9 @@ Public Class Formchat
         Try
             Do While listener IsNot Nothing AndAlso listener.Pending()
                 Using client As TcpClient = listener.AcceptTcpClient()
-                    Dim reader As New IO.StreamReader(client.GetStream(), System.Text.Encoding.UTF8)
-                    NotifyIcon1.BalloonTipText = reader.ReadToEnd()
+                    Using reader As New IO.StreamReader(client.GetStream(), System.Text.Encoding.UTF8)
+                        NotifyIcon1.BalloonTipText = reader.ReadToEnd()
+                    End Using
                 End Using
                 NotifyIcon1.ShowBalloonTip(3000, "GalveVo Messenger", NotifyIcon1.BalloonTipText, ToolTipIcon.Info)
                 ShowChat()

@@ -215,7 +215,7 @@ Module Module1
         HeadingFont = AppSetting("HEADINGFONT", HeadingFont)
         LibraryServer = AppSetting("LibraryServerIP", "127.0.0.1")
         LocalFolder(AppSetting("Dictpath", "dict"))
-        For Each p As String In New String() {MAIN_PATH, Large_Path, Thumb_path, small_path, Processed_Image_path, Semiprocessed_Image_Path, userfolder, AppSetting("Video_path", "GALVEVO\VIDEO"), AppSetting("Video_ThumbPath", "GALVEVO\VIDEO\THUMB"), AppSetting("copyfilepath", "media/")}
+        For Each p As String In New String() {MAIN_PATH, Large_Path, Thumb_path, small_path, Processed_Image_path, Semiprocessed_Image_Path, userfolder, AppSetting("Video_path", "GALVEVO\VIDEO"), AppSetting("Video_ThumbPath", "GALVEVO\VIDEO\THUMB"), AppSetting("copyfilepath", "media/"), AppSetting("AdPreview_path", "GALVEVO\ADPREVIEW")}
             Directory.CreateDirectory(changepath.pathchnage(changepath.Add_ServerName(p)))
         Next
         col = My.Resources.blue_bg

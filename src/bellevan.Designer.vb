@@ -35,7 +35,7 @@ Partial Class bellevan
         Me.WebBrowser1.ScriptErrorsSuppressed = True
         Me.WebBrowser1.Size = New System.Drawing.Size(284, 262)
         Me.WebBrowser1.TabIndex = 0
-        Me.WebBrowser1.Url = New System.Uri("http://10.100.34.92/default/forms/imgHome.asp", System.UriKind.Absolute)
+        Me.WebBrowser1.Url = New System.Uri(System.Configuration.ConfigurationManager.AppSettings("BellevanURL"), System.UriKind.Absolute)
         '
         'bellevan
         '

@@ -33,6 +33,8 @@ Partial Public Class editor
     End Sub
     Private Sub txtstory_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtstory.KeyPress
         Try
+            ' Typed text is not saved yet, so closing asks again.
+            savecheck = False
             Dim asc As Integer
             If ToolStripComboBox1.Text = "Phonatic" Then
                 ' ChrW would treat the mapped value as a Unicode code point. The codes below are

@@ -39,6 +39,7 @@ Public Class frmReplace
         Dim pos As Integer = rtb.Find(txtFind.Text, start, options())
         If pos < 0 And start > 0 Then pos = rtb.Find(txtFind.Text, 0, options())
         If pos < 0 Then Return False
+        rtb.Select(pos, txtFind.Text.Length)
         rtb.Focus()
         Return True
     End Function
@@ -62,6 +63,7 @@ Public Class frmReplace
         Dim count As Integer = 0
         Dim pos As Integer = rtb.Find(txtFind.Text, 0, options())
         Do While pos >= 0
+            rtb.Select(pos, txtFind.Text.Length)
             rtb.SelectedText = txtReplace.Text
             count = count + 1
             If pos + txtReplace.Text.Length >= rtb.TextLength Then Exit Do

@@ -158,13 +158,13 @@ Partial Public Class frmpagemanager
     ''' <summary>
     ''' Shows the advertisement dummy of the same sixteen pages for ad_date: status of the latest
     ''' version in ad_ppi_info_multiple (green when released) and the image found in the folder of
-    ''' the "AdPreview_path" setting as yyyyMMdd\EDSHORTNAME\pageno.JPG.
+    ''' the "AdPreview_path" setting (a server folder) as yyyyMMdd\EDSHORTNAME\pageno.JPG.
     ''' </summary>
     Private Sub show_ad_pages(ByVal edition As String, ByVal pagecode As Integer)
         Dim ds As DataSet
         Dim i, pageno As Integer
         Dim adpath As String
-        Dim adfolder As String = System.Configuration.ConfigurationManager.AppSettings("AdPreview_path")
+        Dim adfolder As String = changepath.pathchnage(changepath.Add_ServerName(AppSetting("AdPreview_path", "GALVEVO\ADPREVIEW")))
         If edition = "" Then edition = Trim(cmbeditions.Text)
         If edition = "" Then Exit Sub
 

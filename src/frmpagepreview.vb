@@ -59,7 +59,7 @@ Public Class frmpagepreview
 
     Private Sub dtpeddate_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpeddate.ValueChanged
         Try
-            If cmbedition.Text = "" Then
+            If cmbedition.Text <> "" Then
                 Call addpage()
             End If
         Catch ex As Exception
@@ -162,7 +162,7 @@ Public Class frmpagepreview
                 DGstory.AllowUserToAddRows = False
                 DGstory.ReadOnly = True
                 DGstory.Columns.Item("Story").Visible = False
-                DGstory.Columns.Item("pic").Visible = False
+                DGstory.Columns.Item("Pic").Visible = False
 
                 For i As Integer = 0 To DGstory.RowCount - 1
                     ' A DBNull path gives "" here, so a story without a picture leaves its cell

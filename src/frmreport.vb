@@ -4,8 +4,8 @@
 ''' </summary>
 Public Class frmreport
 
-    ' frmpagepreview only calls Show, so the report follows its current choice on each activation.
-    Private Sub frmreport_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
+    ' frmpagepreview only calls Show, so the report follows its current choice when it opens and on each activation.
+    Private Sub frmreport_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load, Me.Activated
         Dim edition As String = frmpagepreview.cmbedition.Text
         Dim day As Date = frmpagepreview.dtpeddate.Value.Date
         lbltitle.Text = "Page Report  " & edition & "  " & day.ToString(dformat1)

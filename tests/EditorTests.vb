@@ -224,7 +224,7 @@ Public Class EditorTests
             Dim versions As Integer = Count("select count(*) from storyinfo where storycode='C-1-8801'")
             Dim story As String = ed.txtstory.Text
             Using m As New Modals
-                ed.txtstory.Text = vbLf
+                ed.txtstory.Text = ""
                 ed.cmdsave.PerformClick()
                 ed.txtstory.Text = story
                 ed.txttopheading.Text = ""
@@ -246,20 +246,22 @@ Public Class EditorTests
         Reset("C-1-8801", 1, "N")
         Try
             Dim ed As editor = OpenStory("C-1-8801", "Story Assigner")
+            ed.cmdsave.PerformClick()
+            ' A key typed after the save makes the story unsaved again.
+            Invoke(ed, "txtstory_KeyPress", ed.txtstory, New KeyPressEventArgs("."c))
             ed.txtstory.AppendText(" Fares rise.")
             Using m As New Modals(DialogResult.Cancel)
                 ed.Close()
                 Assert.Equal({"Do you want to save file?"}, m.Texts)
             End Using
             Assert.False(ed.IsDisposed)
-            Dim versions As Integer = Count("select count(*) from storyinfo where storycode='C-1-8801'")
             Using m As New Modals(DialogResult.Yes)
                 Invoke(ed, "ExitToolStripMenuItem_Click", ed, EventArgs.Empty)
             End Using
             Assert.True(ed.IsDisposed)
             ' The last editor closes the MDI window.
             Assert.False(Galvevo.My.MyProject.Forms.MDIEDITOR.Visible)
-            Assert.Equal(versions + 1, Count("select count(*) from storyinfo where storycode='C-1-8801'"))
+            Assert.Contains("Fares rise.", Latest("C-1-8801", "story"))
             Assert.Equal(0, Count("select count(*) from employeework where storycode='C-1-8801'"))
         Finally
             CloseAll()

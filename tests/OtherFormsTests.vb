@@ -82,6 +82,7 @@ Public Class OtherFormsTests
         Dim row As DataGridViewRow = f.DataGridViewStory.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells("StoryCode").Value) = code)
         f.DataGridViewStory.CurrentCell = row.Cells("Heading")
         Application.DoEvents()
+        Assert.Equal(code, Module1.storycode)
     End Sub
 
     Private Shared Function Opened(Of T As Form)() As T
@@ -329,10 +330,10 @@ Public Class OtherFormsTests
 
     <Fact>
     Public Sub Change_publication_takes_its_default_desk_and_back()
-        MainWindow()
+        Dim f As Deskinchargeform = MainWindow()
         Galvevo.My.MyProject.Forms.frm_change_Publication = Nothing
+        Click(f, "toolchnagepub_Click")
         Dim p As frm_change_Publication = Galvevo.My.MyProject.Forms.frm_change_Publication
-        p.Show()
         Try
             p.cmb_pub.SelectedIndex = p.cmb_pub.FindStringExact("Weekly Magazine")
             Click(p, "btnSend_Click")
@@ -349,14 +350,13 @@ Public Class OtherFormsTests
 
     <Fact>
     Public Sub Change_category_sets_category_and_sub_category_and_needs_a_category()
-        MainWindow()
+        Dim f As Deskinchargeform = MainWindow()
+        SelectStory(f, "C-1-1402")
         Galvevo.My.MyProject.Forms.frmchangecategory = Nothing
+        Click(f, "ChangeCategoryToolStripMenuItem_Click")
         Dim c As frmchangecategory = Galvevo.My.MyProject.Forms.frmchangecategory
-        c.txthedden.Text = "C-1-1402"
-        c.txthidden_storycodes.Text = "C-1-1402"
-        c.txthiddenver.Text = "1"
-        c.Show()
         Try
+            Assert.Equal({"C-1-1402", "C-1-1402", "1"}, {c.txthedden.Text, c.txthidden_storycodes.Text, c.txthiddenver.Text})
             Using m As New Modals
                 Click(c, "btnok_Click")
                 Assert.Equal({"Please select the category"}, m.Texts)
@@ -375,11 +375,12 @@ Public Class OtherFormsTests
 
     <Fact>
     Public Sub Move_story_puts_it_and_its_assignment_on_the_chosen_date()
-        MainWindow()
+        Dim f As Deskinchargeform = MainWindow()
+        SelectStory(f, "C-1-1403")
         Galvevo.My.MyProject.Forms.frm_movenextdate = Nothing
+        Click(f, "MToolStripMenuItem_Click")
         Dim m As frm_movenextdate = Galvevo.My.MyProject.Forms.frm_movenextdate
-        m.txtstcode.Text = "C-1-1403"
-        m.Show()
+        Assert.Equal("C-1-1403", m.txtstcode.Text)
         Assert.Equal(Date.Today.AddDays(1), m.dtmove.Value.Date)
         Using b As New Modals
             Click(m, "btnsearch_Click")
@@ -397,7 +398,6 @@ Public Class OtherFormsTests
     Public Sub Story_log_shows_the_log_of_the_selected_story()
         Dim f As Deskinchargeform = MainWindow()
         SelectStory(f, "C-1-1401")
-        Module1.storycode = "C-1-1401"
         Galvevo.My.MyProject.Forms.frmstorylog = Nothing
         Click(f, "StoryLogToolStripMenuItem_Click")
         Dim l As frmstorylog = Galvevo.My.MyProject.Forms.frmstorylog
@@ -428,11 +428,12 @@ Public Class OtherFormsTests
 
     <Fact>
     Public Sub Compare_versions_marks_the_changed_word_and_needs_both_texts()
-        MainWindow()
+        Dim f As Deskinchargeform = MainWindow()
+        SelectStory(f, "C-1-1401")
         Galvevo.My.MyProject.Forms.VersionCompare = Nothing
+        Click(f, "ToolStripMenuItem7_Click")
         Dim c As VersionCompare = Galvevo.My.MyProject.Forms.VersionCompare
-        c.lblstoryCode.Text = "C-1-1401"
-        c.Show()
+        Assert.Equal("C-1-1401", c.lblstoryCode.Text)
         Try
             Using m As New Modals
                 Click(c, "btnok_Click")
@@ -543,10 +544,10 @@ Public Class OtherFormsTests
         Dim dir As String = Module1.userfolder.Replace("\", "/") & "/E001"
         Directory.CreateDirectory(dir)
         File.WriteAllText(dir & Module1.filepathspretor & "issue14.txt", "Draft of the flyover story", System.Text.Encoding.UTF8)
-        Module1.bal1 = False
-        Dim b As New BackUp
+        Galvevo.My.MyProject.Forms.BackUp = Nothing
+        Click(Galvevo.My.MyProject.Forms.Deskinchargeform, "cmdlocalsave_Click")
+        Dim b As BackUp = Galvevo.My.MyProject.Forms.BackUp
         Try
-            b.Show()
             Assert.Equal("Local saved files", b.Text)
             Assert.Contains("issue14.txt", b.listbackup.Items.Cast(Of String)())
             b.listbackup.SelectedItem = "issue14.txt"
@@ -557,15 +558,46 @@ Public Class OtherFormsTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub Backup_lists_the_days_backups_checks_another_date_and_copies_into_the_editor()
+        MainWindow()
+        Dim day As String = If(Now.Hour < 4, Date.Today.AddDays(-1), Date.Today).ToString("ddMMyy")
+        Dim dir As String = Path.Combine(Application.StartupPath, "stybackup", day, "E001")
+        Directory.CreateDirectory(dir)
+        File.WriteAllText(Path.Combine(dir, "issue14.sty"), "Backup of the flyover story", System.Text.Encoding.UTF8)
+        ' As the editor's Backup button opens it.
+        Dim ed As New editor
+        Module1.edit = ed
+        Module1.bal1 = True
+        Dim b As New BackUp
+        Try
+            b.Show()
+            Assert.Equal("Backup", b.Text)
+            b.listbackup.SelectedItem = "issue14.sty"
+            Assert.Contains("Backup of the flyover story", b.RTBbackup.Text)
+            Using m As New Modals
+                b.DTPbackup.Value = Date.Today.AddYears(-5)
+                Assert.Equal({" Sorry,there are no backup available"}, m.Texts)
+            End Using
+            Click(b, "btncopy_Click")
+            Assert.True(b.IsDisposed)
+            Assert.Equal("Backup of the flyover story", ed.txtstory.Text)
+        Finally
+            File.Delete(Path.Combine(dir, "issue14.sty"))
+            Done(b, ed)
+        End Try
+    End Sub
+
     ' ---------------------------------------------------------------- sending to centres, Facebook
 
     <Fact>
     Public Sub Send_to_centre_needs_a_centre_and_copies_the_story_there()
-        MainWindow()
-        Module1.sty_code_for_com = "C-1-1405" : Module1.comm_ver = "1" : Module1.comm_lancod = "1"
-        Dim s As New SendToCenter
+        Dim f As Deskinchargeform = MainWindow()
+        SelectStory(f, "C-1-1405")
+        Galvevo.My.MyProject.Forms.SendToCenter = Nothing
+        Click(f, "ToWebToolStripMenuItem_Click")
+        Dim s As SendToCenter = Galvevo.My.MyProject.Forms.SendToCenter
         Try
-            s.Show()
             Dim centres As List(Of String) = (From n As TreeNode In s.tvcenter.Nodes(0).Nodes Select n.Text).ToList()
             Assert.Equal({"South Printing Centre"}, centres)
             Using m As New Modals
@@ -586,10 +618,11 @@ Public Class OtherFormsTests
 
     <Fact>
     Public Sub Transmission_report_lists_what_the_centre_sent()
-        MainWindow()
-        Dim r As New frm_comm_news
+        Dim f As Deskinchargeform = MainWindow()
+        Galvevo.My.MyProject.Forms.frm_comm_news = Nothing
+        Click(f, "FileTransmisionReportToolStripMenuItem_Click")
+        Dim r As frm_comm_news = Galvevo.My.MyProject.Forms.frm_comm_news
         Try
-            r.Show()
             Click(r, "btnSearch_Click")
             Dim dest As List(Of String) = (From x As DataGridViewRow In r.DataGridView1.Rows Where CStr(x.Cells("Heading").Value) = "Flyover work to finish by June" Select CStr(x.Cells("Destination").Value)).ToList()
             Assert.Equal({"South Printing Centre"}, dest)
@@ -621,10 +654,11 @@ Public Class OtherFormsTests
 
     <Fact>
     Public Sub Centre_stories_are_searched_previewed_and_pulled_into_my_centre()
-        MainWindow()
-        Dim c As New Frm_Centers_News
+        Dim f As Deskinchargeform = MainWindow()
+        Galvevo.My.MyProject.Forms.Frm_Centers_News = Nothing
+        Click(f, "Toolcenterstory_Click")
+        Dim c As Frm_Centers_News = Galvevo.My.MyProject.Forms.Frm_Centers_News
         Try
-            c.Show()
             Using m As New Modals
                 Click(c, "btnsearch_Click")
                 Assert.Equal({"Please select center which you want to search"}, m.Texts)

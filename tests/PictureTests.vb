@@ -163,6 +163,7 @@ Public Class PictureTests
 
     <Fact>
     Public Sub Picture_view_lists_todays_photos_of_the_desk_with_status_and_thumbnail()
+        Using m As New Messages
         Dim f As Deskinchargeform = OpenPictureView()
         Try
             Dim names As List(Of String) = ListedFiles(f.DataGridViewPicture)
@@ -175,10 +176,12 @@ Public Class PictureTests
         Finally
             f.Dispose()
         End Try
+        End Using
     End Sub
 
     <Fact>
     Public Sub Picture_search_button_lists_the_photos_whose_caption_matches()
+        Using m As New Messages
         Dim f As Deskinchargeform = OpenPictureView()
         Try
             f.txtsearch.Text = "trophy"
@@ -192,10 +195,12 @@ Public Class PictureTests
         Finally
             f.Dispose()
         End Try
+        End Using
     End Sub
 
     <Fact>
     Public Sub Selecting_a_picture_previews_it_with_its_metadata()
+        Using m As New Messages
         Dim attached As String = NewPhoto("Attached photo")
         Module1.conn.getqueryresult("update photoinfo set toscanner='1', scanned='1' where filepath=@p0", attached)
         Module1.conn.getqueryresult("insert into storypictures (path, storycode, scan, deskcode, caption, col, currentdate) values (@p0, 'C-1-3501', '1', '1', 'Attached photo', '2', now())", attached)
@@ -216,18 +221,18 @@ Public Class PictureTests
         Finally
             f.Dispose()
         End Try
+        End Using
     End Sub
 
     <Fact>
     Public Sub Scanner_sends_the_ticked_new_photo_with_the_chosen_column()
+        Using m As New Messages
         Dim photo As String = NewPhoto("Scanner test photo")
         Dim f As Deskinchargeform = OpenPictureView()
         Try
-            Using m As New Messages
                 Tick(f.DataGridViewPicture, photo)
                 f.Scaner.PerformClick()
                 Assert.Equal(New List(Of String) From {"Select column first"}, m.Texts)
-            End Using
             Tick(f.DataGridViewPicture, photo)
             f.comcolunm.Text = "3"
             f.Scaner.PerformClick()
@@ -241,10 +246,12 @@ Public Class PictureTests
         Finally
             f.Dispose()
         End Try
+        End Using
     End Sub
 
     <Fact>
     Public Sub Scanner_skips_photos_already_assigned_or_of_another_desk()
+        Using m As New Messages
         Dim assigned As String = NewPhoto("Assigned photo")
         Dim other As String = NewPhoto("Other desk photo")
         Module1.conn.getqueryresult("update photoinfo set toscanner='1' where filepath=@p0", assigned)
@@ -262,14 +269,15 @@ Public Class PictureTests
         Finally
             f.Dispose()
         End Try
+        End Using
     End Sub
 
     <Fact>
     Public Sub Page_assign_attaches_the_ticked_photo_to_the_chosen_page()
+        Using m As New Messages
         Dim photo As String = NewPhoto("Page assign test photo")
         Dim f As Deskinchargeform = OpenPictureView()
         Try
-            Using m As New Messages
                 f.PageAssign.PerformClick()
                 Assert.Equal(New List(Of String) From {"Please select a valid picture"}, m.Texts)
                 m.Texts.Clear()
@@ -281,7 +289,6 @@ Public Class PictureTests
                 tool.Cmb_page_no.SelectedIndex = 0
                 tool.Btn_pageassign_ok.PerformClick()
                 Assert.Equal(New List(Of String) From {"Picture Attached Sucessfully"}, m.Texts)
-            End Using
             Dim sp As DataTable = Rows("select storycode from storypictures where path=@p0", photo)
             Assert.Equal(1, sp.Rows.Count)
             Dim story As String = sp.Rows(0)(0).ToString()
@@ -290,17 +297,17 @@ Public Class PictureTests
         Finally
             f.Dispose()
         End Try
+        End Using
     End Sub
 
     <Fact>
     Public Sub Transfer_moves_the_ticked_photo_to_the_chosen_desk()
+        Using m As New Messages
         Dim photo As String = NewPhoto("Transfer test photo")
         Dim f As Deskinchargeform = OpenPictureView()
         Try
-            Using m As New Messages
                 f.Transfer.PerformClick()
                 Assert.Equal(New List(Of String) From {"Select a valid picture for transfer"}, m.Texts)
-            End Using
             Tick(f.DataGridViewPicture, photo)
             f.Transfer.PerformClick()
             Dim d As frmSelectdesk = Galvevo.My.MyProject.Forms.frmSelectdesk
@@ -315,18 +322,18 @@ Public Class PictureTests
         Finally
             f.Dispose()
         End Try
+        End Using
     End Sub
 
     <Fact>
     Public Sub Caption_change_saves_the_new_caption_and_keeps_the_old_one_in_the_history()
+        Using m As New Messages
         Dim photo As String = NewPhoto("Old caption")
         Dim f As Deskinchargeform = OpenPictureView()
         Try
-            Using m As New Messages
                 f.pbxPreview.Tag = ""
                 f.Btn_Ccaption.PerformClick()
                 Assert.Equal(New List(Of String) From {"Select an image first"}, m.Texts)
-            End Using
             SelectRow(f.DataGridViewPicture, photo)
             f.Btn_Ccaption.PerformClick()
             f.comfontchange.Text = "English"
@@ -346,19 +353,19 @@ Public Class PictureTests
         Finally
             f.Dispose()
         End Try
+        End Using
     End Sub
 
     <Fact>
     Public Sub Pull_back_returns_an_assigned_photo_to_new()
+        Using m As New Messages
         Dim photo As String = NewPhoto("Pull back test photo")
         Module1.conn.getqueryresult("update photoinfo set toscanner='1' where filepath=@p0", photo)
         Module1.conn.getqueryresult("insert into storypictures (path, storycode, scan, deskcode, caption, col, currentdate) values (@p0, '', '0', '1', 'Pull back test photo', '2', now())", photo)
         Dim f As Deskinchargeform = OpenPictureView()
         Try
-            Using m As New Messages
                 f.PullBack.PerformClick()
                 Assert.Equal(New List(Of String) From {"Select a valid picture to pullback"}, m.Texts)
-            End Using
             Tick(f.DataGridViewPicture, photo)
             f.PullBack.PerformClick()
             Assert.Equal("0", Rows("select toscanner from photoinfo where filepath=@p0", photo).Rows(0)(0).ToString())
@@ -367,10 +374,12 @@ Public Class PictureTests
         Finally
             f.Dispose()
         End Try
+        End Using
     End Sub
 
     <Fact>
     Public Sub Release_frees_an_attached_photo_and_refuses_a_new_one()
+        Using m As New Messages
         Dim attached As String = NewPhoto("Release test photo")
         Dim story As String = "T-PIC-" & Guid.NewGuid().ToString("N").Substring(0, 8)
         Module1.conn.getqueryresult("update photoinfo set toscanner='1', scanned='1' where filepath=@p0", attached)
@@ -380,19 +389,19 @@ Public Class PictureTests
         Try
             Tick(f.DataGridViewPicture, attached)
             Tick(f.DataGridViewPicture, fresh)
-            Using m As New Messages
                 f.Relese.PerformClick()
                 Assert.Equal(New List(Of String) From {"Sorry,picture cann't be released"}, m.Texts)
-            End Using
             Assert.Equal("", Rows("select storycode from storypictures where path=@p0", attached).Rows(0)(0).ToString())
             Assert.Contains("Image released by", Rows("select description from photolog where filepath=@p0", attached).Rows(0)(0).ToString())
         Finally
             f.Dispose()
         End Try
+        End Using
     End Sub
 
     <Fact>
     Public Sub Pull_in_current_date_brings_a_photo_of_yesterday_into_today()
+        Using m As New Messages
         Dim photo As String = NewPhoto("Yesterday's photo")
         Module1.conn.getqueryresult("update photoinfo set photodate=@p1 where filepath=@p0", photo, CDate(getfunction.fromdate()).AddHours(-6))
         Dim f As Deskinchargeform = OpenPictureView()
@@ -407,10 +416,12 @@ Public Class PictureTests
         Finally
             f.Dispose()
         End Try
+        End Using
     End Sub
 
     <Fact>
     Public Sub Photo_log_shows_the_log_of_the_right_clicked_photo()
+        Using m As New Messages
         Dim photo As String = NewPhoto("Logged photo")
         getfunction.photolog(photo, "-> Image assigned by Anil  Mehta at :10:00:00")
         Dim f As Deskinchargeform = OpenPictureView()
@@ -425,10 +436,12 @@ Public Class PictureTests
         Finally
             f.Dispose()
         End Try
+        End Using
     End Sub
 
     <Fact>
     Public Sub Double_click_opens_a_new_photo_for_cropping_and_refuses_an_assigned_one()
+        Using m As New Messages
         Dim photo As String = NewPhoto("Crop test photo")
         Dim assigned As String = NewPhoto("Assigned crop photo")
         Module1.conn.getqueryresult("update photoinfo set toscanner='1' where filepath=@p0", assigned)
@@ -445,17 +458,17 @@ Public Class PictureTests
             Pump(Function() t.PB_image.Image IsNot Nothing)
             Assert.NotNull(t.PB_image.Image)
             t.Dispose()
-            Using m As New Messages
                 DoubleClickRow(f, assigned)
                 Assert.Equal(New List(Of String) From {"This picture is already assigned pull the picture and send again "}, m.Texts)
-            End Using
         Finally
             f.Dispose()
         End Try
+        End Using
     End Sub
 
     <Fact>
     Public Sub Upload_saves_the_chosen_file_into_the_register_with_its_thumbnail()
+        Using m As New Messages
         Dim name As String = "UP_" & Guid.NewGuid().ToString("N").Substring(0, 8).ToUpper()
         Dim dir As String = Path.Combine(Path.GetTempPath(), "galvevo-pic-" & name)
         Directory.CreateDirectory(dir)
@@ -470,14 +483,12 @@ Public Class PictureTests
         Module1.filenm = New String() {file}
         Dim f As frmpicinfo = Galvevo.My.MyProject.Forms.frmpicinfo
         Try
-            Using m As New Messages
                 f.Show()
                 Application.DoEvents()
                 Assert.Equal("640x480", f.txtFILESIZE.Text)
                 f.TxtCap.Text = "Uploaded caption"
                 f.Btnsave.PerformClick()
                 Assert.Equal(New List(Of String) From {"File has uploaded sucessfully"}, m.Texts)
-            End Using
             Dim r As DataTable = Rows("select filepath, caption, deskcode from photoinfo where filepath like @p0", "%" & name & ".JPG")
             Assert.Equal(1, r.Rows.Count)
             Assert.Equal("Uploaded caption", r.Rows(0)("caption").ToString())
@@ -488,10 +499,12 @@ Public Class PictureTests
         Finally
             f.Dispose()
         End Try
+        End Using
     End Sub
 
     <Fact>
     Public Sub Story_pictures_browse_attaches_a_scanned_photo_to_the_story()
+        Using m As New Messages
         Dim photo As String = NewPhoto("Scanned for a story")
         Module1.conn.getqueryresult("update photoinfo set toscanner='1', scanned='1' where filepath=@p0", photo)
         Module1.conn.getqueryresult("insert into storypictures (path, storycode, scan, deskcode, caption, col, currentdate) values (@p0, '', '1', '1', 'Scanned for a story', '2', now())", photo)
@@ -514,24 +527,24 @@ Public Class PictureTests
                 If CStr(r.Cells("filepath").Value) = photo Then i = r.Index
             Next
             Assert.True(i >= 0)
-            Using m As New Messages
                 t.BtnAttach.PerformClick()
                 Assert.Equal(New List(Of String) From {"Sorry, you have not select any picture"}, m.Texts)
                 m.Texts.Clear()
                 t.DgvScannedPic.Rows(i).Cells(0).Value = True
                 t.BtnAttach.PerformClick()
                 Assert.Empty(m.Texts)
-            End Using
             Assert.Equal(story, Rows("select storycode from storypictures where path=@p0", photo).Rows(0)(0).ToString())
             Assert.True(IO.File.Exists(ServerFile(photo.Replace("CENTERSTORIES", "PROCESSEDIMAGE").Replace(Path.GetFileName(photo), "THUMB\" & Path.GetFileName(photo)))))
         Finally
             If t IsNot Nothing Then t.Dispose()
             a.Dispose()
         End Try
+        End Using
     End Sub
 
     <Fact>
     Public Sub Send_to_workflow_pulls_an_agency_photo_into_the_register_once()
+        Using m As New Messages
         Dim agency As String = "GALVEVO\AGENCY\CENTERSTORIES\" & Date.Now.AddHours(-Module1.definetime1).ToString("ddMMyy") & "\A_" & Guid.NewGuid().ToString("N").Substring(0, 8).ToUpper() & ".JPG"
         Module1.conn.getqueryresult("insert into photoinfo_agency (photocode,filepath,caption,filesize,format,deskcode,photodate,employeecode,source,sourcecode,converted,toscanner,scanned,languagecode) values (1,@p0,'Agency caption','1 MB','JPG','1',now(),'E001','Agency','1','1','0','0','1')", agency)
         MakeFiles(agency)
@@ -540,7 +553,6 @@ Public Class PictureTests
             f.cmdcenter.SelectedItem = "Agency"
             Assert.Equal("Agencyphoto", f.cmddesk.Text)
             f.Refresh.PerformClick()
-            Using m As New Messages
                 Tick(f.DataGridViewPicture, agency)
                 f.TSMenuworkflow.PerformClick()
                 Assert.Equal(New List(Of String) From {"Picture send successfully"}, m.Texts)
@@ -557,10 +569,10 @@ Public Class PictureTests
                 m.Texts.Clear()
                 f.TSMenuworkflow.PerformClick()
                 Assert.Equal(New List(Of String) From {"Kindly select the picture first"}, m.Texts)
-            End Using
         Finally
             f.Dispose()
         End Try
+        End Using
     End Sub
 
     ' ---------------------------------------------------------------- photo manager (frmImage)
@@ -579,6 +591,7 @@ Public Class PictureTests
 
     <Fact>
     Public Sub Photo_manager_opens_in_its_own_window_when_the_setting_asks_for_it()
+        Using m As New Messages
         Dim main As Deskinchargeform = OpenPictureView()
         Dim f As frmImage = Nothing
         SetAppSetting("openpicinnewwindow", "1")
@@ -594,10 +607,12 @@ Public Class PictureTests
             If f IsNot Nothing Then f.Dispose()
             main.Dispose()
         End Try
+        End Using
     End Sub
 
     <Fact>
     Public Sub Photo_manager_prints_the_previewed_photo_with_its_caption()
+        Using m As New Messages
         Dim photo As String = NewPhoto("Printed caption")
         LoginAdmin()
         Dim f As frmImage = Galvevo.My.MyProject.Forms.frmImage
@@ -634,10 +649,12 @@ Public Class PictureTests
         Finally
             f.Dispose()
         End Try
+        End Using
     End Sub
 
     <Fact>
     Public Sub Photo_manager_sends_the_ticked_photo_to_the_scanner()
+        Using m As New Messages
         Dim photo As String = NewPhoto("Photo manager scanner photo")
         LoginAdmin()
         Dim f As frmImage = Galvevo.My.MyProject.Forms.frmImage
@@ -652,20 +669,20 @@ Public Class PictureTests
         Finally
             f.Dispose()
         End Try
+        End Using
     End Sub
 
     <Fact>
     Public Sub Photo_manager_transfer_moves_the_ticked_photo_and_refreshes_its_list()
+        Using m As New Messages
         Dim photo As String = NewPhoto("Photo manager transfer photo")
         LoginAdmin()
         Dim f As frmImage = Galvevo.My.MyProject.Forms.frmImage
         Try
             f.Show()
             Application.DoEvents()
-            Using m As New Messages
                 f.Transfer.PerformClick()
                 Assert.Equal(New List(Of String) From {"Select a valid picture to transfer"}, m.Texts)
-            End Using
             Tick(f.DataGridViewPicture, photo)
             f.Transfer.PerformClick()
             Dim d As frmSelectdesk = Galvevo.My.MyProject.Forms.frmSelectdesk
@@ -676,21 +693,21 @@ Public Class PictureTests
         Finally
             f.Dispose()
         End Try
+        End Using
     End Sub
 
     ' ---------------------------------------------------------------- libraries
 
     <Fact>
     Public Sub Story_library_button_opens_the_photo_list_of_the_desks()
+        Using m As New Messages
         Dim f As Deskinchargeform = OpenPictureView()
         Dim p As Frmpictures = Nothing
         Try
-            Using m As New Messages
                 Invoke(f, "btnstorylibrary_Click")
                 p = Galvevo.My.MyProject.Forms.Frmpictures
                 Application.DoEvents()
                 Assert.True(m.Texts.Count = 0, String.Join(" | ", m.Texts))
-            End Using
             Assert.True(p.Visible)
             Dim names As New List(Of String)
             For Each r As DataGridViewRow In p.DataGridViewPicture.Rows
@@ -698,21 +715,21 @@ Public Class PictureTests
             Next
             Assert.Contains("WATER_TANK_01.JPG", names)
             ' Selecting a row shows its caption.
-            Using m As New Messages
                 p.DataGridViewPicture.ClearSelection()
                 p.DataGridViewPicture.CurrentCell = p.DataGridViewPicture.Rows(names.IndexOf("WATER_TANK_01.JPG")).Cells(2)
                 Application.DoEvents()
                 Assert.Empty(m.Texts)
-            End Using
             Assert.Equal("New overhead tank in the eastern wards", p.txtcaption.Text)
         Finally
             If p IsNot Nothing Then p.Dispose()
             f.Dispose()
         End Try
+        End Using
     End Sub
 
     <Fact>
     Public Sub Picture_library_button_opens_the_library_and_searches_it()
+        Using m As New Messages
         Dim f As Deskinchargeform = OpenPictureView()
         Dim s As frmSearchPic = Nothing
         Try
@@ -727,5 +744,6 @@ Public Class PictureTests
             If s IsNot Nothing Then s.Dispose()
             f.Dispose()
         End Try
+        End Using
     End Sub
 End Class

@@ -1,0 +1,412 @@
+Imports System.Drawing
+Imports System.Drawing.Imaging
+Imports System.IO
+Imports System.Reflection
+
+''' <summary>
+''' Pages: the page manager (Options "Page Preview" basket), its full page / advertisement previews
+''' and page log, the page preview ("Page Progress"), its report, the ad plan ("Ad Matrix") and the
+''' Bellevan portal window.
+''' </summary>
+Public Class PagesTests
+
+    Shared Sub New()
+        Module1.LoadSettings()
+    End Sub
+
+    Private Shared Sub LoginAdmin()
+        Using l As New FrmLogin
+            Assert.Equal("", l.Login("admin", "admin"))
+        End Using
+    End Sub
+
+    ''' <summary>Records and closes the message boxes the code opens.</summary>
+    Private Class Messages
+        Implements IDisposable
+        Public ReadOnly Texts As New List(Of String)
+        Private ReadOnly _timer As New Timer With {.Interval = 50}
+
+        Public Sub New()
+            AddHandler _timer.Tick, AddressOf Answer
+            _timer.Start()
+        End Sub
+
+        Private Sub Answer(ByVal sender As Object, ByVal e As EventArgs)
+            For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                If f.Modal AndAlso f.GetType().Name.Contains("MessageBox") Then
+                    Dim fld As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
+                    Texts.Add(If(fld Is Nothing, f.Text, CStr(fld.GetValue(f))))
+                    f.DialogResult = DialogResult.OK
+                End If
+            Next
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            _timer.Dispose()
+        End Sub
+    End Class
+
+    Private Shared Sub Invoke(ByVal target As Object, ByVal handler As String, ByVal ParamArray args() As Object)
+        Dim m As MethodInfo = target.GetType().GetMethod(handler, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic)
+        If args.Length = 0 Then args = New Object() {target, EventArgs.Empty}
+        m.Invoke(target, args)
+    End Sub
+
+    Private Shared Function Field(Of T)(ByVal target As Object, ByVal name As String) As T
+        Return DirectCast(target.GetType().GetField(name, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic).GetValue(target), T)
+    End Function
+
+    ''' <summary>A small JPEG at a path under the program folder (the server folders of the settings).</summary>
+    Private Shared Sub MakeImage(ByVal file As String, ByVal colour As Color)
+        Dim full As String = If(Path.IsPathRooted(file), file, Path.Combine(Application.StartupPath, file))
+        Directory.CreateDirectory(Path.GetDirectoryName(full))
+        Using b As New Bitmap(40, 56)
+            Using g As Graphics = Graphics.FromImage(b)
+                g.Clear(colour)
+            End Using
+            b.Save(full, ImageFormat.Jpeg)
+        End Using
+    End Sub
+
+    ''' <summary>Waits for an async picture load.</summary>
+    Private Shared Function Loaded(ByVal pb As PictureBox) As Boolean
+        Dim until As Date = Now.AddSeconds(5)
+        While pb.Image Is Nothing AndAlso Now < until
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        End While
+        Return pb.Image IsNot Nothing
+    End Function
+
+    Private Shared Function ShownImage(ByVal viewer As AxGdViewerPro3.AxGdViewer) As Image
+        Return viewer.Controls.OfType(Of PictureBox)().First().Image
+    End Function
+
+    ''' <summary>The ad dummy folder of the setting, for the page manager's date.</summary>
+    Private Shared Function AdFolder(ByVal day As Date) As String
+        Return Path.Combine(changepath.pathchnage(changepath.Add_ServerName(Module1.AppSetting("AdPreview_path", ""))), day.ToString("yyyyMMdd"), "CTY")
+    End Function
+
+    ''' <summary>The main window, as after login.</summary>
+    Private Shared Function OpenMain() As Deskinchargeform
+        LoginAdmin()
+        Dim f As Deskinchargeform = Galvevo.My.MyProject.Forms.Deskinchargeform
+        f.Show()
+        Application.DoEvents()
+        Return f
+    End Function
+
+    ''' <summary>Options > "Page Preview", as a user clicks it.</summary>
+    Private Shared Function OpenPageManager(ByVal f As Deskinchargeform) As frmpagemanager
+        Dim item As ToolStripItem = f.OptionsTool.DropDownItems.Cast(Of ToolStripItem).First(Function(i) i.Text = "Page Preview")
+        item.Select()
+        Invoke(f, "optiontool_selectshenged", f.OptionsTool, New ToolStripItemClickedEventArgs(item))
+        Dim pm As frmpagemanager = Galvevo.My.MyProject.Forms.frmpagemanager
+        Application.DoEvents()
+        Return pm
+    End Function
+
+    Private Shared Sub CloseAll(ByVal ParamArray forms() As Form)
+        For Each x As Form In forms
+            If x IsNot Nothing Then x.Dispose()
+        Next
+    End Sub
+
+    ' ---------------------------------------------------------------- page manager
+
+    <Fact>
+    Public Sub Page_Preview_basket_opens_the_page_manager_with_centres_and_editions()
+        Dim f As Deskinchargeform = OpenMain()
+        Dim pm As frmpagemanager = Nothing
+        Using m As New Messages
+            Try
+                Assert.True(f.btnpageprogress.Visible)
+                pm = OpenPageManager(f)
+                Assert.True(pm.Visible)
+                Assert.Equal(If(Hour(Now) < 4, Today, Today.AddDays(1)), pm.dtfrom.Value.Date)
+                ' The 'Eg' right lists its printing centres and shows the centre combo.
+                Assert.True(pm.Cmb_center.Visible)
+                Assert.Equal(New String() {"Head Office"}, pm.Cmb_center.Items.Cast(Of Object).Select(Function(o) o.ToString).ToArray())
+                Assert.Equal(New String() {"City Edition"}, pm.cmbeditions.Items.Cast(Of Object).Select(Function(o) o.ToString).ToArray())
+                Assert.Equal("Page-1", pm._lblInfo_0.Text)
+                Assert.Empty(m.Texts)
+            Finally
+                CloseAll(pm, f)
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Page_manager_without_the_centre_right_lists_the_users_own_centre()
+        Using l As New FrmLogin
+            Assert.Equal("", l.Login("priya", "priya"))
+        End Using
+        Dim pm As New frmpagemanager
+        Try
+            pm.Show()
+            Application.DoEvents()
+            Assert.False(pm.Cmb_center.Visible)
+            Assert.Equal("Head Office", pm.Cmb_center.Text)
+            ' The hidden combo does not list the editions itself: fill_center does.
+            Assert.Equal(New String() {"City Edition"}, pm.cmbeditions.Items.Cast(Of Object).Select(Function(o) o.ToString).ToArray())
+        Finally
+            pm.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Choosing_an_edition_shows_pages_ads_and_the_status_grids()
+        MakeImage("server/GALVEVO/PAGES/CTY0110.jpg", Color.SteelBlue)
+        Dim f As Deskinchargeform = OpenMain()
+        Dim pm As frmpagemanager = Nothing
+        Using m As New Messages
+            Try
+                pm = OpenPageManager(f)
+                MakeImage(Path.Combine(AdFolder(pm.dtfrom.Value), "1.JPG"), Color.Orange)
+                pm.cmbeditions.SelectedIndex = 0
+                Application.DoEvents()
+                Assert.Equal(12, pm.cmbpageno.Items.Count)
+                ' Page 1 is out (green) and has its thumbnail; page 2 is not out.
+                Assert.Equal("server/GALVEVO/PAGES/CTY01.jpg", pm._lblpath_0.Text)
+                Assert.Equal(Color.Green, pm.PictureBox1.BackColor)
+                Assert.Equal(Color.Black, pm.PictureBox2.BackColor)
+                Assert.True(Loaded(pm.PictureBox1))
+                ' Ad dummies: status of the latest version, image from the AdPreview_path folder.
+                Assert.Equal("Page-1 Released", pm._Ad_lblInfo_0.Text)
+                Assert.Equal("Page-2 Received", pm._Ad_lblInfo_1.Text)
+                Assert.Equal(Color.Green, pm.PicBox1.BackColor)
+                Assert.True(Loaded(pm.PicBox1))
+                Assert.Equal("", pm._Ad_lblpath_1.Text)
+                ' Side grids: completed page 1, page 2 under process on MAC-07, ad/edit share of page 1.
+                Assert.Equal(1, pm.DGVCompleted.Rows.Cast(Of DataGridViewRow).Count(Function(r) Not r.IsNewRow))
+                Dim under As DataTable = DirectCast(pm.DGVUnderProc.DataSource, DataTable)
+                Assert.Equal(1, under.Rows.Count)
+                Assert.Equal("MAC-07", under.Rows(0)("Machine").ToString)
+                Dim ads As DataTable = DirectCast(pm.DGV_ADVT.DataSource, DataTable)
+                Assert.Equal(1, ads.Rows.Count)
+                Assert.Equal("40%", ads.Rows(0)("Ad").ToString)
+                Assert.Empty(m.Texts)
+            Finally
+                CloseAll(pm, f)
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Next_and_previous_arrows_move_by_sixteen_pages_and_stop_at_the_first()
+        Dim f As Deskinchargeform = OpenMain()
+        Dim pm As frmpagemanager = Nothing
+        Using m As New Messages
+            Try
+                pm = OpenPageManager(f)
+                pm.cmbeditions.SelectedIndex = 0
+                Application.DoEvents()
+                Invoke(pm, "PictureBox18_Click")
+                Assert.Equal("Page-17", pm._lblInfo_0.Text)
+                Assert.Equal("", pm._lblpath_0.Text)
+                Invoke(pm, "cmbok_Click")
+                Assert.Equal("Page-17", pm._lblInfo_0.Text)
+                Invoke(pm, "PictureBox17_Click")
+                Assert.Equal("Page-1", pm._lblInfo_0.Text)
+                Assert.Equal(Color.Green, pm.PictureBox1.BackColor)
+                Assert.Empty(m.Texts)
+                Invoke(pm, "PictureBox17_Click")
+                Assert.Equal(New String() {"You are on first page.."}, m.Texts.ToArray())
+            Finally
+                CloseAll(pm, f)
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Double_click_on_a_page_opens_its_full_preview_with_designer_and_machine()
+        Dim f As Deskinchargeform = OpenMain()
+        Dim pm As frmpagemanager = Nothing
+        Using m As New Messages
+            Try
+                pm = OpenPageManager(f)
+                Invoke(pm, "PictureBox1_DoubleClick")
+                Assert.Equal(New String() {"Please Select a Edition First"}, m.Texts.ToArray())
+                pm.cmbeditions.SelectedIndex = 0
+                Application.DoEvents()
+                Invoke(pm, "PictureBox1_DoubleClick")
+                Dim fp As FullPreview = Application.OpenForms.OfType(Of FullPreview)().Last()
+                Try
+                    Assert.Equal("Edition: City Edition |", fp.lbl_edition_name.Text)
+                    Assert.Equal("Page No: 01 |", fp.imgcap.Text)
+                    Assert.Equal("Name: Anil Mehta |", fp.lbldesigner.Text)
+                    Assert.Equal("Machine: MAC-03 |", fp.lbl_machine.Text)
+                Finally
+                    fp.Dispose()
+                End Try
+                Assert.Equal(System.Drawing.ColorTranslator.FromOle(&HFFFF), pm._Picture1_0.BackColor)
+            Finally
+                CloseAll(pm, f)
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Double_click_on_an_ad_opens_its_dummy()
+        Dim f As Deskinchargeform = OpenMain()
+        Dim pm As frmpagemanager = Nothing
+        Try
+            pm = OpenPageManager(f)
+            Dim folder As String = AdFolder(pm.dtfrom.Value)
+            MakeImage(Path.Combine(folder, "1.JPG"), Color.Orange)
+            pm.cmbeditions.SelectedIndex = 0
+            Application.DoEvents()
+            Invoke(pm, "PicBox1_DoubleClick")
+            Dim fa As FullPreview_AD = Application.OpenForms.OfType(Of FullPreview_AD)().Last()
+            Try
+                Assert.Equal(40, ShownImage(fa.AxGdViewer1).Width)
+            Finally
+                fa.Dispose()
+            End Try
+        Finally
+            CloseAll(pm, f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Page_log_needs_an_edition_and_lists_taken_up_and_released_pages()
+        Dim f As Deskinchargeform = OpenMain()
+        Dim pm As frmpagemanager = Nothing
+        Dim log As Page_Log = Nothing
+        Using m As New Messages
+            Try
+                pm = OpenPageManager(f)
+                pm.cmbeditions.SelectedIndex = -1
+                pm.cmbeditions.Text = ""
+                Invoke(pm, "btnlog_Click")
+                Assert.Equal(New String() {"Please select edition"}, m.Texts.ToArray())
+                ' The log is of the day the previews show (the date before the page manager's).
+                pm.cmbeditions.SelectedIndex = 0
+                pm.dtfrom.Value = Today.AddDays(1)
+                Invoke(pm, "btnlog_Click")
+                log = Galvevo.My.MyProject.Forms.Page_Log
+                Application.DoEvents()
+                Dim t As DataTable = DirectCast(log.DataGridView1.DataSource, DataTable)
+                Assert.Equal(New String() {"Taken up", "Taken up", "Released"}, t.Rows.Cast(Of DataRow).Select(Function(r) r("Action").ToString).ToArray())
+            Finally
+                CloseAll(log, pm, f)
+            End Try
+        End Using
+    End Sub
+
+    ' ---------------------------------------------------------------- page preview ("Page Progress")
+
+    <Fact>
+    Public Sub Page_Progress_opens_the_page_preview_with_my_pages_and_their_stories()
+        MakeImage("server/GALVEVO/PAGES/CTY0110.jpg", Color.SteelBlue)
+        MakeImage("server/GALVEVO/PAGES/CTY01.jpg", Color.SteelBlue)
+        Dim f As Deskinchargeform = OpenMain()
+        Dim pp As frmpagepreview = Nothing
+        Using m As New Messages
+            Try
+                f.btnpageprogress.PerformClick()
+                pp = Galvevo.My.MyProject.Forms.frmpagepreview
+                Application.DoEvents()
+                Assert.True(pp.Visible)
+                Assert.Equal(New String() {"Head Office"}, pp.cmbcenter.Items.Cast(Of Object).Select(Function(o) o.ToString).ToArray())
+                pp.cmbcenter.SelectedIndex = 0
+                Assert.Equal(New String() {"City Edition"}, pp.cmbedition.Items.Cast(Of Object).Select(Function(o) o.ToString).ToArray())
+                pp.dtpeddate.Value = Today
+                pp.cmbedition.SelectedIndex = 0
+                pp.Btngo.PerformClick()
+                Assert.True(pp.Panelpage.Visible)
+                ' One thumbnail: page 1 is the only page assigned to E001 (quarkcomposingright).
+                Dim thumbs As List(Of PictureBox) = pp.Panelpage.Controls.OfType(Of PictureBox)().Where(Function(p) p.Name.StartsWith("picturebox0")).ToList()
+                Assert.Equal(1, thumbs.Count)
+                Assert.True(Loaded(thumbs(0)))
+                Invoke(pp, "pb_click", thumbs(0), EventArgs.Empty)
+                Assert.True(Loaded(pp.pbpage))
+                Assert.True(pp.zoomin.Visible)
+                Dim headings As String() = DirectCast(pp.DGstory.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) r("Heading").ToString).ToArray()
+                Assert.NotEmpty(headings)
+                ' Reading a story decodes the stored placeholders.
+                pp.DGstory.CurrentCell = pp.DGstory.Rows(0).Cells("Heading")
+                Invoke(pp, "DGstory_CellContentClick", pp.DGstory, New DataGridViewCellEventArgs(0, 0))
+                Assert.NotEqual("", pp.RTBstory.Text)
+                Assert.DoesNotContain("<VBCRLF>", pp.RTBstory.Text)
+                Assert.Empty(m.Texts)
+            Finally
+                CloseAll(pp, f)
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Page_preview_zooms_the_page_and_resets_it()
+        LoginAdmin()
+        Dim pp As New frmpagepreview
+        Try
+            pp.Show()
+            pp.Btngo.PerformClick()
+            Dim w As Integer = pp.pbpage.Width
+            Invoke(pp, "zoomin_Click")
+            Assert.Equal(CInt(w + w * 30 / 100), pp.pbpage.Width)
+            Assert.Equal(PictureBoxSizeMode.StretchImage, pp.pbpage.SizeMode)
+            Invoke(pp, "zoomout_Click")
+            Assert.Equal(w, pp.pbpage.Width)
+            Assert.Equal(PictureBoxSizeMode.Zoom, pp.pbpage.SizeMode)
+        Finally
+            pp.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Page_preview_date_change_without_an_edition_gives_no_error_and_report_lists_stories()
+        LoginAdmin()
+        Dim pp As frmpagepreview = Galvevo.My.MyProject.Forms.frmpagepreview
+        Dim r As frmreport = Nothing
+        Using m As New Messages
+            Try
+                pp.Show()
+                pp.dtpeddate.Value = Today.AddDays(-3)
+                Application.DoEvents()
+                Assert.Empty(m.Texts)
+                pp.cmbcenter.SelectedIndex = 0
+                pp.cmbedition.SelectedIndex = 0
+                pp.dtpeddate.Value = Today
+                Invoke(pp, "btmreport_Click")
+                r = Galvevo.My.MyProject.Forms.frmreport
+                Application.DoEvents()
+                Dim t As DataTable = DirectCast(r.DataGridView1.DataSource, DataTable)
+                Assert.Contains(t.Rows.Cast(Of DataRow), Function(x) x("Page_No").ToString = "1")
+                Assert.Empty(m.Texts)
+            Finally
+                CloseAll(r, pp)
+            End Try
+        End Using
+    End Sub
+
+    ' ---------------------------------------------------------------- ad plan ("Ad Matrix"), Bellevan
+
+    <Fact>
+    Public Sub Ad_Matrix_lists_the_latest_version_of_each_page_of_an_edition()
+        Dim f As Deskinchargeform = OpenMain()
+        Dim ap As frmadplan = Nothing
+        Using m As New Messages
+            Try
+                f.ToolStripadstatus.PerformClick()
+                ap = Galvevo.My.MyProject.Forms.frmadplan
+                Application.DoEvents()
+                Assert.Equal(New String() {"CTY"}, ap.cmbedition.Items.Cast(Of Object).Select(Function(o) o.ToString).ToArray())
+                ap.btnsearch.PerformClick()
+                Assert.Equal(New String() {"Please select Edition"}, m.Texts.ToArray())
+                m.Texts.Clear()
+                ap.cmbedition.SelectedIndex = 0
+                ap.btnsearch.PerformClick()
+                Dim rows As List(Of DataGridViewRow) = ap.DGV_ADVT.Rows.Cast(Of DataGridViewRow).Where(Function(x) Not x.IsNewRow).ToList()
+                Assert.Equal(New String() {"1|2|Released|Mixed", "2|1|Received|Editorial"}, rows.Select(Function(x) x.Cells("PageNo").Value.ToString & "|" & x.Cells("Version").Value.ToString & "|" & x.Cells("Status").Value.ToString & "|" & x.Cells("PageType").Value.ToString).ToArray())
+                Assert.Equal(Color.LightGreen, rows(0).Cells("Status").Style.BackColor)
+                Assert.Empty(m.Texts)
+                ap.btncancel.PerformClick()
+                Assert.False(ap.Visible)
+            Finally
+                CloseAll(ap, f)
+            End Try
+        End Using
+    End Sub
+End Class
