@@ -124,7 +124,7 @@ INSERT INTO master_queries (name, applicable_to, query) VALUES ('Str_Ass', '1',
  date_format(b.storydate,''%H:%i'') as Time,
  b.storycode as StoryCode,
  ifnull((select concat(e.firstname,'' '',e.lastname) from employee e where e.employeecode=b.author),'''') as Author,
- ifnull((select concat(e.firstname,'' '',e.lastname) from storyassignmentdetails d, employee e where e.employeecode=d.assignedto and d.storycode=b.storycode and d.blocked=''N'' order by d.sno desc limit 1),'''') as Assigned_To,
+ ifnull((select concat(e.firstname,'' '',e.lastname) from storyassignmentdetails d, employee e where e.employeecode=d.assignedto and d.storycode=b.storycode and ifnull(d.blocked,''N'')<>''Y'' order by d.sno desc limit 1),'''') as Assigned_To,
  concat(ifnull((select a.description from agency a where a.agencycode=b.sourcecode and b.source=''Agency''),''''),
         ifnull((select c.description from centers c where c.centercode=b.sourcecode and b.source=''Center''),'''')) as Source,
  ifnull(b.category,'''') as Category,
@@ -161,7 +161,7 @@ where b.storydate between ''#$Datefrm$#'' and ''#$Dateto$#''
  and b.version=(select max(x.version) from storyinfo x where x.storycode=b.storycode)
  and b.status<>''Delete''
  and (b.author=''#$empcode$#''
-      or exists(select 1 from storyassignmentdetails d where d.storycode=b.storycode and d.assignedto=''#$empcode$#'' and d.blocked=''N''))');
+      or exists(select 1 from storyassignmentdetails d where d.storycode=b.storycode and d.assignedto=''#$empcode$#'' and ifnull(d.blocked,''N'')<>''Y''))');
 INSERT INTO master_queries (name, applicable_to, query)
   SELECT 'My_Bas', '2', query FROM master_queries WHERE name = 'My_Bas' AND applicable_to = '1';
 

@@ -12,7 +12,7 @@ runner=$out/xunit.console.exe
 # No app domain (Mono's domain unload runs WinForms finalizers that hang), so the runner reads the tests' settings.
 cp "$out/Galvevo.Tests.dll.config" "$runner.config"
 rm -f .run/tests.xml
-MONO_IOMAP=all xvfb-run -a -s "-screen 0 1280x1024x24" \
+timeout 1800 env MONO_IOMAP=all xvfb-run -a -s "-screen 0 1280x1024x24" \
   mono "$runner" "$out/Galvevo.Tests.dll" -noshadow -noappdomain -parallel none -xml .run/tests.xml
 # The verdict is the runner's report: Mono may still crash in GDI+ finalizers as the process exits.
 python3 - <<'PY'

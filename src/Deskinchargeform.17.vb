@@ -57,6 +57,9 @@ Partial Public Class Deskinchargeform
     End Sub
 
     Private Sub OpenFIleToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpenFIleToolStripMenuItem.Click
+        callsave = True
+        centerd = Val(CenterCode)
+        frmtestvb.Show()
     End Sub
 
     Private Sub CloseEditorToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CloseEditorToolStripMenuItem.Click

@@ -51,7 +51,7 @@ Partial Class Deskinchargeform
         Me.OpenFIleToolStripMenuItem.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.O), System.Windows.Forms.Keys)
         Me.OpenFIleToolStripMenuItem.Size = New System.Drawing.Size(189, 22)
         Me.OpenFIleToolStripMenuItem.Text = "Open File"
-        Me.OpenFIleToolStripMenuItem.Visible = False
+        Me.OpenFIleToolStripMenuItem.Visible = True
         '
         'SaveToolStripMenuItem
         '

@@ -92,8 +92,8 @@ dep:
     ''' strings pgstrtmp and edstrtmp should be set before calling.
     ''' </summary>
     Public Sub FormLoad()
-        Dim Check As Object
-        Dim CenterList As Object
+        Dim Check As Object = NameCodeList("select description, categorycode from category order by description")
+        Dim CenterList As Object = NameCodeList("select description, centercode from centers order by description")
         Dim intTempIndex As Short
         Dim resized As Object
         Dim reterror As Boolean
@@ -418,6 +418,19 @@ dep:
 #Region "Save fucntion"
 
     Public Sub CmdSave_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdSave.Click
+        ' The parameters go back to the Writer (its ReturnProperties reads them); saveset(True) makes its
+        ' next SaveSTYFormat write the story without asking again.
+        frmtestvb.KeywordsVal = txtKeywords.Text
+        frmtestvb.RefrencesVal = txtReferences.Text
+        frmtestvb.SlugVal = txtSlug.Text
+        frmtestvb.PriorityVal = cmbPriority.Text
+        frmtestvb.CategoryVal = Join(lstCategory.SelectedItems.Cast(Of Object).Select(Function(o) o.ToString).ToArray(), ",")
+        frmtestvb.SubcatVal = Join(lstSubCategory.SelectedItems.Cast(Of Object).Select(Function(o) o.ToString).ToArray(), ",")
+        frmtestvb.CentersVal = Join(lstCenters.SelectedItems.Cast(Of Object).Select(Function(o) o.ToString).ToArray(), ",")
+        frmtestvb.SubmitionDate2 = Format(DTPickerSubmit.Value, "MM/dd/yyyy")
+        frmtestvb.saveset(True)
+        SavedSTYString = ""
+        Me.Hide()
     End Sub
 #End Region
 #Region "Cancel event"

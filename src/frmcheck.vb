@@ -695,9 +695,9 @@ ListAlternatesError:
         Dim blnOnTop As Object
         Try
             If blnOnTop Then
-                SetWindowPos(Me.Handle.ToInt32, HWND_TOPMOST, 0, 0, 0, 0, TOPMOST_FLAGS)
+                Me.TopMost = True
             Else
-                SetWindowPos(Me.Handle.ToInt32, HWND_NOTOPMOST, 0, 0, 0, 0, TOPMOST_FLAGS)
+                Me.TopMost = False
             End If
         Catch ex As Exception
             MsgBox("SetPosition" & ex.Message)

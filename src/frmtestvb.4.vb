@@ -157,6 +157,8 @@ newerror:
 		Dim checkForm As New frmCheck
 		checkForm.RichTextEditPointer = Text1
 		z = checkForm.SpellCheckFrom(1, -1)
+		' SpellCheckFrom shows the form at the first unknown word; ShowDialog needs it hidden.
+		checkForm.Visible = False
 		checkForm.ShowDialog()
 	End Sub
 
@@ -215,7 +217,13 @@ newerror:
 	End Sub
 
 	Private Sub cmdsave1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdsave1.Click
-		Exit Sub
+		' The first save asks for the story parameters (frmSaveParam); once they are given the STY
+		' text is written to the user's folder as <slug>.sty.
+		Dim sty As String = SaveSTYFormat()
+		If Not tpsave Then Exit Sub
+		If sty = "" Or sty = "Cancel" Or sty = "Error" Then sty = SaveSTYFormat()
+		If sty = "" Or sty = "Cancel" Or sty = "Error" Then Exit Sub
+		System.IO.File.WriteAllText(System.IO.Path.Combine(changepath.pathchnage(changepath.Add_ServerName(userfolder)), Trim(SlugVal) & ".sty"), sty)
 	End Sub
 	Private Sub Save1()
 	End Sub

@@ -163,7 +163,7 @@ Partial Friend Class frmtestvb
             lblHeading(IndexForHeadChange).BackColor = System.Drawing.Color.Black
             lblHeading(IndexForHeadChange).ForeColor = System.Drawing.Color.White
             lblHeading(IndexForHeadChange).Refresh()
-            Sleep(300)
+            Threading.Thread.Sleep(300)
             lblHeading(IndexForHeadChange).BackColor = color
             lblHeading(IndexForHeadChange).ForeColor = System.Drawing.Color.Black
             Beep()

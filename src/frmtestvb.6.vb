@@ -142,8 +142,8 @@ Partial Friend Class frmtestvb
 		If start > 0 Then
 			' The heading runs from the start of the body to just past the next carriage return
 			' after the selection. If there is none, the whole body is used.
-			If InStr(start - 1, text1.Text, Chr(13)) > 0 Then
-				MyStart = InStr(start - 1, text1.Text, Chr(13)) + 1
+			If InStr(start - 1, text1.Text, vbLf) > 0 Then
+				MyStart = InStr(start - 1, text1.Text, vbLf)
 			Else
 				MyStart = Len(text1.Text)
 			End If
