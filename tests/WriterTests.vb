@@ -173,7 +173,7 @@ Public Class WriterTests
                                word = w.text1.SelectedText
                                c.txtWord.Text = word
                                suggested.AddRange(c.lstSuggestions.Items.Cast(Of Object).Select(Function(o) o.ToString))
-                               Press(c.cmdIgnore)
+                               c.BeginInvoke(New Action(Sub() Press(c.cmdIgnore)))
                            End Sub
                 w.cmdOnRequest.PerformClick()
                 Assert.True(word = "flod", word & "|" & String.Join("|", m.Texts))
