@@ -35,7 +35,7 @@ Public Class FrmLogin
         userlogin = user
         UserPass = pwd
 
-        Dim dspub As DataSet = GetRows("select ifnull(magazine_workflow,'') from publication where id=@p0", publicationcode)
+        Dim dspub As DataSet = conn.getqueryresult("select ifnull(magazine_workflow,'') from publication where id=@p0", publicationcode)
         Magazine_Workflow = "N"
         If dspub.Tables(0).Rows.Count > 0 Then
             If dspub.Tables(0).Rows(0).Item(0).ToString.Trim <> "" Then Magazine_Workflow = dspub.Tables(0).Rows(0).Item(0).ToString.Trim
@@ -45,10 +45,10 @@ Public Class FrmLogin
         getfunction.setactivefont(publicationcode)
 
         ' The session rows that getfunction.exitcms closes at the end.
-        Exec("insert into LOGININFO(EMPLOYEECODE,TIMEIN) values(@p0,@p1)", Empcode, Now)
+        conn.getqueryresult("insert into LOGININFO(EMPLOYEECODE,TIMEIN) values(@p0,@p1)", Empcode, Now)
         ' One logtrack row per user: a row left by a session that did not exit is replaced.
-        Exec("delete from logtrack where LOGIN_NAME=@p0", Empcode)
-        Exec("insert into logtrack(LOGIN_NAME,IPADD) values(@p0,@p1)", Empcode, LocalAddress())
+        conn.getqueryresult("delete from logtrack where LOGIN_NAME=@p0", Empcode)
+        conn.getqueryresult("insert into logtrack(LOGIN_NAME,IPADD) values(@p0,@p1)", Empcode, LocalAddress())
 
         ' The local files the program reads from its own folder.
         Dim folder As String = Application.StartupPath & filepathspretor

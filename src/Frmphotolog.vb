@@ -7,7 +7,7 @@ Public Class Frmphotolog
     Private Sub Frmphotolog_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load, Me.Activated
         Try
             RTBLog.Text = ""
-            Dim ds As DataSet = GetRows("select description from photolog where filepath=@p0", CStr(RTBLog.Tag))
+            Dim ds As DataSet = conn.getqueryresult("select description from photolog where filepath=@p0", CStr(RTBLog.Tag))
             If ds.Tables(0).Rows.Count > 0 Then
                 RTBLog.Text = ds.Tables(0).Rows(0)("description").ToString
             End If

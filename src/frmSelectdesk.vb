@@ -6,7 +6,7 @@ Public Class frmSelectdesk
 
     Private Sub frmSelectdesk_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
-            Dim ds As DataSet = GetRows("select deskcode,description from desks where centercode=@p0 and publicationcode=@p1 order by description", usercentercode, publicationcode)
+            Dim ds As DataSet = conn.getqueryresult("select deskcode,description from desks where centercode=@p0 and publicationcode=@p1 order by description", usercentercode, publicationcode)
             cmbdesk.DisplayMember = "description"
             cmbdesk.ValueMember = "deskcode"
             cmbdesk.DataSource = ds.Tables(0)
@@ -26,7 +26,7 @@ Public Class frmSelectdesk
             Dim fromimage As Boolean = transfarimagepath.StartsWith("©")
             For Each item As String In transfarimagepath.Split(New Char() {"$"c, "©"c}, StringSplitOptions.RemoveEmptyEntries)
                 Dim filepath As String = item.Split("~"c)(0)
-                Exec("update photoinfo set deskcode=@p0, parentdeskcode=@p1 where filepath=@p2", target, deskcod, filepath)
+                conn.getqueryresult("update photoinfo set deskcode=@p0, parentdeskcode=@p1 where filepath=@p2", target, deskcod, filepath)
                 getfunction.photolog(filepath, "-> Image transfer by " & EmployeeName & " to " & cmbdesk.Text & " at :" & Now.ToLongTimeString)
             Next
             transfarimagepath = ""

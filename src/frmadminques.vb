@@ -9,7 +9,7 @@ Public Class frmadminques
 
     Private Sub ShowQuestions()
         Try
-            Dim ds As DataSet = GetRows("select distinct question as Question,empcode as EmpCode from tbl_ques where ifnull(q_flag,'N')='N'")
+            Dim ds As DataSet = conn.getqueryresult("select distinct question as Question,empcode as EmpCode from tbl_ques where ifnull(q_flag,'N')='N'")
             dgvques.DataSource = ds.Tables(0)
         Catch ex As Exception
             MsgBox("frmadminques " & ex.Message)
@@ -20,7 +20,7 @@ Public Class frmadminques
     Private Sub btnclose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnclose.Click
         Try
             If dgvques.CurrentRow Is Nothing Then Exit Sub
-            Exec("update tbl_ques set comment=@p0, q_flag='Y' where question=@p1 and empcode=@p2", txtcomment.Text,
+            conn.getqueryresult("update tbl_ques set comment=@p0, q_flag='Y' where question=@p1 and empcode=@p2", txtcomment.Text,
                  dgvques.CurrentRow.Cells("Question").Value.ToString, dgvques.CurrentRow.Cells("EmpCode").Value.ToString)
             txtcomment.Clear()
             ShowQuestions()

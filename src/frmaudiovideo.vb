@@ -12,7 +12,7 @@ Public Class frmaudiovideo
 
     Private Sub ShowMedia()
         Try
-            Dim ds As DataSet = GetRows("select filename,filetype,format,filesize,fileduration,caption,status,source,photographer,mediadate,filepath from mediainfo " &
+            Dim ds As DataSet = conn.getqueryresult("select filename,filetype,format,filesize,fileduration,caption,status,source,photographer,mediadate,filepath from mediainfo " &
                 "where deskcode=@p0 and mediadate>=@p1 and mediadate<@p2 order by mediadate desc", userdeskcode, dtpfrom.Value.Date, dtpto.Value.Date.AddDays(1))
             dgvmedia.DataSource = ds.Tables(0)
         Catch ex As Exception

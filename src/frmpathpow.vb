@@ -17,6 +17,7 @@ Public Class frmpathpow
 
     Private Sub cmdOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOk.Click
         frmtestvb.text1.Clear()
+        frmtestvb.text1.Enabled = True
         Me.Close()
     End Sub
 

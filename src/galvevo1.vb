@@ -7,5 +7,6 @@ Public Class galvevo1
     Public Sub LocalOpen()
         If ofd.ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
         frmtestvb.text1.Text = System.IO.File.ReadAllText(ofd.FileName)
+        frmtestvb.text1.Enabled = True
     End Sub
 End Class

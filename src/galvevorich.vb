@@ -7,5 +7,6 @@ Public Class galvevorich
     Public Sub LocalOpen()
         If ofd.ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
         frmtestvb.text1.LoadFile(ofd.FileName, RichTextBoxStreamType.RichText)
+        frmtestvb.text1.Enabled = True
     End Sub
 End Class

@@ -300,6 +300,10 @@ Public Class PagesTests
     Public Sub Page_Progress_opens_the_page_preview_with_my_pages_and_their_stories()
         MakeImage("server/GALVEVO/PAGES/CTY0110.jpg", Color.SteelBlue)
         MakeImage("server/GALVEVO/PAGES/CTY01.jpg", Color.SteelBlue)
+        ' A story of its own placed on page 1 of the City Edition now.
+        Dim code As String = "T-PG-" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Module1.conn.getqueryresult("insert into storyinfo (storycode,version,heading,story,author,status) values (@p0,1,@p1,'Line one<VBCRLF>Line <DBL-QTS>two<DBL-QTS>','E001','New')", code, "Heading " & code)
+        Module1.conn.getqueryresult("insert into storypageassignmentdetails (storycode,edsupcode,flow,pageno,storyflowtime,versioncode) values (@p0,'1','Y','1',now(),1)", code)
         Dim f As Deskinchargeform = OpenMain()
         Dim pp As frmpagepreview = Nothing
         Using m As New Messages
@@ -322,13 +326,13 @@ Public Class PagesTests
                 Invoke(pp, "pb_click", thumbs(0), EventArgs.Empty)
                 Assert.True(Loaded(pp.pbpage))
                 Assert.True(pp.zoomin.Visible)
-                Dim headings As String() = DirectCast(pp.DGstory.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) r("Heading").ToString).ToArray()
-                Assert.NotEmpty(headings)
+                Dim headings As List(Of String) = DirectCast(pp.DGstory.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) r("Heading").ToString).ToList()
+                Assert.Contains("Heading " & code, headings)
                 ' Reading a story decodes the stored placeholders.
-                pp.DGstory.CurrentCell = pp.DGstory.Rows(0).Cells("Heading")
-                Invoke(pp, "DGstory_CellContentClick", pp.DGstory, New DataGridViewCellEventArgs(0, 0))
-                Assert.NotEqual("", pp.RTBstory.Text)
-                Assert.DoesNotContain("<VBCRLF>", pp.RTBstory.Text)
+                Dim i As Integer = headings.IndexOf("Heading " & code)
+                pp.DGstory.CurrentCell = pp.DGstory.Rows(i).Cells("Heading")
+                Invoke(pp, "DGstory_CellContentClick", pp.DGstory, New DataGridViewCellEventArgs(0, i))
+                Assert.Equal("Line one" & vbLf & "Line ""two""", pp.RTBstory.Text.Replace(vbCr, ""))
                 Assert.Empty(m.Texts)
             Finally
                 CloseAll(pp, f)

@@ -184,4 +184,20 @@ Public Class WriterTests
             End Try
         End Using
     End Sub
+    <Fact>
+    Public Sub New_story_clears_and_opens_the_story_box()
+        Using m As New Modals
+            Dim w As frmtestvb = OpenWriter()
+            Try
+                Assert.False(w.text1.Enabled)
+                w.text1.Text = "old story"
+                m.OnForm = Sub(dlg) dlg.BeginInvoke(New Action(Sub() Press(DirectCast(dlg, frmpathpow).cmdOk)))
+                w.cmdNew.PerformClick()
+                Assert.Equal("", w.text1.Text)
+                Assert.True(w.text1.Enabled)
+            Finally
+                CloseWriter()
+            End Try
+        End Using
+    End Sub
 End Class
