@@ -25,7 +25,7 @@ Public Class BackUp
                 DTPbackup.Visible = True
             ElseIf bal1 = False Then
                 Me.Text = "Local saved files"
-                fpath = changepath.pathchnage(userfolder & filepathspretor & Empcode)
+                fpath = changepath.pathchnage(changepath.Add_ServerName(userfolder) & filepathspretor & Empcode)
 
                 savetoolbackup.Visible = False
                 DTPbackup.Visible = False

@@ -51,7 +51,7 @@ Public Class Submit
         ' Local save: the story text goes to the user's folder, which BackUp lists as
         ' "Local saved files".
         If Chlocalsave.Checked Then
-            Dim folder As String = changepath.pathchnage(userfolder & filepathspretor & Empcode)
+            Dim folder As String = changepath.pathchnage(changepath.Add_ServerName(userfolder) & filepathspretor & Empcode)
             Directory.CreateDirectory(folder)
             File.WriteAllText(folder & filepathspretor & code & ".txt", CStr(Chlocalsave.Tag), System.Text.Encoding.UTF8)
         End If

@@ -123,6 +123,8 @@ Partial Public Class frmpagemanager
             ' out between 04:00 of that day and 04:00 of dtfrom.
             ds = conn.getqueryresult("select previewimagepath,(select count(*) from tbl_pageout where pagedate>=@p0 and pagedate<=@p1 and editioncode=@p2 and pageno=@p3) as rel from pagepreview where editioncode=@p2 and pageno=@p3 and previewdate>=@p4 and previewdate<@p5 limit 1", _
                 dtfrom.Value.Date.AddDays(-1).AddHours(4), dtfrom.Value.Date.AddHours(4), editioncode, pageno, dtfrom.Value.Date.AddDays(-1), dtfrom.Value.Date)
+            ' A load still running from the arrows is stopped first (Mono refuses a second one).
+            img(i).CancelAsync()
             img(i).Image = Nothing
             img(i).WaitOnLoad = False
             If ds.Tables(0).Rows.Count > 0 Then
@@ -187,6 +189,7 @@ Partial Public Class frmpagemanager
             If adfolder <> "" Then
                 adpath = System.IO.Path.Combine(adfolder, Format(ad_date, "yyyyMMdd"), ed_sh_name, pageno & ".JPG")
             End If
+            img_ad(i).CancelAsync()
             img_ad(i).Image = Nothing
             img_ad(i).WaitOnLoad = False
             If adpath <> "" AndAlso File.Exists(adpath) Then

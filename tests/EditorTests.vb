@@ -568,6 +568,9 @@ Public Class EditorTests
             Assert.True(File.Exists(copy))
             Assert.StartsWith("Bus fares to go up from next month", File.ReadAllText(copy))
             ed.txtstory.Text = "lost"
+            For Each other As BackUp In Application.OpenForms.OfType(Of BackUp)().ToList()
+                other.Close()
+            Next
             ed.TSBtnBackup.PerformClick()
             Dim b As BackUp = Application.OpenForms.OfType(Of BackUp)().Single()
             Assert.Equal({"C-1-8801~01.rtf"}, b.listbackup.Items.Cast(Of Object).Select(Function(o) o.ToString()))

@@ -541,7 +541,7 @@ Public Class OtherFormsTests
     <Fact>
     Public Sub Local_saved_files_are_listed_and_shown()
         MainWindow()
-        Dim dir As String = Module1.userfolder.Replace("\", "/") & "/E001"
+        Dim dir As String = changepath.pathchnage(changepath.Add_ServerName(Module1.userfolder) & Module1.filepathspretor & "E001")
         Directory.CreateDirectory(dir)
         File.WriteAllText(dir & Module1.filepathspretor & "issue14.txt", "Draft of the flyover story", System.Text.Encoding.UTF8)
         Galvevo.My.MyProject.Forms.BackUp = Nothing

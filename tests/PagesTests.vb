@@ -194,6 +194,8 @@ Public Class PagesTests
 
     <Fact>
     Public Sub Next_and_previous_arrows_move_by_sixteen_pages_and_stop_at_the_first()
+        MakeImage("server/GALVEVO/PAGES/CTY0110.jpg", Color.SteelBlue)
+        MakeImage("server/GALVEVO/PAGES/CTY0210.jpg", Color.SteelBlue)
         Dim f As Deskinchargeform = OpenMain()
         Dim pm As frmpagemanager = Nothing
         Using m As New Messages
