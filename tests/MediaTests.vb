@@ -27,6 +27,7 @@ Public Class MediaTests
         Public FileDialog As FileDialog
         Public FileToOpen As String = ""
         Private ReadOnly _timer As New Timer With {.Interval = 50}
+        Private _dialogSeen As Date = Date.MinValue
 
         Public Sub New()
             AddHandler _timer.Tick, AddressOf Answer
@@ -41,6 +42,11 @@ Public Class MediaTests
                     Messages.Add(If(fld Is Nothing, f.Text, CStr(fld.GetValue(f))))
                     f.DialogResult = DialogResult.OK
                 Else
+                    ' Mono's file dialog makes thumbnails of the folder's pictures on a thread of its own, and
+                    ' closing it while that thread runs deadlocks: it is answered once it has stood a while.
+                    If _dialogSeen = Date.MinValue Then _dialogSeen = Now
+                    If (Now - _dialogSeen).TotalMilliseconds < 1500 Then Continue For
+                    _dialogSeen = Date.MinValue
                     ' Mono's file dialog: the name is typed into its file name box, then Open.
                     Dim fields As Type = GetType(FileDialog)
                     Dim fl As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
