@@ -8,6 +8,8 @@ Partial Public Class Deskinchargeform
         If disposing AndAlso components IsNot Nothing Then
             components.Dispose()
         End If
+        ' Mono clears the grid's selection while disposing it, which would run the story preview on a closing window.
+        RemoveHandler DataGridViewStory.CellStateChanged, AddressOf DataGridViewStory_CellStateChanged
         MyBase.Dispose(disposing)
     End Sub
 

@@ -6,6 +6,7 @@ Public Class CoreTests
 
     Shared Sub New()
         Module1.LoadSettings()
+        Watchdog.Start()
     End Sub
 
     Private Shared ReadOnly c As New convertor

@@ -10,6 +10,7 @@ Public Class DictionaryTests
 
     Shared Sub New()
         Module1.LoadSettings()
+        Watchdog.Start()
     End Sub
 
     ''' <summary>

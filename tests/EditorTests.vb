@@ -10,6 +10,7 @@ Public Class EditorTests
 
     Shared Sub New()
         Module1.LoadSettings()
+        Watchdog.Start()
     End Sub
 
     ''' <summary>

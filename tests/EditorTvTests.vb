@@ -10,6 +10,7 @@ Public Class EditorTvTests
 
     Shared Sub New()
         Module1.LoadSettings()
+        Watchdog.Start()
     End Sub
 
     Private Shared Function Cell(ByVal sql As String, ByVal ParamArray values() As Object) As String

@@ -9,6 +9,7 @@ Public Class MediaTests
 
     Shared Sub New()
         Module1.LoadSettings()
+        Watchdog.Start()
     End Sub
 
     Private Shared Sub LoginAdmin()

@@ -12,6 +12,7 @@ Public Class OtherFormsTests
 
     Shared Sub New()
         Module1.LoadSettings()
+        Watchdog.Start()
         fill_language.Load()
     End Sub
 

@@ -12,6 +12,7 @@ Public Class PictureTests
 
     Shared Sub New()
         Module1.LoadSettings()
+        Watchdog.Start()
     End Sub
 
     Private Shared Sub LoginAdmin()

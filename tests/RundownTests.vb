@@ -11,6 +11,7 @@ Public Class RundownTests
 
     Shared Sub New()
         Module1.LoadSettings()
+        Watchdog.Start()
     End Sub
 
     ' Logs in and opens a fresh console through the main window's RunDown menu.

@@ -7,6 +7,7 @@ Public Class StartTests
 
     Shared Sub New()
         Module1.LoadSettings()
+        Watchdog.Start()
     End Sub
 
     <Fact>

@@ -9,6 +9,7 @@ Public Class WriterTests
 
     Shared Sub New()
         Module1.LoadSettings()
+        Watchdog.Start()
     End Sub
 
     ''' <summary>
