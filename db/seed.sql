@@ -629,3 +629,26 @@ INSERT INTO ad_ppi_info_image_multiple (editionname, pagedate, pageno, version) 
   ('CTY', CURDATE() + INTERVAL 1 DAY, '1', 2);
 INSERT INTO ad_edit_comparison (ad_space, editing_space, editioncode, page_date, pageno) VALUES
   ('40', '60', 'CTY', CURDATE() + INTERVAL 1 DAY, '1');
+
+-- issue 6: main window (session 2)
+-- C-1-9611 (submitted, For Approval) is pulled back with "Pull Story"; C-1-9612 (deleted) is
+-- recovered with "Recover". The desk in-charge's bureau right ('Ta') lists North Bureau in the tree.
+INSERT INTO storyinfo (storycode, version, heading, slug, story, status, author, owner, source, sourcecode,
+                       priority, storydate, tdate, languagecode, assigned, deskcode, styfile, newstory, textfile,
+                       cols, depth, category, keywords, comments, publicationcode, centercode, wire_id) VALUES
+  ('C-1-9611', 1, 'Rail overbridge opens to traffic', 'RAIL-BRIDGE',
+   'The rail overbridge at the east gate opened to traffic on Monday.',
+   'Submit', 'E002', 'E002', 'Center', '1', 'Low', @t60, @t60, '1', 'Y', '1', '', 'N', 'N', '2', '0', 'City', 'bridge', '', '1', '1', NULL),
+  ('C-1-9612', 1, 'School bus fares go up', 'BUS-FARES',
+   'School bus operators raised fares by ten per cent.',
+   'Delete', 'E002', 'E002', 'Center', '1', 'Low', @t60, @t60, '1', 'N', '1', '', 'N', 'N', '2', '0', 'City', 'fares', '', '1', '1', NULL);
+INSERT INTO userpermissions (employeecode, permissioncode, criteria) VALUES ('E001', 'Ta', '2');
+
+-- issue 7: pictures (session 2)
+-- A desk of the South Printing Centre: "Send To Other Center" sends a photo to it. The library
+-- photo is also in photolibrary (the library's update and delete work on that table).
+INSERT INTO desks (deskcode, centercode, publicationcode, deskincharge, description, default_desk) VALUES
+  ('7', '3', '1', 'E001', 'South Desk', 'N');
+INSERT INTO photolibrary (filepath, caption, category, events, filename, keywords, personality, place) VALUES
+  ('\\127.0.0.1\LIBRARY\PHOTOS\2019\LIGHTHOUSE_01.JPG', 'The old lighthouse at dusk', 'City', 'Heritage walk',
+   'LIGHTHOUSE_01.JPG', 'lighthouse, heritage', '', 'Harbour');

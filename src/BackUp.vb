@@ -196,7 +196,7 @@ Public Class BackUp
             If RTBbackup.TextLength > 0 Then
                 ' The story is kept in stybackup and replaces the editor's text.
                 stybackup = RTBbackup.Text
-                edit.txtstory.Text = stybackup
+                If TypeOf Tag Is editortv Then DirectCast(Tag, editortv).txtstory.Text = stybackup Else edit.txtstory.Text = stybackup
                 Me.Close()
             End If
         Catch ex As Exception

@@ -168,6 +168,7 @@ Partial Public Class Deskinchargeform
 
     Private Sub StoryLogToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles StoryLogToolStripMenuItem.Click
         Try
+            If frmstorylog.Visible Then frmstorylog.Close()
             frmstorylog.Show()
         Catch ex As Exception
             MsgBox("StoryLogToolStripMenuItem_Click," & ex.Message)

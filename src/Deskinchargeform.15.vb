@@ -396,7 +396,7 @@ Partial Public Class Deskinchargeform
                     If res = Windows.Forms.DialogResult.OK Then
                         ' An existing file at the chosen name is overwritten. The copy reads from
                         ' the path with the server name added, while the log uses the stored path.
-                        IO.File.Copy(changepath.Add_ServerName(pname(pnum)), sfd.FileName, True)
+                        IO.File.Copy(changepath.pathchnage(changepath.Add_ServerName(pname(pnum))), sfd.FileName, True)
                         Dim zrLog As String = "-> Image download by " & EmployeeName & " at :" & Now.ToLongTimeString
                         getfunction.photolog(pname(pnum), zrLog)
                     Else

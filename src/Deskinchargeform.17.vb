@@ -65,7 +65,7 @@ Partial Public Class Deskinchargeform
     Private Sub CloseEditorToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CloseEditorToolStripMenuItem.Click
     End Sub
 
-    Private Sub CreateSuchiToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CreateSuchiToolStripMenuItem.Click
+    Private Sub CreateSuchiToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CreateSuchiToolStripMenuItem.Click, cmdnewslist.Click
         Dim newsListForm As New frmNewslist
         newsListForm.Show()
     End Sub
@@ -272,7 +272,7 @@ Partial Public Class Deskinchargeform
 
     End Sub
     'Rececover the news from reject basket
-    Private Sub RecoverRejectedStoryToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RecoverRejectedStoryToolStripMenuItem.Click
+    Private Sub RecoverRejectedStoryToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RecoverRejectedStoryToolStripMenuItem.Click, RecoverToolStripMenuItem.Click
         Try
             For Each cell As DataGridViewCell In DataGridViewStory.SelectedCells
                 mrow = cell.RowIndex

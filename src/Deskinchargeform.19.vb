@@ -360,7 +360,7 @@ BHv:        str = "Select firstname + ' ' + lastname as name,employeecode,dbo.Lo
     Private Sub ToolStripButton3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton3.Click
 
         Dim intLibraryURL As String = fill_language.libraryURL & "?username=" & System.Net.WebUtility.UrlEncode(userlogin) & "&password=" & System.Net.WebUtility.UrlEncode(UserPass)
-        System.Diagnostics.Process.Start(intLibraryURL)
+        shellexecute(0, "open", intLibraryURL, "", "", 1)
 
     End Sub
 

@@ -301,6 +301,7 @@ lop:
             currrow = getfunction.getgridrowid(DataGridViewStory)
             storycode = getfunction.getgridval(DataGridViewStory, "Storycode", currrow)
             heading = getfunction.getgridval(DataGridViewStory, "Heading", currrow)
+            If Showvedio.Visible Then Showvedio.Close()
             Showvedio.Show()
         Catch ex As Exception
             MsgBox("VideosToolStripMenuItem_Click," & ex.Message)

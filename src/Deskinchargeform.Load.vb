@@ -27,6 +27,7 @@ Partial Public Class Deskinchargeform
             ' Cut/Copy/Paste/Print of the previewed story.
             StoryViewer.ContextMenuStrip = ContextMenuStrip3
             Permissioncheck()
+            filltreeview()
             fillEdition()
             fillPictureTools()
             CreateGrid(0)
@@ -35,6 +36,35 @@ Partial Public Class Deskinchargeform
             MsgBox("Deskinchargeform_Load " & ex.Message)
             getfunction.createLogFile("Deskinchargeform_Load :" & ex.Message)
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' The left tree (lefttreeview_AfterSelect): under "Story" the baskets whose tab sits where
+    ''' the handler jumps, under "Desk" the desks of the desk-change right ('Br'), under "Bureau"
+    ''' the centres of the bureau right ('Ta').
+    ''' </summary>
+    Private Sub filltreeview()
+        Dim baskets() As String = {"Str_Ass", "My_Bas", "App_bas", "Rej_bas", "For_App", "Arc_Bas"}
+        Dim captions() As String = {"Story Basket", "My  Basket", "Approved Basket", "Rejected Basket", "For Approval Basket", "Archive Basket"}
+        lefttreeview.Nodes.Clear()
+        Dim node As TreeNode = lefttreeview.Nodes.Add("Story")
+        For i As Integer = 0 To baskets.Length - 1
+            If i < CustTabStory.TabPages.Count AndAlso CustTabStory.TabPages(i).Name = baskets(i) Then node.Nodes.Add(captions(i))
+        Next
+        node = lefttreeview.Nodes.Add("Desk")
+        For Each code As String In ("" & TSCh_desk.Tag).Split("~"c)
+            Dim ds As DataSet = conn.getqueryresult("select description from desks where deskcode=@p0", code)
+            If ds.Tables(0).Rows.Count > 0 Then node.Nodes.Add(ds.Tables(0).Rows(0).Item("description").ToString)
+        Next
+        node = lefttreeview.Nodes.Add("Bureau")
+        Dim rights As DataSet = conn.getqueryresult("select criteria from userpermissions where permissioncode='Ta' and employeecode=@p0", Empcode)
+        If rights.Tables(0).Rows.Count > 0 Then
+            For Each code As String In rights.Tables(0).Rows(0).Item("criteria").ToString.Split("~"c)
+                Dim ds As DataSet = conn.getqueryresult("select description from centers where centercode=@p0", code)
+                If ds.Tables(0).Rows.Count > 0 Then node.Nodes.Add(ds.Tables(0).Rows(0).Item("description").ToString)
+            Next
+        End If
+        lefttreeview.ExpandAll()
     End Sub
 
     ''' <summary>

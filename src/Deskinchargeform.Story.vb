@@ -22,6 +22,8 @@ Partial Public Class Deskinchargeform
         Try
             If CustTabStory.SelectedIndex < 0 Then Exit Sub
             cavarcode = CustTabStory.SelectedTab.Name
+            ' "Pull Story" (ContextMenuStrip4) pulls back a story submitted for approval.
+            DataGridViewStory.ContextMenuStrip = If(cavarcode = "For_App", ContextMenuStrip4, Nothing)
             CreateGrid(CustTabStory.SelectedIndex)
             clearData()
             ShowStoryGroup()
@@ -48,6 +50,45 @@ Partial Public Class Deskinchargeform
             MsgBox("DataGridViewStory_CellMouseDown " & ex.Message)
             getfunction.createLogFile("DataGridViewStory_CellMouseDown :" & ex.Message)
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' A right-clicked row keeps the grid menu (ContextMenuStrip1, CellMouseClick); "Pull Story"
+    ''' opens elsewhere on the grid and pulls back the selected story.
+    ''' </summary>
+    Private Sub ContextMenuStrip4_Opening(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles ContextMenuStrip4.Opening
+        Dim p As Point = DataGridViewStory.PointToClient(Cursor.Position)
+        If DataGridViewStory.HitTest(p.X, p.Y).RowIndex >= 0 Then e.Cancel = True
+    End Sub
+
+    ''' <summary>
+    ''' The header menu lists the grid's columns; ItemClicked hides or shows the clicked one, and
+    ''' the icon marks the shown ones.
+    ''' </summary>
+    Private Sub mnuStrip_SGridHeader_Columns(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles mnuStrip_SGridHeader.Opening
+        Try
+            Dim shownIcon As New Bitmap(Application.StartupPath & filepathspretor & "ProgressSkip.ico")
+            mnuStrip_SGridHeader.Items.Clear()
+            For Each c As DataGridViewColumn In DataGridViewStory.Columns
+                If c.HeaderText <> "" Then
+                    mnuStrip_SGridHeader.Items.Add(c.HeaderText, If(c.Visible, shownIcon, Nothing))
+                End If
+            Next
+            e.Cancel = mnuStrip_SGridHeader.Items.Count = 0
+        Catch ex As Exception
+            MsgBox("mnuStrip_SGridHeader_Columns :" & ex.Message)
+            getfunction.createLogFile("mnuStrip_SGridHeader_Columns :" & ex.Message)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Mono raises ColumnHeaderMouseClick, not CellMouseClick, for a header click, so the header
+    ''' menu CellMouseClick opens on a right click is opened here when it is not open yet.
+    ''' </summary>
+    Private Sub DataGridViewStory_HeaderMenu(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles DataGridViewStory.ColumnHeaderMouseClick
+        If e.Button = Windows.Forms.MouseButtons.Right And Not mnuStrip_SGridHeader.Visible Then
+            mnuStrip_SGridHeader.Show(Me, PointToClient(Cursor.Position))
+        End If
     End Sub
 
     Private Sub PreviewToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PreviewToolStripMenuItem.Click
@@ -117,6 +158,8 @@ Partial Public Class Deskinchargeform
     End Sub
 
     Private Sub ToolStripMenuItem7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem7.Click
+        ' A compare window still open on another story is closed, so the new one loads this story.
+        If VersionCompare.Visible Then VersionCompare.Close()
         VersionCompare.lblstoryCode.Text = storycode
         VersionCompare.Show()
     End Sub
@@ -145,6 +188,7 @@ Partial Public Class Deskinchargeform
     Private Sub ChangeCategoryToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ChangeCategoryToolStripMenuItem.Click
         Dim codes As String = "", versions As String = ""
         TickedStories(codes, versions)
+        If frmchangecategory.Visible Then frmchangecategory.Close()
         frmchangecategory.txthedden.Text = storycode
         frmchangecategory.txthidden_storycodes.Text = codes
         frmchangecategory.txthiddenver.Text = versions

@@ -8,13 +8,28 @@ Partial Public Class Deskinchargeform
     ''' </summary>
     Private Sub Pictures_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Fill_DateTime(definetime1)
+        ' The photo library search (frmSearchPic) has no button of its own in the designer: it
+        ' sits at the end of the picture search bar.
+        btnpicturelibrary = New ToolStripButton("Library")
+        btnpicturelibrary.Name = "btnpicturelibrary"
+        btnpicturelibrary.ToolTipText = "Picture Library"
+        ToolStrip3.Items.Add(btnpicturelibrary)
+    End Sub
+
+    Friend WithEvents btnpicturelibrary As ToolStripButton
+
+    ''' <summary>
+    ''' The picture search bar's "Library" button: the photo library search.
+    ''' </summary>
+    Private Sub btnpicturelibrary_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnpicturelibrary.Click
+        frmSearchPic.Show()
     End Sub
 
     ''' <summary>
-    ''' "Picture Library": the photo library search.
+    ''' bellevan_tool "Picture Library": the Bellevan picture portal (form bellevan).
     ''' </summary>
     Private Sub bellevan_tool_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bellevan_tool.Click
-        frmSearchPic.Show()
+        bellevan.Show()
     End Sub
 
     ''' <summary>

@@ -326,6 +326,7 @@ Partial Class Frm_Centers_News
         '
         'PrintDialog1
         '
+        Me.PrintDialog1.Document = Me.PrintDocument1
         Me.PrintDialog1.UseEXDialog = True
         '
         'PrintDocument1

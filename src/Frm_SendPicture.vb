@@ -8,7 +8,7 @@ Public Class Frm_SendPicture
         PictureBox2.Tag = send_sel_pic_path
         PictureBox2.WaitOnLoad = False
         ' The image loads in the background, so the form opens without waiting for the file.
-        PictureBox2.LoadAsync(send_sel_pic_path)
+        PictureBox2.LoadAsync(pathchnage(Add_ServerName(send_sel_pic_path)))
 
     End Sub
 
@@ -111,10 +111,10 @@ Public Class Frm_SendPicture
 
             ' An existing target file means this picture was already sent to this center, and
             ' nothing is copied or inserted.
-            If File.Exists(fn) = False Then
+            If File.Exists(pathchnage(Add_ServerName(fn))) = False Then
                 ' The source is the same file name in the center-stories folder, so it must
                 ' already be there, or File.Copy throws.
-                System.IO.File.Copy(send_sel_pic_path.ToUpper.ToString.Replace("\PICTURES\LARGE", "\CENTERSTORIES"), fn)
+                System.IO.File.Copy(pathchnage(Add_ServerName(send_sel_pic_path.ToUpper.ToString.Replace("\PICTURES\LARGE", "\CENTERSTORIES"))), pathchnage(Add_ServerName(fn)))
             Else
                 MsgBox("This picture already send")
                 Exit Sub

@@ -202,9 +202,9 @@ Partial Public Class Frmpictures
                         extension = Path.GetExtension(filepath)
                         ' Other statuses use the large JPEG, for example ...\CENTERSTORIES\a.tif
                         ' becomes ...\PICTURES\LARGE\a.jpg.
-                        filepath = filepath.Replace("CENTERSTORIES", "PICTURES\LARGE").Replace(extension, ".jpg")
+                        filepath = filepath.Replace("CENTERSTORIES", "PICTURES\LARGE").Replace(extension, ".JPG")
                         pbxPreview.WaitOnLoad = False
-                        pbxPreview.LoadAsync(filepath)
+                        pbxPreview.LoadAsync(pathchnage(Add_ServerName(filepath)))
                     End If
                 End If
                 If ds.Tables(0).Rows.Count > 0 Then

@@ -377,9 +377,7 @@ Module Module1
     ' TV script: the words slot holds the duration; the CG/VO/comment/media runs are kept too.
     Public Function Savestyfile_New_Tv(ByVal storycode As String, ByVal author As String, ByVal headings As String, ByVal story As String, ByVal version As Integer, ByVal cols As Object, ByVal owner As String, ByVal words As Object, ByVal chars As Integer, ByVal storydate As String, ByVal source As String, ByVal subhead As String, ByVal intro As String, ByVal comment As String, ByVal depth As String, ByVal lines As Integer, ByVal cgIndex As String, ByVal voIndex As String) As String
         Dim tv As String = "\CGPos{" & CG_PosString & "}\VOPos{" & VO_PosString & "}\COPos{" & COM_PosString & "}\MEPos{" & MED_PosString & "}\CGIndex{" & cgIndex & "}\VOIndex{" & voIndex & "}"
-        ' Each matter opens with the left-align code \l: editortv.text3show parses a story as STY
-        ' only when "\Matter{\" is in it, and OpenSTYFile drops the \l.
-        Return StyText(storycode, author, headings, story, version, cols, owner, words, chars, storydate, source, subhead, intro, comment, depth, lines, tv).Replace("\Matter{", "\Matter{\l")
+        Return StyText(storycode, author, headings, story, version, cols, owner, words, chars, storydate, source, subhead, intro, comment, depth, lines, tv)
     End Function
 
     Private Function StyText(ByVal storycode As String, ByVal author As String, ByVal headings As String, ByVal story As String, ByVal version As Integer, ByVal cols As Object, ByVal owner As String, ByVal words As Object, ByVal chars As Integer, ByVal storydate As String, ByVal source As String, ByVal subhead As String, ByVal intro As String, ByVal comment As String, ByVal depth As String, ByVal lines As Object, ByVal tv As String) As String
@@ -391,13 +389,17 @@ Module Module1
         sty.Append("%StoryFormat" & nl)
         sty.Append("\Template{0}\columns{" & cols & "}\LinesPerColumn{" & lines & "}\Depth{" & depth & "}\Headlines{" & heads & "}" & nl)
         sty.Append("%Headline1" & nl & "\Template{1}\lines{1}\Matter{" & headings & "}EndOfMatter" & nl)
-        If subhead <> "" Then sty.Append("%Headline2" & nl & "\Template{2}\lines{1}\Matter{" & subhead & "}EndOfMatter" & nl)
+        ' The parsers (OpenSTYFile) start a sub-heading two characters past its "{": one space goes before it.
+        If subhead <> "" Then sty.Append("%Headline2" & nl & "\Template{2}\lines{1}\Matter{ " & subhead & "}EndOfMatter" & nl)
         If intro <> "" Then sty.Append("%Crosser1" & nl & "\Template{Crosser}\Matter{" & intro & "}EndOfMatter" & nl)
         sty.Append("%Bodytext" & nl)
-        sty.Append("\Lines{" & lines & "}\Characters{" & chars & "}\Words{" & words & "}\Matter{" & story & "}EndOfMatter" & nl)
+        ' The body's template is .bodylaser, the style the story preview (frmstorypreview) sets in columns.
+        sty.Append("\Template{.bodylaser}\Lines{" & lines & "}\Characters{" & chars & "}\Words{" & words & "}\Matter{" & story & "}EndOfMatter" & nl)
         If comment <> "" Then sty.Append("\COMMENTS{" & comment & "}EndOfMatter" & nl)
         sty.Append("\BoldPos{" & BoldPosString & "}\ItalicPos{" & italicPosString & "}\SubScriptPos{" & subPosString & "}\SuperScriptPos{" & supPosString & "}\RomePos{" & RomePosString & "}" & tv & "\")
-        Return sty.ToString()
+        ' Each matter opens with the left-align code \l: editor's and editortv's text3show parse a
+        ' story as STY only when "\Matter{\" is in it, and the parsers drop the \l.
+        Return sty.ToString().Replace("\Matter{", "\Matter{\l")
     End Function
 
     ' Places a story version on a page of an edition (storypageassignmentdetails).

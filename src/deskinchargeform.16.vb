@@ -275,7 +275,7 @@ Partial Public Class Deskinchargeform
 
     Private Sub mnuStrip_SGridHeader_ItemClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles mnuStrip_SGridHeader.ItemClicked
         Try
-            Dim deleteIcon As New Bitmap(Application.StartupPath & "\ProgressSkip.ico")
+            Dim deleteIcon As New Bitmap(Application.StartupPath & filepathspretor & "ProgressSkip.ico")
             If e.ClickedItem.Visible Then
                 For i = 0 To DataGridViewStory.ColumnCount - 1
                     If (DataGridViewStory.Columns(i).HeaderText.ToString.ToLower = e.ClickedItem.Text.ToLower) Then
@@ -299,7 +299,7 @@ Partial Public Class Deskinchargeform
     Private Sub mnuStrip_SGridHeader_Opening(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles mnuStrip_SGridHeader.Opening
         ' DISABLED FOR THE USER CONVENIENCE
         Try
-            Dim deleteIcon As New Bitmap(Application.StartupPath & "\ProgressSkip.ico")
+            Dim deleteIcon As New Bitmap(Application.StartupPath & filepathspretor & "ProgressSkip.ico")
             If cavarcode = "Str_Ass" Then
             End If
         Catch ex As Exception

@@ -17,7 +17,7 @@ Partial Public Class editor
                 txtfind.Font = New Font(regionalfont, regionalfontsize)
                 EnglishToolStripMenuItem.Checked = False
                 HindiToolStripMenuItem.Checked = False
-            Else
+            ElseIf Not EnglishToolStripMenuItem.Checked Then
                 HindiToolStripMenuItem.Checked = True
             End If
         Catch ex As Exception

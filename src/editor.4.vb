@@ -333,10 +333,10 @@ Partial Public Class editor
             arrtext = Split(Replace(Replace(Replace(Replace(Replace(Replace(txtstory.Text.Substring(0, txtstory.SelectionStart), vbCrLf, " "), vbCr, " "), vbLf, " "), "    ", " "), "   ", " "), "  ", " "), " ")
             arrfulltext = Split(Replace(Replace(Replace(Replace(Replace(Replace(txtstory.Text, vbCrLf, " "), vbCr, " "), vbLf, " "), "    ", " "), "   ", " "), "  ", " "), " ")
             character_Renamed = " "
-            ' The count is the split array's upper bound. For example, "one  two three" becomes
-            ' "one two three", splits into 3 parts and gives 2.
-            totalpage = UBound(arrfulltext, 1)
-            wordtool.Text = "Words{" & UBound(arrtext, 1) & "/" & totalpage & "} "
+            ' The count is the number of non-empty parts. For example, "one  two three" becomes
+            ' "one two three", splits into 3 parts and gives 3.
+            totalpage = arrfulltext.Count(Function(w) w <> "")
+            wordtool.Text = "Words{" & arrtext.Count(Function(w) w <> "") & "/" & totalpage & "} "
             chartool.Text = " Total Char {" & txtstory.TextLength & "}    "
             linestool.Text = "Total Paragraph {" & txtstory.Lines.Length & "}     "
             ' totalpage is a String; VB converts it back to a number for the subtraction.

@@ -76,7 +76,7 @@ Partial Public Class editor
                 txtfind.Font = New Font(regionalfont, regionalfontsize)
                 EnglishToolStripMenuItem.Checked = False
                 HindiUniToolStripMenuItem.Checked = False
-            Else
+            ElseIf Not HindiUniToolStripMenuItem.Checked Then
                 EnglishToolStripMenuItem.Checked = True
 
             End If
@@ -100,7 +100,7 @@ Partial Public Class editor
                 ComboBox2.Font = New Font(englishfont, englishfontsize)
                 txtfind.Font = New Font(englishfont, englishfontsize)
 
-            Else
+            ElseIf Not HindiUniToolStripMenuItem.Checked Then
                 HindiToolStripMenuItem.Checked = True
             End If
         Catch ex As Exception

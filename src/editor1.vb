@@ -81,9 +81,9 @@ Partial Public Class editor
                 If ds3.Tables(0).Rows(0)("story").ToString() <> "" Then
                     Dim storycont As String = txtstory.Text
                     ' Line breaks become spaces, and runs of two to four spaces collapse to one.
-                    ' UBound then gives the last index, not the item count. For example, "one two"
-                    ' & vbCrLf & "three" splits into 3 parts, so wordc is 2.
-                    Dim wordc As Integer = UBound(Split(Replace(Replace(Replace(Replace(Replace(Replace(storycont, vbCrLf, " "), vbCr, " "), vbLf, " "), "    ", " "), "   ", " "), "  ", " "), " "))
+                    ' The non-empty parts are counted. For example, "one two" & vbCrLf & "three"
+                    ' splits into 3 parts, so wordc is 3.
+                    Dim wordc As Integer = Split(Replace(Replace(Replace(Replace(Replace(Replace(storycont, vbCrLf, " "), vbCr, " "), vbLf, " "), "    ", " "), "   ", " "), "  ", " "), " ").Count(Function(w) w <> "")
                     ' The delete before the insert keeps one wordcount row per storycode.
                     conn.executenonquery1("delete from wordcount where storycode='" & storycodesql & "'")
                     conn.executenonquery1("insert into wordcount(Storycode,wordcount) values('" & storycodesql & "'," & wordc & ")")

@@ -94,6 +94,16 @@ Partial Public Class editortv
         txtstory.SelectionAlignment = HorizontalAlignment.Left
     End Sub
 
+    ' Right Align / Top Align of the Roman pane's menu (ContextMenuStrip3): the Roman version
+    ' beside the script (Vertical) or above it (Horizontal).
+    Private Sub RightAlignToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RightAlignToolStripMenuItem.Click
+        splitStoryBothLang.Orientation = Orientation.Vertical
+    End Sub
+
+    Private Sub LeftAlignToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LeftAlignToolStripMenuItem.Click
+        splitStoryBothLang.Orientation = Orientation.Horizontal
+    End Sub
+
     ' Widens the right indent of the whole story (Collapse) or sets it back to textindent (Expand).
     Private Sub btnexpend_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnexpend.Click
         Dim currentcursor As Integer = txtstory.SelectionStart

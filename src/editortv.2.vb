@@ -20,10 +20,12 @@ Partial Public Class editortv
         ' Stories in the regional font use a separate spell-check form and skip this walk.
         Select Case txtstory.Font.Name
             Case regionalfont
+                frmspellcheck.Tag = Me
                 frmspellcheck.Show()
                 Exit Sub
         End Select
 
+        If SpellChecker Is Nothing Then createspellchecker()
         setclosed = False
 
         ' The box stays disabled during the walk so the user cannot move the selection it relies

@@ -117,6 +117,7 @@ Partial Public Class editortv
             ' bal1 picks the mode the BackUp window opens in: True for backup, False for local
             ' save. It is set before Show so it is already in place when the window opens.
             bal1 = True
+            fm.Tag = Me
             fm.Show()
         Catch ex As Exception
             MsgBox("editor_TSBtnBackup_Click :" & ex.Message)
@@ -129,6 +130,7 @@ Partial Public Class editortv
             Dim fm As BackUp
             fm = New BackUp
             bal1 = False
+            fm.Tag = Me
             fm.Show()
         Catch ex As Exception
             MsgBox("editor_localSave_Click :" & ex.Message)

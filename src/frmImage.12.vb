@@ -12,11 +12,15 @@ Private Sub ToolStripButton1_Click(ByVal sender As System.Object, ByVal e As Sys
         ReDim pictureinfiostr(0)
         ReDim Preserve pictureinfiostr(1)
         Dim li_cnt As Integer = 1
+        ' As in the drop upload: a photo without these IPTC fields is stored with them empty.
+        pictureinfiostr(li_cnt).caption = ""
+        pictureinfiostr(li_cnt).City = ""
+        pictureinfiostr(li_cnt).COUNTRY_NAME = ""
         Try
             Dim dsphoto As New DataSet
             Dim mypath As String
-            If Not Directory.Exists("C:\Galvevo\Bellevan") Then
-                Directory.CreateDirectory("C:\Galvevo\Bellevan")
+            If Not Directory.Exists(pathchnage("C:\Galvevo\Bellevan")) Then
+                Directory.CreateDirectory(pathchnage("C:\Galvevo\Bellevan"))
             End If
             Dim imagepath As String = Clipboard.GetText
             ' The check ignores case and only needs ".jpg" somewhere after the first character,
@@ -28,7 +32,7 @@ Private Sub ToolStripButton1_Click(ByVal sender As System.Object, ByVal e As Sys
 
             ' The name varies only by the millisecond part of the clock (0–999), e.g.
             ' BELLEVAN-437.JPG.
-            Dim mytgtfile As String = "C:\Galvevo\Bellevan\BELLEVAN" & "-" & Now.Millisecond & ".JPG"
+            Dim mytgtfile As String = pathchnage("C:\Galvevo\Bellevan\BELLEVAN" & "-" & Now.Millisecond & ".JPG")
             My.Computer.Network.DownloadFile(imagepath, mytgtfile)
 
             Dim proc As New CallProcess.ProcessStart
@@ -97,18 +101,18 @@ Private Sub ToolStripButton1_Click(ByVal sender As System.Object, ByVal e As Sys
 
             Dim myfilename As String
             ' Both copies are made from the file already copied into the main folder.
-            proc.RunProcess("" & Application.StartupPath & "\convert", """" & pathchnage(Add_ServerName(MAIN_PATH) & filepathspretor & mypath & filepathspretor & photoname.ToUpper) & """ -resize " & largepersentage & "%% """ & pathchnage(Add_ServerName(Large_Path) & filepathspretor & mypath & filepathspretor & photoname.ToUpper.Replace(thumbfilepath, ".jpg") & ""))
-            proc.RunProcess("" & Application.StartupPath & "\convert", """" & pathchnage(Add_ServerName(MAIN_PATH) & filepathspretor & mypath & filepathspretor & photoname.ToUpper) & """ -resize " & thumbpersentage & "%% """ & pathchnage(Add_ServerName(Thumb_path) & filepathspretor & mypath & filepathspretor & photoname.ToUpper.Replace(thumbfilepath, ".jpg") & ""))
+            proc.RunProcess("" & Application.StartupPath & "\convert", """" & pathchnage(Add_ServerName(MAIN_PATH) & filepathspretor & mypath & filepathspretor & photoname.ToUpper) & """ -resize " & largepersentage & "%% """ & pathchnage(Add_ServerName(Large_Path) & filepathspretor & mypath & filepathspretor & photoname.ToUpper.Replace(thumbfilepath, ".JPG") & ""))
+            proc.RunProcess("" & Application.StartupPath & "\convert", """" & pathchnage(Add_ServerName(MAIN_PATH) & filepathspretor & mypath & filepathspretor & photoname.ToUpper) & """ -resize " & thumbpersentage & "%% """ & pathchnage(Add_ServerName(Thumb_path) & filepathspretor & mypath & filepathspretor & photoname.ToUpper.Replace(thumbfilepath, ".JPG") & ""))
 
             Dim Query1 As String = "Insert into Photoinfo (Photocode,filepath,CAPTION,FILESIZE,Deskcode,PHOTOGRAPHER,EMPLOYEECODE,Source,SourceCode,CONVERTED,CAPTION_WRITER,BYLINE,BYLINE_TITLE,CITY,COUNTRY_NAME,CATEGORY,publication,languagecode,centercode,copyright)"
             ' The photo code is always 100, and "1200x800" is stored as "1200-800".
-            Query1 = Query1 & "values(" & 100 & ",'" & Replace(MAIN_PATH & filepathspretor & mypath & filepathspretor & photoname.ToUpper, "'", "''") & "',N'" & pictureinfiostr(li_cnt).caption.Replace("'", "''") & "','" & Replace(Replace(pictureinfiostr(li_cnt).FILESIZE, "x", "-"), "'", "''") & "','" & userdeskcode & "','','" & Empcode & ""
+            Query1 = Query1 & "values(" & 100 & ",'" & Replace(MAIN_PATH & "\" & mypath & "\" & photoname.ToUpper, "'", "''") & "',N'" & pictureinfiostr(li_cnt).caption.Replace("'", "''") & "','" & Replace(Replace(pictureinfiostr(li_cnt).FILESIZE, "x", "-"), "'", "''") & "','" & userdeskcode & "','','" & Empcode & ""
             Query1 = Query1 & "','Center','" & usercentercode & "','1','','','','" & Replace(pictureinfiostr(li_cnt).City, "'", "''") & "','" & Replace(pictureinfiostr(li_cnt).COUNTRY_NAME, "'", "''") & "','','" & publicationcode & "','1','" & usercentercode & "','')"
             Dim obj As New Class1
             obj.executenonquery1(Query1)
 
             Dim queryphotolog As String = "-> Image uploaded by: " & EmployeeName & " at :" & Now.ToLongTimeString
-            getfunction.photolog(Replace(MAIN_PATH & filepathspretor & mypath & filepathspretor & photoname.ToUpper, "'", "''"), "Upload")
+            getfunction.photolog(Replace(MAIN_PATH & "\" & mypath & "\" & photoname.ToUpper, "'", "''"), "Upload")
             ' The downloaded file is removed only after the insert and the log entry succeed.
             File.Delete(mytgtfile)
         Catch ex As Exception

@@ -48,7 +48,7 @@ Partial Public Class frmImage
             ss.RunProcess("cd", Application.StartupPath)
             Dim processid1 As String = ""
             processid1 = ss.RunProcess1("identify", " -verbose """ & Replace(Replace(CStr(FileName), "\", "\\"), """", "\""") & """ ")
-            imageinfo = processid1
+            imageinfo = processid1.Replace(vbCrLf, vbLf).Replace(vbLf, vbCrLf) ' identify on Linux ends its lines with LF only
         Else
             writefile(Application.StartupPath & filepathspretor & "abc" & cytrixexe & ".bat", Application.StartupPath & "\identify -verbose """ & Replace(CStr(FileName), "%", "%%") & """ > """ & Application.StartupPath & filepathspretor & cytrixexe & "fileinfo.txt""")
             Shell(Application.StartupPath & filepathspretor & "abc" & cytrixexe & ".bat", AppWinStyle.Hide, True, 30000)

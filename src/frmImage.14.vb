@@ -41,21 +41,21 @@ Partial Public Class frmImage
                     ProgressBar1.Maximum = 100
                     ProgressBar1.Value = 0
                     Me.Cursor = Cursors.WaitCursor
-                    If Not System.IO.Directory.Exists("C:\Galvevo\Bellevan") Then
-                        IO.Directory.CreateDirectory("C:\Galvevo\Bellevan")
+                    If Not System.IO.Directory.Exists(pathchnage("C:\Galvevo\Bellevan")) Then
+                        IO.Directory.CreateDirectory(pathchnage("C:\Galvevo\Bellevan"))
                     End If
                     ' The staging name is upper-cased because server file names and the duplicate
                     ' check use the upper-case name.
-                    fpath1 = "C:\Galvevo\Bellevan\" & fi1.Name.ToUpper
+                    fpath1 = pathchnage("C:\Galvevo\Bellevan\" & fi1.Name.ToUpper)
                     Application.DoEvents()
                     fi1.CopyTo(fpath1, True)
                     ' A BMP is saved as a JPEG beside the copy, and the path then points at that
                     ' JPEG so the rest of the upload treats it like any JPEG.
                     If fi1.Extension.ToLower = ".bmp" Then
                         Dim bmpim As Bitmap = New Bitmap(fpath1)
-                        bmpim.Save(fpath1.ToLower.Replace(".bmp", ".jpg"), Imaging.ImageFormat.Jpeg)
+                        bmpim.Save(fpath1.Replace(".BMP", ".jpg"), Imaging.ImageFormat.Jpeg)
                     End If
-                    fpath1 = fpath1.ToLower.Replace(".bmp", ".jpg")
+                    fpath1 = fpath1.Replace(".BMP", ".jpg")
                     ' ReDim without Preserve clears any earlier file's data, and the second ReDim
                     ' leaves two slots; only slot 1 is used, matching getfileinfo(tpath, 1) below.
                     ReDim pictureinfiostr(0)
@@ -135,20 +135,20 @@ Partial Public Class frmImage
                         ' turns it into ".jpg" in the output file names.
                         Dim fileinfofile As String = fs.GetFileInfo(pathchnage(Add_ServerName(Thumb_path) & filepathspretor & tommorwate & filepathspretor & tpath2.ToUpper)).Extension
                         'call process start
-                        processstart.RunProcess("" & Application.StartupPath & "\convert", Chr(34) & pathchnage(Add_ServerName(MAIN_PATH) & filepathspretor & tommorwate & filepathspretor & tpath2.ToUpper) & Chr(34) & " -resize " & resizeLarge & "%%" & " " & Chr(34) & pathchnage(Add_ServerName(Large_Path) & filepathspretor & tommorwate & filepathspretor & tpath2.ToUpper.Replace(fileinfofile, ".jpg") & ""))
+                        processstart.RunProcess("" & Application.StartupPath & "\convert", Chr(34) & pathchnage(Add_ServerName(MAIN_PATH) & filepathspretor & tommorwate & filepathspretor & tpath2.ToUpper) & Chr(34) & " -resize " & resizeLarge & "%%" & " " & Chr(34) & pathchnage(Add_ServerName(Large_Path) & filepathspretor & tommorwate & filepathspretor & tpath2.ToUpper.Replace(fileinfofile, ".JPG") & ""))
 
-                        processstart.RunProcess("" & Application.StartupPath & "\convert", Chr(34) & pathchnage(Add_ServerName(MAIN_PATH) & filepathspretor & tommorwate & filepathspretor & tpath2.ToUpper) & Chr(34) & " -resize " & RESIZE & "%%" & " " & Chr(34) & pathchnage(Add_ServerName(Thumb_path) & filepathspretor & tommorwate & filepathspretor & tpath2.ToUpper.Replace(fileinfofile, ".jpg") & ""))
+                        processstart.RunProcess("" & Application.StartupPath & "\convert", Chr(34) & pathchnage(Add_ServerName(MAIN_PATH) & filepathspretor & tommorwate & filepathspretor & tpath2.ToUpper) & Chr(34) & " -resize " & RESIZE & "%%" & " " & Chr(34) & pathchnage(Add_ServerName(Thumb_path) & filepathspretor & tommorwate & filepathspretor & tpath2.ToUpper.Replace(fileinfofile, ".JPG") & ""))
 
                         Dim inserquery As String = "Insert into Photoinfo (Photocode,filepath,CAPTION,FILESIZE,Deskcode,PHOTOGRAPHER,EMPLOYEECODE,Source,SourceCode,CONVERTED,CAPTION_WRITER,BYLINE,BYLINE_TITLE,CITY,COUNTRY_NAME,CATEGORY,publication,languagecode,centercode,copyright)"
                         ' The N prefix keeps non-ASCII caption text, and FILESIZE is stored as
                         ' "width-height".
-                        inserquery = inserquery + "values(" & 100 & ",'" & Replace(MAIN_PATH & filepathspretor & tommorwate & filepathspretor & tpath2.ToUpper, "'", "''") & "',N'" & pictureinfiostr(count).caption.Replace("'", "''") & "','" & Replace(Replace(pictureinfiostr(count).FILESIZE, "x", "-"), "'", "''") & "','" & Replace(userdeskcode, "'", "''") & "','','" & Replace(Empcode, "'", "''") & ""
+                        inserquery = inserquery + "values(" & 100 & ",'" & Replace(MAIN_PATH & "\" & tommorwate & "\" & tpath2.ToUpper, "'", "''") & "',N'" & pictureinfiostr(count).caption.Replace("'", "''") & "','" & Replace(Replace(pictureinfiostr(count).FILESIZE, "x", "-"), "'", "''") & "','" & Replace(userdeskcode, "'", "''") & "','','" & Replace(Empcode, "'", "''") & ""
                         inserquery = inserquery & "','Center','" & Replace(usercentercode, "'", "''") & "','1','','','','" & Replace(pictureinfiostr(count).City, "'", "''") & "','" & _
                                                                                   Replace(pictureinfiostr(count).COUNTRY_NAME, "'", "''") & "','','" & Replace(publicationcode, "'", "''") & "','1','" & Replace(usercentercode, "'", "''") & "','')"
                         Dim obj As New Class1
                         obj.executenonquery1(inserquery)
                         Dim uploadedtmsg As String = "-> Image uploaded by: " & EmployeeName & " at :" & Now.ToLongTimeString
-                        getfunction.photolog(Replace(MAIN_PATH & filepathspretor & tommorwate & filepathspretor & tpath2.ToUpper, "'", "''"), "Upload")
+                        getfunction.photolog(Replace(MAIN_PATH & "\" & tommorwate & "\" & tpath2.ToUpper, "'", "''"), "Upload")
                         ' The staging copy is deleted only after the insert and the log entry
                         ' succeed, so a file that fails stays in the staging folder.
                         File.Delete(tpath)

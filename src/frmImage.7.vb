@@ -90,7 +90,7 @@ Partial Public Class frmImage
                 pbxPreview.LoadAsync(pathchnage(Add_ServerName(picture_name)))
 
 
-                send_sel_pic_path = pathchnage(Add_ServerName(picture_name))
+                send_sel_pic_path = picture_name
                 If ds.Tables(0).Rows.Count > 0 Then
                     txtcaption.Font = New Font(ds.Tables(0).Rows(0)(11).ToString(), txtcaption.Font.Size)
                     txtcaption.Text = ds.Tables(0).Rows(0)(1).ToString

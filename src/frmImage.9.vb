@@ -162,7 +162,7 @@ Partial Public Class frmImage
                 If result = DialogResult.OK Then
                     ' Overwrite is allowed because the save dialog already asks before replacing
                     ' an existing file.
-                    File.Copy(CStr(changepath.Add_ServerName(files(j))), sfd.FileName, True)
+                    File.Copy(CStr(changepath.pathchnage(changepath.Add_ServerName(files(j)))), sfd.FileName, True)
                     logtext = "-> Image download by " & EmployeeName & " at :" & Now.ToLongTimeString()
                     getfunction.photolog(files(j), logtext)
                 Else

@@ -12,7 +12,7 @@ Public Class frmReplace
     End Function
 
     ' The Tag is set before every Show, so the mode is read on each activation.
-    Private Sub frmReplace_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
+    Private Sub frmReplace_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load, Me.Activated
         Dim replacing As Boolean = (CStr(Me.Tag) = "R")
         lblReplace.Visible = replacing
         txtReplace.Visible = replacing

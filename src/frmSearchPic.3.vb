@@ -475,7 +475,7 @@ Partial Public Class frmSearchPic
     End Function
 
 
-    Private Sub cmdclose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdclose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdclose.Click
         Me.Close()
     End Sub
 

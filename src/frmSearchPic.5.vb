@@ -174,7 +174,7 @@ Partial Public Class frmSearchPic
         strfilename = ""
         StrCaption = ""
     End Sub
-    Private Sub cmdDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDelete.Click
         Try
             If MsgBox("Are you sure to delete this picture ?" & txtfilename.Text, MsgBoxStyle.YesNo) = vbYes Then
                 ' strfilename holds the thumbnail path; the record is matched with

@@ -295,7 +295,7 @@ Partial Public Class frmSearchPic
         Return Replace(value, "'", "''")
     End Function
 
-    Private Sub cmdupdate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdupdate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdupdate.Click
 
         Try
 
@@ -430,7 +430,7 @@ Partial Public Class frmSearchPic
 
         Return contextMenu1
     End Function
-    Private Sub cmdcopy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdcopy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdcopy.Click
 
         If Not strfilename.Trim = "" Then
             strfilename = strfilename.ToUpper().Replace("\PICTURES\THUMB", "\CENTERSTORIES")

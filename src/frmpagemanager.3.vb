@@ -158,8 +158,8 @@ Partial Public Class frmpagemanager
 
             splitpath = previewimagepath.Split("\")
 
-            splitstring = splitpath(10).Split(".")
-            previewimagepath = "\\" & splitpath(4) & "\" & splitpath(6) & "\" & splitpath(8) & "\" & splitstring(0) & "100." & splitstring(1)
+            splitstring = previewimagepath.Split(".")
+            previewimagepath = changepath.pathchnage(splitstring(0) & "100." & splitstring(1))
             disppreview.lbl_edition_name.Text = "Edition: " & cmbeditions.Text & " |"
             disppreview.imgcap.Text = "Page No: " & mystr & " |"
         End If
@@ -186,7 +186,7 @@ Partial Public Class frmpagemanager
         prv_ds.Dispose()
         '*******************************Preview Page No Through DB Ends here*****************************
 
-        previewimagepath1 = UCase(previewimagepath)
+        previewimagepath1 = previewimagepath
 
         disppreview.AxGdViewer1.DisplayFromFile(previewimagepath1)
         disppreview.Show()
@@ -332,7 +332,7 @@ Partial Public Class frmpagemanager
                     img(i).WaitOnLoad = False
                     img(i).LoadAsync(prvimagepath)
                     If Dir$(prvimagepath) = "" Then
-                        img(i).LoadAsync("C:\Galvevo\blankpage.jpg")
+                        img(i).LoadAsync(changepath.pathchnage("C:\Galvevo\blankpage.jpg"))
                     End If
                     If CInt(prv_ds.Tables(0).Rows(0).Item("rel")) > 0 Then
                         img(i).BackColor = Color.Green
@@ -341,7 +341,7 @@ Partial Public Class frmpagemanager
                     End If
                 Else
                     img(i).BackColor = Color.Black
-                    img(i).LoadAsync("C:\Galvevo\blankpage.jpg")
+                    img(i).LoadAsync(changepath.pathchnage("C:\Galvevo\blankpage.jpg"))
                 End If
                 prv_ds.Dispose()
                 lblInfo(i).Text = "Page-" & j * 16 + i + 1

@@ -93,7 +93,7 @@ Partial Public Class frmpagemanager
                 img(k).LoadAsync(ipath)
                 ' Dir returns an empty string when the file does not exist, and then the blank
                 ' page is requested in its place.
-                If Dir(ipath) = "" Then img(k).LoadAsync("C:\Galvevo\blankpage.jpg")
+                If Dir(ipath) = "" Then img(k).LoadAsync(changepath.pathchnage("C:\Galvevo\blankpage.jpg"))
                 ' rel counts tbl_pageout rows for this edition and page in the same 04:00 window,
                 ' so any count above zero marks the page as released with a green background.
                 If CInt(ds1.Tables(0).Rows(0).Item("rel")) > 0 Then
@@ -105,7 +105,7 @@ Partial Public Class frmpagemanager
                 ' With no preview row for this page, the slot shows the blank page on black, which
                 ' is the same look as an unreleased page.
                 img(k).BackColor = Color.Black
-                img(k).LoadAsync("C:\Galvevo\blankpage.jpg")
+                img(k).LoadAsync(changepath.pathchnage("C:\Galvevo\blankpage.jpg"))
             End If
             ds1.Dispose()
             ' The label uses the same numbering as n.
@@ -454,12 +454,11 @@ Partial Public Class frmpagemanager
     Private Sub PicBox1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles PicBox1.DoubleClick
         Dim f As New FullPreview_AD
 
-        ' The full-size advert file carries a "-10" suffix; for example, "c:\ads\a1.jpg" is
-        ' checked as "C:\ADS\A1-10.JPG". Replace changes every ".JPG" in the path, including any
-        ' in folder names. The check still works on differently cased paths because Windows file
-        ' names ignore case.
-        If System.IO.File.Exists(lblpath_ad(0).Text.ToUpper.Replace(".JPG", "-10.JPG")) Then
-            f.AxGdViewer1.DisplayFromFile(lblpath_ad(0).Text.ToUpper.Replace(".JPG", "-10.JPG"))
+        ' The full-size advert file carries a "-10" suffix; for example, "ads/A1.JPG" is
+        ' checked as "ads/A1-10.JPG". Replace changes every ".JPG" in the path, including any
+        ' in folder names. The path keeps its case (file names are case-sensitive here).
+        If System.IO.File.Exists(lblpath_ad(0).Text.Replace(".JPG", "-10.JPG")) Then
+            f.AxGdViewer1.DisplayFromFile(lblpath_ad(0).Text.Replace(".JPG", "-10.JPG"))
         Else
             ' When no "-10" file exists, the stored path is shown as it is.
             f.AxGdViewer1.DisplayFromFile(lblpath_ad(0).Text)

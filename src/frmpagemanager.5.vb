@@ -12,15 +12,13 @@ Partial Public Class frmpagemanager
         ' A new preview form is created on every double-click, so several previews can be open
         ' at once, even for the same advertisement.
         Dim f As New FullPreview_AD
-        ' ToUpper runs before Replace because Replace is case-sensitive. This way "ad.jpg" and
-        ' "ad.Jpg" both become "AD-10.JPG". Every ".JPG" in the path is replaced, not only the
-        ' extension, so a folder name containing ".JPG" changes too. A path with no ".JPG"
-        ' comes back unchanged apart from case, so the check then tests the original file
-        ' itself.
-        If File.Exists(lblpath_ad(1).Text.ToUpper().Replace(".JPG", "-10.JPG")) Then
-            ' The uppercased name is passed as built. It still finds the file on disk because
-            ' Windows file names are case-insensitive by default.
-            f.AxGdViewer1.DisplayFromFile(lblpath_ad(1).Text.ToUpper().Replace(".JPG", "-10.JPG"))
+        ' The path keeps its case (file names are case-sensitive here); show_ad_pages writes the
+        ' ".JPG" extension. Every ".JPG" in the path is replaced, not only the extension, so a
+        ' folder name containing ".JPG" changes too. A path with no ".JPG" comes back
+        ' unchanged, so the check then tests the original file itself.
+        If File.Exists(lblpath_ad(1).Text.Replace(".JPG", "-10.JPG")) Then
+            ' The "-10" name is passed as built.
+            f.AxGdViewer1.DisplayFromFile(lblpath_ad(1).Text.Replace(".JPG", "-10.JPG"))
         Else
             ' Falls back to the label text exactly as stored, in its original case.
             ' File.Exists returns False instead of throwing for an empty or malformed path, so
@@ -33,8 +31,8 @@ Partial Public Class frmpagemanager
 
     Private Sub PicBox3_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles PicBox3.DoubleClick
         Dim f As New FullPreview_AD
-        If File.Exists(lblpath_ad(2).Text.ToUpper().Replace(".JPG", "-10.JPG")) Then
-            f.AxGdViewer1.DisplayFromFile(lblpath_ad(2).Text.ToUpper().Replace(".JPG", "-10.JPG"))
+        If File.Exists(lblpath_ad(2).Text.Replace(".JPG", "-10.JPG")) Then
+            f.AxGdViewer1.DisplayFromFile(lblpath_ad(2).Text.Replace(".JPG", "-10.JPG"))
         Else
             f.AxGdViewer1.DisplayFromFile(lblpath_ad(2).Text)
         End If
@@ -43,8 +41,8 @@ Partial Public Class frmpagemanager
 
     Private Sub PicBox4_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles PicBox4.DoubleClick
         Dim f As New FullPreview_AD
-        If File.Exists(lblpath_ad(3).Text.ToUpper().Replace(".JPG", "-10.JPG")) Then
-            f.AxGdViewer1.DisplayFromFile(lblpath_ad(3).Text.ToUpper().Replace(".JPG", "-10.JPG"))
+        If File.Exists(lblpath_ad(3).Text.Replace(".JPG", "-10.JPG")) Then
+            f.AxGdViewer1.DisplayFromFile(lblpath_ad(3).Text.Replace(".JPG", "-10.JPG"))
         Else
             f.AxGdViewer1.DisplayFromFile(lblpath_ad(3).Text)
         End If
@@ -53,8 +51,8 @@ Partial Public Class frmpagemanager
 
     Private Sub PicBox5_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles PicBox5.DoubleClick
         Dim f As New FullPreview_AD
-        If File.Exists(lblpath_ad(4).Text.ToUpper().Replace(".JPG", "-10.JPG")) Then
-            f.AxGdViewer1.DisplayFromFile(lblpath_ad(4).Text.ToUpper().Replace(".JPG", "-10.JPG"))
+        If File.Exists(lblpath_ad(4).Text.Replace(".JPG", "-10.JPG")) Then
+            f.AxGdViewer1.DisplayFromFile(lblpath_ad(4).Text.Replace(".JPG", "-10.JPG"))
         Else
             f.AxGdViewer1.DisplayFromFile(lblpath_ad(4).Text)
         End If
@@ -63,8 +61,8 @@ Partial Public Class frmpagemanager
 
     Private Sub PicBox6_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles PicBox6.DoubleClick
         Dim f As New FullPreview_AD
-        If File.Exists(lblpath_ad(5).Text.ToUpper().Replace(".JPG", "-10.JPG")) Then
-            f.AxGdViewer1.DisplayFromFile(lblpath_ad(5).Text.ToUpper().Replace(".JPG", "-10.JPG"))
+        If File.Exists(lblpath_ad(5).Text.Replace(".JPG", "-10.JPG")) Then
+            f.AxGdViewer1.DisplayFromFile(lblpath_ad(5).Text.Replace(".JPG", "-10.JPG"))
         Else
             f.AxGdViewer1.DisplayFromFile(lblpath_ad(5).Text)
         End If
@@ -73,8 +71,8 @@ Partial Public Class frmpagemanager
 
     Private Sub PicBox7_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles PicBox7.DoubleClick
         Dim f As New FullPreview_AD
-        If File.Exists(lblpath_ad(6).Text.ToUpper().Replace(".JPG", "-10.JPG")) Then
-            f.AxGdViewer1.DisplayFromFile(lblpath_ad(6).Text.ToUpper().Replace(".JPG", "-10.JPG"))
+        If File.Exists(lblpath_ad(6).Text.Replace(".JPG", "-10.JPG")) Then
+            f.AxGdViewer1.DisplayFromFile(lblpath_ad(6).Text.Replace(".JPG", "-10.JPG"))
         Else
             f.AxGdViewer1.DisplayFromFile(lblpath_ad(6).Text)
         End If
@@ -83,8 +81,8 @@ Partial Public Class frmpagemanager
 
     Private Sub PicBox8_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles PicBox8.DoubleClick
         Dim f As New FullPreview_AD
-        If File.Exists(lblpath_ad(7).Text.ToUpper().Replace(".JPG", "-10.JPG")) Then
-            f.AxGdViewer1.DisplayFromFile(lblpath_ad(7).Text.ToUpper().Replace(".JPG", "-10.JPG"))
+        If File.Exists(lblpath_ad(7).Text.Replace(".JPG", "-10.JPG")) Then
+            f.AxGdViewer1.DisplayFromFile(lblpath_ad(7).Text.Replace(".JPG", "-10.JPG"))
         Else
             f.AxGdViewer1.DisplayFromFile(lblpath_ad(7).Text)
         End If
@@ -93,8 +91,8 @@ Partial Public Class frmpagemanager
 
     Private Sub PicBox9_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles PicBox9.DoubleClick
         Dim f As New FullPreview_AD
-        If File.Exists(lblpath_ad(8).Text.ToUpper().Replace(".JPG", "-10.JPG")) Then
-            f.AxGdViewer1.DisplayFromFile(lblpath_ad(8).Text.ToUpper().Replace(".JPG", "-10.JPG"))
+        If File.Exists(lblpath_ad(8).Text.Replace(".JPG", "-10.JPG")) Then
+            f.AxGdViewer1.DisplayFromFile(lblpath_ad(8).Text.Replace(".JPG", "-10.JPG"))
         Else
             f.AxGdViewer1.DisplayFromFile(lblpath_ad(8).Text)
         End If
@@ -103,8 +101,8 @@ Partial Public Class frmpagemanager
 
     Private Sub PicBox10_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles PicBox10.DoubleClick
         Dim f As New FullPreview_AD
-        If File.Exists(lblpath_ad(9).Text.ToUpper().Replace(".JPG", "-10.JPG")) Then
-            f.AxGdViewer1.DisplayFromFile(lblpath_ad(9).Text.ToUpper().Replace(".JPG", "-10.JPG"))
+        If File.Exists(lblpath_ad(9).Text.Replace(".JPG", "-10.JPG")) Then
+            f.AxGdViewer1.DisplayFromFile(lblpath_ad(9).Text.Replace(".JPG", "-10.JPG"))
         Else
             f.AxGdViewer1.DisplayFromFile(lblpath_ad(9).Text)
         End If
@@ -113,8 +111,8 @@ Partial Public Class frmpagemanager
 
     Private Sub PicBox11_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles PicBox11.DoubleClick
         Dim f As New FullPreview_AD
-        If File.Exists(lblpath_ad(10).Text.ToUpper().Replace(".JPG", "-10.JPG")) Then
-            f.AxGdViewer1.DisplayFromFile(lblpath_ad(10).Text.ToUpper().Replace(".JPG", "-10.JPG"))
+        If File.Exists(lblpath_ad(10).Text.Replace(".JPG", "-10.JPG")) Then
+            f.AxGdViewer1.DisplayFromFile(lblpath_ad(10).Text.Replace(".JPG", "-10.JPG"))
         Else
             f.AxGdViewer1.DisplayFromFile(lblpath_ad(10).Text)
         End If
@@ -123,8 +121,8 @@ Partial Public Class frmpagemanager
 
     Private Sub PicBox12_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles PicBox12.DoubleClick
         Dim f As New FullPreview_AD
-        If File.Exists(lblpath_ad(11).Text.ToUpper().Replace(".JPG", "-10.JPG")) Then
-            f.AxGdViewer1.DisplayFromFile(lblpath_ad(11).Text.ToUpper().Replace(".JPG", "-10.JPG"))
+        If File.Exists(lblpath_ad(11).Text.Replace(".JPG", "-10.JPG")) Then
+            f.AxGdViewer1.DisplayFromFile(lblpath_ad(11).Text.Replace(".JPG", "-10.JPG"))
         Else
             f.AxGdViewer1.DisplayFromFile(lblpath_ad(11).Text)
         End If
@@ -133,8 +131,8 @@ Partial Public Class frmpagemanager
 
     Private Sub PicBox13_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles PicBox13.DoubleClick
         Dim f As New FullPreview_AD
-        If File.Exists(lblpath_ad(12).Text.ToUpper().Replace(".JPG", "-10.JPG")) Then
-            f.AxGdViewer1.DisplayFromFile(lblpath_ad(12).Text.ToUpper().Replace(".JPG", "-10.JPG"))
+        If File.Exists(lblpath_ad(12).Text.Replace(".JPG", "-10.JPG")) Then
+            f.AxGdViewer1.DisplayFromFile(lblpath_ad(12).Text.Replace(".JPG", "-10.JPG"))
         Else
             f.AxGdViewer1.DisplayFromFile(lblpath_ad(12).Text)
         End If
@@ -143,8 +141,8 @@ Partial Public Class frmpagemanager
 
     Private Sub PicBox14_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles PicBox14.DoubleClick
         Dim f As New FullPreview_AD
-        If File.Exists(lblpath_ad(13).Text.ToUpper().Replace(".JPG", "-10.JPG")) Then
-            f.AxGdViewer1.DisplayFromFile(lblpath_ad(13).Text.ToUpper().Replace(".JPG", "-10.JPG"))
+        If File.Exists(lblpath_ad(13).Text.Replace(".JPG", "-10.JPG")) Then
+            f.AxGdViewer1.DisplayFromFile(lblpath_ad(13).Text.Replace(".JPG", "-10.JPG"))
         Else
             f.AxGdViewer1.DisplayFromFile(lblpath_ad(13).Text)
         End If
@@ -153,8 +151,8 @@ Partial Public Class frmpagemanager
 
     Private Sub PicBox15_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles PicBox15.DoubleClick
         Dim f As New FullPreview_AD
-        If File.Exists(lblpath_ad(14).Text.ToUpper().Replace(".JPG", "-10.JPG")) Then
-            f.AxGdViewer1.DisplayFromFile(lblpath_ad(14).Text.ToUpper().Replace(".JPG", "-10.JPG"))
+        If File.Exists(lblpath_ad(14).Text.Replace(".JPG", "-10.JPG")) Then
+            f.AxGdViewer1.DisplayFromFile(lblpath_ad(14).Text.Replace(".JPG", "-10.JPG"))
         Else
             f.AxGdViewer1.DisplayFromFile(lblpath_ad(14).Text)
         End If
@@ -164,8 +162,8 @@ Partial Public Class frmpagemanager
     Private Sub PicBox16_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles PicBox16.DoubleClick
         Dim f As New FullPreview_AD
         ' Same rule as PicBox2, applied to the last of the fifteen thumbnails.
-        If File.Exists(lblpath_ad(15).Text.ToUpper().Replace(".JPG", "-10.JPG")) Then
-            f.AxGdViewer1.DisplayFromFile(lblpath_ad(15).Text.ToUpper().Replace(".JPG", "-10.JPG"))
+        If File.Exists(lblpath_ad(15).Text.Replace(".JPG", "-10.JPG")) Then
+            f.AxGdViewer1.DisplayFromFile(lblpath_ad(15).Text.Replace(".JPG", "-10.JPG"))
         Else
             f.AxGdViewer1.DisplayFromFile(lblpath_ad(15).Text)
         End If

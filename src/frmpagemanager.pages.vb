@@ -132,12 +132,12 @@ Partial Public Class frmpagemanager
                 lblpath(i).Text = prvimagepath
                 ' The thumbnail carries "10" before the extension.
                 If InStrRev(prvimagepath, ".") > 0 Then
-                    prvimagepath = Mid(prvimagepath, 1, InStrRev(prvimagepath, ".") - 1) & "10" & Mid(prvimagepath, InStrRev(prvimagepath, "."))
+                    prvimagepath = changepath.pathchnage(Mid(prvimagepath, 1, InStrRev(prvimagepath, ".") - 1) & "10" & Mid(prvimagepath, InStrRev(prvimagepath, ".")))
                 End If
                 If File.Exists(prvimagepath) Then
                     img(i).LoadAsync(prvimagepath)
                 Else
-                    img(i).LoadAsync("C:\Galvevo\blankpage.jpg")
+                    img(i).LoadAsync(changepath.pathchnage("C:\Galvevo\blankpage.jpg"))
                 End If
                 If CInt(ds.Tables(0).Rows(0).Item("rel")) > 0 Then
                     img(i).BackColor = Color.Green
@@ -147,7 +147,7 @@ Partial Public Class frmpagemanager
             Else
                 lblpath(i).Text = ""
                 img(i).BackColor = Color.Black
-                img(i).LoadAsync("C:\Galvevo\blankpage.jpg")
+                img(i).LoadAsync(changepath.pathchnage("C:\Galvevo\blankpage.jpg"))
             End If
             ds.Dispose()
             lblInfo(i).Text = "Page-" & pageno
@@ -197,7 +197,7 @@ Partial Public Class frmpagemanager
                 img_ad(i).LoadAsync(adpath)
             Else
                 lblpath_ad(i).Text = ""
-                img_ad(i).LoadAsync("C:\Galvevo\blankpage.jpg")
+                img_ad(i).LoadAsync(changepath.pathchnage("C:\Galvevo\blankpage.jpg"))
             End If
             ProgressBar1.Value = i + 1
         Next

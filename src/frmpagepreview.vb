@@ -222,7 +222,7 @@ Public Class frmpagepreview
         Dim dresult As Windows.Forms.DialogResult
         Try
             ' pagepath is set only by pb_click, so a page must have been clicked first.
-            If pagepath.Length > 1 Then
+            If Len(pagepath) > 1 Then
                 Dim strsource As New System.IO.FileInfo(pagepath)
                 If strsource.Exists Then
                     Dim dwd As New SaveFileDialog

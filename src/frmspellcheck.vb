@@ -14,6 +14,19 @@ Public Class frmspellcheck
     Dim dictinfo As String
     Dim dictpath As String = Application.StartupPath & filepathspretor & "dicthindi1.txt"
 
+    ''' <summary>
+    ''' The editor whose story is checked: the TV editor when it opened this form (it puts itself
+    ''' in Tag, editortv.TSspellCheck_Click), else the story editor in the global edit, which this
+    ''' name stands for in the code below.
+    ''' </summary>
+    Private Function edit() As storybox
+        Return New storybox With {.txtstory = If(TypeOf Tag Is editortv, DirectCast(Tag, editortv).txtstory, Module1.edit.txtstory)}
+    End Function
+
+    Private Class storybox
+        Public Property txtstory As RichTextBox
+    End Class
+
     Private Sub frmspellcheck_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' Open the file to read from.
@@ -284,6 +297,8 @@ Public Class frmspellcheck
 
 
     Private Sub frmspellcheck_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        ' The TV script keeps its segment colours (CG, voice-over, comment, video).
+        If TypeOf Tag Is editortv Then Exit Sub
         edit.txtstory().SelectionStart = 0
         edit.txtstory().SelectionLength = edit.txtstory.Text.Length
         edit.txtstory().SelectionColor = Color.Black
@@ -291,6 +306,7 @@ Public Class frmspellcheck
     End Sub
 
     Private Sub Btn_cls_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_cls.Click
+        If TypeOf Tag Is editortv Then Me.Close() : Exit Sub
         edit.txtstory().SelectionStart = 0
         edit.txtstory().SelectionLength = edit.txtstory.Text.Length
         edit.txtstory().SelectionColor = Color.Black

@@ -79,6 +79,8 @@ Public Class frmstorypreview
     sb.AppendLine("padding: 20px;")
     sb.AppendLine("}")
     sb.AppendLine(".wide, .thin { clear:both; text-align:justify;text-justify:inter-word;}")
+    ' The columnizer scripts are not shipped with the program: the body is set in CSS columns.
+    sb.AppendLine(".wide { -webkit-column-count:" & noofcolum & "; column-count:" & noofcolum & "; -webkit-column-gap:" & gutterwisthinmm & "mm; column-gap:" & gutterwisthinmm & "mm; width:" & (columsizeinmm * CInt(noofcolum) + (CInt(noofcolum) - 1) * gutterwisthinmm) & "mm; }")
     sb.AppendLine("body {")
 
         sb.AppendLine("font-family:" + fntname + ";")

@@ -10,7 +10,7 @@ Partial Friend Class frmtestvb
 		Dim stword As String
 		' Line breaks become spaces, and runs of four, three and two spaces are folded, so gaps of
 		' up to five spaces count as one separator.
-		stword = Replace(Replace(Replace(Replace(Text1.Text, Chr(13) & Chr(10), " "), "    ", " "), "   ", " "), "  ", " ")
+		stword = Replace(Replace(Replace(Replace(Text1.Text, vbLf, " "), "    ", " "), "   ", " "), "  ", " ")
 		Dim newwords() As String : newwords = Split(stword, " ")
 		' The box shows the number of pieces, while NoOfWords keeps the upper bound, one less. "a
 		' b c" shows 3 and stores 2.
@@ -105,7 +105,7 @@ Partial Friend Class frmtestvb
 		Exit Sub
 	End Sub
 	Private Sub cmdEPrint_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdEPrint.Click
-		Exit Sub
+		PrintStory(False, True)
 	End Sub
 
 
@@ -182,11 +182,11 @@ newerror:
 	End Function
 
 	Private Sub cmdPic_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdPic.Click
-		Exit Sub
+		SaveText()
 	End Sub
 
 	Private Sub cmdPrintPrev_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdPrintPrev.Click
-		Exit Sub
+		PrintStory(True, False)
 	End Sub
 
 	Private Sub cmdProf_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdProf.Click
@@ -216,13 +216,11 @@ newerror:
 		End If
 	End Sub
 
-	Private Sub cmdsave1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdsave1.Click
+	Private Sub cmdsave1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdsave1.Click, cmdSave.Click
 		' The first save asks for the story parameters (frmSaveParam); once they are given the STY
 		' text is written to the user's folder as <slug>.sty.
-		Dim sty As String = SaveSTYFormat()
-		If Not tpsave Then Exit Sub
-		If sty = "" Or sty = "Cancel" Or sty = "Error" Then sty = SaveSTYFormat()
-		If sty = "" Or sty = "Cancel" Or sty = "Error" Then Exit Sub
+		Dim sty As String = StoryWithParameters()
+		If sty = "" Then Exit Sub
 		System.IO.File.WriteAllText(System.IO.Path.Combine(changepath.pathchnage(changepath.Add_ServerName(userfolder)), Trim(SlugVal) & ".sty"), sty)
 	End Sub
 	Private Sub Save1()
@@ -267,7 +265,8 @@ newerror:
 	End Sub
 
 	Private Sub cmdsave2_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdsave2.Click
-		Exit Sub
+		Dim sty As String = StoryWithParameters()
+		If sty <> "" Then SubmitSTY(sty)
 	End Sub
 
 	Private Sub frmtestvb_KeyDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
@@ -337,7 +336,7 @@ newerror:
 	End Sub
 
 	Private Sub cmdqprint_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdqprint.Click
-		Exit Sub
+		PrintStory(True, False)
 	End Sub
 	''' <summary>
 	''' Errors are ignored so a missing or sized-out control does not stop the rest of the layout.

@@ -133,8 +133,8 @@ L0:
         Dim WordsStr() As String
         Dim findstr As String
         Dim IsControl As Object = False
-        Dim SpcChar As Object
-        Dim frmSearch As Object
+        Dim SpcChar As Object = My.Forms.SpcChar
+        Dim frmSearch As Object = My.Forms.frmSearch
         Dim txt1 As String
         Dim txt As Object
         Dim pos As Integer
@@ -158,7 +158,7 @@ L0:
                 ' Runs of four, three and then two spaces are folded to one before splitting. For
                 ' example, "a  b" (two spaces) counts as 2 words, and a newline counts as a word
                 ' gap.
-                WordsStr = Split(Replace(Replace(Replace(Replace(text1.Text, vbNewLine, " "), "    ", " "), "   ", " "), "  ", " "), " ")
+                WordsStr = Split(Replace(Replace(Replace(Replace(text1.Text, vbLf, " "), "    ", " "), "   ", " "), "  ", " "), " ")
                 findstr = "Total Word :" & UBound(WordsStr) + 1 & vbNewLine
                 findstr = findstr + "Total Character :" & Len(text1.Text) & vbNewLine
                 ' For the selection, only double spaces are folded before counting.

@@ -150,7 +150,7 @@ Public Class frmtoscanner
             startpoint.Y = rect.Y
             ccc = CropImageing(cropImage, newsize, startpoint)
             ccc.Save(newPicpath)
-            PB_image.LoadAsync(pathchnage(Add_ServerName(newPicpath)))
+            PB_image.LoadAsync(newPicpath)
             PB_image.Tag = commpicpath + "~" + CStr(ccc.Width) + "~" + CStr(ccc.Height)
 
             rect = Nothing
@@ -259,7 +259,7 @@ Public Class frmtoscanner
     Private Sub TSSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TSSave.Click
         Try
             Dim oldImage As String = Picpath
-            Dim newimg As String = pathchnage(Replace(oldImage, "PICTURES\LARGE", "CENTERSTORIES", 1, -1, CompareMethod.Binary))
+            Dim newimg As String = pathchnage(Add_ServerName(Replace(oldImage, "PICTURES\LARGE", "CENTERSTORIES", 1, -1, CompareMethod.Binary)))
             Dim fi As New IO.FileInfo(newimg)
             Dim saveFilewithPath As New SaveFileDialog
             saveFilewithPath.FileName = IO.Path.GetFileName(pathchnage("\\203.0.113.10\" & newimg))

@@ -23,6 +23,12 @@ Public Class EditorTests
         Public ReadOnly Texts As New List(Of String)
         Public Answer As DialogResult
         Public OnForm As Action(Of Form)
+        ' A file dialog of the editor is answered with FileName (typed into Mono's name box, then
+        ' Open/Save) once it has stood 1.5 s: Mono's dialog deadlocks when closed while its
+        ' thumbnail thread runs.
+        Public FileDialog As FileDialog
+        Public FileName As String
+        Private dialogSeen As Date = Date.MinValue
         Private ReadOnly t As New Timer With {.Interval = 30}
 
         Public Sub New(Optional ByVal answer As DialogResult = DialogResult.OK)
@@ -39,6 +45,14 @@ Public Class EditorTests
                     f.DialogResult = Answer
                 ElseIf f.GetType().Assembly Is GetType(editor).Assembly AndAlso OnForm IsNot Nothing Then
                     OnForm(f)
+                ElseIf FileDialog IsNot Nothing AndAlso f.GetType().Name = "DialogForm" Then
+                    If dialogSeen = Date.MinValue Then dialogSeen = Now
+                    If (Now - dialogSeen).TotalMilliseconds < 1500 Then Continue For
+                    dialogSeen = Date.MinValue
+                    Dim fl As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
+                    Texts.Add(FileDialog.GetType().Name)
+                    DirectCast(GetType(FileDialog).GetField("fileNameComboBox", fl).GetValue(FileDialog), ComboBox).Text = FileName
+                    DirectCast(GetType(FileDialog).GetField("openSaveButton", fl).GetValue(FileDialog), Button).PerformClick()
                 Else
                     Texts.Add(f.GetType().Name)
                     f.DialogResult = DialogResult.Cancel
@@ -188,8 +202,7 @@ Public Class EditorTests
             Assert.Equal("TempSave", Latest("C-1-8801", "status"))
             Assert.Contains("Students get half fare.", Latest("C-1-8801", "story"))
             Assert.Equal("Y", Latest("C-1-8801", "assigned"))
-            ' The count is the number of word gaps (savefile's UBound of the split): 24 words give 23.
-            Assert.Equal(23, Count("select wordcount from wordcount where storycode='C-1-8801'"))
+            Assert.Equal(24, Count("select wordcount from wordcount where storycode='C-1-8801'"))
         Finally
             CloseAll()
             Reset("C-1-8801", 1, "N")
@@ -619,6 +632,255 @@ Public Class EditorTests
             a.Close()
         Finally
             Module1.conn.getqueryresult("delete from storypictures where storycode='C-1-8801'")
+            CloseAll()
+            Reset("C-1-8801", 1, "N")
+        End Try
+    End Sub
+    <Fact>
+    Public Sub A_story_saved_with_a_sub_heading_reopens_from_its_layout()
+        Reset("C-1-8803", 1, "Y")
+        Try
+            Dim ed As editor = OpenStory("C-1-8803", "My Basket")
+            ed.txtstory.Text = "Civic centre opens. The mayor's office moved on Tuesday."
+            Invoke(ed, "txtstory_Click", ed.txtstory, EventArgs.Empty)
+            ed.txtstory.Select(0, ed.txtstory.Text.IndexOf("."c) + 1)
+            ed.ToolStripComboBox2.SelectedItem = "Sub Heading"
+            ed.cmdsave.PerformClick()
+            CloseAll()
+            ed = OpenStory("C-1-8803", "My Basket")
+            Assert.Equal("Mayor's office moves to the new civic centre", ed.txttopheading.Text)
+            Assert.Equal("Civic centre opens.", ed.Controls.Find("txtsubheading", True).Single().Text)
+            Assert.Equal("The mayor's office moved on Tuesday.", ed.txtstory.Text.Trim())
+        Finally
+            CloseAll()
+            Module1.conn.getqueryresult("update storyinfo set heading='Mayor''s office moves to the new civic centre', story='The mayor''s office moved to the new civic centre on Tuesday.', styfile='' where storycode='C-1-8803'")
+            Reset("C-1-8803", 1, "Y")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub A_new_story_typed_and_saved_shows_its_text_when_reopened()
+        Login()
+        Module1.edit = Nothing
+        Dim code As String = ""
+        Try
+            Using m As New Modals
+                Dim f As Deskinchargeform = MainWindow("My Basket")
+                Galvevo.My.MyProject.Forms.FrmNewStory = Nothing
+                Invoke(f, "btnnewstory_Click", f, EventArgs.Empty)
+                Dim n As FrmNewStory = Galvevo.My.MyProject.Forms.FrmNewStory
+                n.txtheading.Text = "Night buses from Friday"
+                Invoke(n, "btncreate_Click", n, EventArgs.Empty)
+                code = Module1.storycode
+            End Using
+            Dim ed As editor = Loaded()
+            ed.txtstory.Text = "Night buses start on Friday."
+            ed.cmdsave.PerformClick()
+            Assert.StartsWith("%StoryInfo", Latest(code, "styfile"))
+            CloseAll()
+            ed = OpenStory(code, "My Basket")
+            Assert.Equal("Night buses from Friday", ed.txttopheading.Text)
+            Assert.Equal("Night buses start on Friday.", ed.txtstory.Text.Trim())
+        Finally
+            CloseAll()
+            For Each t As String In {"storyinfo", "storycategories", "wordcount", "storyassignmentdetails", "storylog", "employeework"}
+                Module1.conn.getqueryresult("delete from " & t & " where storycode=@p0", code)
+            Next
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub The_word_count_counts_every_word_shown_and_saved()
+        Reset("C-1-8801", 1, "N")
+        Try
+            Dim ed As editor = OpenStory("C-1-8801", "Story Assigner")
+            ed.txtstory.Text = "Bus fares rise" & vbLf & "from Monday"
+            Assert.Equal("Total Left Words {95}", ed.lblleftword.Text.Trim)
+            ed.cmdsave.PerformClick()
+            Assert.Equal(5, Count("select wordcount from wordcount where storycode='C-1-8801'"))
+        Finally
+            CloseAll()
+            Reset("C-1-8801", 1, "N")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Each_language_item_stays_checked_when_chosen()
+        Reset("C-1-8801", 1, "N")
+        Try
+            Dim ed As editor = OpenStory("C-1-8801", "Story Assigner")
+            Dim items() As ToolStripMenuItem = {ed.HindiToolStripMenuItem, ed.EnglishToolStripMenuItem, ed.HindiUniToolStripMenuItem}
+            Dim state As Func(Of String) = Function() String.Join(",", items.Select(Function(i) If(i.Checked, "1", "0")))
+            Assert.Equal("0,1,0", state())
+            ed.HindiUniToolStripMenuItem.PerformClick()
+            Assert.Equal("0,0,1", state())
+            Assert.Equal(Module1.regionalfont, ed.txtfind.Font.Name)
+            ed.EnglishToolStripMenuItem.PerformClick()
+            Assert.Equal("0,1,0", state())
+            ed.HindiToolStripMenuItem.PerformClick()
+            Assert.Equal("1,0,0", state())
+            ed.HindiUniToolStripMenuItem.PerformClick()
+            Assert.Equal("0,0,1", state())
+            Assert.Equal(Module1.regionalfont, ed.txtfind.Font.Name)
+            ' The Language button itself swaps Hindi and English.
+            ed.HindiToolStripMenuItem.PerformClick()
+            ed.ToolStripSplitButton1.PerformButtonClick()
+            Assert.Equal("0,1,0", state())
+        Finally
+            CloseAll()
+            Reset("C-1-8801", 1, "N")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Save_as_writes_a_local_text_file_and_Open_reads_one_into_the_story()
+        Reset("C-1-8801", 1, "N")
+        Dim dir As String = Path.Combine(Path.GetTempPath(), "galvevo-editor-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(dir)
+        Try
+            Dim ed As editor = OpenStory("C-1-8801", "Story Assigner")
+            Dim saved As String = Path.Combine(dir, "fares.txt")
+            Using m As New Modals With {.FileDialog = ed.sfd, .FileName = saved}
+                ed.SaveAsToolStripMenuItem1.PerformClick()
+                Assert.Equal({"SaveFileDialog", "File Successfully Saved."}, m.Texts)
+            End Using
+            Dim text As String = File.ReadAllText(saved)
+            Assert.StartsWith("Bus fares to go up from next month" & vbCrLf, text)
+            Assert.Contains("Monthly passes", text)
+            Dim local As String = Path.Combine(dir, "local.txt")
+            File.WriteAllText(local, "A story written at home.")
+            Using m As New Modals With {.FileDialog = ed.ofd, .FileName = local}
+                ed.OpenToolStripMenuItem1.PerformClick()
+                Assert.Equal({"OpenFileDialog"}, m.Texts)
+            End Using
+            Assert.Equal("A story written at home.", ed.txtstory.Text)
+        Finally
+            CloseAll()
+            Directory.Delete(dir, True)
+            Reset("C-1-8801", 1, "N")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Save_as_sty_keeps_the_saved_layout_and_Open_fills_the_boxes_from_it()
+        Reset("C-1-8803", 1, "Y")
+        Dim dir As String = Path.Combine(Path.GetTempPath(), "galvevo-editor-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(dir)
+        Try
+            Dim ed As editor = OpenStory("C-1-8803", "My Basket")
+            ed.cmdsave.PerformClick()
+            Dim saved As String = Path.Combine(dir, "mayor.sty")
+            Using m As New Modals With {.FileDialog = ed.sfd, .FileName = saved}
+                ed.SaveAsToolStripMenuItem1.PerformClick()
+            End Using
+            Assert.StartsWith("%StoryInfo", File.ReadAllText(saved))
+            ed.txttopheading.Text = ""
+            ed.txtstory.Text = ""
+            Using m As New Modals With {.FileDialog = ed.ofd, .FileName = saved}
+                ed.OpenToolStripMenuItem1.PerformClick()
+            End Using
+            Assert.Equal("Mayor's office moves to the new civic centre", ed.txttopheading.Text)
+            Assert.Equal("The mayor's office moved to the new civic centre on Tuesday.", ed.txtstory.Text.Trim())
+        Finally
+            CloseAll()
+            Directory.Delete(dir, True)
+            Module1.conn.getqueryresult("update storyinfo set styfile='' where storycode='C-1-8803'")
+            Reset("C-1-8803", 1, "Y")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Preview_saves_the_story_and_makes_a_PDF_with_the_body_in_columns()
+        Reset("C-1-8803", 1, "Y")
+        Dim pdf As String = Path.Combine(Application.StartupPath, "preview.pdf")
+        Try
+            Dim ed As editor = OpenStory("C-1-8803", "My Basket")
+            ed.comcolumnsize.Text = "3"
+            If File.Exists(pdf) Then File.Delete(pdf)
+            ed.btnstorypreview.PerformClick()
+            Dim p As frmstorypreview = Galvevo.My.MyProject.Forms.frmstorypreview
+            Assert.Equal("3", Latest("C-1-8803", "cols"))
+            Dim html As String = File.ReadAllText(Path.Combine(Application.StartupPath, "PreviewStory", "samples", "preview.html"))
+            Assert.Contains("column-count:3", html)
+            Assert.Contains("<div class=""wide"">The mayor's office moved", html)
+            Assert.True(File.Exists(pdf))
+            Assert.Equal(Application.StartupPath + "\preview.pdf", p.PdfViewer1.FileName)
+            p.Close()
+        Finally
+            CloseAll()
+            Module1.conn.getqueryresult("update storyinfo set styfile='', cols='2' where storycode='C-1-8803'")
+            Reset("C-1-8803", 1, "Y")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Find_selects_the_next_match_and_names_a_missing_word()
+        Reset("C-1-8801", 1, "N")
+        Try
+            Dim ed As editor = OpenStory("C-1-8801", "Story Assigner")
+            ed.txtstory.Text = "Bus fares rise. Monthly passes stay."
+            ed.txtstory.Select(0, 0)
+            ed.FindToolStripMenuItem.PerformClick()
+            Dim r As frmReplace = Galvevo.My.MyProject.Forms.frmReplace
+            Assert.False(r.btnReplaceAll.Visible)
+            r.txtFind.Text = "passes"
+            r.btnFindNext.PerformClick()
+            Assert.Equal("passes", ed.txtstory.SelectedText)
+            Using m As New Modals
+                r.txtFind.Text = "trams"
+                r.btnFindNext.PerformClick()
+                Assert.Equal({"Cannot find ""trams"""}, m.Texts)
+            End Using
+            r.Close()
+        Finally
+            CloseAll()
+            Reset("C-1-8801", 1, "N")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Agency_print_is_refused_without_the_permission_setting()
+        Reset("C-1-8801", 1, "N")
+        Try
+            Dim ed As editor = OpenStory("C-1-8801", "Story Assigner")
+            Using m As New Modals
+                ed.PrintToolStripMenuItem.PerformClick()
+                Assert.Equal({"You have no permission to take print"}, m.Texts)
+            End Using
+        Finally
+            CloseAll()
+            Reset("C-1-8801", 1, "N")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub The_status_bar_closes_from_its_label_and_returns_from_the_menu()
+        Reset("C-1-8801", 1, "N")
+        Try
+            Dim ed As editor = OpenStory("C-1-8801", "Story Assigner")
+            Assert.True(ed.Panel1.Visible)
+            Invoke(ed, "lblexit_Click", ed.lblexit, EventArgs.Empty)
+            Assert.False(ed.Panel1.Visible)
+            Assert.False(ed.StatusBarToolStripMenuItem1.Checked)
+            ed.StatusBarToolStripMenuItem1.PerformClick()
+            Assert.True(ed.Panel1.Visible)
+        Finally
+            CloseAll()
+            Reset("C-1-8801", 1, "N")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Upload_video_opens_the_upload_window()
+        Reset("C-1-8801", 1, "N")
+        Try
+            Dim ed As editor = OpenStory("C-1-8801", "Story Assigner")
+            ed.ToolStripButton14.PerformClick()
+            Dim u As uplodevedio = Galvevo.My.MyProject.Forms.uplodevedio
+            Assert.True(u.Visible)
+            Assert.Equal("C-1-8801", Module1.storycode)
+            u.Close()
+        Finally
             CloseAll()
             Reset("C-1-8801", 1, "N")
         End Try

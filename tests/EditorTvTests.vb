@@ -29,6 +29,14 @@ Public Class EditorTvTests
         Private ReadOnly answer As DialogResult
         Private WithEvents t As New Timer With {.Interval = 50}
 
+        ' A Mono file dialog (the editor's ofd / sfd) gets FileName and Open/Save once it has stood
+        ' 1.5 s (Mono's thumbnail thread deadlocks an earlier answer).
+        Public FileDialog As FileDialog
+        Public FileName As String
+        ' A form of the program shown modally (the English spell check's frmspellnew) goes here.
+        Public OnForm As Action(Of Form)
+        Private dialogSeen As Date = Date.MinValue
+
         Public Sub New(Optional ByVal answer As DialogResult = DialogResult.OK)
             Me.answer = answer
             t.Start()
@@ -36,7 +44,16 @@ Public Class EditorTvTests
 
         Private Sub t_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles t.Tick
             For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                If f.Modal Then
+                If f.Modal And FileDialog IsNot Nothing And Not f.GetType.Name.Contains("MessageBox") Then
+                    If dialogSeen = Date.MinValue Then dialogSeen = Now
+                    If (Now - dialogSeen).TotalMilliseconds < 1500 Then Continue For
+                    dialogSeen = Date.MinValue
+                    Dim fl As Reflection.BindingFlags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic
+                    DirectCast(GetType(FileDialog).GetField("fileNameComboBox", fl).GetValue(FileDialog), ComboBox).Text = FileName
+                    DirectCast(GetType(FileDialog).GetField("openSaveButton", fl).GetValue(FileDialog), Button).PerformClick()
+                ElseIf f.Modal And OnForm IsNot Nothing And f.GetType.Assembly Is GetType(editortv).Assembly Then
+                    OnForm(f)
+                ElseIf f.Modal Then
                     Dim fi As Reflection.FieldInfo = f.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
                     Texts.Add(If(fi Is Nothing, f.Text, CStr(fi.GetValue(f))))
                     f.DialogResult = answer
@@ -374,6 +391,199 @@ Public Class EditorTvTests
             Invoke(ed, "Timer1_Tick", EventArgs.Empty)
             Assert.True(File.Exists(Path.Combine(folder, "C-1-7911~02.rtf")))
             Assert.Contains("Passenger service", File.ReadAllText(Path.Combine(folder, "C-1-7911~01.rtf")))
+        Finally
+            CloseScript(ed)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub English_spell_check_walks_the_script_and_changes_the_word()
+        Dim ed As editortv = OpenScript("C-1-7911")
+        Try
+            ed.txtstory.Text = "The metro ran its frist trial on Tuesday."
+            Dim asked As New List(Of String)
+            Using d As New Dialogs() With {.OnForm = Sub(f As Form)
+                                                          Dim s As frmspellnew = DirectCast(f, frmspellnew)
+                                                          asked.Add(s.txtword.Text)
+                                                          s.txtChangeTo.Text = "first"
+                                                          s.btnchange.PerformClick()
+                                                      End Sub}
+                ed.TSspellCheck.PerformClick()
+                Assert.Empty(d.Texts)
+            End Using
+            Assert.Equal(New String() {"frist"}, asked.ToArray)
+            Assert.Equal("The metro ran its first trial on Tuesday.", ed.txtstory.Text)
+            Assert.True(ed.txtstory.Enabled)
+        Finally
+            CloseScript(ed)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Hindi_spell_check_stops_on_the_scripts_unknown_word_and_keeps_its_marks()
+        Dim dict As String = Path.Combine(Application.StartupPath, "dicthindi1.txt")
+        Dim had As Boolean = File.Exists(dict)
+        Dim old As String = If(had, File.ReadAllText(dict), "")
+        Dim ed As editortv = OpenScript("C-1-7911")
+        Try
+            File.WriteAllText(dict, vbCrLf & String.Join(vbCrLf, {"Trains", "run", "on", "Sunday", "from", "now"}) & vbCrLf)
+            ed.HindiToolStripMenuItem.Checked = True
+            ed.txtstory.Text = "Trains run on Sundy from now"
+            ed.txtstory.Select(0, 6)
+            ed.ToolStripComboBox2.Text = ""
+            ed.ToolStripComboBox2.Text = "CG"
+            ' The story editor's global is not what the check reads.
+            Module1.edit = Nothing
+            ed.TSspellCheck.PerformClick()
+            Dim s As frmspellcheck = Galvevo.My.MyProject.Forms.frmspellcheck
+            Assert.Equal("Sundy", s.TxtWordto.Text)
+            Assert.Equal("Sundy", ed.txtstory.SelectedText)
+            Assert.StartsWith("Sunday", s.listsuggestion.Text)
+            s.Btn_change.PerformClick()
+            Assert.Equal("Trains" & vbLf & " run on Sunday from now", ed.txtstory.Text)
+            s.Btn_cls.PerformClick()
+            ed.txtstory.Select(0, 6)
+            Assert.Equal(Color.Red.ToArgb, ed.txtstory.SelectionColor.ToArgb)
+        Finally
+            If had Then File.WriteAllText(dict, old) Else File.Delete(dict)
+            CloseScript(ed)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Backup_copies_and_personal_saves_are_listed_and_restored_into_the_script()
+        Dim ed As editortv = OpenScript("C-1-7911")
+        Dim day As String = If(Now.Hour < 4, Today.AddDays(-1), Today).ToString("ddMMyy")
+        Dim folder As String = Path.Combine(Application.StartupPath, "stybackup", day, "E001")
+        Dim mine As String = changepath.pathchnage(changepath.Add_ServerName(Module1.userfolder) & Module1.filepathspretor & "E001")
+        Directory.CreateDirectory(mine)
+        File.WriteAllText(Path.Combine(mine, "C-1-7911.txt"), "Personal copy of the metro script", System.Text.Encoding.UTF8)
+        Try
+            If Directory.Exists(folder) Then
+                For Each f As String In Directory.GetFiles(folder, "C-1-7911~*")
+                    File.Delete(f)
+                Next
+            End If
+            Invoke(ed, "Timer1_Tick", EventArgs.Empty)
+            ed.txtstory.Text = "lost"
+            Module1.edit = Nothing
+            ed.TSBtnBackup.PerformClick()
+            Dim b As BackUp = Application.OpenForms.OfType(Of BackUp).Last
+            Assert.Equal("Backup", b.Text)
+            b.listbackup.SelectedItem = "C-1-7911~01.rtf"
+            Using d As New Dialogs()
+                b.btncopy.PerformClick()
+                Assert.Empty(d.Texts)
+            End Using
+            Assert.True(b.IsDisposed)
+            Assert.Equal(File.ReadAllText(Path.Combine(folder, "C-1-7911~01.rtf")), ed.txtstory.Text)
+            Assert.StartsWith("Metro trial run on the east line" & vbCrLf & "The metro ran", ed.txtstory.Text)
+            ed.localSave.PerformClick()
+            b = Application.OpenForms.OfType(Of BackUp).Last
+            Assert.Equal("Local saved files", b.Text)
+            b.listbackup.SelectedItem = "C-1-7911.txt"
+            b.btncopy.PerformClick()
+            Assert.Equal("Personal copy of the metro script", ed.txtstory.Text)
+        Finally
+            Module1.stybackup = ""
+            File.Delete(Path.Combine(mine, "C-1-7911.txt"))
+            CloseScript(ed)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Save_as_writes_a_local_copy_that_open_reads_back()
+        Dim ed As editortv = OpenScript("C-1-7911")
+        Dim dir As String = Path.Combine(Path.GetTempPath(), "galvevo-tv-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(dir)
+        Dim copy As String = Path.Combine(dir, "metro.txt")
+        Try
+            Using d As New Dialogs() With {.FileDialog = ed.sfd, .FileName = copy}
+                ed.SaveAsToolStripMenuItem1.PerformClick()
+                Assert.Equal(New String() {"File Successfully Saved."}, d.Texts.ToArray)
+            End Using
+            Assert.Equal("Metro trial run on the east line" & vbCrLf & ed.txtstory.Text & Environment.NewLine, File.ReadAllText(copy))
+            ed.txtstory.Text = ""
+            Using d As New Dialogs() With {.FileDialog = ed.ofd, .FileName = copy}
+                ed.OpenToolStripMenuItem1.PerformClick()
+                Assert.Empty(d.Texts)
+            End Using
+            Assert.StartsWith("Metro trial run on the east line" & vbCrLf & "The metro ran", ed.txtstory.Text)
+        Finally
+            Directory.Delete(dir, True)
+            CloseScript(ed)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Size_drop_cap_alignment_layout_and_replace_all_act_on_the_script()
+        Dim ed As editortv = OpenScript("C-1-7911")
+        Try
+            ed.TSCmbFntSize.SelectedItem = "18"
+            Assert.Equal(18.0!, ed.txtstory.Font.Size)
+            ed.txtstory.Select(0, 1)
+            ed.TSDropCap.PerformClick()
+            ed.txtstory.Select(0, 1)
+            Assert.Equal(22.0!, ed.txtstory.SelectionFont.Size)
+            ' Headings hides the heading area and shows it again.
+            Dim top As Integer = ed.SplitContainer1.SplitterDistance
+            ed.ToolStripButton1.PerformClick()
+            Assert.Equal(0, ed.SplitContainer1.SplitterDistance)
+            ed.ToolStripButton1.PerformClick()
+            Assert.Equal(top, ed.SplitContainer1.SplitterDistance)
+            ed.txtstory.Select(4, 5)
+            ed.Underline.PerformClick()
+            Assert.True(ed.txtstory.SelectionFont.Underline)
+            ed.RightAllignmentToolStripMenuItem.PerformClick()
+            Assert.Equal(HorizontalAlignment.Right, ed.txtstory.SelectionAlignment)
+            ed.CenterAllignmentToolStripMenuItem.PerformClick()
+            Assert.Equal(HorizontalAlignment.Center, ed.txtstory.SelectionAlignment)
+            ed.LeftAllignmentToolStripMenuItem.PerformClick()
+            Assert.Equal(HorizontalAlignment.Left, ed.txtstory.SelectionAlignment)
+            ' The Roman pane's menu puts it beside or above the script.
+            ed.RightAlignToolStripMenuItem.PerformClick()
+            Assert.Equal(Orientation.Vertical, ed.splitStoryBothLang.Orientation)
+            ed.LeftAlignToolStripMenuItem.PerformClick()
+            Assert.Equal(Orientation.Horizontal, ed.splitStoryBothLang.Orientation)
+            ' Collapse narrows the script (Mono keeps no right indent, so Expand is not tried).
+            ed.btnexpend.PerformClick()
+            Assert.Equal("Expand", ed.btnexpend.Text)
+            ' Replace All of the find box (hidden, so its handler is called).
+            ed.ComboBox1.Text = "metro"
+            ed.ComboBox2.Text = "tram"
+            Invoke(ed, "Button_Click", EventArgs.Empty)
+            Assert.StartsWith("The tram ran its first trial", ed.txtstory.Text)
+        Finally
+            CloseScript(ed)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Cut_copy_and_paste_of_the_scripts_menu_and_sharing_needs_a_selection()
+        Dim ed As editortv = OpenScript("C-1-7911")
+        Try
+            ' A right click on the script (WM_CONTEXTMENU) opens its menu.
+            Dim m As Message = Message.Create(ed.txtstory.Handle, &H7B, ed.txtstory.Handle, New IntPtr(-1))
+            GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(ed.txtstory, New Object() {m})
+            Assert.Same(ed.txtstory, ed.ContextMenuStrip2.SourceControl)
+            ed.txtstory.Select(0, 4)
+            ed.Cut.PerformClick()
+            Assert.StartsWith("metro ran", ed.txtstory.Text)
+            ed.txtstory.Select(ed.txtstory.TextLength, 0)
+            ed.Paste.PerformClick()
+            Assert.Contains("next month.The ", ed.txtstory.Text)
+            ed.txtstory.Select(0, 5)
+            ed.Copy.PerformClick()
+            ed.txtstory.Select(0, 0)
+            ed.Paste.PerformClick()
+            ' Mono pastes the copied RTF as a paragraph of its own.
+            Assert.Matches("^metro\n?metro ran", ed.txtstory.Text)
+            ed.ContextMenuStrip2.Close()
+            ed.txtstory.Select(0, 0)
+            Using d As New Dialogs()
+                ed.ToolStripButton4.PerformClick()
+                Assert.Equal(New String() {"Please select matter"}, d.Texts.ToArray)
+            End Using
         Finally
             CloseScript(ed)
         End Try

@@ -424,4 +424,113 @@ Public Class MainWindowTests
             f.Dispose()
         End Try
     End Sub
+
+    <Fact>
+    Public Sub Pull_story_from_for_approval_takes_the_submitted_story_back()
+        Dim f As Deskinchargeform = Open()
+        Try
+            Assert.Null(f.DataGridViewStory.ContextMenuStrip)
+            SelectTab(f, "For Approval")
+            Assert.Same(f.ContextMenuStrip4, f.DataGridViewStory.ContextMenuStrip)
+            RightClick(f, "C-1-9611")
+            Assert.Empty(Run(f, "PullStoryToolStripMenuItem_Click"))
+            Assert.Equal("TempSave", Latest("C-1-9611", "status"))
+            Assert.Equal("2", Latest("C-1-9611", "version"))
+            Assert.Equal(1, Module1.conn.getqueryresult("select * from storyassignmentdetails where storycode=@p0 and assignedto='E001' and versioncode=2 and ifnull(blocked,'N')<>'Y'", "C-1-9611").Tables(0).Rows.Count)
+            Assert.DoesNotContain("Rail overbridge opens to traffic", Headings(f))
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Tree_lists_baskets_desks_and_bureaus_and_its_nodes_switch_them()
+        Dim f As Deskinchargeform = Open()
+        Try
+            Dim names = Function(n As TreeNode) n.Nodes.Cast(Of TreeNode)().Select(Function(x) x.Text).ToList()
+            ' Only the baskets whose tab sits where the tree handler jumps.
+            Assert.Equal(New List(Of String) From {"Story Basket", "My  Basket", "For Approval Basket"}, names(f.lefttreeview.Nodes(0)))
+            Assert.Equal(New List(Of String) From {"City", "National"}, names(f.lefttreeview.Nodes(1)))
+            Assert.Equal(New List(Of String) From {"North Bureau"}, names(f.lefttreeview.Nodes(2)))
+            Using m As New Modals
+                f.lefttreeview.SelectedNode = f.lefttreeview.Nodes(0).Nodes(2)
+                Application.DoEvents()
+                Assert.Equal("For_App", Module1.cavarcode)
+                f.lefttreeview.SelectedNode = f.lefttreeview.Nodes(1).Nodes(1)
+                Application.DoEvents()
+                Assert.Equal("2", Module1.userdeskcode)
+                Assert.Empty(m.Texts)
+            End Using
+        Finally
+            Module1.userdeskcode = "1"
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Header_menu_lists_the_columns_and_hides_or_shows_the_clicked_one()
+        Dim f As Deskinchargeform = Open()
+        Try
+            ' The header right-click opens the menu; a click on an item hides or shows its column.
+            Dim heading = Function() As ToolStripItem
+                              Assert.Empty(Run(f, "DataGridViewStory_HeaderMenu", New DataGridViewCellMouseEventArgs(1, -1, 5, 5, New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0))))
+                              Assert.True(f.mnuStrip_SGridHeader.Visible)
+                              Return f.mnuStrip_SGridHeader.Items.Cast(Of ToolStripItem)().First(Function(x) x.Text = "Heading")
+                          End Function
+            Dim item As ToolStripItem = heading()
+            Assert.NotNull(item.Image)
+            Run(f, "mnuStrip_SGridHeader_ItemClicked", New ToolStripItemClickedEventArgs(item))
+            f.mnuStrip_SGridHeader.Close()
+            Assert.False(f.DataGridViewStory.Columns("Heading").Visible)
+            item = heading()
+            Assert.Null(item.Image)
+            Run(f, "mnuStrip_SGridHeader_ItemClicked", New ToolStripItemClickedEventArgs(item))
+            f.mnuStrip_SGridHeader.Close()
+            Assert.True(f.DataGridViewStory.Columns("Heading").Visible)
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Compare_version_and_story_log_opened_again_show_the_new_story()
+        Dim f As Deskinchargeform = Open()
+        Try
+            RightClick(f, "C-1-1401")
+            Run(f, "ToolStripMenuItem7_Click")
+            Assert.Equal(2, Galvevo.My.MyProject.Forms.VersionCompare.cmbVersion1.Items.Count)
+            Run(f, "StoryLogToolStripMenuItem_Click")
+            Assert.Contains("Submit story", Galvevo.My.MyProject.Forms.frmstorylog.txtstorylog.Text)
+
+            RightClick(f, "C-1-9604")
+            Run(f, "ToolStripMenuItem7_Click")
+            Assert.Equal("C-1-9604", Galvevo.My.MyProject.Forms.VersionCompare.lblstoryCode.Text)
+            Assert.Equal(Module1.conn.getqueryresult("select * from storyinfo where storycode='C-1-9604'").Tables(0).Rows.Count, Galvevo.My.MyProject.Forms.VersionCompare.cmbVersion1.Items.Count)
+            Run(f, "StoryLogToolStripMenuItem_Click")
+            Assert.DoesNotContain("Submit story", Galvevo.My.MyProject.Forms.frmstorylog.txtstorylog.Text)
+            Galvevo.My.MyProject.Forms.VersionCompare.Close()
+            Galvevo.My.MyProject.Forms.frmstorylog.Close()
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Recover_brings_a_deleted_story_back()
+        Dim f As Deskinchargeform = Open()
+        Try
+            RightClick(f, "C-1-9612")
+            Dim texts As List(Of String)
+            Using m As New Modals
+                f.RecoverToolStripMenuItem.Visible = True
+                f.RecoverToolStripMenuItem.PerformClick()
+                Application.DoEvents()
+                texts = m.Texts
+            End Using
+            Assert.Contains("Do you want to recover this article?", texts)
+            Assert.Equal("New", Latest("C-1-9612", "status"))
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
 End Class

@@ -684,4 +684,201 @@ Public Class OtherFormsTests
             Done(c)
         End Try
     End Sub
+
+    ' ---------------------------------------------------------------- archive, manuals (desktop opener)
+
+    ''' <summary>
+    ''' While it lives, an "xdg-open" first on PATH stands for the desktop's opener (Module1.shellexecute
+    ''' runs it on Linux) and writes what it was asked to open to a log.
+    ''' </summary>
+    Private Class DesktopOpener
+        Implements IDisposable
+        Private ReadOnly dir As String = Path.Combine(Path.GetTempPath(), "h14-opener-" & Guid.NewGuid().ToString("N"))
+        Private ReadOnly log As String = Path.Combine(dir, "opened.txt")
+        Private ReadOnly oldPath As String = Environment.GetEnvironmentVariable("PATH")
+
+        Public Sub New()
+            Directory.CreateDirectory(dir)
+            File.WriteAllText(Path.Combine(dir, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$1"" >> """ & log & """" & vbLf)
+            Process.Start("chmod", "+x """ & Path.Combine(dir, "xdg-open") & """").WaitForExit()
+            Environment.SetEnvironmentVariable("PATH", dir & ":" & oldPath)
+        End Sub
+
+        ' The lines written so far, waiting up to five seconds for the expected count.
+        Public Function Opened(ByVal count As Integer) As String()
+            Dim until As Date = Now.AddSeconds(5)
+            Do
+                Dim lines As String() = If(File.Exists(log), File.ReadAllLines(log), New String() {})
+                If lines.Length >= count Or Now > until Then Return lines
+                Threading.Thread.Sleep(50)
+            Loop
+        End Function
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            Environment.SetEnvironmentVariable("PATH", oldPath)
+            Directory.Delete(dir, True)
+        End Sub
+    End Class
+
+    <Fact>
+    Public Sub Archival_opens_the_archive_login_of_the_user_in_the_browser()
+        Dim f As Deskinchargeform = MainWindow()
+        Try
+            Using o As New DesktopOpener
+                Click(f, "ToolStripButton3_Click")
+                Assert.Equal({"http://127.0.0.1/library?username=admin&password=admin"}, o.Opened(1))
+            End Using
+        Finally
+            Done()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Help_opens_the_desk_in_charge_and_reporter_manuals()
+        Dim f As Deskinchargeform = MainWindow()
+        Try
+            Using o As New DesktopOpener
+                Click(f, "DeskInchargeToolStripMenuItem_Click")
+                Click(f, "ReporterToolStripMenuItem_Click")
+                Dim opened As String() = o.Opened(2)
+                Assert.Equal({Path.Combine(Application.StartupPath, "DeskIn.pdf"), Path.Combine(Application.StartupPath, "Reporter.pdf")}, opened)
+                For Each pdf As String In opened
+                    Assert.StartsWith("%PDF-", File.ReadAllText(pdf))
+                Next
+            End Using
+        Finally
+            Done()
+        End Try
+    End Sub
+
+    ' ---------------------------------------------------------------- sharing from the editor
+
+    <Fact>
+    Public Sub Editor_share_buttons_queue_Twitter_and_Web_posts_and_need_a_selection()
+        MainWindow()
+        Dim ed As New editor
+        ed.Text = "Editor-C-1-1407"
+        ed.txttopheading.Text = "Ring road opens to traffic"
+        ed.txtstory.Text = "The ring road opens on Monday. Buses will use it from June."
+        Galvevo.My.MyProject.Forms.SendToTweetwer = Nothing
+        Galvevo.My.MyProject.Forms.SendToWeb = Nothing
+        Try
+            Using m As New Modals
+                ed.txtstory.Select(0, 0)
+                Click(ed, "ToolStripButton6_Click")
+                Assert.Equal({"Please select matter"}, m.Texts)
+                m.OnForm = Sub(d As Form) Click(d, "btnPost_Click")
+                ed.txtstory.Select(0, 30)
+                Click(ed, "ToolStripButton6_Click")
+                Click(ed, "ToolStripButton11_Click")
+                Dim w As SendToWeb = Galvevo.My.MyProject.Forms.SendToWeb
+                Application.DoEvents()
+                Assert.Equal("C-1-1407", w.txthedden.Text)
+                Click(w, "btnPost_Click")
+                Assert.Equal({"Please select matter", "Successfully Send..", "Successfully Send.."}, m.Texts)
+            End Using
+            Dim q As DataTable = Rows("select send_type,heading,send_text from tbl_social_media where storycode='C-1-1407' order by send_type")
+            Assert.Equal({"Twitter", "Ring road opens to traffic", "The ring road opens on Monday."}, {q.Rows(0)(0).ToString, q.Rows(0)(1).ToString, q.Rows(0)(2).ToString})
+            Assert.Equal({"Web", "Ring road opens to traffic"}, {q.Rows(1)(0).ToString, q.Rows(1)(1).ToString})
+            Assert.Contains("Buses will use it from June.", q.Rows(1)(2).ToString)
+        Finally
+            Rows("delete from tbl_social_media where storycode='C-1-1407'")
+            Done(ed)
+        End Try
+    End Sub
+
+    ' ---------------------------------------------------------------- printing (this machine has no printer)
+
+    ' Draws one page with the handler on a white bitmap and tells whether anything dark was drawn.
+    Private Shared Function DrawsText(ByVal target As Object, ByVal handler As String) As Boolean
+        Dim page As New Bitmap(850, 1100)
+        Using g As Graphics = Graphics.FromImage(page)
+            g.Clear(Color.White)
+            Dim args As New Printing.PrintPageEventArgs(g, New Rectangle(50, 50, 750, 1000), New Rectangle(0, 0, 850, 1100), New Printing.PageSettings)
+            Invoke(target, handler, target, args)
+            Assert.False(args.HasMorePages)
+        End Using
+        For x As Integer = 0 To page.Width - 1 Step 2
+            For y As Integer = 0 To page.Height - 1 Step 2
+                If page.GetPixel(x, y).R < 100 Then Return True
+            Next
+        Next
+        Return False
+    End Function
+
+    <Fact>
+    Public Sub Backup_saves_the_shown_file_as_rtf_prints_it_and_previews_it()
+        MainWindow()
+        Dim day As String = If(Now.Hour < 4, Date.Today.AddDays(-1), Date.Today).ToString("ddMMyy")
+        Dim dir As String = Path.Combine(Application.StartupPath, "stybackup", day, "E001")
+        Directory.CreateDirectory(dir)
+        File.WriteAllText(Path.Combine(dir, "issue14-print.sty"), "Backup of the bridge story", System.Text.Encoding.UTF8)
+        Dim saved As String = Path.Combine(Path.GetTempPath(), "issue14-" & Guid.NewGuid().ToString("N"))
+        Module1.bal1 = True
+        Dim b As New BackUp
+        Dim shown As New List(Of String)
+        Try
+            b.Show()
+            b.listbackup.SelectedItem = "issue14-print.sty"
+            Using m As New Modals
+                m.OnForm = Sub(d As Form)
+                               shown.Add(d.GetType().Name)
+                               Dim owner As FieldInfo = d.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance)
+                               Dim sfd As SaveFileDialog = If(owner Is Nothing, Nothing, TryCast(owner.GetValue(d), SaveFileDialog))
+                               If sfd Is Nothing Then
+                                   d.DialogResult = DialogResult.OK
+                               Else
+                                   Dim fl As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
+                                   DirectCast(GetType(FileDialog).GetField("fileNameComboBox", fl).GetValue(sfd), ComboBox).Text = saved
+                                   DirectCast(GetType(FileDialog).GetField("openSaveButton", fl).GetValue(sfd), Button).PerformClick()
+                               End If
+                           End Sub
+                Click(b, "savetoolbackup_Click")
+                Click(b, "printtoolbackup_Click")
+                Click(b, "preview_Click")
+                Assert.Contains("BackUp_printtoolbackup_Click :No printers are installed.", m.Texts)
+            End Using
+            Assert.Equal({"DialogForm", "DialogForm", "PrintPreviewDialog"}, shown.Take(3))
+            Assert.Equal("Backup of the bridge story", File.ReadAllText(saved & ".rtf"))
+            Assert.True(DrawsText(b, "Print_PrintPage"), "the story is missing on the printed page")
+        Finally
+            File.Delete(Path.Combine(dir, "issue14-print.sty"))
+            File.Delete(saved & ".rtf")
+            Done(b)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Centre_story_is_printed_with_the_printers_name_and_the_story()
+        Dim f As Deskinchargeform = MainWindow()
+        Galvevo.My.MyProject.Forms.Frm_Centers_News = Nothing
+        Click(f, "Toolcenterstory_Click")
+        Dim c As Frm_Centers_News = Galvevo.My.MyProject.Forms.Frm_Centers_News
+        Try
+            c.cmb_center.SelectedIndex = c.cmb_center.FindStringExact("South Printing Centre")
+            c.cmb_desk.SelectedIndex = 0
+            Click(c, "btnsearch_Click")
+            Dim row As DataGridViewRow = c.DataGridView1.Rows.Cast(Of DataGridViewRow)().Single(Function(x) CStr(x.Cells("StoryCode").Value) = "C-3-1406")
+            c.DataGridView1.CurrentCell = row.Cells(4)
+            Invoke(c, "DataGridView1_CellClick", c.DataGridView1, New DataGridViewCellEventArgs(4, row.Index))
+            Dim dialog As String = Nothing
+            Using m As New Modals
+                m.OnForm = Sub(d As Form)
+                               dialog = d.Text
+                               d.DialogResult = DialogResult.OK
+                           End Sub
+                Click(c, "PrintStoryToolStripMenuItem_Click")
+                Assert.Equal("Print", dialog)
+                Assert.Equal({"Editor_ToolStripPrint_Click :No printers are installed."}, m.Texts)
+            End Using
+            Dim text As String = c.RichTextBoxPrintCtrl1.Text
+            Assert.StartsWith("Print By:- Anil  Mehta", text)
+            Assert.Contains("Story" & vbLf & c.RichTextBox1.Text, text.Replace(vbCr, ""))
+            Assert.Contains("record cargo volume", text)
+            Invoke(c, "PrintDocument1_BeginPrint", c, New Printing.PrintEventArgs())
+            Assert.True(DrawsText(c, "PrintDocument1_PrintPage_1"), "the story is missing on the printed page")
+        Finally
+            Done(c)
+        End Try
+    End Sub
 End Class

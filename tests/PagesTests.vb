@@ -32,15 +32,37 @@ Public Class PagesTests
             _timer.Start()
         End Sub
 
+        ''' <summary>Full name typed into a save dialog (then Save).</summary>
+        Public SaveAs As String = ""
+        Private _dialogSeen As Date = Date.MinValue
+
         Private Sub Answer(ByVal sender As Object, ByVal e As EventArgs)
             For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
                 If f.Modal AndAlso f.GetType().Name.Contains("MessageBox") Then
                     Dim fld As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
                     Texts.Add(If(fld Is Nothing, f.Text, CStr(fld.GetValue(f))))
                     f.DialogResult = DialogResult.OK
+                ElseIf f.Modal AndAlso SaveAs <> "" Then
+                    ' Mono's file dialog is answered once its thumbnail thread has had time to
+                    ' finish: the name goes into its editable name box, then Save.
+                    If _dialogSeen = Date.MinValue Then _dialogSeen = Now
+                    If (Now - _dialogSeen).TotalMilliseconds < 1500 Then Continue For
+                    _dialogSeen = Date.MinValue
+                    Dim all As List(Of Control) = AllControls(f)
+                    all.OfType(Of ComboBox)().First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = SaveAs
+                    all.OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = "Save").PerformClick()
                 End If
             Next
         End Sub
+
+        Private Shared Function AllControls(ByVal c As Control) As List(Of Control)
+            Dim l As New List(Of Control)
+            For Each x As Control In c.Controls
+                l.Add(x)
+                l.AddRange(AllControls(x))
+            Next
+            Return l
+        End Function
 
         Public Sub Dispose() Implements IDisposable.Dispose
             _timer.Dispose()
@@ -58,10 +80,10 @@ Public Class PagesTests
     End Function
 
     ''' <summary>A small JPEG at a path under the program folder (the server folders of the settings).</summary>
-    Private Shared Sub MakeImage(ByVal file As String, ByVal colour As Color)
+    Private Shared Sub MakeImage(ByVal file As String, ByVal colour As Color, Optional ByVal width As Integer = 40)
         Dim full As String = If(Path.IsPathRooted(file), file, Path.Combine(Application.StartupPath, file))
         Directory.CreateDirectory(Path.GetDirectoryName(full))
-        Using b As New Bitmap(40, 56)
+        Using b As New Bitmap(width, 56)
             Using g As Graphics = Graphics.FromImage(b)
                 g.Clear(colour)
             End Using
@@ -78,6 +100,33 @@ Public Class PagesTests
         End While
         Return pb.Image IsNot Nothing
     End Function
+
+    Private Const WM_MOUSEMOVE As Integer = &H200
+    Private Const WM_LBUTTONDOWN As Integer = &H201
+    Private Const WM_LBUTTONUP As Integer = &H202
+    Private Const WM_LBUTTONDBLCLK As Integer = &H203
+
+    ''' <summary>Hands the control a mouse message as Mono's X11 driver does for the real mouse.</summary>
+    Private Shared Sub Mouse(ByVal c As Control, ByVal msg As Integer, ByVal x As Integer, ByVal y As Integer, Optional ByVal leftDown As Boolean = True)
+        Dim m As Message = Message.Create(c.Handle, msg, New IntPtr(If(leftDown, 1, 0)), New IntPtr((y << 16) Or (x And &HFFFF)))
+        GetType(Control).GetMethod("WndProc", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(c, New Object() {m})
+    End Sub
+
+    ''' <summary>A click on the middle of the control: button down, button up.</summary>
+    Private Shared Sub ClickOn(ByVal c As Control)
+        Mouse(c, WM_LBUTTONDOWN, c.Width \ 2, c.Height \ 2)
+        Mouse(c, WM_LBUTTONUP, c.Width \ 2, c.Height \ 2, False)
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>A double-click as the X11 driver delivers it: down, up, double-click down, up.</summary>
+    Private Shared Sub DoubleClickOn(ByVal c As Control)
+        Mouse(c, WM_LBUTTONDOWN, c.Width \ 2, c.Height \ 2)
+        Mouse(c, WM_LBUTTONUP, c.Width \ 2, c.Height \ 2, False)
+        Mouse(c, WM_LBUTTONDBLCLK, c.Width \ 2, c.Height \ 2)
+        Mouse(c, WM_LBUTTONUP, c.Width \ 2, c.Height \ 2, False)
+        Application.DoEvents()
+    End Sub
 
     Private Shared Function ShownImage(ByVal viewer As AxGdViewerPro3.AxGdViewer) As Image
         Return viewer.Controls.OfType(Of PictureBox)().First().Image
@@ -172,6 +221,9 @@ Public Class PagesTests
                 Assert.Equal(Color.Green, pm.PictureBox1.BackColor)
                 Assert.Equal(Color.Black, pm.PictureBox2.BackColor)
                 Assert.True(Loaded(pm.PictureBox1))
+                ' A page without a preview shows the blank page shipped with the program.
+                Assert.True(Loaded(pm.PictureBox3))
+                Assert.Equal(New Size(100, 140), pm.PictureBox3.Image.Size)
                 ' Ad dummies: status of the latest version, image from the AdPreview_path folder.
                 Assert.Equal("Page-1 Released", pm._Ad_lblInfo_0.Text)
                 Assert.Equal("Page-2 Received", pm._Ad_lblInfo_1.Text)
@@ -204,16 +256,16 @@ Public Class PagesTests
                 pm = OpenPageManager(f)
                 pm.cmbeditions.SelectedIndex = 0
                 Application.DoEvents()
-                Invoke(pm, "PictureBox18_Click")
+                ClickOn(pm.PictureBox18)
                 Assert.Equal("Page-17", pm._lblInfo_0.Text)
                 Assert.Equal("", pm._lblpath_0.Text)
-                Invoke(pm, "cmbok_Click")
+                pm.cmbok.PerformClick()
                 Assert.Equal("Page-17", pm._lblInfo_0.Text)
-                Invoke(pm, "PictureBox17_Click")
+                ClickOn(pm.PictureBox17)
                 Assert.Equal("Page-1", pm._lblInfo_0.Text)
                 Assert.Equal(Color.Green, pm.PictureBox1.BackColor)
                 Assert.Empty(m.Texts)
-                Invoke(pm, "PictureBox17_Click")
+                ClickOn(pm.PictureBox17)
                 Assert.Equal(New String() {"You are on first page.."}, m.Texts.ToArray())
             Finally
                 CloseAll(pm, f)
@@ -223,22 +275,25 @@ Public Class PagesTests
 
     <Fact>
     Public Sub Double_click_on_a_page_opens_its_full_preview_with_designer_and_machine()
+        ' The full-size page: the preview's name with "100" before the extension.
+        MakeImage("server/GALVEVO/PAGES/CTY01100.jpg", Color.White, 120)
         Dim f As Deskinchargeform = OpenMain()
         Dim pm As frmpagemanager = Nothing
         Using m As New Messages
             Try
                 pm = OpenPageManager(f)
-                Invoke(pm, "PictureBox1_DoubleClick")
+                DoubleClickOn(pm.PictureBox1)
                 Assert.Equal(New String() {"Please Select a Edition First"}, m.Texts.ToArray())
                 pm.cmbeditions.SelectedIndex = 0
                 Application.DoEvents()
-                Invoke(pm, "PictureBox1_DoubleClick")
+                DoubleClickOn(pm.PictureBox1)
                 Dim fp As FullPreview = Application.OpenForms.OfType(Of FullPreview)().Last()
                 Try
                     Assert.Equal("Edition: City Edition |", fp.lbl_edition_name.Text)
                     Assert.Equal("Page No: 01 |", fp.imgcap.Text)
                     Assert.Equal("Name: Anil Mehta |", fp.lbldesigner.Text)
                     Assert.Equal("Machine: MAC-03 |", fp.lbl_machine.Text)
+                    Assert.Equal(120, ShownImage(fp.AxGdViewer1).Width)
                 Finally
                     fp.Dispose()
                 End Try
@@ -257,15 +312,47 @@ Public Class PagesTests
             pm = OpenPageManager(f)
             Dim folder As String = AdFolder(pm.dtfrom.Value)
             MakeImage(Path.Combine(folder, "1.JPG"), Color.Orange)
+            MakeImage(Path.Combine(folder, "3.JPG"), Color.Orange)
+            ' Page 1 has its full-size ("-10") file; page 3 only its dummy.
+            MakeImage(Path.Combine(folder, "1-10.JPG"), Color.Orange, 80)
             pm.cmbeditions.SelectedIndex = 0
             Application.DoEvents()
-            Invoke(pm, "PicBox1_DoubleClick")
+            DoubleClickOn(pm.PicBox1)
             Dim fa As FullPreview_AD = Application.OpenForms.OfType(Of FullPreview_AD)().Last()
+            Try
+                Assert.Equal(80, ShownImage(fa.AxGdViewer1).Width)
+            Finally
+                fa.Dispose()
+            End Try
+            DoubleClickOn(pm.PicBox3)
+            fa = Application.OpenForms.OfType(Of FullPreview_AD)().Last()
             Try
                 Assert.Equal(40, ShownImage(fa.AxGdViewer1).Width)
             Finally
                 fa.Dispose()
             End Try
+        Finally
+            CloseAll(pm, f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Dragging_a_splitter_lays_the_thumbnails_out_again()
+        Dim f As Deskinchargeform = OpenMain()
+        Dim pm As frmpagemanager = Nothing
+        Try
+            pm = OpenPageManager(f)
+            Dim sc As SplitContainer = pm.SplitContainer2
+            Dim h As Integer = sc.Panel1.Height
+            Dim r As Rectangle = sc.SplitterRectangle
+            Dim x As Integer = r.X + r.Width \ 2, y As Integer = r.Y + r.Height \ 2
+            Mouse(sc, WM_LBUTTONDOWN, x, y)
+            Mouse(sc, WM_MOUSEMOVE, x, y - 60)
+            Mouse(sc, WM_LBUTTONUP, x, y - 60, False)
+            Application.DoEvents()
+            Assert.Equal(h - 60, sc.Panel1.Height)
+            Assert.Equal(CInt((sc.Panel1.Height / 2) - 50) + 7, pm.PictureBox1.Height)
+            Assert.Equal(pm.PictureBox1.Height + 2, pm._lblInfo_0.Top)
         Finally
             CloseAll(pm, f)
         End Try
@@ -326,7 +413,7 @@ Public Class PagesTests
                 Dim thumbs As List(Of PictureBox) = pp.Panelpage.Controls.OfType(Of PictureBox)().Where(Function(p) p.Name.StartsWith("picturebox0")).ToList()
                 Assert.Equal(1, thumbs.Count)
                 Assert.True(Loaded(thumbs(0)))
-                Invoke(pp, "pb_click", thumbs(0), EventArgs.Empty)
+                ClickOn(thumbs(0))
                 Assert.True(Loaded(pp.pbpage))
                 Assert.True(pp.zoomin.Visible)
                 Dim headings As List(Of String) = DirectCast(pp.DGstory.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) r("Heading").ToString).ToList()
@@ -344,32 +431,78 @@ Public Class PagesTests
     End Sub
 
     <Fact>
-    Public Sub Page_preview_zooms_the_page_and_resets_it()
-        LoginAdmin()
-        Dim pp As New frmpagepreview
+    Public Sub Page_preview_zooms_and_drags_the_page_and_resets_it()
+        Dim f As Deskinchargeform = OpenMain()
+        Dim pp As frmpagepreview = Nothing
         Try
-            pp.Show()
+            f.btnpageprogress.PerformClick()
+            pp = Galvevo.My.MyProject.Forms.frmpagepreview
             pp.Btngo.PerformClick()
             Dim w As Integer = pp.pbpage.Width
-            Invoke(pp, "zoomin_Click")
+            ClickOn(pp.zoomin)
             Assert.Equal(CInt(w + w * 30 / 100), pp.pbpage.Width)
             Assert.Equal(PictureBoxSizeMode.StretchImage, pp.pbpage.SizeMode)
-            Invoke(pp, "zoomout_Click")
+            ' Zoomed in, the page follows the mouse while the left button is held.
+            Dim at As Point = pp.pbpage.Location
+            Mouse(pp.pbpage, WM_LBUTTONDOWN, 10, 10)
+            Mouse(pp.pbpage, WM_MOUSEMOVE, 30, 25)
+            Mouse(pp.pbpage, WM_LBUTTONUP, 30, 25, False)
+            Assert.Equal(New Point(at.X + 20, at.Y + 15), pp.pbpage.Location)
+            ClickOn(pp.zoomout)
             Assert.Equal(w, pp.pbpage.Width)
             Assert.Equal(PictureBoxSizeMode.Zoom, pp.pbpage.SizeMode)
+            ' Zoomed out, it stays put.
+            at = pp.pbpage.Location
+            Mouse(pp.pbpage, WM_LBUTTONDOWN, 10, 10)
+            Mouse(pp.pbpage, WM_MOUSEMOVE, 30, 25)
+            Mouse(pp.pbpage, WM_LBUTTONUP, 30, 25, False)
+            Assert.Equal(at, pp.pbpage.Location)
         Finally
-            pp.Dispose()
+            CloseAll(pp, f)
         End Try
     End Sub
 
     <Fact>
+    Public Sub Page_preview_downloads_the_full_page_once_a_page_is_open()
+        MakeImage("server/GALVEVO/PAGES/CTY0110.jpg", Color.SteelBlue)
+        MakeImage("server/GALVEVO/PAGES/CTY01.jpg", Color.SteelBlue, 60)
+        Dim target As String = Path.Combine(Path.GetTempPath(), "galvevo-page-" & Guid.NewGuid().ToString("N") & ".jpg")
+        Dim f As Deskinchargeform = OpenMain()
+        Dim pp As frmpagepreview = Nothing
+        Using m As New Messages
+            Try
+                f.btnpageprogress.PerformClick()
+                pp = Galvevo.My.MyProject.Forms.frmpagepreview
+                pp.cmbcenter.SelectedIndex = 0
+                pp.dtpeddate.Value = Today
+                pp.cmbedition.SelectedIndex = 0
+                pp.Btngo.PerformClick()
+                ' No page open yet: nothing to download, and no error.
+                pp.Btndownload.PerformClick()
+                Assert.Empty(m.Texts)
+                ClickOn(pp.Panelpage.Controls.OfType(Of PictureBox)().First(Function(p) p.Name.StartsWith("picturebox0")))
+                m.SaveAs = target
+                pp.Btndownload.PerformClick()
+                Assert.Empty(m.Texts)
+                Using img As Image = Image.FromFile(target)
+                    Assert.Equal(60, img.Width)
+                End Using
+            Finally
+                CloseAll(pp, f)
+                If File.Exists(target) Then File.Delete(target)
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub Page_preview_date_change_without_an_edition_gives_no_error_and_report_lists_stories()
-        LoginAdmin()
-        Dim pp As frmpagepreview = Galvevo.My.MyProject.Forms.frmpagepreview
+        Dim f As Deskinchargeform = OpenMain()
+        Dim pp As frmpagepreview = Nothing
         Dim r As frmreport = Nothing
         Using m As New Messages
             Try
-                pp.Show()
+                f.btnpageprogress.PerformClick()
+                pp = Galvevo.My.MyProject.Forms.frmpagepreview
                 pp.dtpeddate.Value = Today.AddDays(-3)
                 Application.DoEvents()
                 Assert.Empty(m.Texts)
@@ -383,7 +516,7 @@ Public Class PagesTests
                 Assert.Contains(t.Rows.Cast(Of DataRow), Function(x) x("Page_No").ToString = "1")
                 Assert.Empty(m.Texts)
             Finally
-                CloseAll(r, pp)
+                CloseAll(r, pp, f)
             End Try
         End Using
     End Sub
@@ -400,6 +533,11 @@ Public Class PagesTests
                 ap = Galvevo.My.MyProject.Forms.frmadplan
                 Application.DoEvents()
                 Assert.Equal(New String() {"CTY"}, ap.cmbedition.Items.Cast(Of Object).Select(Function(o) o.ToString).ToArray())
+                ' Another date lists the editions of that date (none here).
+                ap.dtfrom.Value = Today.AddDays(5)
+                Assert.Empty(ap.cmbedition.Items)
+                ap.dtfrom.Value = Today.AddDays(1)
+                Assert.Equal(1, ap.cmbedition.Items.Count)
                 ap.btnsearch.PerformClick()
                 Assert.Equal(New String() {"Please select Edition"}, m.Texts.ToArray())
                 m.Texts.Clear()

@@ -47,6 +47,73 @@ Public Class PictureTests
         End Sub
     End Class
 
+    ''' <summary>
+    ''' Answers the modal windows the code opens, on the test's own message loop: message boxes are
+    ''' recorded and closed with Answer; the InputBox gets InputText and OK; a file dialog gets
+    ''' FileName (Cancel when empty) once it has stood 1.5 s (Mono makes its thumbnails on a thread
+    ''' of its own first); any other modal form goes to OnModal.
+    ''' </summary>
+    Private Class Dialogs
+        Implements IDisposable
+        Public ReadOnly Texts As New List(Of String)
+        Public Answer As DialogResult = DialogResult.OK
+        Public InputText As String = ""
+        Public FileName As String = ""
+        Public OnModal As Action(Of Form)
+        Private ReadOnly _timer As New Timer With {.Interval = 50}
+        Private _dialogSeen As Date = Date.MinValue
+        Private _busy As Boolean
+
+        Public Sub New()
+            AddHandler _timer.Tick, AddressOf Tick
+            _timer.Start()
+        End Sub
+
+        Private Sub Tick(ByVal sender As Object, ByVal e As EventArgs)
+            If _busy Then Return
+            _busy = True
+            Try
+                For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                    If Not f.Modal Then Continue For
+                    Dim fl As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
+                    If f.GetType().Name.Contains("MessageBox") Then
+                        Dim fld As FieldInfo = f.GetType().GetField("msgbox_text", fl)
+                        Texts.Add(If(fld Is Nothing, f.Text, CStr(fld.GetValue(f))))
+                        f.DialogResult = Answer
+                    ElseIf f.GetType().Name = "DialogForm" Then
+                        Dim owner As Object = f.GetType().GetField("owner", fl).GetValue(f)
+                        If TypeOf owner Is FileDialog Then
+                            If _dialogSeen = Date.MinValue Then _dialogSeen = Now
+                            If (Now - _dialogSeen).TotalMilliseconds < 1500 Then Continue For
+                            _dialogSeen = Date.MinValue
+                            Dim fd As FileDialog = DirectCast(owner, FileDialog)
+                            If FileName = "" Then
+                                DirectCast(GetType(FileDialog).GetField("cancelButton", fl).GetValue(fd), Button).PerformClick()
+                            Else
+                                DirectCast(GetType(FileDialog).GetField("fileNameComboBox", fl).GetValue(fd), ComboBox).Text = FileName
+                                DirectCast(GetType(FileDialog).GetField("openSaveButton", fl).GetValue(fd), Button).PerformClick()
+                            End If
+                        ElseIf OnModal IsNot Nothing Then
+                            OnModal(f)
+                        End If
+                    ElseIf f.GetType() Is GetType(Form) AndAlso f.Controls.OfType(Of TextBox).Any() Then
+                        ' The InputBox: a plain form with a text box, OK and Cancel.
+                        f.Controls.OfType(Of TextBox).First().Text = InputText
+                        f.Controls.OfType(Of Button).First(Function(b) b.Text = If(InputText = "", "Cancel", "OK")).PerformClick()
+                    ElseIf OnModal IsNot Nothing Then
+                        OnModal(f)
+                    End If
+                Next
+            Finally
+                _busy = False
+            End Try
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            _timer.Dispose()
+        End Sub
+    End Class
+
     Private Shared Function Rows(ByVal sql As String, ByVal ParamArray values() As Object) As DataTable
         Return Module1.conn.getqueryresult(sql, values).Tables(0)
     End Function
@@ -721,6 +788,9 @@ Public Class PictureTests
                 Application.DoEvents()
                 Assert.Empty(m.Texts)
             Assert.Equal("New overhead tank in the eastern wards", p.txtcaption.Text)
+            ' ... and previews its large picture.
+            Pump(Function() p.pbxPreview.Image IsNot Nothing AndAlso p.pbxPreview.Image.Width = 160)
+            Assert.Equal(160, p.pbxPreview.Image.Width)
         Finally
             If p IsNot Nothing Then p.Dispose()
             f.Dispose()
@@ -734,7 +804,7 @@ Public Class PictureTests
         Dim f As Deskinchargeform = OpenPictureView()
         Dim s As frmSearchPic = Nothing
         Try
-            Invoke(f, "bellevan_tool_Click")
+            f.ToolStrip3.Items("btnpicturelibrary").PerformClick()
             s = Galvevo.My.MyProject.Forms.frmSearchPic
             Application.DoEvents()
             Assert.True(s.Visible)
@@ -743,6 +813,510 @@ Public Class PictureTests
             Assert.Equal("Total photos found  :  1", s.lblphotos.Text.Trim())
         Finally
             If s IsNot Nothing Then s.Dispose()
+            f.Dispose()
+        End Try
+        End Using
+    End Sub
+
+    ' ---------------------------------------------------------------- session 2: main window
+
+    ''' <summary>Selects a row's tick cell (Save and "Pull Current Date" act on it).</summary>
+    Private Shared Sub SelectTickCell(ByVal grid As DataGridView, ByVal registerPath As String)
+        Dim i As Integer = RowOf(grid, registerPath)
+        Assert.True(i >= 0, registerPath & " is not listed")
+        grid.ClearSelection()
+        grid.Rows(i).Cells(0).Selected = True
+    End Sub
+
+    <Fact>
+    Public Sub Save_downloads_the_selected_photo_to_the_chosen_file()
+        Dim photo As String = NewPhoto("Downloaded photo")
+        Dim target As String = Path.Combine(Path.GetTempPath(), "galvevo-save-" & Guid.NewGuid().ToString("N") & ".jpg")
+        Using d As New Dialogs
+        Dim f As Deskinchargeform = OpenPictureView()
+        Try
+            f.DataGridViewPicture.ClearSelection()
+            f.Save.PerformClick()
+            Assert.Equal(New List(Of String) From {"Sorry, there aren't select any picture to save"}, d.Texts)
+            d.Texts.Clear()
+            SelectTickCell(f.DataGridViewPicture, photo)
+            d.FileName = target
+            f.Save.PerformClick()
+            Assert.Empty(d.Texts)
+            Assert.True(IO.File.Exists(target))
+            Assert.Equal(New FileInfo(ServerFile(photo)).Length, New FileInfo(target).Length)
+            Assert.Contains("Image download by", Rows("select description from photolog where filepath=@p0", photo).Rows(0)(0).ToString())
+        Finally
+            f.Dispose()
+            IO.File.Delete(target)
+        End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub New_filename_sets_the_photos_file_name_and_logs_it()
+        Dim photo As String = NewPhoto("Renamed photo")
+        Using d As New Dialogs
+        Dim f As Deskinchargeform = OpenPictureView()
+        Try
+            RightClick(f, photo)
+            d.InputText = "harbour_dawn.jpg"
+            f.Menunewfile.PerformClick()
+            Assert.Empty(d.Texts)
+            Assert.Equal("harbour_dawn.jpg", Rows("select image_url from photoinfo where filepath=@p0", photo).Rows(0)(0).ToString())
+            Assert.Contains("Filename Change By : ", Rows("select description from photolog where filepath=@p0", photo).Rows(0)(0).ToString())
+            ' An empty name (or Cancel) changes nothing.
+            RightClick(f, photo)
+            d.InputText = ""
+            f.Menunewfile.PerformClick()
+            Assert.Equal(New List(Of String) From {"Please enter the filename"}, d.Texts)
+            Assert.Equal("harbour_dawn.jpg", Rows("select image_url from photoinfo where filepath=@p0", photo).Rows(0)(0).ToString())
+        Finally
+            f.Dispose()
+        End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Pull_original_frees_an_old_assigned_photo_and_pull_modify_keeps_its_assignment()
+        Dim yesterday As Date = CDate(getfunction.fromdate()).AddHours(-6)
+        Dim original As String = NewPhoto("Pulled as original")
+        Dim modify As String = NewPhoto("Pulled as modified")
+        For Each p As String In New String() {original, modify}
+            Module1.conn.getqueryresult("update photoinfo set photodate=@p1, toscanner='1' where filepath=@p0", p, yesterday)
+            Module1.conn.getqueryresult("insert into storypictures (path, storycode, scan, deskcode, caption, col, currentdate) values (@p0, '', '0', '1', 'x', '2', @p1)", p, yesterday)
+        Next
+        Using d As New Dialogs
+        Dim f As Deskinchargeform = OpenPictureView()
+        Try
+            f.DTPpicturefromdate.Value = f.DTPpicturefromdate.Value.AddDays(-1)
+            f.Refresh.PerformClick()
+            RightClick(f, original)
+            f.TSMenuPullCDOrignal.PerformClick()
+            RightClick(f, modify)
+            f.TSMenuPullCDModify.PerformClick()
+            Assert.Empty(d.Texts)
+            Dim o As DataRow = Rows("select photodate, toscanner from photoinfo where filepath=@p0", original).Rows(0)
+            Assert.True(CDate(o(0)) >= CDate(getfunction.fromdate()))
+            Assert.Equal("0", o(1).ToString())
+            Assert.Equal(0, Rows("select * from storypictures where path=@p0", original).Rows.Count)
+            Assert.Contains("pull in current date as New", Rows("select description from photolog where filepath=@p0", original).Rows(0)(0).ToString())
+            Dim m As DataRow = Rows("select photodate, toscanner from photoinfo where filepath=@p0", modify).Rows(0)
+            Assert.True(CDate(m(0)) >= CDate(getfunction.fromdate()))
+            Assert.Equal("1", m(1).ToString())
+            Assert.True(CDate(Rows("select currentdate from storypictures where path=@p0", modify).Rows(0)(0)) >= CDate(getfunction.fromdate()))
+        Finally
+            f.Dispose()
+        End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Library_buttons_open_the_picture_portal_the_story_library_and_the_photo_library()
+        Using m As New Messages
+        Dim f As Deskinchargeform = OpenPictureView()
+        Try
+            f.bellevan_tool.PerformClick()
+            Dim b As bellevan = Galvevo.My.MyProject.Forms.bellevan
+            Assert.True(b.Visible)
+            ' Its address comes from the BellevanURL setting, on this machine (Mono's WebBrowser has no
+            ' engine here, so the page itself is not loaded).
+            Assert.StartsWith("http://127.0.0.1/", System.Configuration.ConfigurationManager.AppSettings("BellevanURL"))
+            b.Dispose()
+            Dim library As ToolStripItem = f.ToolStrip3.Items("btnpicturelibrary")
+            Assert.Equal("Picture Library", library.ToolTipText)
+            library.PerformClick()
+            Dim s As frmSearchPic = Galvevo.My.MyProject.Forms.frmSearchPic
+            Assert.True(s.Visible)
+            s.Dispose()
+            f.btnstorylibrary.PerformClick()
+            Dim p As Frmpictures = Galvevo.My.MyProject.Forms.Frmpictures
+            Assert.True(p.Visible)
+            p.Dispose()
+            Assert.Empty(m.Texts)
+        Finally
+            f.Dispose()
+        End Try
+        End Using
+    End Sub
+
+    ' ---------------------------------------------------------------- session 2: photo manager
+
+    ''' <summary>A JPEG of the given size in a folder of its own.</summary>
+    Private Shared Function MakeJpeg(ByVal name As String, ByVal width As Integer, ByVal height As Integer) As String
+        Dim dir As String = Path.Combine(Path.GetTempPath(), "galvevo-pic-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(dir)
+        Dim file As String = Path.Combine(dir, name)
+        Using b As New Bitmap(width, height)
+            Using g As Graphics = Graphics.FromImage(b)
+                g.Clear(Color.DarkGreen)
+            End Using
+            b.Save(file, ImageFormat.Jpeg)
+        End Using
+        Return file
+    End Function
+
+    Private Shared Function OpenPhotoManager() As frmImage
+        LoginAdmin()
+        Dim f As frmImage = Galvevo.My.MyProject.Forms.frmImage
+        f.Show()
+        Application.DoEvents()
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub Photo_manager_drop_uploads_the_dropped_photo_once()
+        Dim name As String = "DROP_" & Guid.NewGuid().ToString("N").Substring(0, 8).ToUpper() & ".JPG"
+        Dim file As String = MakeJpeg(name, 600, 400)
+        Using d As New Dialogs
+        Dim f As frmImage = OpenPhotoManager()
+        Try
+            Dim drop As New DragEventArgs(New DataObject(DataFormats.FileDrop, New String() {file}), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.None)
+            Dim enter As MethodInfo = GetType(frmImage).GetMethod("DataGridViewPicture_DragEnter", BindingFlags.Instance Or BindingFlags.NonPublic)
+            enter.Invoke(f, New Object() {f.DataGridViewPicture, drop})
+            Assert.Empty(d.Texts)
+            Dim r As DataTable = Rows("select filepath, filesize, deskcode from photoinfo where filepath like @p0", "%" & name)
+            Assert.Equal(1, r.Rows.Count)
+            Dim registerPath As String = r.Rows(0)("filepath").ToString()
+            Assert.Equal(Module1.MAIN_PATH & "\" & Date.Now.AddHours(-4).ToString("ddMMyy") & "\" & name, registerPath)
+            Assert.Equal("600-400", r.Rows(0)("filesize").ToString())
+            Assert.True(IO.File.Exists(ServerFile(registerPath)))
+            Assert.Equal(450, Image.FromFile(ServerFile(registerPath.Replace("CENTERSTORIES", "PICTURES\LARGE"))).Width)
+            Assert.Equal(60, Image.FromFile(ServerFile(registerPath.Replace("CENTERSTORIES", "PICTURES\THUMB"))).Width)
+            Assert.Contains("Upload", Rows("select description from photolog where filepath=@p0", registerPath).Rows(0)(0).ToString())
+            Assert.NotEqual(-1, RowOf(f.DataGridViewPicture, registerPath))
+            ' The same photo dropped again the same day is refused.
+            enter.Invoke(f, New Object() {f.DataGridViewPicture, drop})
+            Assert.Equal(New List(Of String) From {"This photo already exists"}, d.Texts)
+            Assert.Equal(1, Rows("select * from photoinfo where filepath like @p0", "%" & name).Rows.Count)
+        Finally
+            f.Dispose()
+        End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Photo_manager_imports_the_picture_whose_address_is_on_the_clipboard()
+        ' A portal picture carries its caption, city and country as IPTC fields.
+        Dim file As String = MakeJpeg("bellevan.jpg", 900, 600)
+        IO.File.WriteAllText(file & ".txt", "2#120#Caption=""Harbour at dawn""" & vbLf & "2#90#City=""Kochi""" & vbLf & "2#101#Country=""India""" & vbLf)
+        Using p As Process = Process.Start(New ProcessStartInfo("convert", """" & file & """ -profile ""8BIMTEXT:" & file & ".txt"" """ & file & """") With {.UseShellExecute = False})
+            p.WaitForExit()
+        End Using
+        Using d As New Dialogs
+        Dim f As frmImage = OpenPhotoManager()
+        Try
+            Clipboard.SetText("no picture here")
+            f.ToolStripButton1.PerformClick()
+            Assert.Equal(New List(Of String) From {"Please enter the proper image path"}, d.Texts)
+            d.Texts.Clear()
+            Dim before As Integer = Rows("select * from photoinfo where filepath like '%BELLEVAN-%'").Rows.Count
+            Clipboard.SetText(New Uri(file).AbsoluteUri)
+            f.ToolStripButton1.PerformClick()
+            Assert.Empty(d.Texts)
+            Dim r As DataTable = Rows("select filepath, filesize, caption, city, country_name from photoinfo where filepath like '%BELLEVAN-%' order by photodate desc")
+            Assert.Equal(before + 1, r.Rows.Count)
+            Assert.Equal("900-600", r.Rows(0)("filesize").ToString())
+            Assert.Equal("Harbour at dawn", r.Rows(0)("caption").ToString().Trim())
+            Assert.Equal("Kochi", r.Rows(0)("city").ToString().Trim())
+            Assert.Equal("India", r.Rows(0)("country_name").ToString().Trim())
+            Dim registerPath As String = r.Rows(0)("filepath").ToString()
+            Assert.True(IO.File.Exists(ServerFile(registerPath)))
+            Assert.True(IO.File.Exists(ServerFile(registerPath.Replace("CENTERSTORIES", "PICTURES\THUMB"))))
+            Assert.NotEqual(-1, RowOf(f.DataGridViewPicture, registerPath))
+        Finally
+            f.Dispose()
+        End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Photo_manager_deletes_a_ticked_new_photo_and_keeps_an_assigned_one()
+        Dim photo As String = NewPhoto("Photo to delete")
+        Dim assigned As String = NewPhoto("Assigned photo kept")
+        Module1.conn.getqueryresult("update photoinfo set toscanner='1' where filepath=@p0", assigned)
+        Using d As New Dialogs
+        Dim f As frmImage = OpenPhotoManager()
+        Try
+            Tick(f.DataGridViewPicture, assigned)
+            f.tooldelete.PerformClick()
+            Assert.Equal(New List(Of String) From {"Select a valid picture to delete"}, d.Texts)
+            Assert.Equal(1, Rows("select * from photoinfo where filepath=@p0", assigned).Rows.Count)
+            f.Refresh.PerformClick()
+            Tick(f.DataGridViewPicture, photo)
+            f.tooldelete.PerformClick()
+            Assert.Equal(0, Rows("select * from photoinfo where filepath=@p0", photo).Rows.Count)
+            Assert.Equal(-1, RowOf(f.DataGridViewPicture, photo))
+        Finally
+            f.Dispose()
+        End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Photo_manager_slider_enlarges_the_thumbnails()
+        Using m As New Messages
+        Dim f As frmImage = OpenPhotoManager()
+        Try
+            Assert.True(f.DataGridViewPicture.RowCount > 0)
+            f.TrackBar2.Value = 95
+            GetType(frmImage).GetMethod("TrackBar2_Scroll", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, New Object() {f.TrackBar2, EventArgs.Empty})
+            Assert.Equal(CInt(Module1.Thumbviewheightsize) + 60, f.DataGridViewPicture.Rows(0).Height)
+            Assert.Equal(CInt(Module1.Thumbviewwidthsize) + 60, f.DataGridViewPicture.Columns(1).Width)
+            Assert.Empty(m.Texts)
+        Finally
+            f.Dispose()
+        End Try
+        End Using
+    End Sub
+
+    ' ---------------------------------------------------------------- session 2: crop window
+
+    ''' <summary>The crop window of a new photo, opened by a double click in the picture view.</summary>
+    Private Shared Function OpenCropWindow(ByVal main As Deskinchargeform, ByVal photo As String) As frmtoscanner
+        SelectRow(main.DataGridViewPicture, photo)
+        DoubleClickRow(main, photo)
+        Dim t As frmtoscanner = Galvevo.My.MyProject.Forms.frmtoscanner
+        Pump(Function() t.PB_image.Image IsNot Nothing AndAlso t.PB_image.Image.Width = 160)
+        Assert.Equal(160, t.PB_image.Image.Width)
+        Return t
+    End Function
+
+    Private Shared Sub Mouse(ByVal box As PictureBox, ByVal what As String, ByVal x As Integer, ByVal y As Integer)
+        GetType(Control).GetMethod("OnMouse" & what, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(box, New Object() {New MouseEventArgs(MouseButtons.Left, 1, x, y, 0)})
+    End Sub
+
+    <Fact>
+    Public Sub Crop_window_crops_the_part_dragged_over_after_select()
+        Dim photo As String = NewPhoto("Photo to crop")
+        Using d As New Dialogs
+        Dim f As Deskinchargeform = OpenPictureView()
+        Try
+            Dim t As frmtoscanner = OpenCropWindow(f, photo)
+            t.TSCrop.PerformClick()
+            Assert.Equal(New List(Of String) From {"First select part of picture that you want to crop"}, d.Texts)
+            d.Texts.Clear()
+            t.TSSelect.PerformClick()
+            Mouse(t.PB_image, "Down", 20, 10)
+            Mouse(t.PB_image, "Move", 100, 70)
+            Mouse(t.PB_image, "Up", 100, 70)
+            t.TSCrop.PerformClick()
+            Assert.Empty(d.Texts)
+            Dim cropped As String = ServerFile(photo.Replace("CENTERSTORIES", "SEMIPROCESSEDIMAGE"))
+            Using img As Image = Image.FromStream(New MemoryStream(IO.File.ReadAllBytes(cropped)))
+                Assert.Equal(New Size(80, 60), img.Size)
+            End Using
+            Assert.EndsWith("~80~60", CStr(t.PB_image.Tag))
+            Pump(Function() t.PB_image.Image IsNot Nothing AndAlso t.PB_image.Image.Width = 80)
+            Assert.Equal(80, t.PB_image.Image.Width)
+            Assert.Contains("Image cropped by", Rows("select description from photolog where filepath=@p0", photo).Rows(0)(0).ToString())
+            t.Dispose()
+        Finally
+            f.Dispose()
+        End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Crop_window_saves_the_original_to_the_chosen_file_and_prints_the_photo()
+        Dim photo As String = NewPhoto("Photo to save from the crop window")
+        Dim target As String = Path.Combine(Path.GetTempPath(), "galvevo-crop-" & Guid.NewGuid().ToString("N") & ".jpg")
+        Using d As New Dialogs
+        Dim f As Deskinchargeform = OpenPictureView()
+        Try
+            Dim t As frmtoscanner = OpenCropWindow(f, photo)
+            d.FileName = target
+            t.TSSave.PerformClick()
+            Assert.Empty(d.Texts)
+            Assert.Equal(IO.File.ReadAllBytes(ServerFile(photo)), IO.File.ReadAllBytes(target))
+            Assert.Contains("Image download by", Rows("select description from photolog where filepath=@p0", photo).Rows(0)(0).ToString())
+            ' Print: the print dialog is cancelled (this machine has no printer); the page the
+            ' print document draws holds the photo.
+            Dim printDialogs As Integer = 0
+            d.OnModal = Sub(dlg As Form)
+                            printDialogs += 1
+                            dlg.DialogResult = DialogResult.Cancel
+                        End Sub
+            t.TSPrint.PerformClick()
+            Assert.Equal(1, printDialogs)
+            Dim page As New Bitmap(400, 400)
+            Using g As Graphics = Graphics.FromImage(page)
+                g.Clear(Color.White)
+                Dim args As New Printing.PrintPageEventArgs(g, New Rectangle(0, 0, 400, 400), New Rectangle(0, 0, 400, 400), New Printing.PageSettings)
+                GetType(frmtoscanner).GetMethod("Print_PrintPage", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(t, New Object() {Nothing, args})
+            End Using
+            Dim c As Color = page.GetPixel(5, 5)
+            Assert.True(c.B > 150 AndAlso c.R < 120, "photo missing on the printed page")
+            t.Dispose()
+        Finally
+            f.Dispose()
+            IO.File.Delete(target)
+        End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Crop_window_sends_the_photo_to_the_scanner_with_its_column()
+        Dim photo As String = NewPhoto("Photo sent from the crop window")
+        Module1.conn.getqueryresult("update photoinfo set filesize='3000-2000' where filepath=@p0", photo)
+        Using d As New Dialogs
+        Dim f As Deskinchargeform = OpenPictureView()
+        Try
+            Dim t As frmtoscanner = OpenCropWindow(f, photo)
+            t.TSScaner.PerformClick()
+            Assert.Equal(New List(Of String) From {"Are you sure do you want to send this picture", "Select column first"}, d.Texts)
+            d.Texts.Clear()
+            t.TSComb_col.Text = "2.0"
+            t.TSScaner.PerformClick()
+            Assert.Equal(New List(Of String) From {"Are you sure do you want to send this picture", "Picture assigned sucessfully"}, d.Texts)
+            Dim sp As DataTable = Rows("select col, caption from storypictures where path=@p0", photo)
+            Assert.Equal(1, sp.Rows.Count)
+            Assert.Equal("2.0", sp.Rows(0)("col").ToString())
+            Assert.Equal("Photo sent from the crop window", sp.Rows(0)("caption").ToString())
+            Assert.Equal("1", Rows("select toscanner from photoinfo where filepath=@p0", photo).Rows(0)(0).ToString())
+            Assert.True(IO.File.Exists(ServerFile(photo.Replace("CENTERSTORIES", "SEMIPROCESSEDIMAGE"))))
+            Assert.True(t.IsDisposed OrElse Not t.Visible)
+        Finally
+            f.Dispose()
+        End Try
+        End Using
+    End Sub
+
+    ' ---------------------------------------------------------------- session 2: photo library
+
+    ''' <summary>A library photo of its own (tbl_asset_general_details and photolibrary); returns its path.</summary>
+    Private Shared Function LibraryPhoto(ByVal headline As String) As String
+        Dim asset As String = "LIBRARY\PHOTOS\T\L_" & Guid.NewGuid().ToString("N").Substring(0, 8).ToUpper() & ".JPG"
+        Module1.conn.getqueryresult("insert into tbl_asset_general_details (asset_physical_location_path, asset_type_unique_id, asset_category_name, asset_event, asset_filename, asset_headline, asset_keywords, asset_place) values (@p0, '2', 'City', '', @p1, @p2, '', '')", asset, Path.GetFileName(asset.Replace("\", "/")), headline)
+        Module1.conn.getqueryresult("insert into photolibrary (filepath, caption, category, filename) values (@p0, @p1, 'City', @p2)", "\\" & Module1.LibraryServer & "\" & asset, headline, Path.GetFileName(asset.Replace("\", "/")))
+        Return "\\" & Module1.LibraryServer & "\" & asset
+    End Function
+
+    ''' <summary>The library window opened from the main window, after a search for the text.</summary>
+    Private Shared Function SearchLibrary(ByVal main As Deskinchargeform, ByVal text As String) As frmSearchPic
+        main.ToolStrip3.Items("btnpicturelibrary").PerformClick()
+        Dim s As frmSearchPic = Galvevo.My.MyProject.Forms.frmSearchPic
+        Application.DoEvents()
+        s.txtSearchText.Text = text
+        s.cmdsearch.PerformClick()
+        Return s
+    End Function
+
+    ' Update, Delete and Close (cmdupdate, cmdDelete, cmdclose) are hidden in the designer; their
+    ' handlers are called as their clicks would.
+    <Fact>
+    Public Sub Library_update_saves_the_clicked_photos_details()
+        Dim tag As String = "Quay " & Guid.NewGuid().ToString("N").Substring(0, 6)
+        Dim photo As String = LibraryPhoto(tag & " at noon")
+        Using d As New Dialogs With {.Answer = DialogResult.Yes}
+        Dim f As Deskinchargeform = OpenPictureView()
+        Try
+            Dim s As frmSearchPic = SearchLibrary(f, tag)
+            Assert.Equal(photo, s.AxImagN.ImageLocation)
+            GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(s.AxImagN, New Object() {EventArgs.Empty})
+            Assert.Equal(Path.GetFileName(photo.Replace("\", "/")), s.txtfilename.Text)
+            s.txtcaption.Text = tag & " in the rain"
+            s.txtupdateplace.Text = "Old port"
+            Invoke(s, "cmdupdate_Click")
+            Assert.Equal(New List(Of String) From {"Are you sure to update this information", "Updated successfully"}, d.Texts)
+            Dim r As DataRow = Rows("select caption, place from photolibrary where filepath=@p0", photo).Rows(0)
+            Assert.Equal(tag & " in the rain", r("caption").ToString())
+            Assert.Equal("Old port", r("place").ToString())
+            ' "No" leaves the details as they are.
+            d.Texts.Clear()
+            d.Answer = DialogResult.No
+            s.txtcaption.Text = "not saved"
+            Invoke(s, "cmdupdate_Click")
+            Assert.Equal(tag & " in the rain", Rows("select caption from photolibrary where filepath=@p0", photo).Rows(0)(0).ToString())
+            s.Dispose()
+        Finally
+            f.Dispose()
+        End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Library_delete_removes_the_clicked_photo_and_close_closes_the_window()
+        Dim tag As String = "Pier " & Guid.NewGuid().ToString("N").Substring(0, 6)
+        Dim photo As String = LibraryPhoto(tag & " at dusk")
+        Using d As New Dialogs With {.Answer = DialogResult.Yes}
+        Dim f As Deskinchargeform = OpenPictureView()
+        Try
+            Dim s As frmSearchPic = SearchLibrary(f, tag)
+            GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(s.AxImagN, New Object() {EventArgs.Empty})
+            Invoke(s, "cmdDelete_Click")
+            Assert.Equal("Delete successfully", d.Texts.Last())
+            Assert.Equal(0, Rows("select * from photolibrary where filepath=@p0", photo).Rows.Count)
+            Invoke(s, "cmdclose_Click")
+            Application.DoEvents()
+            Assert.True(s.IsDisposed OrElse Not s.Visible)
+        Finally
+            f.Dispose()
+        End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Library_pages_through_results_of_more_than_one_page()
+        Dim tag As String = "Lamp " & Guid.NewGuid().ToString("N").Substring(0, 6)
+        For i As Integer = 1 To 22
+            LibraryPhoto(tag & " " & i)
+        Next
+        Using d As New Dialogs
+        Dim f As Deskinchargeform = OpenPictureView()
+        Try
+            Dim s As frmSearchPic = SearchLibrary(f, tag)
+            Assert.Equal("Total photos found  :  22", s.lblphotos.Text.Trim())
+            Assert.Equal("Of  2", s.txtpageno.Text.Trim())
+            Assert.Equal("1", s.txtpage.Text)
+            Assert.True(s.cmdmovenext.Enabled)
+            Assert.False(s.cmdmoveprev.Enabled)
+            s.cmdmovenext.PerformClick()
+            Assert.Equal("2", s.txtpage.Text)
+            Assert.False(s.cmdmovenext.Enabled)
+            Assert.True(s.cmdmoveprev.Enabled)
+            s.cmdmovefirst.PerformClick()
+            Assert.Equal("1", s.txtpage.Text)
+            Assert.Empty(d.Texts)
+            s.Dispose()
+        Finally
+            f.Dispose()
+        End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Photo_manager_sends_the_previewed_photo_to_another_centre()
+        Dim photo As String = NewPhoto("Photo for the south centre")
+        Using d As New Dialogs
+        Dim f As frmImage = OpenPhotoManager()
+        Try
+            SelectRow(f.DataGridViewPicture, photo)
+            Dim sent As Boolean = False
+            d.OnModal = Sub(dlg As Form)
+                            If sent OrElse Not TypeOf dlg Is Frm_SendPicture Then Return
+                            sent = True
+                            dlg.BeginInvoke(New MethodInvoker(Sub()
+                                                                  Dim sp As Frm_SendPicture = DirectCast(dlg, Frm_SendPicture)
+                                                                  sp.btnsend.PerformClick()
+                                                                  For Each n As TreeNode In sp.tvcenter.Nodes(0).Nodes
+                                                                      If n.Text = "South Printing Centre" Then n.Checked = True
+                                                                  Next
+                                                                  sp.cmb_desk.SelectedIndex = sp.cmb_desk.FindStringExact("South Desk")
+                                                                  sp.btnsend.PerformClick()
+                                                              End Sub))
+                        End Sub
+            f.SendToOtherCenterToolStripMenuItem.PerformClick()
+            Assert.Equal(New List(Of String) From {"Please select the center", "successfully sent to South Printing Centre"}, d.Texts)
+            Dim copy As String = photo.Replace(".JPG", "3.JPG")
+            Dim r As DataTable = Rows("select centercode, deskcode, caption from photoinfo where filepath=@p0", copy)
+            Assert.Equal(1, r.Rows.Count)
+            Assert.Equal("3", r.Rows(0)("centercode").ToString())
+            Assert.Equal("7", r.Rows(0)("deskcode").ToString())
+            Assert.Equal("Photo for the south centre", r.Rows(0)("caption").ToString())
+            Assert.True(IO.File.Exists(ServerFile(copy)))
+            Assert.Equal(1, Rows("select * from communicationphotoinfo where filepath=@p0 and centerto='3'", copy).Rows.Count)
+        Finally
             f.Dispose()
         End Try
         End Using

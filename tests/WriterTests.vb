@@ -1,5 +1,6 @@
 Imports System.IO
 Imports System.Reflection
+Imports System.Drawing
 
 ''' <summary>
 ''' The Writer (frmtestvb, File > Open File of the main window) with its parameter dialog
@@ -20,6 +21,8 @@ Public Class WriterTests
         Implements IDisposable
         Public ReadOnly Texts As New List(Of String)
         Public OnForm As Action(Of Form)
+        Public OnFile As Action
+        Private fileSeen As Date = Date.MinValue
         Private ReadOnly t As New Timer With {.Interval = 30}
 
         Public Sub New()
@@ -33,6 +36,13 @@ Public Class WriterTests
                 If f.GetType().Name = "MessageBoxForm" Then
                     Texts.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
                     f.DialogResult = DialogResult.OK
+                ElseIf OnFile IsNot Nothing AndAlso f.GetType().Assembly Is GetType(FileDialog).Assembly Then
+                    ' Mono's file dialog is answered once it has stood a while (see MediaTests).
+                    If fileSeen = Date.MinValue Then fileSeen = Now
+                    If (Now - fileSeen).TotalMilliseconds < 1500 Then Continue For
+                    Dim a As Action = OnFile
+                    OnFile = Nothing
+                    a()
                 ElseIf OnForm IsNot Nothing AndAlso f.GetType().Assembly Is GetType(frmtestvb).Assembly Then
                     Dim a As Action(Of Form) = OnForm
                     OnForm = Nothing
@@ -57,6 +67,17 @@ Public Class WriterTests
     ' A click on a button of a dialog that has just opened (PerformClick needs a focusable button).
     Private Shared Sub Press(ByVal b As Button)
         GetType(Button).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(b, New Object() {EventArgs.Empty})
+    End Sub
+
+    ' Mono's file dialog d answered with the file name typed into its box, then Open/Save.
+    Private Shared Sub AnswerFile(ByVal d As FileDialog, ByVal name As String)
+        Dim fl As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
+        DirectCast(GetType(FileDialog).GetField("fileNameComboBox", fl).GetValue(d), ComboBox).Text = name
+        DirectCast(GetType(FileDialog).GetField("openSaveButton", fl).GetValue(d), Button).PerformClick()
+    End Sub
+
+    Private Shared Sub Call_(ByVal o As Object, ByVal name As String, ByVal ParamArray args() As Object)
+        o.GetType().GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(o, args)
     End Sub
 
     ' The Writer as the user opens it: login, the main window, File > Open File.
@@ -196,6 +217,213 @@ Public Class WriterTests
                 w.cmdNew.PerformClick()
                 Assert.Equal("", w.text1.Text)
                 Assert.True(w.text1.Enabled)
+            Finally
+                CloseWriter()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Submit_sends_the_story_to_the_desk_with_its_parameters()
+        Using m As New Modals
+            Dim w As frmtestvb = OpenWriter()
+            Try
+                PlaceHeading(w, "Ring road tender", "The tender for the ring road closes next week.")
+                m.OnForm = Sub(dlg)
+                               Dim p As frmSaveParam = DirectCast(dlg, frmSaveParam)
+                               p.lstCategory.SelectedItem = "City"
+                               p.txtSlug.Text = "writer-test-ringroad"
+                               p.txtKeywords.Text = "roads"
+                               p.cmdSave.PerformClick()
+                           End Sub
+                w.cmdsave2.PerformClick()
+                Assert.Contains("Story Submitted Successfully", m.Texts)
+                Dim t As DataTable = conn.getqueryresult("select storycode,version,status,heading,slug,keywords,category,author,story,styfile from storyinfo where slug=@p0", "writer-test-ringroad").Tables(0)
+                Assert.Equal(1, t.Rows.Count)
+                Dim code As String = t.Rows(0)("storycode").ToString
+                Try
+                    Assert.Equal(New Object() {1, "Submit", "Ring road tender", "writer-test-ringroad", "roads", "City", "E001"},
+                                 New Object() {CInt(t.Rows(0)("version")), t.Rows(0)("status"), Trim(Replace(t.Rows(0)("heading").ToString, vbLf, "")), t.Rows(0)("slug"), t.Rows(0)("keywords"), t.Rows(0)("category"), t.Rows(0)("author")})
+                    Assert.Contains("closes next week", t.Rows(0)("story").ToString)
+                    Assert.Contains("Ring road tender", t.Rows(0)("styfile").ToString)
+                    Assert.Equal("2", conn.getqueryresult("select category from storycategories where storycode=@p0", code).Tables(0).Rows(0)(0).ToString)
+                    ' Submitted again: the next version of the same story, without asking again.
+                    m.Texts.Clear()
+                    Assert.True(w.cmdsave2.CanSelect, w.Enabled & " " & w.Visible & " " & w.cmdsave2.Visible & " " & w.cmdsave2.Enabled & " " & w.cmdsave1.Enabled)
+                    w.cmdsave2.PerformClick()
+                    Assert.Equal(New String() {"Story Submitted Successfully"}, m.Texts.ToArray)
+                    Assert.Equal("2", conn.getqueryresult("select max(version) from storyinfo where storycode=@p0", code).Tables(0).Rows(0)(0).ToString)
+                Finally
+                    For Each tbl As String In {"storyinfo", "storycategories", "wordcount", "storylog"}
+                        conn.getqueryresult("delete from " & tbl & " where storycode=@p0", code)
+                    Next
+                End Try
+            Finally
+                CloseWriter()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Submit_cancelled_in_the_parameters_sends_nothing()
+        Using m As New Modals
+            Dim w As frmtestvb = OpenWriter()
+            Try
+                PlaceHeading(w, "Cancelled story", "This story is never sent to the desk.")
+                m.OnForm = Sub(dlg) Press(DirectCast(dlg, frmSaveParam).cmdCancel)
+                w.cmdsave2.PerformClick()
+                Assert.DoesNotContain("Story Submitted Successfully", m.Texts)
+                Assert.Equal(0, conn.getqueryresult("select count(*) from storyinfo where heading like @p0", "%Cancelled story%").Tables(0).Rows(0)(0))
+            Finally
+                CloseWriter()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Save_Txt_writes_headings_and_story_to_the_chosen_file_that_Local_Open_reads()
+        Dim f As String = Path.Combine(Path.GetTempPath(), "writer-test-story.txt")
+        File.Delete(f)
+        Using m As New Modals
+            Dim w As frmtestvb = OpenWriter()
+            Try
+                w.text1.Enabled = True
+                w.text1.Text = ""
+                w.cmdPic.PerformClick()
+                Assert.Contains("You have to make a story", m.Texts)
+                PlaceHeading(w, "Dam gates opened", "Water was released downstream at noon.")
+                m.OnFile = Sub() AnswerFile(w.CdlgSave, f)
+                w.cmdPic.PerformClick()
+                Assert.True(File.Exists(f), String.Join("|", m.Texts))
+                Assert.Equal("Dam gates opened" & vbLf & "Water was released downstream at noon.", File.ReadAllText(f).Replace(vbCr, "").Replace(vbLf & vbLf, vbLf).Trim())
+                ' Local Open (plain text, callwin) puts the file back into the story box.
+                w.text1.Text = ""
+                Module1.callwin = True
+                m.OnFile = Sub() AnswerFile(Galvevo.My.MyProject.Forms.galvevo1.ofd, f)
+                w.cmdLocalOpen.PerformClick()
+                Assert.Contains("Water was released downstream at noon.", w.text1.Text)
+                Assert.StartsWith("Dam gates opened", w.text1.Text)
+            Finally
+                Module1.callwin = False
+                File.Delete(f)
+                CloseWriter()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Print_needs_a_story_and_pages_the_headings_and_story()
+        Using m As New Modals
+            Dim w As frmtestvb = OpenWriter()
+            Try
+                w.text1.Enabled = True
+                w.text1.Text = ""
+                w.cmdPrintPrev.PerformClick()
+                w.cmdqprint.PerformClick()
+                Assert.Equal(New String() {"There is no story in Editor", "There is no story in Editor"}, m.Texts.ToArray)
+                PlaceHeading(w, "Budget session", String.Join(vbLf, Enumerable.Repeat("The house meets for the budget session on Monday.", 120)))
+                Dim pages As Integer = 0
+                Using bmp As New Bitmap(850, 1100), g As Graphics = Graphics.FromImage(bmp)
+                    Call_(w, "StoryPrint_BeginPrint", w, New Printing.PrintEventArgs())
+                    Dim e As Printing.PrintPageEventArgs
+                    Do
+                        e = New Printing.PrintPageEventArgs(g, New Rectangle(100, 100, 650, 900), New Rectangle(0, 0, 850, 1100), New Printing.PageSettings())
+                        Call_(w, "StoryPrint_PrintPage", w, e)
+                        pages += 1
+                    Loop While e.HasMorePages And pages < 50
+                End Using
+                Assert.InRange(pages, 2, 49)
+            Finally
+                CloseWriter()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Ctrl_T_types_a_special_character_and_Ctrl_F_finds_in_the_story()
+        Using m As New Modals
+            Dim w As frmtestvb = OpenWriter()
+            Try
+                w.text1.Enabled = True
+                w.text1.Text = "Price "
+                w.text1.Select(6, 0)
+                Call_(w, "Text1_KeyDown", w.text1, New KeyEventArgs(Keys.Control Or Keys.T))
+                Application.DoEvents()
+                Dim sc As SpcChar = Galvevo.My.MyProject.Forms.SpcChar
+                Assert.True(sc.Visible)
+                Press(sc.pnlChars.Controls.Cast(Of Button)().First(Function(b) b.Text = "₹"))
+                sc.Close()
+                Assert.Equal("Price ₹", w.text1.Text)
+
+                w.text1.Text = "The river rose. The river fell."
+                w.text1.Select(0, 0)
+                Dim found As New List(Of String)
+                m.OnForm = Sub(dlg)
+                               Dim f As frmSearch = DirectCast(dlg, frmSearch)
+                               f.txtFind.Text = "river"
+                               Press(f.cmdFindNext)
+                               found.Add(w.text1.SelectionStart & ":" & w.text1.SelectedText)
+                               Press(f.cmdFindNext)
+                               found.Add(w.text1.SelectionStart & ":" & w.text1.SelectedText)
+                               f.txtFind.Text = "flood"
+                               f.BeginInvoke(New Action(Sub()
+                                                            Press(f.cmdFindNext)
+                                                            Press(f.cmdClose)
+                                                        End Sub))
+                           End Sub
+                Call_(w, "Text1_KeyDown", w.text1, New KeyEventArgs(Keys.Control Or Keys.F))
+                Assert.Equal(New String() {"4:river", "20:river"}, found.ToArray)
+                Assert.Contains("Cannot find ""flood""", m.Texts)
+            Finally
+                CloseWriter()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub F4_counts_words_and_columns_follow_Combo3()
+        Using m As New Modals
+            Dim w As frmtestvb = OpenWriter()
+            Try
+                w.text1.Enabled = True
+                w.text1.Text = "one two  three" & vbLf & "four"
+                w.text1.Select(0, 7)
+                Call_(w, "Text1_KeyDown", w.text1, New KeyEventArgs(Keys.F4))
+                Assert.Equal(1, m.Texts.Count)
+                Assert.StartsWith("Total Word :4" & vbNewLine & "Total Character :19" & vbNewLine & "Total Selected Word :2", m.Texts(0))
+                ' Columns: Combo3 sets txtCols, and the end column follows it.
+                w.Combo3.SelectedItem = "4"
+                Assert.Equal("4", w.txtCols.Text)
+                Assert.Equal("4", w.txtColEnd.Text)
+                w.txtColStart.Text = "4"
+                Assert.Equal("1", w.txtColStart.Text)
+            Finally
+                CloseWriter()
+            End Try
+        End Using
+    End Sub
+    <Fact>
+    Public Sub ZZ_probe()
+        Using m As New Modals
+            Dim w As frmtestvb = OpenWriter()
+            Try
+                Dim r As New List(Of String)
+                r.Add("start " & w.Enabled)
+                m.OnForm = Sub(dlg) dlg.Hide()
+                w.cmdNew.PerformClick()
+                r.Add("after pathpow hide " & w.Enabled)
+                w.Enabled = True
+                Dim p As New frmSaveParam
+                m.OnForm = Sub(dlg) dlg.Hide()
+                p.ShowDialog()
+                r.Add("after saveparam hide noformload " & w.Enabled)
+                w.Enabled = True
+                Dim p2 As New frmSaveParam
+                m.OnForm = Sub(dlg) DirectCast(dlg, frmSaveParam).cmdSave.PerformClick()
+                p2.FormLoad()
+                p2.ShowDialog()
+                r.Add("after saveparam formload save " & w.Enabled)
+                Assert.True(False, String.Join("|", r) & String.Join("|", m.Texts))
             Finally
                 CloseWriter()
             End Try
