@@ -202,7 +202,6 @@ Module Module1
         Semiprocessed_Image_Path = AppSetting("Semiprocessed_Image_Path", Semiprocessed_Image_Path)
         userfolder = AppSetting("userfolder", userfolder)
         changepath.spath = LocalFolder(AppSetting("serverpath", "server"))
-        dorgpath = changepath.spath
         dlinuxpath = changepath.spath
         inipath = LocalFolder(AppSetting("inipath", "ini")) & filepathspretor
         englishfont = AppSetting("englishfont", englishfont)
@@ -214,6 +213,8 @@ Module Module1
         agencyprint = AppSetting("agencyprint", agencyprint)
         HeadingFont = AppSetting("HEADINGFONT", HeadingFont)
         LibraryServer = AppSetting("LibraryServerIP", "127.0.0.1")
+        ' pathchnage maps the photo library share (\\LibraryServer\...) to the local server folder.
+        dorgpath = "\\" & LibraryServer
         LocalFolder(AppSetting("Dictpath", "dict"))
         For Each p As String In New String() {MAIN_PATH, Large_Path, Thumb_path, small_path, Processed_Image_path, Semiprocessed_Image_Path, userfolder, AppSetting("Video_path", "GALVEVO\VIDEO"), AppSetting("Video_ThumbPath", "GALVEVO\VIDEO\THUMB"), AppSetting("copyfilepath", "media/"), AppSetting("AdPreview_path", "GALVEVO\ADPREVIEW")}
             Directory.CreateDirectory(changepath.pathchnage(changepath.Add_ServerName(p)))

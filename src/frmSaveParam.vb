@@ -199,27 +199,27 @@ dep:
         Dim ss1arr() As String
 
         If edstr <> "" Then
-            q = Split(edlist, ";")
+            q = Split(edstr, ";")
             For z = LBound(q) To UBound(q)
                 ' Entries read "code^name". Each row gets its 1-based position as key, the text
                 ' after the first "^" as its text, and the text before it as image key.
-                tmp = ListView2.Items.Add(CStr(z + 1), VBRIGHT(q(z), Len(q(z)) - InStr(q(z), "^")), VBLEFT(q(z), InStr(q(z), "^") - 1))
+                tmp = ListView2.Items.Add(VBRIGHT(q(z), Len(q(z)) - InStr(q(z), "^")), VBLEFT(q(z), InStr(q(z), "^") - 1), "")
                 ' An entry counts as chosen when "code^" appears in edstrtmp. The letter right
                 ' after it sets the priority: H gives High, M gives Medium, anything else gives
                 ' Low. For example, with edstrtmp "E1^H;E2^M", E1 is High and E2 is Medium.
                 If InStr(" " & edstrtmp, VBLEFT(q(z), InStr(q(z), "^"))) > 0 Then
                     tmp.Checked = True
                     If InStr(" " & edstrtmp, VBLEFT(q(z), InStr(q(z), "^")) & "H") > 0 Then
-                        tmp.SubItems(1) = "High"
+                        tmp.SubItems.Add("High")
                     Else
                         If InStr(" " & edstrtmp, VBLEFT(q(z), InStr(q(z), "^")) & "M") > 0 Then
-                            tmp.SubItems(1) = "Medium"
+                            tmp.SubItems.Add("Medium")
                         Else
-                            tmp.SubItems(1) = "Low"
+                            tmp.SubItems.Add("Low")
                         End If
                     End If
                 Else
-                    tmp.SubItems(1) = "Low"
+                    tmp.SubItems.Add("Low")
                 End If
             Next
         End If
@@ -231,24 +231,24 @@ dep:
                 ' Entries with fewer than three "~" fields are skipped. Row keys still use the
                 ' position in the full list, so numbering can have gaps.
                 If Not UBound(pgarr) < 2 Then
-                    tmp = ListView1.Items.Add(CStr(z + 1), q(z), pgarr(1))
-                    tmp.SubItems(1) = pgarr(2)
+                    tmp = ListView1.Items.Add(q(z), pgarr(1), "")
+                    tmp.SubItems.Add(pgarr(2))
                     ' A page is chosen when "field0~field1" occurs in pgstrtmp, and "~H" or "~M"
                     ' after it sets the priority. For example, "A~B~H" in pgstrtmp makes the row
                     ' "A~B~C" checked with High.
                     If InStr(" " & pgstrtmp, pgarr(0) & "~" & pgarr(1)) > 0 Then
                         tmp.Checked = True
                         If InStr(" " & pgstrtmp, pgarr(0) & "~" & pgarr(1) & "~H") > 0 Then
-                            tmp.SubItems(2) = "High"
+                            tmp.SubItems.Add("High")
                         Else
                             If InStr(" " & pgstrtmp, pgarr(0) & "~" & pgarr(1) & "~M") > 0 Then
-                                tmp.SubItems(2) = "Medium"
+                                tmp.SubItems.Add("Medium")
                             Else
-                                tmp.SubItems(2) = "Low"
+                                tmp.SubItems.Add("Low")
                             End If
                         End If
                     Else
-                        tmp.SubItems(2) = "Low"
+                        tmp.SubItems.Add("Low")
                     End If
                 End If
             Next
@@ -428,6 +428,7 @@ dep:
         frmtestvb.SubcatVal = Join(lstSubCategory.SelectedItems.Cast(Of Object).Select(Function(o) o.ToString).ToArray(), ",")
         frmtestvb.CentersVal = Join(lstCenters.SelectedItems.Cast(Of Object).Select(Function(o) o.ToString).ToArray(), ",")
         frmtestvb.SubmitionDate2 = Format(DTPickerSubmit.Value, "MM/dd/yyyy")
+        frmtestvb.PagesVal = CheckedPages()
         frmtestvb.saveset(True)
         SavedSTYString = ""
         Me.Hide()
@@ -528,7 +529,7 @@ dep:
         On Error Resume Next
         Dim z, AllSubCat As Object
         Dim catsub(), subarr() As String
-        Dim subcats As Object
+        Dim subcats As Object = SubCategoryGroups()
         ' subcats holds one "^"-separated group per category, in the same order as lstCategory.
         ' Each group is a ";"-separated list of "name,code" entries. With MultiExtended,
         ' SelectedIndex is the lowest selected index, so only that category's group is shown.
@@ -653,14 +654,14 @@ dep:
         Item.Selected = True
 
         Dim item2 As Object
-        For i = 1 To ListView1.Items.Count
+        For i = 0 To ListView1.Items.Count - 1
             If ListView1.Items.Item(i).Name = Item.Name Then
                 item2 = ListView1.Items.Item(i)
                 Exit For
             End If
         Next
 
-        If Item.Checked Then
+        If eventArgs.NewValue = CheckState.Checked Then
             If (item2 Is Nothing) Then
             Else
                 item2.Checked = True
@@ -820,12 +821,12 @@ dep:
     End Sub
 
     Private Sub ListView1_ItemClick(ByVal Item As System.Windows.Forms.ListViewItem)
-        Dim frmPage As Object
+        Dim frmPage As Object = New frmPage
         Dim frm As Object
         If Item.Checked = True Then
 
             frm = ""
-            frmPage.Show(VB6.FormShowConstants.Modal)
+            frmPage.Show(VB6.FormShowConstants.Modal) : frm = frmPage.Priority
             If Item.SubItems.Count > 2 Then
                 Item.SubItems(CType(2, Integer)).Text = CStr(frm)
             Else
@@ -865,23 +866,23 @@ dep:
         s = Item.Text
         Option2.Checked = True
 
-        For k = 1 To ListView1.Items.Count
+        For k = 0 To ListView1.Items.Count - 1
             If InStr(ListView1.Items(k).Name, s) Then
                 z = ListView5.Items.Add(ListView1.Items(k).Name, ListView1.Items(k).Text, "")
                 ' A value of the form "A\B\C" fills PageNo with C, Edition with A and Title with
                 ' B. With fewer than three parts the index fails and the error is ignored.
                 If InStr(ListView1.Items(k).SubItems(1).Text, "\") > 0 Then
 
-                    z.SubItems(1) = Split(ListView1.Items(k).SubItems(1).Text, "\")(2)
-                    z.SubItems(2) = Split(ListView1.Items(k).SubItems(1).Text, "\")(0)
-                    z.SubItems(3) = Split(ListView1.Items(k).SubItems(1).Text, "\")(1)
+                    z.SubItems.Add(Split(ListView1.Items(k).SubItems(1).Text, "\")(2))
+                    z.SubItems.Add(Split(ListView1.Items(k).SubItems(1).Text, "\")(0))
+                    z.SubItems.Add(Split(ListView1.Items(k).SubItems(1).Text, "\")(1))
                 Else
-                    z.SubItems(1) = ListView1.Items(k).SubItems(1).Text
-                    z.SubItems(2) = ""
+                    z.SubItems.Add(ListView1.Items(k).SubItems(1).Text)
+                    z.SubItems.Add("")
 
                 End If
 
-                z.SubItems(4) = ListView1.Items(k).SubItems(2).Text
+                z.SubItems.Add(ListView1.Items(k).SubItems(2).Text)
                 If ListView1.Items(k).Checked Then
                     z.Checked = True
                 End If

@@ -18,10 +18,12 @@ Public Class frmSearch
     End Sub
 
     ''' <summary>
-    ''' After the dialog: back to the story, with the last match still selected.
+    ''' After the dialog: back to the story, with the last match still selected. The dialog is
+    ''' done with (a hidden dialog left to the finalizer upsets Mono once the Writer is gone).
     ''' </summary>
     Public Sub findshow()
         RichTextEditPointer.Focus()
+        Me.Dispose()
     End Sub
 
     ' The next match after the selection, from the start again when the end is reached.

@@ -244,11 +244,11 @@ Partial Public Class frmSearchPic
         Dim i
         Dim dt1 As New DataSet
         ' Converts the clicked UNC path into the form held in Asset_Physical_Location_Path. The
-        ' "\\server\" prefix is removed, each backslash is doubled, and the result is upper-cased
-        ' below. For example, "\\SRV\Photos\Desk\a.jpg" becomes "PHOTOS\\DESK\\A.JPG". A path that
+        ' "\\server\" prefix is removed and the result is upper-cased
+        ' below. For example, "\\SRV\Photos\Desk\a.jpg" becomes "PHOTOS\DESK\A.JPG". A path that
         ' does not start with the configured LibraryServer keeps its prefix, so it matches no row.
         Dim strpath As String = Replace(path, "\\" & LibraryServer & "\", "")
-        strpath = Replace(strpath, "\", "\\")
+        ' Not doubled: the server runs with NO_BACKSLASH_ESCAPES (db/my.cnf), where a backslash in a literal stands for itself.
         Dim words
         Try
             ' Only rows with Asset_Type_Unique_ID '2' are matched. Single quotes in the path are

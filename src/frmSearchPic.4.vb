@@ -16,6 +16,8 @@ Partial Public Class frmSearchPic
             For i = 0 To 20
                 lblfilename(i).Text = ""
                 img(i).ImageLocation = ""
+                ' A picture opened through pathchnage (LibraryThumb_LoadCompleted) is not cleared by ImageLocation.
+                img(i).Image = Nothing
             Next
             If UBound(filenamearr) = 0 Then
                 txtpage.Items.Clear()
@@ -214,10 +216,9 @@ Partial Public Class frmSearchPic
     Private Function checkpicture(ByVal libpicturepath As String) As Boolean
         Dim mydata As DataSet = New DataSet
         Dim sqlquery As String
-        ' The server prefix must come off before backslashes are doubled, or it would no longer
-        ' match.
+        ' The server prefix comes off, leaving the path as the library stores it.
         libpicturepath = Replace(libpicturepath, "\\" & LibraryServer & "\", "")
-        libpicturepath = Replace(libpicturepath, "\", "\\")
+        ' Not doubled: the server runs with NO_BACKSLASH_ESCAPES (db/my.cnf), where a backslash in a literal stands for itself.
         ' Single quotes are doubled so the path stays inside the quoted literal.
         sqlquery = "Select Asset_Physical_Location_Path from tbl_asset_general_details where  Asset_Physical_Location_Path = '" & Replace(libpicturepath, "'", "''") & "' "
         Try

@@ -445,15 +445,15 @@ Partial Public Class frmSearchPic
                 Exit Sub
 
             End If
-            If System.IO.File.Exists(strfilename) Then
+            If System.IO.File.Exists(changepath.pathchnage(strfilename)) Then
 
-                System.IO.File.Copy(strfilename, SaveFileDialog1.FileName + ".jpg")
+                System.IO.File.Copy(changepath.pathchnage(strfilename), SaveFileDialog1.FileName + ".jpg")
 
             Else
 
-                If System.IO.File.Exists(Replace(UCase(strfilename), ".JPG", ".TIF")) Then
+                If System.IO.File.Exists(changepath.pathchnage(Replace(UCase(strfilename), ".JPG", ".TIF"))) Then
 
-                    System.IO.File.Copy(Replace(UCase(strfilename), ".JPG", ".TIF"), SaveFileDialog1.FileName + ".tif")
+                    System.IO.File.Copy(changepath.pathchnage(Replace(UCase(strfilename), ".JPG", ".TIF")), SaveFileDialog1.FileName + ".tif")
 
                 Else
 

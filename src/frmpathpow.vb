@@ -10,6 +10,8 @@ Public Class frmpathpow
     Public Overloads Sub Show(ByVal mode As Microsoft.VisualBasic.Compatibility.VB6.FormShowConstants)
         If mode = Microsoft.VisualBasic.Compatibility.VB6.FormShowConstants.Modal Then
             Me.ShowDialog()
+            ' Done with: a hidden dialog left to the finalizer upsets Mono once the Writer is gone.
+            Me.Dispose()
         Else
             Me.Show()
         End If

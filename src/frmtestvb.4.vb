@@ -160,6 +160,7 @@ newerror:
 		' SpellCheckFrom shows the form at the first unknown word; ShowDialog needs it hidden.
 		checkForm.Visible = False
 		checkForm.ShowDialog()
+		checkForm.Dispose()
 	End Sub
 
 	Function GetALLHeadings() As String

@@ -510,7 +510,7 @@ err1:
         frmstydis.FormLoad()
 
         ' The dialog is placed at the top-right of the primary screen.
-        frmstydis.SetBounds(Screen.PrimaryScreen.Bounds.Width - frmSaveParam.Width, 2, frmSaveParam.Width, frmSaveParam.Height)
+        frmstydis.SetBounds(Screen.PrimaryScreen.Bounds.Width - frmstydis.Width, 2, frmstydis.Width, frmstydis.Height)
         ' Prefill the slug
         If gslug <> "" Then
             frmstydis.txtSlug.Text = gslug
@@ -531,6 +531,7 @@ err1:
         frmstydis.ShowDialog()             ' Show Story details form as modal dialog
 
         SavedSTYString = sfcheck
+        frmstydis.Dispose()
 
         ' The story box is re-enabled only on cancel, empty or error. After a successful save it
         ' stays disabled.

@@ -5,6 +5,31 @@ Partial Friend Class frmtestvb
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
+    ''' The pages frmSaveParam's Save hands back ("edition~page~priority;"), placed by Submit.
+    ''' </summary>
+    Public PagesVal As String = ""
+
+    ' The editions of the publication and their pages for the page assignment of frmSaveParam,
+    ' given to quarkcomp as cmdexit gives them: "name^ed~1,ed~2;..." * "ed~1~name\Page1\1;..." *
+    Private Sub frmtestvb_Pages(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        quarkcomp(EditionPages())
+    End Sub
+
+    Private Function EditionPages() As String
+        Dim eds As New List(Of String), pages As New List(Of String)
+        For Each r As DataRow In conn.getqueryresult("select e.description, e.editioncode, ifnull(p.noofpages,0) from editions e left join pagecodes p on p.pagecode=e.defaultpagecode where e.publicationcode=@p0 order by e.description", publicationcode).Tables(0).Rows
+            Dim nums As New List(Of String)
+            For n As Integer = 1 To CInt(r(2))
+                nums.Add(r(1).ToString & "~" & n)
+                pages.Add(r(1).ToString & "~" & n & "~" & r(0).ToString & "\Page" & n & "\" & n)
+            Next
+            eds.Add(r(0).ToString & "^" & String.Join(",", nums))
+        Next
+        If eds.Count = 0 Then Return ""
+        Return String.Join(";", eds) & "*" & String.Join(";", pages) & "*"
+    End Function
+
+    ''' <summary>
     ''' The story in STY form with its parameters, as SAVE and Submit need it: the first call of
     ''' SaveSTYFormat asks them (frmSaveParam), its Save sets tpsave, and the second call writes
     ''' the STY text. "" when the user cancels or a check of SaveSTYFormat stops it.
@@ -39,6 +64,10 @@ Partial Friend Class frmtestvb
             "values(@p0,@p1,@p2,'',@p3,'Center',@p4,'Submit',@p5,@p5,@p6,@p7,@p8,@p9,'Y','A',@p10,@p11,@p12,@p13,@p14,@p7,@p15,(select languagecode from publication where id=@p14),now(),now(),'N',@p10)",
             StoryCode, version, GetHeadings(), KeywordsVal, RefrencesVal, Empcode, PriorityVal, usercentercode, text1.Text, sty, SlugVal, txtCols.Text, txtdepth.Text, CategoryVal, publicationcode, userdeskcode)
         conn.getqueryresult("insert into storycategories(storycode,version,category) select @p0,@p1,categorycode from category where find_in_set(description,@p2)", StoryCode, version, CategoryVal)
+        conn.getqueryresult("insert into storysubcategories(storycode,version,subcategory) select @p0,@p1,subcategorycode from subcategory where find_in_set(description,@p2)", StoryCode, version, SubcatVal)
+        For Each pg As String In Split(PagesVal, ";")
+            If pg <> "" Then insquark(StoryCode, version, Split(pg, "~")(0), Split(pg, "~")(2), CInt(Split(pg, "~")(1)), "", "")
+        Next
         getfunction.Storylog(StoryCode, "-> " & EmployeeName & " Submit story at " & Now.ToString(dformat))
         MsgBox("Story Submitted Successfully", MsgBoxStyle.Information, "Galvevo")
     End Sub

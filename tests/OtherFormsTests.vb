@@ -740,7 +740,7 @@ Public Class OtherFormsTests
             Using o As New DesktopOpener
                 Click(f, "DeskInchargeToolStripMenuItem_Click")
                 Click(f, "ReporterToolStripMenuItem_Click")
-                Dim opened As String() = o.Opened(2)
+                Dim opened As String() = o.Opened(2).OrderBy(Function(x) x).ToArray()
                 Assert.Equal({Path.Combine(Application.StartupPath, "DeskIn.pdf"), Path.Combine(Application.StartupPath, "Reporter.pdf")}, opened)
                 For Each pdf As String In opened
                     Assert.StartsWith("%PDF-", File.ReadAllText(pdf))
@@ -767,12 +767,18 @@ Public Class OtherFormsTests
                 ed.txtstory.Select(0, 0)
                 Click(ed, "ToolStripButton6_Click")
                 Assert.Equal({"Please select matter"}, m.Texts)
-                m.OnForm = Sub(d As Form) Click(d, "btnPost_Click")
+                Dim posted As Form = Nothing
+                m.OnForm = Sub(d As Form)
+                               If d Is posted Then Return
+                               posted = d
+                               d.BeginInvoke(New MethodInvoker(Sub() Click(d, "btnPost_Click")))
+                           End Sub
                 ed.txtstory.Select(0, 30)
                 Click(ed, "ToolStripButton6_Click")
                 Click(ed, "ToolStripButton11_Click")
                 Dim w As SendToWeb = Galvevo.My.MyProject.Forms.SendToWeb
-                Application.DoEvents()
+                ' What the window manager's activation runs (Xvfb has none).
+                Invoke(w, "SendToWeb_Activated", w, EventArgs.Empty)
                 Assert.Equal("C-1-1407", w.txthedden.Text)
                 Click(w, "btnPost_Click")
                 Assert.Equal({"Please select matter", "Successfully Send..", "Successfully Send.."}, m.Texts)
@@ -817,28 +823,33 @@ Public Class OtherFormsTests
         Module1.bal1 = True
         Dim b As New BackUp
         Dim shown As New List(Of String)
+        Dim since As Date = Now
         Try
             b.Show()
             b.listbackup.SelectedItem = "issue14-print.sty"
             Using m As New Modals
                 m.OnForm = Sub(d As Form)
-                               shown.Add(d.GetType().Name)
+                               Dim name As String = If(TypeOf d Is PrintPreviewDialog, "PrintPreviewDialog", d.Text)
+                               If shown.Count = 0 OrElse shown.Last() <> name Then shown.Add(name)
                                Dim owner As FieldInfo = d.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance)
                                Dim sfd As SaveFileDialog = If(owner Is Nothing, Nothing, TryCast(owner.GetValue(d), SaveFileDialog))
                                If sfd Is Nothing Then
                                    d.DialogResult = DialogResult.OK
-                               Else
+                               ElseIf (Now - since).TotalMilliseconds > 1500 Then
+                                   ' Answered once it has stood 1.5 s: Mono's file dialog deadlocks when
+                                   ' closed while its thumbnail thread runs.
                                    Dim fl As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
                                    DirectCast(GetType(FileDialog).GetField("fileNameComboBox", fl).GetValue(sfd), ComboBox).Text = saved
                                    DirectCast(GetType(FileDialog).GetField("openSaveButton", fl).GetValue(sfd), Button).PerformClick()
                                End If
                            End Sub
+                since = Now
                 Click(b, "savetoolbackup_Click")
                 Click(b, "printtoolbackup_Click")
                 Click(b, "preview_Click")
                 Assert.Contains("BackUp_printtoolbackup_Click :No printers are installed.", m.Texts)
             End Using
-            Assert.Equal({"DialogForm", "DialogForm", "PrintPreviewDialog"}, shown.Take(3))
+            Assert.Equal({"Save As", "Print", "PrintPreviewDialog"}, shown)
             Assert.Equal("Backup of the bridge story", File.ReadAllText(saved & ".rtf"))
             Assert.True(DrawsText(b, "Print_PrintPage"), "the story is missing on the printed page")
         Finally

@@ -1321,4 +1321,76 @@ Public Class PictureTests
         End Try
         End Using
     End Sub
+
+    ' ---------------------------------------------------------------- session 2: photo library files
+
+    '''<summary>A JPEG of the given width where the library share path maps to (changepath.pathchnage).</summary>
+    Private Shared Function LibraryFile(ByVal sharePath As String, ByVal width As Integer) As String
+        Dim file As String = CStr(changepath.pathchnage(sharePath))
+        Directory.CreateDirectory(Path.GetDirectoryName(file))
+        Using b As New Bitmap(width, 30)
+            b.Save(file, ImageFormat.Jpeg)
+        End Using
+        Return file
+    End Function
+
+    <Fact>
+    Public Sub Library_thumbnail_shows_the_seeded_photo_and_a_click_shows_its_details()
+        LibraryFile("\\" & Module1.LibraryServer & "\LIBRARY\PHOTOS\2019\LIGHTHOUSE_01.JPG", 61)
+        Using d As New Dialogs
+        Dim f As Deskinchargeform = OpenPictureView()
+        Try
+            Dim s As frmSearchPic = SearchLibrary(f, "lighthouse")
+            Pump(Function() s.AxImagN.Image IsNot Nothing AndAlso s.AxImagN.Image.Width = 61)
+            Assert.Equal(61, s.AxImagN.Image.Width)
+            GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(s.AxImagN, New Object() {EventArgs.Empty})
+            Assert.Equal("LIGHTHOUSE_01.JPG", s.txtfilename.Text)
+            Assert.Equal("The old lighthouse at dusk", s.txtcaption.Text)
+            Assert.Equal("City", s.cmbupdatecat.Text)
+            Assert.Equal("Harbour", s.txtupdateplace.Text)
+            Assert.Equal("Heritage walk", s.txtupdateevents.Text)
+            ' A search that finds nothing leaves no picture in the slot.
+            s.txtSearchText.Text = "no such photo " & Guid.NewGuid().ToString("N")
+            s.cmdsearch.PerformClick()
+            Assert.Null(s.AxImagN.Image)
+            Assert.Empty(d.Texts)
+            s.Dispose()
+        Finally
+            f.Dispose()
+        End Try
+        End Using
+    End Sub
+
+    ' "Local Save" (cmdcopy) is hidden in the designer; its handler is called as its click would.
+    <Fact>
+    Public Sub Library_local_save_copies_the_clicked_photo_or_says_it_is_not_on_the_server()
+        Dim tag As String = "Dock " & Guid.NewGuid().ToString("N").Substring(0, 6)
+        Dim photo As String = LibraryPhoto(tag & " with file")
+        LibraryFile(photo, 47)
+        Dim missing As String = LibraryPhoto(tag & " without file")
+        Dim target As String = Path.Combine(Path.GetTempPath(), "galvevo-libsave-" & Guid.NewGuid().ToString("N"))
+        Using d As New Dialogs With {.FileName = target}
+        Dim f As Deskinchargeform = OpenPictureView()
+        Try
+            Dim s As frmSearchPic = SearchLibrary(f, tag & " with")
+            GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(s.AxImagN, New Object() {EventArgs.Empty})
+            Invoke(s, "cmdcopy_Click")
+            Assert.Equal(New List(Of String) From {"Save Successfully"}, d.Texts)
+            Using saved As Image = Image.FromFile(target & ".jpg")
+                Assert.Equal(47, saved.Width)
+            End Using
+            d.Texts.Clear()
+            s.txtSearchText.Text = tag & " without"
+            s.cmdsearch.PerformClick()
+            Assert.Equal(missing, s.AxImagN.ImageLocation)
+            GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(s.AxImagN, New Object() {EventArgs.Empty})
+            Invoke(s, "cmdcopy_Click")
+            Assert.Equal(New List(Of String) From {"File is not exist on the server."}, d.Texts)
+            s.Dispose()
+        Finally
+            f.Dispose()
+            File.Delete(target & ".jpg")
+        End Try
+        End Using
+    End Sub
 End Class

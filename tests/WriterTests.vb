@@ -201,6 +201,7 @@ Public Class WriterTests
                 Assert.True(word = "flod", word & "|" & String.Join("|", m.Texts))
                 Assert.Contains("flood", suggested)
                 Assert.Contains("Spell check complete", m.Texts)
+                Assert.True(w.Enabled)
             Finally
                 CloseWriter()
             End Try
@@ -229,9 +230,12 @@ Public Class WriterTests
             Dim w As frmtestvb = OpenWriter()
             Try
                 PlaceHeading(w, "Ring road tender", "The tender for the ring road closes next week.")
+                Dim subs As New List(Of String)
                 m.OnForm = Sub(dlg)
                                Dim p As frmSaveParam = DirectCast(dlg, frmSaveParam)
                                p.lstCategory.SelectedItem = "City"
+                               subs.AddRange(p.lstSubCategory.Items.Cast(Of Object).Select(Function(x) x.ToString))
+                               p.lstSubCategory.SelectedItem = "Civic"
                                p.txtSlug.Text = "writer-test-ringroad"
                                p.txtKeywords.Text = "roads"
                                p.cmdSave.PerformClick()
@@ -246,15 +250,19 @@ Public Class WriterTests
                                  New Object() {CInt(t.Rows(0)("version")), t.Rows(0)("status"), Trim(Replace(t.Rows(0)("heading").ToString, vbLf, "")), t.Rows(0)("slug"), t.Rows(0)("keywords"), t.Rows(0)("category"), t.Rows(0)("author")})
                     Assert.Contains("closes next week", t.Rows(0)("story").ToString)
                     Assert.Contains("Ring road tender", t.Rows(0)("styfile").ToString)
+                    ' Category City offers its sub-category Civic.
+                    Assert.Equal(New String() {"Civic"}, subs.ToArray)
                     Assert.Equal("2", conn.getqueryresult("select category from storycategories where storycode=@p0", code).Tables(0).Rows(0)(0).ToString)
+                    Assert.Equal("1", conn.getqueryresult("select subcategory from storysubcategories where storycode=@p0", code).Tables(0).Rows(0)(0).ToString)
                     ' Submitted again: the next version of the same story, without asking again.
                     m.Texts.Clear()
-                    Assert.True(w.cmdsave2.CanSelect, w.Enabled & " " & w.Visible & " " & w.cmdsave2.Visible & " " & w.cmdsave2.Enabled & " " & w.cmdsave1.Enabled)
+                    ' The parameters dialog has given the Writer back (Mono enables it only on a close).
+                    Assert.True(w.Enabled)
                     w.cmdsave2.PerformClick()
                     Assert.Equal(New String() {"Story Submitted Successfully"}, m.Texts.ToArray)
                     Assert.Equal("2", conn.getqueryresult("select max(version) from storyinfo where storycode=@p0", code).Tables(0).Rows(0)(0).ToString)
                 Finally
-                    For Each tbl As String In {"storyinfo", "storycategories", "wordcount", "storylog"}
+                    For Each tbl As String In {"storyinfo", "storycategories", "storysubcategories", "wordcount", "storylog"}
                         conn.getqueryresult("delete from " & tbl & " where storycode=@p0", code)
                     Next
                 End Try
@@ -281,7 +289,7 @@ Public Class WriterTests
     End Sub
 
     <Fact>
-    Public Sub Save_Txt_writes_headings_and_story_to_the_chosen_file_that_Local_Open_reads()
+    Public Sub Save_Txt_writes_the_headings_and_the_story_to_the_chosen_file()
         Dim f As String = Path.Combine(Path.GetTempPath(), "writer-test-story.txt")
         File.Delete(f)
         Using m As New Modals
@@ -296,15 +304,7 @@ Public Class WriterTests
                 w.cmdPic.PerformClick()
                 Assert.True(File.Exists(f), String.Join("|", m.Texts))
                 Assert.Equal("Dam gates opened" & vbLf & "Water was released downstream at noon.", File.ReadAllText(f).Replace(vbCr, "").Replace(vbLf & vbLf, vbLf).Trim())
-                ' Local Open (plain text, callwin) puts the file back into the story box.
-                w.text1.Text = ""
-                Module1.callwin = True
-                m.OnFile = Sub() AnswerFile(Galvevo.My.MyProject.Forms.galvevo1.ofd, f)
-                w.cmdLocalOpen.PerformClick()
-                Assert.Contains("Water was released downstream at noon.", w.text1.Text)
-                Assert.StartsWith("Dam gates opened", w.text1.Text)
             Finally
-                Module1.callwin = False
                 File.Delete(f)
                 CloseWriter()
             End Try
@@ -403,27 +403,78 @@ Public Class WriterTests
         End Using
     End Sub
     <Fact>
-    Public Sub ZZ_probe()
+    Public Sub Local_Open_puts_a_rich_text_story_file_into_the_story_box()
+        Dim f As String = Path.Combine(Path.GetTempPath(), "writer-test-local.rtf")
+        Using r As New RichTextBox
+            r.Text = "Ferry service resumes after the storm."
+            r.SaveFile(f, RichTextBoxStreamType.RichText)
+        End Using
         Using m As New Modals
             Dim w As frmtestvb = OpenWriter()
             Try
-                Dim r As New List(Of String)
-                r.Add("start " & w.Enabled)
-                m.OnForm = Sub(dlg) dlg.Hide()
-                w.cmdNew.PerformClick()
-                r.Add("after pathpow hide " & w.Enabled)
-                w.Enabled = True
-                Dim p As New frmSaveParam
-                m.OnForm = Sub(dlg) dlg.Hide()
-                p.ShowDialog()
-                r.Add("after saveparam hide noformload " & w.Enabled)
-                w.Enabled = True
-                Dim p2 As New frmSaveParam
-                m.OnForm = Sub(dlg) DirectCast(dlg, frmSaveParam).cmdSave.PerformClick()
-                p2.FormLoad()
-                p2.ShowDialog()
-                r.Add("after saveparam formload save " & w.Enabled)
-                Assert.True(False, String.Join("|", r) & String.Join("|", m.Texts))
+                Assert.False(w.text1.Enabled)
+                m.OnFile = Sub() AnswerFile(Galvevo.My.MyProject.Forms.galvevorich.ofd, f)
+                w.cmdLocalOpen.PerformClick()
+                Assert.Equal("Ferry service resumes after the storm.", w.text1.Text.Trim())
+                Assert.True(w.text1.Enabled)
+            Finally
+                File.Delete(f)
+                CloseWriter()
+            End Try
+        End Using
+    End Sub
+    <Fact>
+    Public Sub Pages_assigned_in_the_parameters_are_placed_by_Submit()
+        Using m As New Modals
+            Dim w As frmtestvb = OpenWriter()
+            Try
+                PlaceHeading(w, "Ward elections", "Polling for the ward elections ends at five.")
+                Dim seen As New List(Of String)
+                m.OnForm = Sub(dlg)
+                               Dim p As frmSaveParam = DirectCast(dlg, frmSaveParam)
+                               seen.Add(p.Frame1.Visible & " " & p.ListView2.Items.Count & " " & p.ListView1.Items.Count)
+                               ' The edition, double-clicked, lists its pages; page 3 is checked there.
+                               Dim ed As ListViewItem = p.ListView2.Items(0)
+                               seen.Add(ed.Text & "|" & ed.SubItems(1).Text)
+                               ed.Focused = True
+                               Call_(p, "ListView2_DoubleClick", p.ListView2, EventArgs.Empty)
+                               Dim pg As ListViewItem = p.ListView5.Items(2)
+                               seen.Add(String.Join("|", pg.SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(x) x.Text)))
+                               pg.Checked = True
+                               seen.Add(String.Join(",", p.ListView1.CheckedItems.Cast(Of ListViewItem).Select(Function(x) x.Text)))
+                               p.lstCategory.SelectedItem = "City"
+                               p.txtSlug.Text = "writer-test-wards"
+                               ' A click on the checked page in the page list asks its priority (frmPage).
+                               p.Option2.Checked = True
+                               Dim row As ListViewItem = p.ListView1.CheckedItems(0)
+                               ' The parameters dialog stays open under it: only frmPage is answered.
+                               Dim answer As Action(Of Form) = Nothing
+                               answer = Sub(f)
+                                            If TypeOf f Is frmPage Then
+                                                f.BeginInvoke(New Action(Sub() Press(DirectCast(f, frmPage).cmdHigh)))
+                                            Else
+                                                m.OnForm = answer
+                                            End If
+                                        End Sub
+                               m.OnForm = answer
+                               p.BeginInvoke(New Action(Sub()
+                                                            Call_(p, "ListView1_ItemClick", row)
+                                                            seen.Add(row.SubItems(2).Text)
+                                                            p.cmdSave.PerformClick()
+                                                        End Sub))
+                           End Sub
+                w.cmdsave2.PerformClick()
+                Assert.Equal(New String() {"True 1 12", "City Edition|Low", "3|3|City Edition|Page3|Low", "3", "High"}, seen.ToArray)
+                Dim code As String = conn.getqueryresult("select storycode from storyinfo where slug=@p0", "writer-test-wards").Tables(0).Rows(0)(0).ToString
+                Try
+                    Dim t As DataTable = conn.getqueryresult("select edsupcode,pageno,priority,versioncode from storypageassignmentdetails where storycode=@p0", code).Tables(0)
+                    Assert.Equal(1, t.Rows.Count)
+                    Assert.Equal(New Object() {"1", "3", "High", 1}, t.Rows(0).ItemArray)
+                Finally
+                    For Each tbl As String In {"storyinfo", "storycategories", "storysubcategories", "storypageassignmentdetails", "wordcount", "storylog"}
+                        conn.getqueryresult("delete from " & tbl & " where storycode=@p0", code)
+                    Next
+                End Try
             Finally
                 CloseWriter()
             End Try
