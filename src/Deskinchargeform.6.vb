@@ -129,7 +129,11 @@ Partial Public Class Deskinchargeform
             pathpicture = dspic.Tables(0).Rows(0).Item("path").ToString.ToUpper.Replace("\CENTERSTORIES", "\PICTURES\LARGE").Replace(".TIF", ".JPG")
             ' The first picture is shown at once. The full list is kept in arr_pic_load for
             ' load_arr_pic to cycle.
-            pbattachpic.LoadAsync(changepath.Add_ServerName((pathpicture)))
+            Try
+                pbattachpic.LoadAsync(changepath.Add_ServerName((pathpicture)))
+            Catch ex As NotSupportedException
+                ' Mono throws while an earlier load still runs (moving fast through the grid); .NET skips the new load.
+            End Try
             pbattachpic.SizeMode = PictureBoxSizeMode.Zoom
 
             ' Sized to the row count. When the story has no pictures this block is skipped and

@@ -14,8 +14,9 @@ Partial Public Class Deskinchargeform
             DTPfromdate.Value = Date.Today.AddHours(definetime1)
             DTPtodate.Value = DTPfromdate.Value.AddDays(1)
             Gridmouseclick = True
-            ' Rows as tall as setGridFont makes the regional ones, so the 12-14 pt headings fit.
-            DataGridViewStory.RowTemplate.Height = 25
+            ' Rows tall enough for the 14 pt regional font of Hindi and TV headings: Mono draws no text
+            ' that does not fit its row (setGridFont's 25 for Hindi rows is raised to this minimum).
+            DataGridViewStory.RowTemplate.MinimumHeight = 30
             If lefttreeview.Nodes.Count = 0 Then
                 Splittreeview.SplitterDistance = 2
             End If

@@ -48,10 +48,9 @@ Partial Public Class frmSearchPic
                         Exit For
                     End If
                     Dim a, strfilename
-                    ' The path is lowercased first because Replace is case sensitive, so ".TIF"
-                    ' and "CenterStories" still match.
-                    strfilename = Replace(LCase(filenamearr(i)), "centerstories", "pictures\thumb")
-                    img(i).ImageLocation = Replace(strfilename.ToString.ToLower(), ".tif", ".jpg")
+                    ' The path keeps its case (file names are case-sensitive on Linux), as on the single-page branch below.
+                    strfilename = Replace(filenamearr(i), "centerstories", "pictures\thumb")
+                    img(i).ImageLocation = Replace(strfilename.ToString, ".tif", ".jpg")
                     lblfilename(i).Text = "Archive"
                     recordno = i
                 Next
@@ -127,13 +126,13 @@ Partial Public Class frmSearchPic
                 If recordno < UBound(filenamearr) + 1 Then
                     Dim a, strfilename
                     a = Split(filenamearr(i + (pageno - 1) * 21), "\")
-                    If File.Exists(filenamearr(i + (pageno - 1) * 21).ToString.ToLower.Replace(".tif", ".jpg")) Then
+                    If File.Exists(changepath.pathchnage(filenamearr(i + (pageno - 1) * 21).ToString.Replace(".tif", ".jpg"))) Then
                         If picresult Then ' checking for image is in db or not
                             lblfilename(i).Text = "Archive"
                         Else
                             lblfilename(i).Text = "Archive"
                         End If
-                        img(i).ImageLocation = filenamearr(i + (pageno - 1) * 21).ToString.ToLower.Replace(".tif", ".jpg")
+                        img(i).ImageLocation = filenamearr(i + (pageno - 1) * 21).ToString.Replace(".tif", ".jpg")
                     End If
                 Else
                     cmdmovelast.Enabled = False
@@ -149,6 +148,7 @@ Partial Public Class frmSearchPic
                 For i = i To 20
                     lblfilename(i).Text = ""
                     img(i).ImageLocation = ""
+                    img(i).Image = Nothing
                 Next
             End If
         Catch ex As Exception
@@ -184,13 +184,13 @@ Partial Public Class frmSearchPic
                 If recordno > 0 Then
                     Dim a, strfilename
                     a = Split(filenamearr(i + (pageno - 1) * 21), "\")
-                    If File.Exists(filenamearr(i + (pageno - 1) * 21).ToString.ToLower.Replace(".tif", ".jpg")) Then
+                    If File.Exists(changepath.pathchnage(filenamearr(i + (pageno - 1) * 21).ToString.Replace(".tif", ".jpg"))) Then
                         If picresult Then ' checking for image is in db or not
                             lblfilename(i).Text = "Archive"
                         Else
                             lblfilename(i).Text = "Archive"
                         End If
-                        img(i).ImageLocation = filenamearr(i + (pageno - 1) * 21).ToString.ToLower.Replace(".tif", ".jpg")
+                        img(i).ImageLocation = filenamearr(i + (pageno - 1) * 21).ToString.Replace(".tif", ".jpg")
                         recordno -= 1
                     End If
                 Else
@@ -267,14 +267,14 @@ Partial Public Class frmSearchPic
                     a = Split(filenamearr(i + (pageno - 1) * 21), "\")
                     ' Existence is tested on the stored path, but the thumbnail and the lookup use
                     ' the .jpg form.
-                    If File.Exists(filenamearr(i + (pageno - 1) * 21)) Then
-                        picresult = checkpicture(filenamearr(i + (pageno - 1) * 21).ToString.ToLower.Replace(".tif", ".jpg"))
+                    If File.Exists(changepath.pathchnage(filenamearr(i + (pageno - 1) * 21))) Then
+                        picresult = checkpicture(filenamearr(i + (pageno - 1) * 21).ToString.Replace(".tif", ".jpg"))
                         If picresult Then ' checking for image is in db or not
                             lblfilename(i).Text = "Archive"
                         Else
                             lblfilename(i).Text = ObjectName(i + (pageno - 1) * 21)
                         End If
-                        img(i).ImageLocation = filenamearr(i + (pageno - 1) * 21).ToString.ToLower.Replace(".tif", ".jpg")
+                        img(i).ImageLocation = filenamearr(i + (pageno - 1) * 21).ToString.Replace(".tif", ".jpg")
                     End If
                 Else
                     cmdmovelast.Enabled = False
@@ -288,6 +288,7 @@ Partial Public Class frmSearchPic
                 For i = i To 20
                     lblfilename(i).Text = ""
                     img(i).ImageLocation = ""
+                    img(i).Image = Nothing
                 Next
             End If
         Catch ex As Exception
@@ -323,15 +324,15 @@ Partial Public Class frmSearchPic
                 If recordno > 0 Then
                     Dim a, strfilename
                     a = Split(filenamearr(i + (pageno - 1) * 21), "\")
-                    If File.Exists(filenamearr(i + (pageno - 1) * 21).ToString.ToLower.Replace(".tif", ".jpg")) Then
-                        picresult = checkpicture(filenamearr(i + (pageno - 1) * 21).ToLower.Replace(".tif", ".jpg"))
+                    If File.Exists(changepath.pathchnage(filenamearr(i + (pageno - 1) * 21).ToString.Replace(".tif", ".jpg"))) Then
+                        picresult = checkpicture(filenamearr(i + (pageno - 1) * 21).Replace(".tif", ".jpg"))
                         If picresult Then ' checking for image is in db or not
                             lblfilename(i).Text = "Archive"
                         Else
                             lblfilename(i).Text = ObjectName(i + (pageno - 1) * 21)
                         End If
 
-                        img(i).ImageLocation = filenamearr(i + (pageno - 1) * 21).ToString.ToLower.Replace(".tif", ".jpg")
+                        img(i).ImageLocation = filenamearr(i + (pageno - 1) * 21).ToString.Replace(".tif", ".jpg")
                         recordno -= 1
                     End If
                 Else

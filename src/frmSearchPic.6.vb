@@ -362,18 +362,18 @@ Partial Public Class frmSearchPic
         Try
 
 
-            strfilename = Replace(LCase(strfilename), "pictures\thumb", "centerstories")
+            strfilename = Replace(strfilename, "pictures\thumb", "centerstories")
 
 
-            If File.Exists(strfilename) Then
+            If File.Exists(changepath.pathchnage(strfilename)) Then
 
-                File.Copy(strfilename, SaveFileDialog1.FileName + ".jpg")
+                File.Copy(changepath.pathchnage(strfilename), SaveFileDialog1.FileName + ".jpg")
 
             Else
 
-                If File.Exists(Replace(UCase(strfilename), ".JPG", ".TIF")) Then
+                If File.Exists(changepath.pathchnage(Replace(UCase(strfilename), ".JPG", ".TIF"))) Then
 
-                    File.Copy(Replace(UCase(strfilename), ".JPG", ".TIF"), SaveFileDialog1.FileName + ".tif")
+                    File.Copy(changepath.pathchnage(Replace(UCase(strfilename), ".JPG", ".TIF")), SaveFileDialog1.FileName + ".tif")
 
                 Else
 

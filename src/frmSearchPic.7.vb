@@ -49,17 +49,17 @@ Partial Public Class frmSearchPic
 
         If strfilename.Trim <> "" Then
 
-            Filename = Me.strfilename
+            Filename = changepath.pathchnage(Me.strfilename)
             ' The large version sits beside the thumbnail, under \LARGE instead of \THUMB. The
             ' path is upper-cased first because Replace matches case.
-            lfilepath = Replace(strfilename.ToUpper, "\THUMB", "\LARGE")
+            lfilepath = changepath.pathchnage(Replace(strfilename.ToUpper, "\THUMB", "\LARGE"))
             ' The handler overwrites the field with the main picture's path, so a later click
             ' starts from this rewritten path.
             strfilename = strfilename.ToUpper.Replace("\PICTURES\THUMB", "\CENTERSTORIES")
             decideoffilename = strfilename
 
-            If System.IO.File.Exists(strfilename) = True Then
-                s = New System.IO.FileInfo(strfilename)
+            If System.IO.File.Exists(changepath.pathchnage(strfilename)) = True Then
+                s = New System.IO.FileInfo(changepath.pathchnage(strfilename))
                 fname = s.Name
                 ' Duplicates are checked only in the thumbnail day folder. The copies below pass
                 ' True and overwrite any file in the other folders.
@@ -68,21 +68,21 @@ Partial Public Class frmSearchPic
 
                     Exit Sub
                 Else
-                    System.IO.File.Copy(strfilename, changepath.pathchnage(changepath.Add_ServerName(MAIN_PATH) & filepathspretor & storyfolder & filepathspretor & fname.ToUpper), True)
+                    System.IO.File.Copy(changepath.pathchnage(strfilename), changepath.pathchnage(changepath.Add_ServerName(MAIN_PATH) & filepathspretor & storyfolder & filepathspretor & fname.ToUpper), True)
                     System.IO.File.Copy(Filename, changepath.pathchnage(changepath.Add_ServerName(Thumb_path) & filepathspretor & storyfolder & filepathspretor & fname.ToUpper), True)
                     System.IO.File.Copy(lfilepath, changepath.pathchnage(changepath.Add_ServerName(Large_Path) & filepathspretor & storyfolder & filepathspretor & fname.ToUpper), True)
                 End If
-            ElseIf File.Exists(Replace(UCase(strfilename), ".JPG", ".TIF")) = True Then
+            ElseIf File.Exists(changepath.pathchnage(Replace(UCase(strfilename), ".JPG", ".TIF"))) = True Then
                 strfilename = Replace(UCase(strfilename), ".JPG", ".TIF")
                 decideoffilename = strfilename
-                s = New System.IO.FileInfo(strfilename)
+                s = New System.IO.FileInfo(changepath.pathchnage(strfilename))
                 fname = s.Name
                 If (System.IO.File.Exists(changepath.pathchnage(changepath.Add_ServerName(Thumb_path) & filepathspretor & storyfolder & filepathspretor & fname))) = True Then
                     MsgBox("File already exists", MsgBoxStyle.Information, "GalveVo")
 
                     Exit Sub
                 Else
-                    System.IO.File.Copy(Replace(UCase(strfilename), ".JPG", ".TIF"), changepath.pathchnage(changepath.Add_ServerName(MAIN_PATH) & filepathspretor & storyfolder & filepathspretor & fname.ToUpper), True)
+                    System.IO.File.Copy(changepath.pathchnage(Replace(UCase(strfilename), ".JPG", ".TIF")), changepath.pathchnage(changepath.Add_ServerName(MAIN_PATH) & filepathspretor & storyfolder & filepathspretor & fname.ToUpper), True)
                     ' The thumbnail and large copies keep a .JPG name even when the main picture
                     ' is a TIF.
                     System.IO.File.Copy(Filename, changepath.pathchnage(changepath.Add_ServerName(Thumb_path) & filepathspretor & storyfolder & filepathspretor & fname.ToUpper.Replace(".TIF", ".JPG")), True)
@@ -98,13 +98,13 @@ Partial Public Class frmSearchPic
 
         ' The image is opened only to read its size. A picture 800 wide and 600 high is stored as
         ' FILESIZE "600-800".
-        objimage = New System.Drawing.Bitmap(decideoffilename)
+        objimage = New System.Drawing.Bitmap(CStr(changepath.pathchnage(decideoffilename)))
 
         insertquery = "Insert into Photoinfo (Photocode,filepath,CAPTION,FILESIZE,Deskcode,PHOTOGRAPHER,EMPLOYEECODE,Source,SourceCode,CONVERTED,CAPTION_WRITER,BYLINE,BYLINE_TITLE,CITY,COUNTRY_NAME,PUBLICATION,Centercode)"
 
         ' Single quotes are doubled so that values can sit inside SQL string literals. The stored
-        ' filepath is built from MAIN_PATH without the server-name step used for the copies.
-        insertquery = insertquery & "values(" & 100 & ",'" & Replace(MAIN_PATH & filepathspretor & storyfolder & filepathspretor & fname.ToUpper, "'", "''") & "',null,'" & objimage.Height & "-" & objimage.Width & "','" & Replace(userdeskcode, "'", "''") & "',null,'" & Replace(Empcode, "'", "''") & ""
+        ' filepath is built from MAIN_PATH without the server-name step used for the copies, with "\" like every register path.
+        insertquery = insertquery & "values(" & 100 & ",'" & Replace(MAIN_PATH & "\" & storyfolder & "\" & fname.ToUpper, "'", "''") & "',null,'" & objimage.Height & "-" & objimage.Width & "','" & Replace(userdeskcode, "'", "''") & "',null,'" & Replace(Empcode, "'", "''") & ""
         insertquery = insertquery & "','Center','" & Replace(usercentercode, "'", "''") & "','1','','','','','','" & Replace(publicationcode, "'", "''") & "','" & Replace(usercentercode, "'", "''") & "')"
 
         conn.executenonquery1(insertquery)

@@ -533,4 +533,53 @@ Public Class MainWindowTests
             f.Dispose()
         End Try
     End Sub
+
+    <Fact>
+    Public Sub Moving_onto_a_story_with_a_picture_while_a_picture_still_loads_shows_no_error()
+        Dim f As Deskinchargeform = Open()
+        ' A picture that has not finished loading (a server that answers nothing) when the user
+        ' moves on to the next story with a picture.
+        Dim server As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        server.Start()
+        Try
+            f.pbattachpic.LoadAsync("http://127.0.0.1:" & CType(server.LocalEndpoint, Net.IPEndPoint).Port & "/slow.jpg")
+            Using m As New Modals
+                f.DataGridViewStory.CurrentCell = f.DataGridViewStory.Rows(RowOf(f, "C-1-5263")).Cells("Heading")
+                Application.DoEvents()
+                Assert.Empty(m.Texts)
+            End Using
+            Assert.True(f.pbattachpic.Visible)
+        Finally
+            server.Stop()
+            f.Dispose()
+        End Try
+    End Sub
+    <Fact>
+    Public Sub Tv_script_and_hindi_headings_are_drawn_in_the_story_grid()
+        Dim f As Deskinchargeform = Open()
+        Try
+            ' Their headings take the regional font at 14 pt: Mono draws no text in a row too low for it.
+            Dim g As DataGridView = f.DataGridViewStory
+            ' Tall enough to show every row.
+            g.Dock = DockStyle.None
+            g.Height = 3000
+            For Each code As String In New String() {"C-1-7911", "C-1-8802"}
+                Dim r As Integer = RowOf(f, code)
+                Dim cell As Drawing.Rectangle = g.GetCellDisplayRectangle(g.Columns("Heading").Index, r, False)
+                cell.Intersect(g.ClientRectangle)
+                Dim dark As Integer = 0
+                Using b As New Drawing.Bitmap(g.Width, g.Height)
+                    g.DrawToBitmap(b, New Drawing.Rectangle(0, 0, g.Width, g.Height))
+                    For x As Integer = cell.Left To cell.Right - 1
+                        For y As Integer = cell.Top To cell.Bottom - 1
+                            If b.GetPixel(x, y).GetBrightness() < 0.3 Then dark += 1
+                        Next
+                    Next
+                End Using
+                Assert.True(dark > 20, code & " shows no heading")
+            Next
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
 End Class

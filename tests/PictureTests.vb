@@ -1393,4 +1393,110 @@ Public Class PictureTests
         End Try
         End Using
     End Sub
+
+    ' ---------------------------------------------------------------- session 2: library pages and thumbnail menu
+
+    <Fact>
+    Public Sub Library_second_page_shows_its_thumbnails_and_a_click_shows_its_details()
+        Dim tag As String = "Mast " & Guid.NewGuid().ToString("N").Substring(0, 6)
+        Dim widths As New Dictionary(Of String, Integer)
+        For i As Integer = 1 To 22
+            Dim photo As String = LibraryPhoto(tag & " " & i)
+            LibraryFile(photo, 40 + i)
+            widths(photo) = 40 + i
+        Next
+        Using d As New Dialogs
+        Dim f As Deskinchargeform = OpenPictureView()
+        Try
+            Dim s As frmSearchPic = SearchLibrary(f, tag)
+            ' The first page's thumbnails have loaded.
+            Dim page1 As List(Of PictureBox) = Enumerable.Range(0, 21).Select(Function(k) DirectCast(s.Controls.Find("AxImagN" & If(k = 0, "", CStr(k)), True)(0), PictureBox)).ToList()
+            Pump(Function() page1.All(Function(b) b.Image IsNot Nothing AndAlso b.Image.Height = 30), 10)
+            Dim onFirst As String = s.AxImagN.ImageLocation
+            s.cmdmovenext.PerformClick()
+            Dim shown As String = s.AxImagN.ImageLocation
+            Assert.NotEqual(onFirst, shown)
+            Assert.True(widths.ContainsKey(shown), shown & " is not one of the photos")
+            Pump(Function() s.AxImagN.Image IsNot Nothing AndAlso s.AxImagN.Image.Width = widths(shown))
+            Assert.Equal(widths(shown), s.AxImagN.Image.Width)
+            ' The rest of the second page is blank.
+            Assert.Equal("", s.AxImagN1.ImageLocation)
+            Assert.Null(s.AxImagN1.Image)
+            GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(s.AxImagN, New Object() {EventArgs.Empty})
+            Assert.Equal(Path.GetFileName(shown.Replace("\", "/")), s.txtfilename.Text)
+            Assert.Equal(tag & " " & (widths(shown) - 40), s.txtcaption.Text)
+            ' Back on the first page its thumbnails show again.
+            s.cmdmoveprev.PerformClick()
+            Dim first As String = s.AxImagN20.ImageLocation
+            Assert.True(widths.ContainsKey(first), first & " is not one of the photos")
+            Pump(Function() s.AxImagN20.Image IsNot Nothing AndAlso s.AxImagN20.Image.Width = widths(first))
+            Assert.Equal(widths(first), s.AxImagN20.Image.Width)
+            Assert.Empty(d.Texts)
+            s.Dispose()
+        Finally
+            f.Dispose()
+        End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Library_thumbnail_menu_local_save_copies_the_clicked_photo()
+        Dim tag As String = "Buoy " & Guid.NewGuid().ToString("N").Substring(0, 6)
+        Dim photo As String = LibraryPhoto(tag & " by the menu")
+        LibraryFile(photo, 39)
+        Dim target As String = Path.Combine(Path.GetTempPath(), "galvevo-libmenu-" & Guid.NewGuid().ToString("N"))
+        Using d As New Dialogs With {.FileName = target}
+        Dim f As Deskinchargeform = OpenPictureView()
+        Try
+            Dim s As frmSearchPic = SearchLibrary(f, tag)
+            GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(s.AxImagN, New Object() {EventArgs.Empty})
+            s.CreateMyMenu().MenuItems(0).PerformClick()
+            Assert.Equal(New List(Of String) From {"Save Successfully"}, d.Texts)
+            Using saved As Image = Image.FromFile(target & ".jpg")
+                Assert.Equal(39, saved.Width)
+            End Using
+            s.Dispose()
+        Finally
+            f.Dispose()
+            File.Delete(target & ".jpg")
+        End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Library_thumbnail_menu_import_copies_the_clicked_photo_into_todays_register_once()
+        Dim tag As String = "Keel " & Guid.NewGuid().ToString("N").Substring(0, 6)
+        Dim photo As String = LibraryPhoto(tag & " to import")
+        LibraryFile(photo, 57)
+        Dim name As String = Path.GetFileName(photo.Replace("\", "/"))
+        Dim folder As String = If(Date.Now.Hour < 4, Date.Today.AddDays(-1), Date.Today).ToString("ddMMyy")
+        Using d As New Dialogs
+        Dim f As Deskinchargeform = OpenPictureView()
+        Try
+            Dim s As frmSearchPic = SearchLibrary(f, tag)
+            GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(s.AxImagN, New Object() {EventArgs.Empty})
+            s.CreateMyMenu().MenuItems(1).PerformClick()
+            Assert.Equal(New List(Of String) From {"Save Successfully"}, d.Texts)
+            Dim r As DataTable = Rows("select filepath, filesize, deskcode, employeecode, source from photoinfo where filepath like @p0", "%" & name)
+            Assert.Equal(1, r.Rows.Count)
+            Assert.Equal(Module1.MAIN_PATH & "\" & folder & "\" & name, r.Rows(0)("filepath").ToString())
+            Assert.Equal("30-57", r.Rows(0)("filesize").ToString())
+            Assert.Equal(Module1.userdeskcode, r.Rows(0)("deskcode").ToString())
+            Assert.Equal("E001", r.Rows(0)("employeecode").ToString())
+            For Each p As String In New String() {Module1.MAIN_PATH, Module1.Thumb_path, Module1.Large_Path}
+                Using copy As Image = Image.FromFile(ServerFile(p & "\" & folder & "\" & name))
+                    Assert.Equal(57, copy.Width)
+                End Using
+            Next
+            ' A second import of the same photo is refused.
+            d.Texts.Clear()
+            s.CreateMyMenu().MenuItems(1).PerformClick()
+            Assert.Equal(New List(Of String) From {"File already exists"}, d.Texts)
+            Assert.Equal(1, Rows("select * from photoinfo where filepath like @p0", "%" & name).Rows.Count)
+            s.Dispose()
+        Finally
+            f.Dispose()
+        End Try
+        End Using
+    End Sub
 End Class
