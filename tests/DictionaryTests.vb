@@ -29,7 +29,7 @@ Public Class DictionaryTests
         Private Sub tmr_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles tmr.Tick
             For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
                 If f.GetType().Name = "MessageBoxForm" Then
-                    Texts.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
+                    Texts.Add(MessageText(f))
                     f.Close()
                 End If
             Next
@@ -48,12 +48,6 @@ Public Class DictionaryTests
         End Sub
     End Class
 
-    Private Shared Sub Login()
-        Using l As New FrmLogin
-            Assert.Equal("", l.Login("admin", "admin"))
-        End Using
-    End Sub
-
     ' The main window after the admin's login; its Load gives the Admin menu and the dictionary right.
     Private Shared Function MainWindow() As Deskinchargeform
         Login()
@@ -61,10 +55,6 @@ Public Class DictionaryTests
         f.Show()
         Application.DoEvents()
         Return f
-    End Function
-
-    Private Shared Function Rows(ByVal sql As String, ByVal ParamArray values() As Object) As DataTable
-        Return Module1.conn.getqueryresult(sql, values).Tables(0)
     End Function
 
     ' The lines of a generated file as the editor splits them (LF dropped, split on CR).

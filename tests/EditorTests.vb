@@ -13,65 +13,8 @@ Public Class EditorTests
         Watchdog.Start()
     End Sub
 
-    ''' <summary>
-    ''' Answers the modal windows that a handler opens, while it runs: a message box's text is kept
-    ''' and the box closed with Answer; a program form shown modally goes to OnForm; any other dialog
-    ''' (print, file) is cancelled and its type name kept.
-    ''' </summary>
-    Private Class Modals
-        Implements IDisposable
-        Public ReadOnly Texts As New List(Of String)
-        Public Answer As DialogResult
-        Public OnForm As Action(Of Form)
-        ' A file dialog of the editor is answered with FileName (typed into Mono's name box, then
-        ' Open/Save) once it has stood 1.5 s: Mono's dialog deadlocks when closed while its
-        ' thumbnail thread runs.
-        Public FileDialog As FileDialog
-        Public FileName As String
-        Private dialogSeen As Date = Date.MinValue
-        Private ReadOnly t As New Timer With {.Interval = 30}
-
-        Public Sub New(Optional ByVal answer As DialogResult = DialogResult.OK)
-            Me.Answer = answer
-            AddHandler t.Tick, AddressOf Tick
-            t.Start()
-        End Sub
-
-        Private Sub Tick(ByVal sender As Object, ByVal e As EventArgs)
-            For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                If Not (f.Visible AndAlso f.Modal) Then Continue For
-                If f.GetType().Name = "MessageBoxForm" Then
-                    Texts.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
-                    f.DialogResult = Answer
-                ElseIf f.GetType().Assembly Is GetType(editor).Assembly AndAlso OnForm IsNot Nothing Then
-                    OnForm(f)
-                ElseIf FileDialog IsNot Nothing AndAlso f.GetType().Name = "DialogForm" Then
-                    If dialogSeen = Date.MinValue Then dialogSeen = Now
-                    If (Now - dialogSeen).TotalMilliseconds < 1500 Then Continue For
-                    dialogSeen = Date.MinValue
-                    Dim fl As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
-                    Texts.Add(FileDialog.GetType().Name)
-                    DirectCast(GetType(FileDialog).GetField("fileNameComboBox", fl).GetValue(FileDialog), ComboBox).Text = FileName
-                    DirectCast(GetType(FileDialog).GetField("openSaveButton", fl).GetValue(FileDialog), Button).PerformClick()
-                Else
-                    Texts.Add(f.GetType().Name)
-                    f.DialogResult = DialogResult.Cancel
-                End If
-            Next
-        End Sub
-
-        Public Sub Dispose() Implements IDisposable.Dispose
-            t.Stop()
-            t.Dispose()
-        End Sub
-    End Class
-
     Private Shared Function Count(ByVal sql As String, ByVal ParamArray values() As Object) As Integer
         Return CInt(Module1.conn.getqueryresult(sql, values).Tables(0).Rows(0)(0))
-    End Function
-
-    Private Shared Function Latest(ByVal code As String, ByVal column As String) As String
-        Return Module1.conn.getqueryresult("select " & column & " from storyinfo where storycode=@p0 order by version desc limit 1", code).Tables(0).Rows(0)(0).ToString
     End Function
 
     ' Back to the seeded state: the seeded versions only, not assigned, nobody working on it.
@@ -79,16 +22,6 @@ Public Class EditorTests
         Module1.conn.getqueryresult("delete from storyinfo where storycode=@p0 and version>@p1", code, versions)
         Module1.conn.getqueryresult("update storyinfo set assigned=@p1 where storycode=@p0", code, assigned)
         Module1.conn.getqueryresult("delete from employeework where storycode=@p0", code)
-    End Sub
-
-    Private Shared Sub Login()
-        Using l As New FrmLogin
-            Assert.Equal("", l.Login("admin", "admin"))
-        End Using
-    End Sub
-
-    Private Shared Sub Invoke(ByVal target As Object, ByVal handler As String, ByVal ParamArray args() As Object)
-        target.GetType().GetMethod(handler, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).Invoke(target, args)
     End Sub
 
     ' The main window on the basket (tab caption), as after the login.

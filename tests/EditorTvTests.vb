@@ -45,17 +45,11 @@ Public Class EditorTvTests
         Private Sub t_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles t.Tick
             For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
                 If f.Modal And FileDialog IsNot Nothing And Not f.GetType.Name.Contains("MessageBox") Then
-                    If dialogSeen = Date.MinValue Then dialogSeen = Now
-                    If (Now - dialogSeen).TotalMilliseconds < 1500 Then Continue For
-                    dialogSeen = Date.MinValue
-                    Dim fl As Reflection.BindingFlags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic
-                    DirectCast(GetType(FileDialog).GetField("fileNameComboBox", fl).GetValue(FileDialog), ComboBox).Text = FileName
-                    DirectCast(GetType(FileDialog).GetField("openSaveButton", fl).GetValue(FileDialog), Button).PerformClick()
+                    If DialogStood(dialogSeen) Then AnswerFile(FileDialog, FileName)
                 ElseIf f.Modal And OnForm IsNot Nothing And f.GetType.Assembly Is GetType(editortv).Assembly Then
                     OnForm(f)
                 ElseIf f.Modal Then
-                    Dim fi As Reflection.FieldInfo = f.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-                    Texts.Add(If(fi Is Nothing, f.Text, CStr(fi.GetValue(f))))
+                    Texts.Add(MessageText(f))
                     f.DialogResult = answer
                 End If
             Next
@@ -69,9 +63,7 @@ Public Class EditorTvTests
     ' Logs in as admin and opens the TV script from the Story Assigner tab as the story grid does
     ' (back to its seeded version first); the editor loads it on its first Timer2 tick.
     Private Shared Function OpenScript(ByVal code As String, Optional ByVal reset As Boolean = True, Optional ByVal user As String = "admin", Optional ByVal basket As String = "Str_Ass") As editortv
-        Using l As New FrmLogin
-            Assert.Equal("", l.Login(user, user))
-        End Using
+        Login(user)
         If reset Then
             Module1.conn.getqueryresult("delete from storyinfo where storycode=@p0 and version>1", code)
         End If
@@ -141,9 +133,7 @@ Public Class EditorTvTests
 
     <Fact>
     Public Sub A_print_story_still_opens_in_the_story_editor()
-        Using l As New FrmLogin
-            Assert.Equal("", l.Login("admin", "admin"))
-        End Using
+        Login()
         Module1.edittv = Nothing
         Using New Dialogs(DialogResult.No)
             Galvevo.My.MyProject.Forms.Deskinchargeform.showeditor("C-1-3501")

@@ -12,48 +12,13 @@ Public Class MainWindowTests
         Watchdog.Start()
     End Sub
 
-    ''' <summary>
-    ''' Answers the message boxes a handler shows while it runs (their text is kept) and closes any
-    ''' other modal window.
-    ''' </summary>
-    Private Class Modals
-        Implements IDisposable
-        Public ReadOnly Texts As New List(Of String)
-        Private ReadOnly t As New Timer With {.Interval = 30}
-
-        Public Sub New()
-            AddHandler t.Tick, AddressOf Tick
-            t.Start()
-        End Sub
-
-        Private Sub Tick(ByVal sender As Object, ByVal e As EventArgs)
-            For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                If Not (f.Visible AndAlso f.Modal) Then Continue For
-                If f.GetType().Name = "MessageBoxForm" Then
-                    Texts.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
-                    f.DialogResult = DialogResult.Yes
-                Else
-                    Texts.Add(f.GetType().Name)
-                    f.DialogResult = DialogResult.Cancel
-                End If
-            Next
-        End Sub
-
-        Public Sub Dispose() Implements IDisposable.Dispose
-            t.Stop()
-            t.Dispose()
-        End Sub
-    End Class
-
     ''' <summary>Logs in as the desk in-charge and shows the main window (disposed by the caller:
     ''' closing it ends the session and the process).</summary>
     Private Shared Function Open() As Deskinchargeform
-        Using l As New FrmLogin
-            Assert.Equal("", l.Login("admin", "admin"))
-        End Using
+        Login()
         Dim f As Deskinchargeform = Galvevo.My.MyProject.Forms.Deskinchargeform
         ' A message box while the window loads would wait for a user: it is answered and fails the test.
-        Using m As New Modals
+        Using m As New Modals(DialogResult.Yes)
             f.Show()
             Application.DoEvents()
             Assert.Empty(m.Texts)
@@ -63,7 +28,7 @@ Public Class MainWindowTests
 
     ''' <summary>Runs a handler of the window the way its event does, answering its message boxes.</summary>
     Private Shared Function Run(ByVal f As Form, ByVal handler As String, Optional ByVal e As EventArgs = Nothing) As List(Of String)
-        Using m As New Modals
+        Using m As New Modals(DialogResult.Yes)
             f.GetType().GetMethod(handler, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).Invoke(f, New Object() {f, If(e, EventArgs.Empty)})
             Application.DoEvents()
             Return m.Texts
@@ -83,10 +48,6 @@ Public Class MainWindowTests
             If r.Cells("StoryCode").Value.ToString = code Then Return r.Index
         Next
         Throw New Exception(code & " is not listed")
-    End Function
-
-    Private Shared Function Latest(ByVal code As String, ByVal column As String) As String
-        Return Module1.conn.getqueryresult("select " & column & " from storyinfo where storycode=@p0 order by version desc limit 1", code).Tables(0).Rows(0)(0).ToString
     End Function
 
     ''' <summary>Right-clicks a story's heading, as before the grid menu opens.</summary>
@@ -157,7 +118,7 @@ Public Class MainWindowTests
         Dim f As Deskinchargeform = Open()
         Try
             Dim texts As List(Of String)
-            Using m As New Modals
+            Using m As New Modals(DialogResult.Yes)
                 f.DTPfromdate.Value = Date.Today.AddDays(3)
                 Application.DoEvents()
                 texts = m.Texts
@@ -279,7 +240,7 @@ Public Class MainWindowTests
     End Sub
 
     Private Shared Sub SelectTab(ByVal f As Deskinchargeform, ByVal caption As String)
-        Using m As New Modals
+        Using m As New Modals(DialogResult.Yes)
             f.CustTabStory.SelectedIndex = Module1.Select_CustTabStory(f.CustTabStory, caption)
             Application.DoEvents()
             Assert.Empty(m.Texts)
@@ -452,7 +413,7 @@ Public Class MainWindowTests
             Assert.Equal(New List(Of String) From {"Story Basket", "My  Basket", "For Approval Basket"}, names(f.lefttreeview.Nodes(0)))
             Assert.Equal(New List(Of String) From {"City", "National"}, names(f.lefttreeview.Nodes(1)))
             Assert.Equal(New List(Of String) From {"North Bureau"}, names(f.lefttreeview.Nodes(2)))
-            Using m As New Modals
+            Using m As New Modals(DialogResult.Yes)
                 f.lefttreeview.SelectedNode = f.lefttreeview.Nodes(0).Nodes(2)
                 Application.DoEvents()
                 Assert.Equal("For_App", Module1.cavarcode)
@@ -521,7 +482,7 @@ Public Class MainWindowTests
         Try
             RightClick(f, "C-1-9612")
             Dim texts As List(Of String)
-            Using m As New Modals
+            Using m As New Modals(DialogResult.Yes)
                 f.RecoverToolStripMenuItem.Visible = True
                 f.RecoverToolStripMenuItem.PerformClick()
                 Application.DoEvents()
@@ -543,7 +504,7 @@ Public Class MainWindowTests
         server.Start()
         Try
             f.pbattachpic.LoadAsync("http://127.0.0.1:" & CType(server.LocalEndpoint, Net.IPEndPoint).Port & "/slow.jpg")
-            Using m As New Modals
+            Using m As New Modals(DialogResult.Yes)
                 f.DataGridViewStory.CurrentCell = f.DataGridViewStory.Rows(RowOf(f, "C-1-5263")).Cells("Heading")
                 Application.DoEvents()
                 Assert.Empty(m.Texts)

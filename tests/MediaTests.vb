@@ -12,12 +12,6 @@ Public Class MediaTests
         Watchdog.Start()
     End Sub
 
-    Private Shared Sub LoginAdmin()
-        Using l As New FrmLogin
-            Assert.Equal("", l.Login("admin", "admin"))
-        End Using
-    End Sub
-
     ''' <summary>
     ''' Answers the modal windows the code opens, on the test's own message loop: message boxes are
     ''' recorded and closed; a file dialog gets FileToOpen and OK (Cancel when it is empty).
@@ -39,24 +33,11 @@ Public Class MediaTests
             For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
                 If Not f.Modal Then Continue For
                 If f.GetType().Name.Contains("MessageBox") Then
-                    Dim fld As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
-                    Messages.Add(If(fld Is Nothing, f.Text, CStr(fld.GetValue(f))))
+                    Messages.Add(MessageText(f))
                     f.DialogResult = DialogResult.OK
-                Else
-                    ' Mono's file dialog makes thumbnails of the folder's pictures on a thread of its own, and
-                    ' closing it while that thread runs deadlocks: it is answered once it has stood a while.
-                    If _dialogSeen = Date.MinValue Then _dialogSeen = Now
-                    If (Now - _dialogSeen).TotalMilliseconds < 1500 Then Continue For
-                    _dialogSeen = Date.MinValue
+                ElseIf DialogStood(_dialogSeen) Then
                     ' Mono's file dialog: the name is typed into its file name box, then Open.
-                    Dim fields As Type = GetType(FileDialog)
-                    Dim fl As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
-                    If FileToOpen = "" Then
-                        DirectCast(fields.GetField("cancelButton", fl).GetValue(FileDialog), Button).PerformClick()
-                    Else
-                        DirectCast(fields.GetField("fileNameComboBox", fl).GetValue(FileDialog), ComboBox).Text = FileToOpen
-                        DirectCast(fields.GetField("openSaveButton", fl).GetValue(FileDialog), Button).PerformClick()
-                    End If
+                    AnswerFile(FileDialog, FileToOpen)
                 End If
             Next
         End Sub
@@ -81,10 +62,6 @@ Public Class MediaTests
         Return file
     End Function
 
-    Private Shared Function Rows(ByVal sql As String, ByVal ParamArray values() As Object) As DataTable
-        Return Module1.conn.getqueryresult(sql, values).Tables(0)
-    End Function
-
     Private Shared Sub AddMedia(ByVal story As String, ByVal version As Integer, ByVal filename As String)
         Module1.conn.getqueryresult("insert into media (filename,filepath,employeename,imgname,status,version,flag,source,sourcecode,deskcode,priority,storycode,description,duration,media_type) values (@p0,@p1,'Anil  Mehta','12 KB','New',@p2,'Y','Center','1','1','Medium',@p3,@p4,'00:00:02',@p5)",
             filename, "media/" & story & "_" & filename, version, story, "comment " & version, Path.GetExtension(filename))
@@ -103,7 +80,7 @@ Public Class MediaTests
 
     <Fact>
     Public Sub Main_window_loads_and_marks_a_story_with_media()
-        LoginAdmin()
+        Login()
         Dim f As Deskinchargeform = Galvevo.My.MyProject.Forms.Deskinchargeform
         Dim icon As Object = Nothing
         Using d As New Dialogs
@@ -120,7 +97,7 @@ Public Class MediaTests
 
     <Fact>
     Public Sub Audio_Video_menu_shows_the_selected_story_media()
-        LoginAdmin()
+        Login()
         Dim f As Deskinchargeform = Galvevo.My.MyProject.Forms.Deskinchargeform
         Using d As New Dialogs
             f.Show()
@@ -143,7 +120,7 @@ Public Class MediaTests
 
     <Fact>
     Public Sub Attach_Media_File_opens_the_upload_for_the_selected_story()
-        LoginAdmin()
+        Login()
         Dim f As Deskinchargeform = Galvevo.My.MyProject.Forms.Deskinchargeform
         Using d As New Dialogs
             f.Show()
@@ -167,7 +144,7 @@ Public Class MediaTests
 
     <Fact>
     Public Sub Media_Files_button_opens_the_basket_with_todays_media()
-        LoginAdmin()
+        Login()
         Dim f As Deskinchargeform = Galvevo.My.MyProject.Forms.Deskinchargeform
         Using d As New Dialogs
             f.Show()
@@ -425,7 +402,7 @@ Public Class MediaTests
 
     <Fact>
     Public Sub Change_status_sets_the_file_status_and_adds_a_release()
-        LoginAdmin()
+        Login()
         Dim file As String = NewArchivedFile()
         For Each choice As String In {"Approved", "New"}
             Module1.mediafilepath = file
@@ -462,7 +439,7 @@ Public Class MediaTests
 
     <Fact>
     Public Sub Basket_Status_and_Play_act_on_the_selected_file()
-        LoginAdmin()
+        Login()
         Dim file As String = NewArchivedFile()
         Using d As New Dialogs
             Dim b As New frmaudiovideo
@@ -494,7 +471,7 @@ Public Class MediaTests
 
     <Fact>
     Public Sub Basket_Upload_opens_the_media_upload()
-        LoginAdmin()
+        Login()
         Dim b As New frmaudiovideo
         b.Show()
         b.btnupload.PerformClick()

@@ -37,7 +37,7 @@ Public Class OtherFormsTests
             For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
                 If Not (f.Visible AndAlso f.Modal) Then Continue For
                 If f.GetType().Name = "MessageBoxForm" Then
-                    Texts.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
+                    Texts.Add(MessageText(f))
                     f.DialogResult = Answer
                 ElseIf OnForm IsNot Nothing Then
                     OnForm(f)
@@ -53,23 +53,13 @@ Public Class OtherFormsTests
         End Sub
     End Class
 
-    Private Shared Function Rows(ByVal sql As String, ByVal ParamArray values() As Object) As DataTable
-        Return Module1.conn.getqueryresult(sql, values).Tables(0)
-    End Function
-
-    Private Shared Sub Invoke(ByVal target As Object, ByVal handler As String, ByVal ParamArray args() As Object)
-        target.GetType().GetMethod(handler, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).Invoke(target, args)
-    End Sub
-
     Private Shared Sub Click(ByVal target As Object, ByVal handler As String)
         Invoke(target, handler, target, EventArgs.Empty)
     End Sub
 
     ' Logs in as admin and shows the main window.
     Private Shared Function MainWindow() As Deskinchargeform
-        Using l As New FrmLogin
-            Assert.Equal("", l.Login("admin", "admin"))
-        End Using
+        Login()
         Dim f As Deskinchargeform = Galvevo.My.MyProject.Forms.Deskinchargeform
         Using m As New Modals
             f.Show()
@@ -838,9 +828,7 @@ Public Class OtherFormsTests
                                ElseIf (Now - since).TotalMilliseconds > 1500 Then
                                    ' Answered once it has stood 1.5 s: Mono's file dialog deadlocks when
                                    ' closed while its thumbnail thread runs.
-                                   Dim fl As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
-                                   DirectCast(GetType(FileDialog).GetField("fileNameComboBox", fl).GetValue(sfd), ComboBox).Text = saved
-                                   DirectCast(GetType(FileDialog).GetField("openSaveButton", fl).GetValue(sfd), Button).PerformClick()
+                                   AnswerFile(sfd, saved)
                                End If
                            End Sub
                 since = Now

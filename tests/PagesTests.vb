@@ -15,66 +15,6 @@ Public Class PagesTests
         Watchdog.Start()
     End Sub
 
-    Private Shared Sub LoginAdmin()
-        Using l As New FrmLogin
-            Assert.Equal("", l.Login("admin", "admin"))
-        End Using
-    End Sub
-
-    ''' <summary>Records and closes the message boxes the code opens.</summary>
-    Private Class Messages
-        Implements IDisposable
-        Public ReadOnly Texts As New List(Of String)
-        Private ReadOnly _timer As New Timer With {.Interval = 50}
-
-        Public Sub New()
-            AddHandler _timer.Tick, AddressOf Answer
-            _timer.Start()
-        End Sub
-
-        ''' <summary>Full name typed into a save dialog (then Save).</summary>
-        Public SaveAs As String = ""
-        Private _dialogSeen As Date = Date.MinValue
-
-        Private Sub Answer(ByVal sender As Object, ByVal e As EventArgs)
-            For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                If f.Modal AndAlso f.GetType().Name.Contains("MessageBox") Then
-                    Dim fld As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
-                    Texts.Add(If(fld Is Nothing, f.Text, CStr(fld.GetValue(f))))
-                    f.DialogResult = DialogResult.OK
-                ElseIf f.Modal AndAlso SaveAs <> "" Then
-                    ' Mono's file dialog is answered once its thumbnail thread has had time to
-                    ' finish: the name goes into its editable name box, then Save.
-                    If _dialogSeen = Date.MinValue Then _dialogSeen = Now
-                    If (Now - _dialogSeen).TotalMilliseconds < 1500 Then Continue For
-                    _dialogSeen = Date.MinValue
-                    Dim all As List(Of Control) = AllControls(f)
-                    all.OfType(Of ComboBox)().First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = SaveAs
-                    all.OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = "Save").PerformClick()
-                End If
-            Next
-        End Sub
-
-        Private Shared Function AllControls(ByVal c As Control) As List(Of Control)
-            Dim l As New List(Of Control)
-            For Each x As Control In c.Controls
-                l.Add(x)
-                l.AddRange(AllControls(x))
-            Next
-            Return l
-        End Function
-
-        Public Sub Dispose() Implements IDisposable.Dispose
-            _timer.Dispose()
-        End Sub
-    End Class
-
-    Private Shared Sub Invoke(ByVal target As Object, ByVal handler As String, ByVal ParamArray args() As Object)
-        Dim m As MethodInfo = target.GetType().GetMethod(handler, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic)
-        If args.Length = 0 Then args = New Object() {target, EventArgs.Empty}
-        m.Invoke(target, args)
-    End Sub
-
     Private Shared Function Field(Of T)(ByVal target As Object, ByVal name As String) As T
         Return DirectCast(target.GetType().GetField(name, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic).GetValue(target), T)
     End Function
@@ -139,7 +79,7 @@ Public Class PagesTests
 
     ''' <summary>The main window, as after login.</summary>
     Private Shared Function OpenMain() As Deskinchargeform
-        LoginAdmin()
+        Login()
         Dim f As Deskinchargeform = Galvevo.My.MyProject.Forms.Deskinchargeform
         f.Show()
         Application.DoEvents()
@@ -188,9 +128,7 @@ Public Class PagesTests
 
     <Fact>
     Public Sub Page_manager_without_the_centre_right_lists_the_users_own_centre()
-        Using l As New FrmLogin
-            Assert.Equal("", l.Login("priya", "priya"))
-        End Using
+        Login("priya")
         Dim pm As New frmpagemanager
         Try
             pm.Show()

@@ -15,38 +15,6 @@ Public Class PictureTests
         Watchdog.Start()
     End Sub
 
-    Private Shared Sub LoginAdmin()
-        Using l As New FrmLogin
-            Assert.Equal("", l.Login("admin", "admin"))
-        End Using
-    End Sub
-
-    ''' <summary>Records and closes the message boxes the code opens, on the test's own message loop.</summary>
-    Private Class Messages
-        Implements IDisposable
-        Public ReadOnly Texts As New List(Of String)
-        Private ReadOnly _timer As New Timer With {.Interval = 50}
-
-        Public Sub New()
-            AddHandler _timer.Tick, AddressOf Answer
-            _timer.Start()
-        End Sub
-
-        Private Sub Answer(ByVal sender As Object, ByVal e As EventArgs)
-            For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                If f.Modal AndAlso f.GetType().Name.Contains("MessageBox") Then
-                    Dim fld As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
-                    Texts.Add(If(fld Is Nothing, f.Text, CStr(fld.GetValue(f))))
-                    f.DialogResult = DialogResult.OK
-                End If
-            Next
-        End Sub
-
-        Public Sub Dispose() Implements IDisposable.Dispose
-            _timer.Dispose()
-        End Sub
-    End Class
-
     ''' <summary>
     ''' Answers the modal windows the code opens, on the test's own message loop: message boxes are
     ''' recorded and closed with Answer; the InputBox gets InputText and OK; a file dialog gets
@@ -77,22 +45,13 @@ Public Class PictureTests
                     If Not f.Modal Then Continue For
                     Dim fl As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
                     If f.GetType().Name.Contains("MessageBox") Then
-                        Dim fld As FieldInfo = f.GetType().GetField("msgbox_text", fl)
-                        Texts.Add(If(fld Is Nothing, f.Text, CStr(fld.GetValue(f))))
+                        Texts.Add(MessageText(f))
                         f.DialogResult = Answer
                     ElseIf f.GetType().Name = "DialogForm" Then
                         Dim owner As Object = f.GetType().GetField("owner", fl).GetValue(f)
                         If TypeOf owner Is FileDialog Then
-                            If _dialogSeen = Date.MinValue Then _dialogSeen = Now
-                            If (Now - _dialogSeen).TotalMilliseconds < 1500 Then Continue For
-                            _dialogSeen = Date.MinValue
-                            Dim fd As FileDialog = DirectCast(owner, FileDialog)
-                            If FileName = "" Then
-                                DirectCast(GetType(FileDialog).GetField("cancelButton", fl).GetValue(fd), Button).PerformClick()
-                            Else
-                                DirectCast(GetType(FileDialog).GetField("fileNameComboBox", fl).GetValue(fd), ComboBox).Text = FileName
-                                DirectCast(GetType(FileDialog).GetField("openSaveButton", fl).GetValue(fd), Button).PerformClick()
-                            End If
+                            If Not DialogStood(_dialogSeen) Then Continue For
+                            AnswerFile(DirectCast(owner, FileDialog), FileName)
                         ElseIf OnModal IsNot Nothing Then
                             OnModal(f)
                         End If
@@ -113,10 +72,6 @@ Public Class PictureTests
             _timer.Dispose()
         End Sub
     End Class
-
-    Private Shared Function Rows(ByVal sql As String, ByVal ParamArray values() As Object) As DataTable
-        Return Module1.conn.getqueryresult(sql, values).Tables(0)
-    End Function
 
     ''' <summary>The server file of a register path (as the forms open it).</summary>
     Private Shared Function ServerFile(ByVal registerPath As String) As String
@@ -154,7 +109,7 @@ Public Class PictureTests
 
     ''' <summary>The main window after login, switched to its picture view (Options "Photo Manager").</summary>
     Private Shared Function OpenPictureView() As Deskinchargeform
-        LoginAdmin()
+        Login()
         For Each r As DataRow In Rows("select filepath from photoinfo where photodate>=@p0", getfunction.fromdate()).Rows
             MakeFiles(r(0).ToString())
         Next
@@ -547,7 +502,7 @@ Public Class PictureTests
             End Using
             b.Save(file, ImageFormat.Jpeg)
         End Using
-        LoginAdmin()
+        Login()
         Module1.filenm = New String() {file}
         Dim f As frmpicinfo = Galvevo.My.MyProject.Forms.frmpicinfo
         Try
@@ -576,7 +531,7 @@ Public Class PictureTests
         Dim photo As String = NewPhoto("Scanned for a story")
         Module1.conn.getqueryresult("update photoinfo set toscanner='1', scanned='1' where filepath=@p0", photo)
         Module1.conn.getqueryresult("insert into storypictures (path, storycode, scan, deskcode, caption, col, currentdate) values (@p0, '', '1', '1', 'Scanned for a story', '2', now())", photo)
-        LoginAdmin()
+        Login()
         Dim story As String = "T-PIC-" & Guid.NewGuid().ToString("N").Substring(0, 8)
         Module1.storycode = story
         Dim a As Attachpicture = Galvevo.My.MyProject.Forms.Attachpicture
@@ -682,7 +637,7 @@ Public Class PictureTests
     Public Sub Photo_manager_prints_the_previewed_photo_with_its_caption()
         Using m As New Messages
         Dim photo As String = NewPhoto("Printed caption")
-        LoginAdmin()
+        Login()
         Dim f As frmImage = Galvevo.My.MyProject.Forms.frmImage
         Try
             f.Show()
@@ -724,7 +679,7 @@ Public Class PictureTests
     Public Sub Photo_manager_sends_the_ticked_photo_to_the_scanner()
         Using m As New Messages
         Dim photo As String = NewPhoto("Photo manager scanner photo")
-        LoginAdmin()
+        Login()
         Dim f As frmImage = Galvevo.My.MyProject.Forms.frmImage
         Try
             f.Show()
@@ -744,7 +699,7 @@ Public Class PictureTests
     Public Sub Photo_manager_transfer_moves_the_ticked_photo_and_refreshes_its_list()
         Using m As New Messages
         Dim photo As String = NewPhoto("Photo manager transfer photo")
-        LoginAdmin()
+        Login()
         Dim f As frmImage = Galvevo.My.MyProject.Forms.frmImage
         Try
             f.Show()
@@ -957,7 +912,7 @@ Public Class PictureTests
     End Function
 
     Private Shared Function OpenPhotoManager() As frmImage
-        LoginAdmin()
+        Login()
         Dim f As frmImage = Galvevo.My.MyProject.Forms.frmImage
         f.Show()
         Application.DoEvents()

@@ -16,9 +16,7 @@ Public Class RundownTests
 
     ' Logs in and opens a fresh console through the main window's RunDown menu.
     Private Shared Function OpenConsole() As frmtvad
-        Using l As New FrmLogin
-            Assert.Equal("", l.Login("admin", "admin"))
-        End Using
+        Login()
         Galvevo.My.MyProject.Forms.frmtvad = Nothing
         Dim d As Deskinchargeform = Galvevo.My.MyProject.Forms.Deskinchargeform
         Assert.True(d.RunDownToolStripMenuItem.Available)
@@ -35,8 +33,7 @@ Public Class RundownTests
         AddHandler t.Tick, Sub()
                                For Each f As Form In Application.OpenForms
                                    If f.GetType().Name = "MessageBoxForm" Then
-                                       Dim fi As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
-                                       msg = If(fi Is Nothing, f.Text, CStr(fi.GetValue(f)))
+                                       msg = MessageText(f)
                                        t.Stop()
                                        f.Close()
                                        Exit For

@@ -39,9 +39,7 @@ Public Class StartTests
 
     <Fact>
     Public Sub Main_window_lists_the_seeded_stories()
-        Using l As New FrmLogin
-            Assert.Equal("", l.Login("admin", "admin"))
-        End Using
+        Login()
         Dim f As Deskinchargeform = Galvevo.My.MyProject.Forms.Deskinchargeform
         f.Show()
         Application.DoEvents()

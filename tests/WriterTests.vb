@@ -34,7 +34,7 @@ Public Class WriterTests
             For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
                 If Not (f.Visible AndAlso f.Modal) Then Continue For
                 If f.GetType().Name = "MessageBoxForm" Then
-                    Texts.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
+                    Texts.Add(MessageText(f))
                     f.DialogResult = DialogResult.OK
                 ElseIf OnFile IsNot Nothing AndAlso f.GetType().Assembly Is GetType(FileDialog).Assembly Then
                     ' Mono's file dialog is answered once it has stood a while (see MediaTests).
@@ -69,22 +69,13 @@ Public Class WriterTests
         GetType(Button).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(b, New Object() {EventArgs.Empty})
     End Sub
 
-    ' Mono's file dialog d answered with the file name typed into its box, then Open/Save.
-    Private Shared Sub AnswerFile(ByVal d As FileDialog, ByVal name As String)
-        Dim fl As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
-        DirectCast(GetType(FileDialog).GetField("fileNameComboBox", fl).GetValue(d), ComboBox).Text = name
-        DirectCast(GetType(FileDialog).GetField("openSaveButton", fl).GetValue(d), Button).PerformClick()
-    End Sub
-
     Private Shared Sub Call_(ByVal o As Object, ByVal name As String, ByVal ParamArray args() As Object)
         o.GetType().GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(o, args)
     End Sub
 
     ' The Writer as the user opens it: login, the main window, File > Open File.
     Private Shared Function OpenWriter() As frmtestvb
-        Using l As New FrmLogin
-            Assert.Equal("", l.Login("admin", "admin"))
-        End Using
+        Login()
         Dim main As Deskinchargeform = Galvevo.My.MyProject.Forms.Deskinchargeform
         main.Show()
         Application.DoEvents()
