@@ -33,13 +33,7 @@ Public Class FrmNewStory
             End If
             Dim languagecode As String = CStr(cmblanguage.SelectedValue)
 
-            ' The story code as frmtoScanner makes it: C-centre-publication-employee-count-second.
-            Dim count As Integer = 0
-            Dim ds As DataSet = conn.getqueryresult("select ifnull(storycount,0) from centers where centercode=@p0", usercentercode)
-            If ds.Tables(0).Rows.Count > 0 Then count = CInt(ds.Tables(0).Rows(0).Item(0))
-            count += 1
-            conn.getqueryresult("update centers set storycount=@p0 where centercode=@p1", count, usercentercode)
-            Dim code As String = "C-" & usercentercode & "-" & publicationcode & "-" & Empcode & "-" & count & "-" & Now.Second
+            Dim code As String = NewStoryCode()
 
             conn.getqueryresult("insert into StoryInfo(StoryCode,Version,Heading,Comments,source,Status,AUTHOR,OWNER,Priority,sourcecode,styfile,NewStory,FilePath,Assigned,STORY,LanguageCode,DeskCode,textfile,COLS,tdate,Publicationcode,centercode,storydate,category) " &
                  "values(@p0,1,@p1,'','Center','New',@p2,@p2,@p3,@p4,@p5,'Y','','N','',@p6,@p7,'A',@p8,@p9,@p10,@p4,@p11,@p12)",

@@ -403,6 +403,31 @@ Module Module1
         Return sty.ToString().Replace("\Matter{", "\Matter{\l")
     End Function
 
+    ''' <summary>
+    ''' Creates the English spell checker that the editors' TSspellCheck_Click walks the story with:
+    ''' OpenOffice's checker, through its service manager, for US English.
+    ''' </summary>
+    Public Sub createspellchecker(ByRef manager As Object, ByRef checker As Object, ByRef locale As Object)
+        manager = CreateObject("com.sun.star.ServiceManager")
+        checker = manager.createInstance("com.sun.star.linguistic2.SpellChecker")
+        locale = manager.Bridge_GetStruct("com.sun.star.lang.Locale")
+        locale.Language = "en"
+        locale.Country = "US"
+    End Sub
+
+    ''' <summary>
+    ''' A new story code as frmtoScanner makes it: C-centre-publication-employee-count-second, the
+    ''' count being the centre's next storycount (New Story, the Writer's Submit).
+    ''' </summary>
+    Public Function NewStoryCode() As String
+        Dim count As Integer = 0
+        Dim ds As DataSet = conn.getqueryresult("select ifnull(storycount,0) from centers where centercode=@p0", usercentercode)
+        If ds.Tables(0).Rows.Count > 0 Then count = CInt(ds.Tables(0).Rows(0).Item(0))
+        count += 1
+        conn.getqueryresult("update centers set storycount=@p0 where centercode=@p1", count, usercentercode)
+        Return "C-" & usercentercode & "-" & publicationcode & "-" & Empcode & "-" & count & "-" & Now.Second
+    End Function
+
     ' Places a story version on a page of an edition (storypageassignmentdetails).
     Public Sub insquark(ByVal storycode As String, ByVal version As Integer, ByVal edsupcode As Object, ByVal priority As String, ByVal pageno As Integer, ByVal eduadd As String, ByVal grouptitle As String)
         conn.getqueryresult("insert into storypageassignmentdetails(storycode,versioncode,edsupcode,pageno,priority,eduadd,grouptitle,flow,storyflowtime) values(@p0,@p1,@p2,@p3,@p4,@p5,@p6,'Y',now())", storycode, version, CStr(edsupcode), CStr(pageno), priority, eduadd, grouptitle)

@@ -173,16 +173,4 @@ Partial Public Class editor
         End Try
     End Sub
 
-    ''' <summary>
-    ''' Creates the English spell checker that TSspellCheck_Click walks the story with: OpenOffice's
-    ''' checker, through its service manager, for US English.
-    ''' </summary>
-    Private Sub createspellchecker()
-        GetProcessServiceManager = CreateObject("com.sun.star.ServiceManager")
-        SpellChecker = GetProcessServiceManager.createInstance("com.sun.star.linguistic2.SpellChecker")
-        ObjectLocale = GetProcessServiceManager.Bridge_GetStruct("com.sun.star.lang.Locale")
-        ObjectLocale.Language = "en"
-        ObjectLocale.Country = "US"
-    End Sub
-
 End Class

@@ -24,7 +24,7 @@ Partial Public Class editor
             frmspellcheck.Show()
         Else
 
-            If SpellChecker Is Nothing Then createspellchecker()
+            If SpellChecker Is Nothing Then createspellchecker(GetProcessServiceManager, SpellChecker, ObjectLocale)
             ' setclosed is cleared here, so only a close during this run ends the loop at exit
             ' check below.
             setclosed = False

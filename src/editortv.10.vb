@@ -56,18 +56,6 @@ Partial Public Class editortv
     End Sub
 
     ''' <summary>
-    ''' Creates the English spell checker that TSspellCheck_Click walks the script with (as
-    ''' editor.createspellchecker): OpenOffice's checker, through its service manager, for US English.
-    ''' </summary>
-    Private Sub createspellchecker()
-        GetProcessServiceManager = CreateObject("com.sun.star.ServiceManager")
-        SpellChecker = GetProcessServiceManager.createInstance("com.sun.star.linguistic2.SpellChecker")
-        ObjectLocale = GetProcessServiceManager.Bridge_GetStruct("com.sun.star.lang.Locale")
-        ObjectLocale.Language = "en"
-        ObjectLocale.Country = "US"
-    End Sub
-
-    ''' <summary>
     ''' Category of the story, for a story opened without one chosen.
     ''' </summary>
     Private Sub fillcategory()

@@ -25,7 +25,7 @@ Partial Public Class editortv
                 Exit Sub
         End Select
 
-        If SpellChecker Is Nothing Then createspellchecker()
+        If SpellChecker Is Nothing Then createspellchecker(GetProcessServiceManager, SpellChecker, ObjectLocale)
         setclosed = False
 
         ' The box stays disabled during the walk so the user cannot move the selection it relies

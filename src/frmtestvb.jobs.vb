@@ -44,18 +44,13 @@ Partial Friend Class frmtestvb
 
     ''' <summary>
     ''' Submit: the story goes to the desk as a storyinfo row with status 'Submit' (the STY text,
-    ''' the first heading, the parameters of frmSaveParam). A new story gets its code as
-    ''' FrmNewStory makes it; a story already submitted gets its next version.
+    ''' the first heading, the parameters of frmSaveParam). A new story gets its code from
+    ''' NewStoryCode; a story already submitted gets its next version.
     ''' </summary>
     Private Sub SubmitSTY(ByVal sty As String)
         Dim version As Integer = 1
         If StoryCode = "" Then
-            Dim count As Integer = 0
-            Dim ds As DataSet = conn.getqueryresult("select ifnull(storycount,0) from centers where centercode=@p0", usercentercode)
-            If ds.Tables(0).Rows.Count > 0 Then count = CInt(ds.Tables(0).Rows(0).Item(0))
-            count += 1
-            conn.getqueryresult("update centers set storycount=@p0 where centercode=@p1", count, usercentercode)
-            StoryCode = "C-" & usercentercode & "-" & publicationcode & "-" & Empcode & "-" & count & "-" & Now.Second
+            StoryCode = NewStoryCode()
             conn.getqueryresult("insert into wordcount(storycode,wordcount) values(@p0,@p1)", StoryCode, Val(txtWords.Text))
         Else
             version = CInt(conn.getqueryresult("select ifnull(max(version),0)+1 from storyinfo where storycode=@p0", StoryCode).Tables(0).Rows(0).Item(0))
