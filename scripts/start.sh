@@ -5,6 +5,8 @@ cd "$(dirname "$0")/.."
 dotnet build src/Galvevo.vbproj -v q -nologo
 scripts/db.sh start
 cd src/bin/Debug/net48
+# No crash report: a crash as Mono exits ends the program instead of holding it.
+export MONO_DEBUG=no-gdb-backtrace
 if [ -n "${DISPLAY:-}" ]; then
   MONO_IOMAP=all exec mono Galvevo.exe
 else

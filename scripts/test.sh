@@ -12,7 +12,8 @@ runner=$out/xunit.console.exe
 # No app domain (Mono's domain unload runs WinForms finalizers that hang), so the runner reads the tests' settings.
 cp "$out/Galvevo.Tests.dll.config" "$runner.config"
 rm -f .run/tests.xml
-timeout 1800 env MONO_IOMAP=all xvfb-run -a -s "-screen 0 1280x1024x24" \
+# MONO_DEBUG: no crash report, so a crash as Mono exits ends the run instead of holding it.
+timeout -k 30 1800 env MONO_IOMAP=all MONO_DEBUG=no-gdb-backtrace xvfb-run -a -s "-screen 0 1280x1024x24" \
   mono "$runner" "$out/Galvevo.Tests.dll" -noshadow -noappdomain -parallel none -xml .run/tests.xml
 # The verdict is the runner's report: Mono may still crash in GDI+ finalizers as the process exits.
 python3 - <<'PY'
