@@ -47,11 +47,9 @@ Partial Public Class Deskinchargeform
                     Dim versionform As New versiondetails
                     Dim displayname As String
                     With versionform
-                        ' lstversionhistory1 gets one storycode per version row. lstversionhistory
-                        ' gets the descriptive lines, which can be several per version.
+                        ' lstversionhistory gets the descriptive lines, which can be several per
+                        ' version. lstversionhistory1 gets "storycode~version" once per line.
                         For i = 0 To ds.Tables(0).Rows.Count - 1
-                            .lstversionhistory1.Items.Add(ds.Tables(0).Rows(i).ItemArray(0).ToString)
-
                             If (ds.Tables(0).Rows(i).Item("Version").ToString = 1) And (Trim(ds.Tables(0).Rows(i).Item("Author").ToString) <> "") And Trim(ds.Tables(0).Rows(i).Item("Sourcecode").ToString) Then
                                 sql = "select displayname from employee where employeecode='" & Replace(Trim(ds.Tables(0).Rows(i).Item("Author").ToString), "'", "''") & "'"
                                 ds1 = conn.getqueryresult(sql)
@@ -127,7 +125,7 @@ Partial Public Class Deskinchargeform
 
                             End If
 
-                            name = name & " DATETIME :  " & ds.Tables(0).Rows(i).Item("Storycode").ToString
+                            name = name & " DATETIME :  " & ds.Tables(0).Rows(i).Item("storydate").ToString
                             name = name & " STATUS :  " & ds.Tables(0).Rows(i).Item("Status").ToString
 
 
@@ -170,6 +168,9 @@ Partial Public Class Deskinchargeform
                             ' missed leaves no blank entry.
                             If Not name = "" Then .lstversionhistory.Items.Add(name)
                             name = ""
+                            Do While .lstversionhistory1.Items.Count < .lstversionhistory.Items.Count
+                                .lstversionhistory1.Items.Add(ds.Tables(0).Rows(i).Item("storycode").ToString & "~" & ds.Tables(0).Rows(i).Item("version").ToString)
+                            Loop
                         Next
                         versionform.Show()
                     End With
@@ -202,7 +203,6 @@ Partial Public Class Deskinchargeform
                                 End If
                                 For i = 0 To ds123.Tables(0).Rows.Count - 1
                                     name = ""
-                                    .lstversionhistory1.Items.Add(ds123.Tables(0).Rows(i).Item("storycode").ToString)
 
                                     If (ds.Tables(0).Rows(k).Item("Version").ToString = 1) And (Trim(ds.Tables(0).Rows(k).Item("Author").ToString) <> "") And Trim(ds.Tables(0).Rows(k).Item("Sourcecode").ToString) Then
                                         sql = "select displayname from employee where employeecode='" & Replace(Trim(ds.Tables(0).Rows(k).Item("Author").ToString), "'", "''") & "'"
@@ -368,6 +368,9 @@ Partial Public Class Deskinchargeform
 
                                     If Not name = "" Then .lstversionhistory.Items.Add(name)
                                     name = ""
+                                    Do While .lstversionhistory1.Items.Count < .lstversionhistory.Items.Count
+                                        .lstversionhistory1.Items.Add(ds123.Tables(0).Rows(i).Item("storycode").ToString & "~" & ds123.Tables(0).Rows(i).Item("version").ToString)
+                                    Loop
                                 Next
                             Else
                                 Exit Do

@@ -366,9 +366,10 @@ Module Module1
 
     ' Story text stored in storyinfo.styfile: %StoryInfo, %StoryFormat, one %HeadlineN block per
     ' heading, %Bodytext with the matter and the position lists (read back by OpenSTYFile and
-    ' functionclass.GetMetaData).
-    Public Function Savestyfile(ByVal storycode As String, ByVal author As String, ByVal headings As String, ByVal story As String, ByVal version As Integer, ByVal cols As Object, ByVal owner As String, ByVal words As Object, ByVal chars As Integer, ByVal storydate As String, ByVal source As String, ByVal depth As String, ByVal lines As Object, ByVal extra As String) As String
-        Return StyText(storycode, author, headings, story, version, cols, owner, words, chars, storydate, source, "", "", "", depth, lines, "")
+    ' functionclass.GetMetaData). The Writer passes the keywords, references, priority and categories
+    ' of frmSaveParam; without them they are empty, Low and Module1's Categoryc/SubCategoryc.
+    Public Function Savestyfile(ByVal storycode As String, ByVal author As String, ByVal headings As String, ByVal story As String, ByVal version As Integer, ByVal cols As Object, ByVal owner As String, ByVal words As Object, ByVal chars As Integer, ByVal storydate As String, ByVal source As String, ByVal depth As String, ByVal lines As Object, ByVal extra As String, Optional ByVal keywords As String = "", Optional ByVal refs As String = "", Optional ByVal priority As String = "Low", Optional ByVal cats As String = Nothing, Optional ByVal subcats As String = Nothing) As String
+        Return StyText(storycode, author, headings, story, version, cols, owner, words, chars, storydate, source, "", "", "", depth, lines, "", keywords, refs, priority, cats, subcats)
     End Function
 
     Public Function Savestyfile_New(ByVal storycode As String, ByVal author As String, ByVal headings As String, ByVal story As String, ByVal version As Integer, ByVal cols As Object, ByVal owner As String, ByVal words As Object, ByVal chars As Integer, ByVal storydate As String, ByVal source As String, ByVal subhead As String, ByVal intro As String, ByVal comment As String, ByVal depth As String, ByVal lines As Integer) As String
@@ -381,12 +382,12 @@ Module Module1
         Return StyText(storycode, author, headings, story, version, cols, owner, words, chars, storydate, source, subhead, intro, comment, depth, lines, tv)
     End Function
 
-    Private Function StyText(ByVal storycode As String, ByVal author As String, ByVal headings As String, ByVal story As String, ByVal version As Integer, ByVal cols As Object, ByVal owner As String, ByVal words As Object, ByVal chars As Integer, ByVal storydate As String, ByVal source As String, ByVal subhead As String, ByVal intro As String, ByVal comment As String, ByVal depth As String, ByVal lines As Object, ByVal tv As String) As String
+    Private Function StyText(ByVal storycode As String, ByVal author As String, ByVal headings As String, ByVal story As String, ByVal version As Integer, ByVal cols As Object, ByVal owner As String, ByVal words As Object, ByVal chars As Integer, ByVal storydate As String, ByVal source As String, ByVal subhead As String, ByVal intro As String, ByVal comment As String, ByVal depth As String, ByVal lines As Object, ByVal tv As String, Optional ByVal keywords As String = "", Optional ByVal refs As String = "", Optional ByVal priority As String = "Low", Optional ByVal cats As String = Nothing, Optional ByVal subcats As String = Nothing) As String
         Dim nl As String = vbCrLf
         Dim heads As Integer = If(subhead <> "", 2, 1)
         Dim sty As New System.Text.StringBuilder
         sty.Append("%StoryInfo" & nl)
-        sty.Append("\StoryCode{" & storycode & "}\Author{" & author & "}\Owner{" & owner & "}\Version{" & version & "}\Source{" & source & "}\KeyWords{}\Refrences{}\Priority{Low}\Categories{" & Categoryc & "}\SubCategories{" & SubCategoryc & "}\Center{" & usercentercode & "}\DateOfArrival{" & storydate & "}" & nl)
+        sty.Append("\StoryCode{" & storycode & "}\Author{" & author & "}\Owner{" & owner & "}\Version{" & version & "}\Source{" & source & "}\KeyWords{" & keywords & "}\Refrences{" & refs & "}\Priority{" & priority & "}\Categories{" & If(cats, Categoryc) & "}\SubCategories{" & If(subcats, SubCategoryc) & "}\Center{" & usercentercode & "}\DateOfArrival{" & storydate & "}" & nl)
         sty.Append("%StoryFormat" & nl)
         sty.Append("\Template{0}\columns{" & cols & "}\LinesPerColumn{" & lines & "}\Depth{" & depth & "}\Headlines{" & heads & "}" & nl)
         sty.Append("%Headline1" & nl & "\Template{1}\lines{1}\Matter{" & headings & "}EndOfMatter" & nl)

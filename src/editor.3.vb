@@ -36,9 +36,9 @@ Partial Public Class editor
             ' This is read after the caret was set to 0, so the caret always returns to the start
             ' of the story.
             Dim oldstart As Long = txtstory.SelectionStart
-            ' The ignore list is reset on every run. While it holds only the single initial
-            ' element, the lookup below is skipped.
-            ReDim ignorearr(0)
+            ' The ignore list is reset on every run to one empty entry (slot 0), which Ignore All
+            ' adds after. While it holds only that entry, the lookup below is skipped.
+            ignorearr = New String() {""}
             Dim rt As Long
             Dim mychar As String
             Dim prevstart As Long

@@ -12,8 +12,9 @@ Partial Public Class editortv
         Try
             arrtext = Split(Replace(Replace(Replace(Replace(Replace(Replace(txtstory.Text.Substring(0, txtstory.SelectionStart), vbCrLf, " "), vbCr, " "), vbLf, " "), "    ", " "), "   ", " "), "  ", " "), " ")
             arrfulltext = Split(Replace(Replace(Replace(Replace(Replace(Replace(txtstory.Text, vbCrLf, " "), vbCr, " "), vbLf, " "), "    ", " "), "   ", " "), "  ", " "), " ")
-            totalpage = UBound(arrfulltext, 1)
-            wordtool.Text = "Words{" & UBound(arrtext, 1) & "/" & totalpage & "} "
+            ' The count is the number of non-empty parts, as in editor.words.
+            totalpage = arrfulltext.Count(Function(w) w <> "")
+            wordtool.Text = "Words{" & arrtext.Count(Function(w) w <> "") & "/" & totalpage & "} "
             chartool.Text = " Total Char {" & txtstory.TextLength & "}    "
             linestool.Text = "Total Paragraph {" & txtstory.Lines.Length & "}     "
         Catch ex As Exception

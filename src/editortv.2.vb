@@ -35,8 +35,9 @@ Partial Public Class editortv
         ' The caret was just set to 0, so the walk finishes with the caret at the start of the
         ' story.
         Dim currpos As Long = txtstory.SelectionStart
-        ' The ignore list is reset on every run.
-        ReDim ignorearr(0)
+        ' The ignore list is reset on every run to one empty entry (slot 0), which Ignore All
+        ' adds after.
+        ignorearr = New String() {""}
         Dim endpoint As Long
         ' InStrRev positions never exceed TextLength, so endpoint always ends up as TextLength.
         endpoint = InStrRev(txtstory.Text, vbLf)
@@ -127,7 +128,7 @@ Partial Public Class editortv
                         If isValid = False Then
                             dchange = False
                             dchange1 = ""
-                            ' Slot 0 of ignorearr comes from the ReDim above, so the list is only
+                            ' Slot 0 of ignorearr is the empty entry set above, so the list is only
                             ' searched once it has grown past one slot. The match ignores case.
                             If UBound(ignorearr) > 0 Then
                                 For count As Long = 0 To UBound(ignorearr)

@@ -53,7 +53,7 @@ Partial Public Class editortv
                 If rsstory.Tables(0).Rows(0).Item("story").ToString <> "" Then
                     Dim STR1 As String
                     STR1 = txtstory.Text
-                    Dim wordn As Integer = UBound(Split(Replace(Replace(Replace(news_text, vbCrLf, " "), vbTab, " "), "  ", " "), " "))
+                    Dim wordn As Integer = Split(Replace(Replace(Replace(news_text, vbCrLf, " "), vbLf, " "), vbTab, " "), " ").Count(Function(w) w <> "")
                     conn.executenonquery1("delete from wordcount where storycode='" & storycodesql & "'")
                     conn.executenonquery1("delete from durationcount where storycode='" & storycodesql & "'")
                     Dim keepstime As String = geteditorduration(CStr(wordn), Empcode)

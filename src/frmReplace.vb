@@ -4,8 +4,10 @@
 ''' </summary>
 Public Class frmReplace
 
-    ' The story box of the editor that opened the form.
+    ' The story box of the editor that opened the form: the TV editor's when it is the active
+    ' editor window (both editors may be open), else the story editor's.
     Private Function target() As RichTextBox
+        If edittv IsNot Nothing AndAlso Not edittv.IsDisposed AndAlso MDIEDITOR.ActiveMdiChild Is edittv Then Return edittv.txtstory
         If edit IsNot Nothing AndAlso Not edit.IsDisposed Then Return edit.txtstory
         If edittv IsNot Nothing AndAlso Not edittv.IsDisposed Then Return edittv.txtstory
         Return Nothing

@@ -326,6 +326,11 @@ Public Class frmpagepreview
             Dim pgstr, nsource, nstr() As String
             Dim pgyp As Integer = 14
             Dim str As String
+            ' The previous date's or edition's thumbnails go; pbbg (the selection mark) is hidden.
+            For Each c As Control In Panelpage.Controls.Cast(Of Control)().Where(Function(x) x IsNot pbbg).ToList()
+                c.Dispose()
+            Next
+            pbbg.Visible = False
             query = "select editioncode from editions where description ='" & Replace(cmbedition.Text, "'", "''") & "' and centercode='" & usercentercode & "' and publicationcode='" & publicationcode & "'"
             dss = conn.getqueryresult(query)
             ' Uses the first matching edition; with no match, Rows(0) raises and the catch below

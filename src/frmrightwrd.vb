@@ -152,10 +152,10 @@ Public Class frmrightwrd
                 For ts = 0 To chklstcen.CheckedItems.Count - 1
                     qry = "SELECT DISTINCT [centercode] FROM [centers] where description='" + SqlText(chklstcen.CheckedItems.Item(ts).ToString) + "'"
                     ds = conn.getqueryresult(qry)
-                    Dim str As String = "Select * from tbl_uni_referredword where centercode='" & SqlText(ds.Tables(0).Rows(0).Item(0).ToString) & "' and referredword=N'" + SqlText(txtdefwrd.Text) + "' and word=N'" + SqlText(txtwrd.Text) + "'"
+                    Dim str As String = "Select * from tbl_uni_referredword where centercode='" & SqlText(ds.Tables(0).Rows(0).Item(0).ToString) & "' and word=N'" + SqlText(txtwrd.Text) + "'"
                     Dim ds2 As DataSet = conn.getqueryresult(str)
-                    ' With ediflag 1, a center that already has a matching row is updated and any
-                    ' other center gets a fresh row.
+                    ' With ediflag 1, a center that already has a row for the word gets its
+                    ' referred word updated and any other center gets a fresh row.
                     If ds2.Tables(0).Rows.Count > 0 Then
                         qrystr = "update tbl_uni_referredword set referredword=N'" + SqlText(txtdefwrd.Text) + "' where centercode='" & SqlText(ds.Tables(0).Rows(0).Item(0).ToString) & "' and word=N'" & SqlText(txtwrd.Text) & "'"
                         ds1 = conn.executenonquery1(qrystr)

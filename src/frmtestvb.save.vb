@@ -4,7 +4,8 @@ Partial Friend Class frmtestvb
     ''' <summary>
     ''' Writes the story into SavedSTYString in the STY layout that OpenSTYFile reads back. Runs
     ''' after BoldSave, which has filled this form's matter and position lists; Module1's
-    ''' Savestyfile writes the position lists from Module1's copies, so they are handed over first.
+    ''' Savestyfile writes the position lists from Module1's copies, so they are handed over first;
+    ''' the parameters of frmSaveParam are passed to it.
     ''' </summary>
     Private Sub SaveFile()
         Module1.BoldPosString = BoldPosString
@@ -12,7 +13,7 @@ Partial Friend Class frmtestvb
         Module1.subPosString = subPosString
         Module1.supPosString = supPosString
         Module1.RomePosString = RomePosString
-        SavedSTYString = Savestyfile(StoryCode, Author, GetALLHeadings(), RichMatterWithBoldTags, Val(Version), txtCols.Text, Author, txtWords.Text, Len(text1.Text), DateOfArrival, Source, txtdepth.Text, text1.Lines.Length, "0")
+        SavedSTYString = Savestyfile(StoryCode, Author, GetALLHeadings(), RichMatterWithBoldTags, Val(Version), txtCols.Text, Author, txtWords.Text, Len(text1.Text), DateOfArrival, Source, txtdepth.Text, text1.Lines.Length, "0", KeywordsVal, RefrencesVal, PriorityVal, CategoryVal, SubcatVal)
     End Sub
 
 End Class

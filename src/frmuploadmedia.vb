@@ -49,15 +49,16 @@ Public Class frmuploadmedia
             ' here.
             Dim path As String = sPath.Replace("\ORIGNAL", "\MEDIA")
 
-            ' Quotes are doubled so the text stays inside the SQL literal.
-            Dim getexistsql As String = "select mediadate from mediainfo where Filepath='" & Replace(lblfilename.Text, "'", "''") & "'"
+            ' The path Save stores for this file today (txtfilepath below). Quotes are doubled so
+            ' the text stays inside the SQL literal.
+            Dim getexistsql As String = "select mediadate from mediainfo where Filepath='" & Replace(sPath & "\" & System.DateTime.Now.ToString("ddMMyy") & "\Media\" & txtfilename.Text, "'", "''") & "'"
             Try
                 Dim db As New DataSet
                 db = conn.getqueryresult(getexistsql)
                 ' A matching row ends the upload before any ffmpeg run or copy, but today's
                 ' folders have already been created above.
                 If db.Tables(0).Rows.Count > 0 Then
-                    MsgBox("The file " & Replace(lblfilename.Text, "'", "''") & " had been archived on " & db.Tables(0).Rows(0).ItemArray(0).ToString)
+                    MsgBox("The file " & txtfilename.Text & " had been archived on " & db.Tables(0).Rows(0).ItemArray(0).ToString)
                     Me.Close()
                     Exit Function
                 End If

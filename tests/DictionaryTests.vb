@@ -449,14 +449,16 @@ Public Class DictionaryTests
                 Assert.Equal("कमीशन", Rows("select referredword from tbl_uni_referredword where word='आयोग' and centercode='1'").Rows(0)(0).ToString)
                 Assert.Equal(1, Rows("select * from tbl_wordadd_log where word='कमीशन' and typeofmodification='Ref'").Rows.Count)
 
-                ' Edit: the shown pair of a checked centre is updated, not added again.
+                ' Edit: the word of a checked centre gets the new referred word, not a second row.
                 f.btnedit.PerformClick()
                 f.txtwrd.Text = "आयोग"
-                f.txtdefwrd.Text = "कमीशन"
+                f.txtdefwrd.Text = "कमिश्नरी"
                 f.chkcen.Checked = True
                 f.btnsave.PerformClick()
                 Assert.Equal("Updation Successfully", b.Last)
-                Assert.Equal(1, Rows("select * from tbl_uni_referredword where word='आयोग'").Rows.Count)
+                Dim t As DataTable = Rows("select referredword from tbl_uni_referredword where word='आयोग'")
+                Assert.Equal(1, t.Rows.Count)
+                Assert.Equal("कमिश्नरी", t.Rows(0)(0).ToString)
 
                 ' Cancel lists every centre.
                 f.btncan.PerformClick()
@@ -464,7 +466,7 @@ Public Class DictionaryTests
             End Using
         Finally
             Rows("delete from tbl_uni_referredword where word='आयोग'")
-            Rows("delete from tbl_wordadd_log where word='कमीशन'")
+            Rows("delete from tbl_wordadd_log where word in ('कमीशन','कमिश्नरी')")
         End Try
     End Sub
 

@@ -260,6 +260,29 @@ Public Class EditorTests
     End Sub
 
     <Fact>
+    Public Sub English_spell_check_ignore_all_skips_the_word_and_stops_at_the_next()
+        Reset("C-1-8801", 1, "N")
+        Try
+            Dim ed As editor = OpenStory("C-1-8801", "Story Assigner")
+            ed.txtstory.Text = "The councl met and the councl agreed with the mayr today."
+            Dim asked As New List(Of String)
+            Using m As New Modals
+                m.OnForm = Sub(f As Form)
+                               Dim s As frmspellnew = DirectCast(f, frmspellnew)
+                               asked.Add(s.txtword.Text)
+                               s.btnIgnoreAll.PerformClick()
+                           End Sub
+                ed.TSspellCheck.PerformClick()
+            End Using
+            Assert.Equal({"councl", "mayr"}, asked)
+            Assert.True(ed.txtstory.Enabled)
+        Finally
+            CloseAll()
+            Reset("C-1-8801", 1, "N")
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub Spell_check_of_an_empty_story_gives_a_message()
         Reset("C-1-8801", 1, "N")
         Try

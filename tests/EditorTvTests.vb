@@ -272,6 +272,22 @@ Public Class EditorTvTests
     End Sub
 
     <Fact>
+    Public Sub The_word_count_is_shown_and_saved_with_the_script()
+        Dim ed As editortv = OpenScript("C-1-7911")
+        Try
+            ed.txtstory.Text = "one two" & vbLf & "three"
+            Assert.EndsWith("/3} ", ed.wordtool.Text)
+            Using d As New Dialogs()
+                ed.cmdsave.PerformClick()
+                Assert.Empty(d.Texts)
+            End Using
+            Assert.Equal("3", Cell("select wordcount from wordcount where storycode='C-1-7911'"))
+        Finally
+            CloseScript(ed)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub Submitting_saves_and_hands_the_script_to_the_submit_window()
         Dim ed As editortv = OpenScript("C-1-7911")
         Dim s As Submittv = Galvevo.My.MyProject.Forms.Submittv
@@ -403,6 +419,27 @@ Public Class EditorTvTests
             End Using
             Assert.Equal(New String() {"frist"}, asked.ToArray)
             Assert.Equal("The metro ran its first trial on Tuesday.", ed.txtstory.Text)
+            Assert.True(ed.txtstory.Enabled)
+        Finally
+            CloseScript(ed)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub English_spell_check_ignore_all_skips_the_word_and_stops_at_the_next()
+        Dim ed As editortv = OpenScript("C-1-7911")
+        Try
+            ed.txtstory.Text = "The frist trial and the frist run went well for the mayr today."
+            Dim asked As New List(Of String)
+            Using d As New Dialogs() With {.OnForm = Sub(f As Form)
+                                                          Dim s As frmspellnew = DirectCast(f, frmspellnew)
+                                                          asked.Add(s.txtword.Text)
+                                                          s.btnIgnoreAll.PerformClick()
+                                                      End Sub}
+                ed.TSspellCheck.PerformClick()
+                Assert.Empty(d.Texts)
+            End Using
+            Assert.Equal(New String() {"frist", "mayr"}, asked.ToArray)
             Assert.True(ed.txtstory.Enabled)
         Finally
             CloseScript(ed)
@@ -543,6 +580,39 @@ Public Class EditorTvTests
             ed.ComboBox2.Text = "tram"
             Invoke(ed, "Button_Click", EventArgs.Empty)
             Assert.StartsWith("The tram ran its first trial", ed.txtstory.Text)
+        Finally
+            CloseScript(ed)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Replace_from_the_script_changes_the_script_and_not_an_open_story()
+        Login()
+        Module1.edit = Nothing
+        Module1.cavarcode = "Str_Ass"
+        Module1.storycode = "C-1-3501"
+        Galvevo.My.MyProject.Forms.Deskinchargeform.showeditor("C-1-3501")
+        Dim story As editor = Module1.edit
+        Dim until As Date = Now.AddSeconds(10)
+        Do While story.Timer2.Enabled And Now < until
+            Application.DoEvents()
+        Loop
+        Dim ed As editortv = OpenScript("C-1-7911")
+        Try
+            Dim before As String = story.txtstory.Text
+            Assert.StartsWith("The state budget", before)
+            ed.txtstory.Text = "The metro ran. The metro stopped."
+            ed.ReplaceToolStripMenuItem.PerformClick()
+            Dim r As frmReplace = Galvevo.My.MyProject.Forms.frmReplace
+            r.txtFind.Text = "The"
+            r.txtReplace.Text = "A"
+            Using d As New Dialogs()
+                r.btnReplaceAll.PerformClick()
+                Assert.Equal(New String() {"2 occurrence(s) replaced"}, d.Texts.ToArray)
+            End Using
+            r.Close()
+            Assert.Equal("A metro ran. A metro stopped.", ed.txtstory.Text)
+            Assert.Equal(before, story.txtstory.Text)
         Finally
             CloseScript(ed)
         End Try

@@ -477,6 +477,28 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
+    Public Sub Version_details_dates_each_version_and_a_double_clicked_line_opens_its_version()
+        Dim f As Deskinchargeform = Open()
+        Try
+            RightClick(f, "C-1-2348")
+            Run(f, "VersionDetailsToolStripMenuItem_Click")
+            Dim vd As versiondetails = Application.OpenForms.OfType(Of versiondetails)().Last()
+            Dim lines As List(Of String) = vd.lstversionhistory.Items.Cast(Of Object).Select(Function(o) o.ToString).ToList()
+            Dim edited As Integer = lines.FindIndex(Function(l) l.Contains("EDITED BY"))
+            Assert.Contains(" DATETIME :  " & Rows("select storydate from storyinfo where storycode='C-1-2348' and version=2").Rows(0)(0).ToString & " ", lines(edited))
+            vd.lstversionhistory.SelectedIndex = edited
+            Invoke(vd, "lstversionhistory_MouseDoubleClick", vd.lstversionhistory, New MouseEventArgs(MouseButtons.Left, 2, 5, 5, 0))
+            Dim vc As versioncontrol = Application.OpenForms.OfType(Of versioncontrol)().Last()
+            Assert.Equal("C-1-2348", vc.txtstorycode.Text)
+            Assert.Equal("2", vc.comversion.Text)
+            vc.Close()
+            vd.Close()
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub Recover_brings_a_deleted_story_back()
         Dim f As Deskinchargeform = Open()
         Try

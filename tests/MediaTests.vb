@@ -350,7 +350,7 @@ Public Class MediaTests
     ' ---------------------------------------------------------------- frmuploadmedia
 
     <Fact>
-    Public Sub Media_upload_probes_stages_and_saves_the_file()
+    Public Sub Media_upload_probes_stages_and_saves_the_file_and_refuses_it_a_second_time()
         Dim name As String = "clip" & Guid.NewGuid().ToString("N").Substring(0, 8) & ".mpg"
         Dim clip As String = MakeClip(name, 2)
         Dim day As String = Date.Now.ToString("ddMMyy")
@@ -382,6 +382,18 @@ Public Class MediaTests
         Dim t As DataTable = Rows("select filename,filetype,screenrate,status,caption,deskcode from mediainfo where filepath=@p0", "GALVEVO\VIDEO\" & day & "\Media\" & name)
         Assert.Equal(1, t.Rows.Count)
         Assert.Equal(New Object() {name, "Audio/Video", " 320x240", "New", "Test clip", "1"}, t.Rows(0).ItemArray)
+        ' The same clip again: the upload says when it was archived and closes.
+        Using d As New Dialogs
+            Dim again As New frmuploadmedia
+            again.Show()
+            d.FileDialog = again.OpenFileDialog1
+            d.FileToOpen = clip
+            again.cmdbrowse.PerformClick()
+            Assert.Single(d.Messages)
+            Assert.StartsWith("The file " & name & " had been archived on ", d.Messages(0))
+            Assert.True(again.IsDisposed)
+        End Using
+        Assert.Equal(1, Rows("select * from mediainfo where filename=@p0", name).Rows.Count)
     End Sub
 
     <Fact>

@@ -369,6 +369,33 @@ Public Class PagesTests
     End Sub
 
     <Fact>
+    Public Sub Page_preview_shows_only_the_thumbnails_of_the_chosen_date()
+        MakeImage("server/GALVEVO/PAGES/CTY0110.jpg", Color.SteelBlue)
+        Dim f As Deskinchargeform = OpenMain()
+        Dim pp As frmpagepreview = Nothing
+        Using m As New Messages
+            Try
+                f.btnpageprogress.PerformClick()
+                pp = Galvevo.My.MyProject.Forms.frmpagepreview
+                pp.cmbcenter.SelectedIndex = 0
+                pp.dtpeddate.Value = Today
+                pp.cmbedition.SelectedIndex = 0
+                pp.Btngo.PerformClick()
+                Dim thumbs As Func(Of Integer) = Function() pp.Panelpage.Controls.OfType(Of PictureBox)().Count(Function(p) p.Name.StartsWith("picturebox0"))
+                Assert.Equal(1, thumbs())
+                ' A date without previews shows none; back on today, page 1 is there once.
+                pp.dtpeddate.Value = Today.AddDays(-3)
+                Assert.Equal(0, thumbs())
+                pp.dtpeddate.Value = Today
+                Assert.Equal(1, thumbs())
+                Assert.Empty(m.Texts)
+            Finally
+                CloseAll(pp, f)
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub Page_preview_zooms_and_drags_the_page_and_resets_it()
         Dim f As Deskinchargeform = OpenMain()
         Dim pp As frmpagepreview = Nothing

@@ -153,6 +153,7 @@ Public Class WriterTests
                                p.lstCategory.SelectedItem = "City"
                                p.txtSlug.Text = "writer-test-metro"
                                p.txtKeywords.Text = "metro"
+                               p.cmbPriority.Text = "High"
                                p.cmdSave.PerformClick()
                            End Sub
                 w.cmdsave1.PerformClick()
@@ -164,6 +165,7 @@ Public Class WriterTests
                 Dim sty As String = File.ReadAllText(f)
                 Assert.Contains("Metro line opens", sty)
                 Assert.Contains("The first trains ran", sty)
+                Assert.Contains("\KeyWords{metro}\Refrences{}\Priority{High}\Categories{City}", sty)
                 File.Delete(f)
             Finally
                 CloseWriter()
@@ -193,6 +195,30 @@ Public Class WriterTests
                 Assert.Contains("flood", suggested)
                 Assert.Contains("Spell check complete", m.Texts)
                 Assert.True(w.Enabled)
+            Finally
+                CloseWriter()
+            End Try
+        End Using
+    End Sub
+    <Fact>
+    Public Sub Spell_check_ignore_all_skips_the_word_and_stops_at_the_next()
+        Using m As New Modals
+            Dim w As frmtestvb = OpenWriter()
+            Try
+                w.text1.Enabled = True
+                w.text1.Text = "the rivr rivr citty"
+                Dim words As New List(Of String)
+                m.OnForm = Sub(dlg)
+                               Dim c As frmCheck = DirectCast(dlg, frmCheck)
+                               words.Add(w.text1.SelectedText)
+                               c.BeginInvoke(New Action(Sub()
+                                                            Press(c.cmdIgnoreAll)
+                                                            words.Add(w.text1.SelectedText)
+                                                            Press(c.cmdClose)
+                                                        End Sub))
+                           End Sub
+                w.cmdOnRequest.PerformClick()
+                Assert.True(words.SequenceEqual({"rivr", "citty"}), String.Join("|", words) & "|" & String.Join("|", m.Texts))
             Finally
                 CloseWriter()
             End Try
