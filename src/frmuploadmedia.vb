@@ -23,27 +23,27 @@ Public Class frmuploadmedia
             Dim thumpath As String = configurationAppSettings.GetValue("Video_ThumbPath", GetType(System.String))
 
             '2nd
-            If (Not System.IO.Directory.Exists(changepath.pathchnage(changepath.Add_ServerName(sPath) & "\" & System.DateTime.Now.ToString("ddMMyy")))) Then
-                System.IO.Directory.CreateDirectory(changepath.pathchnage(changepath.Add_ServerName(sPath) & "\" & System.DateTime.Now.ToString("ddMMyy")))
+            If (Not System.IO.Directory.Exists(changepath.Add_ServerName(sPath) & "\" & System.DateTime.Now.ToString("ddMMyy"))) Then
+                System.IO.Directory.CreateDirectory(changepath.Add_ServerName(sPath) & "\" & System.DateTime.Now.ToString("ddMMyy"))
             End If
             '3rd
-            If (Not System.IO.Directory.Exists(changepath.pathchnage(changepath.Add_ServerName(sPath) & "\" & System.DateTime.Now.ToString("ddMMyy") & _
-                     "\" & "Media"))) Then
+            If (Not System.IO.Directory.Exists(changepath.Add_ServerName(sPath) & "\" & System.DateTime.Now.ToString("ddMMyy") & _
+                     "\" & "Media")) Then
 
-                System.IO.Directory.CreateDirectory(changepath.pathchnage(changepath.Add_ServerName(sPath) & "\" & System.DateTime.Now.ToString("ddMMyy") & "\" & "Media"))
+                System.IO.Directory.CreateDirectory(changepath.Add_ServerName(sPath) & "\" & System.DateTime.Now.ToString("ddMMyy") & "\" & "Media")
             End If
 
             '4
-            If (Not System.IO.Directory.Exists(changepath.pathchnage(changepath.Add_ServerName(sPath) & "\" & System.DateTime.Now.ToString("ddMMyy") & _
-                     "\" & "thumb"))) Then
+            If (Not System.IO.Directory.Exists(changepath.Add_ServerName(sPath) & "\" & System.DateTime.Now.ToString("ddMMyy") & _
+                     "\" & "thumb")) Then
 
-                System.IO.Directory.CreateDirectory(changepath.pathchnage(changepath.Add_ServerName(sPath) & "\" & System.DateTime.Now.ToString("ddMMyy") & "\" & "thumb"))
+                System.IO.Directory.CreateDirectory(changepath.Add_ServerName(sPath) & "\" & System.DateTime.Now.ToString("ddMMyy") & "\" & "thumb")
             End If
             '5th=photos corresponding folder
-            If (Not System.IO.Directory.Exists(changepath.pathchnage(changepath.Add_ServerName(sPath) & "\" & System.DateTime.Now.ToString("ddMMyy") & _
-                     "\" & "ORIGNAL"))) Then
+            If (Not System.IO.Directory.Exists(changepath.Add_ServerName(sPath) & "\" & System.DateTime.Now.ToString("ddMMyy") & _
+                     "\" & "ORIGNAL")) Then
 
-                System.IO.Directory.CreateDirectory(changepath.pathchnage(changepath.Add_ServerName(sPath) & "\" & System.DateTime.Now.ToString("ddMMyy") & "\" & "ORIGNAL"))
+                System.IO.Directory.CreateDirectory(changepath.Add_ServerName(sPath) & "\" & System.DateTime.Now.ToString("ddMMyy") & "\" & "ORIGNAL")
             End If
             ' If sPath has no "\ORIGNAL" in it, path stays equal to sPath. The .flv output goes
             ' here.
@@ -224,24 +224,24 @@ Public Class frmuploadmedia
                 txtfilethumb.Text = tmbx
                 ' The three-second pause is the only wait. If the frame is not written yet, the
                 ' placeholder image takes its place.
-                If Not System.IO.File.Exists(changepath.pathchnage(changepath.Add_ServerName(tmbx))) Then
-                    System.IO.File.Copy(Application.StartupPath & filepathspretor & "avimages.jpg", changepath.pathchnage(changepath.Add_ServerName(tmbx)), True)
+                If Not System.IO.File.Exists(changepath.Add_ServerName(tmbx)) Then
+                    System.IO.File.Copy(Application.StartupPath & "\avimages.jpg", changepath.Add_ServerName(tmbx), True)
                 End If
                 '2nd  
-                If (Not System.IO.File.Exists(changepath.pathchnage(changepath.Add_ServerName(sPath) & "\" & System.DateTime.Now.ToString("ddMMyy") & "\" & "Media" & "\" & fFileInfo.Name))) Then
-                    System.IO.File.Copy(filepath, changepath.pathchnage(changepath.Add_ServerName(sPath) & "\" & System.DateTime.Now.ToString("ddMMyy") & "\" & "Media" & "\" & fFileInfo.Name), True)
+                If (Not System.IO.File.Exists(changepath.Add_ServerName(sPath) & "\" & System.DateTime.Now.ToString("ddMMyy") & "\" & "Media" & "\" & fFileInfo.Name)) Then
+                    System.IO.File.Copy(filepath, changepath.Add_ServerName(sPath) & "\" & System.DateTime.Now.ToString("ddMMyy") & "\" & "Media" & "\" & fFileInfo.Name, True)
                     txtfilepath.Text = sPath & "\" & System.DateTime.Now.ToString("ddMMyy") & "\Media\" & fFileInfo.Name
                 End If
                 '3    
-                If (Not System.IO.File.Exists(changepath.pathchnage(changepath.Add_ServerName(sPath) & "\" & System.DateTime.Now.ToString("ddMMyy") & "\" & "ORIGNAL" & "\" & fFileInfo.Name))) Then
-                    System.IO.File.Copy(filepath, changepath.pathchnage(changepath.Add_ServerName(sPath) & "\" & System.DateTime.Now.ToString("ddMMyy") & "\" & "ORIGNAL" & "\" & fFileInfo.Name), True)
+                If (Not System.IO.File.Exists(changepath.Add_ServerName(sPath) & "\" & System.DateTime.Now.ToString("ddMMyy") & "\" & "ORIGNAL" & "\" & fFileInfo.Name)) Then
+                    System.IO.File.Copy(filepath, changepath.Add_ServerName(sPath) & "\" & System.DateTime.Now.ToString("ddMMyy") & "\" & "ORIGNAL" & "\" & fFileInfo.Name, True)
                 End If
 
-                If System.IO.File.Exists(changepath.pathchnage(changepath.Add_ServerName(tmbx))) Then
+                If System.IO.File.Exists(changepath.Add_ServerName(tmbx)) Then
                     ' Loads without blocking the form.
-                    PictureBox1.LoadAsync(changepath.pathchnage(changepath.Add_ServerName(tmbx)))
+                    PictureBox1.LoadAsync(changepath.Add_ServerName(tmbx))
                 Else
-                    PictureBox1.LoadAsync(Application.StartupPath & filepathspretor & "avimages.jpg")
+                    PictureBox1.LoadAsync(Application.StartupPath & "\avimages.jpg")
                 End If
             Else
 
