@@ -442,14 +442,125 @@ Module Module1
         Return If(lang <> "" AndAlso lang <> "1", "Y", "N")
     End Function
 
-    ' Keyboard layouts for the legacy fonts. No mapping table came with the program, so the typed
-    ' character is kept.
-    Public Function keypressphon(ByVal key As Char, ByVal shift As Boolean) As Integer
-        Return AscW(key)
+    ' The Hindi keyboards of the editors' keyboard combo (txtstory_KeyPress of editor and editortv):
+    ' the typed key (Shift is in it already) becomes the Unicode Devanagari the stories are kept in.
+    ' Where a key changes the letters before the caret or types more than one character, box is
+    ' edited here and the last character is returned for the caller to type. Keys of no layout
+    ' (digits, space, Enter, Backspace, control keys) come back unchanged.
+
+    ' Phonatic: a phonetic layout, each key the letter that sounds like it, Shift the aspirated or
+    ' long one. A vowel key types its matra after a consonant and the vowel elsewhere; a after a
+    ' consonant is its own vowel (nothing typed, and a vowel next is the full one: kaI = कई).
+    ' / virama, M anusvara, H visarga, V chandrabindu, _ nukta, | danda.
+    Private ReadOnly phonatic As Dictionary(Of Char, String) = keytable(
+        "aअ Aआा iइि Iईी uउु Uऊू Rऋृ eएे Eऐै oओो Oऔौ Wऑॉ",
+        "kक Kख gग Gघ Fङ cच Cछ jज Jझ Yञ qट Qठ xड Xढ Nण tत Tथ dद Dध nन pप Pफ bब Bभ mम",
+        "yय rर lल Lळ vव wव Sश Zष sस hह fफ़ zज़ /् Mं Hः Vँ _़ |।")
+    Private phonvowel As Boolean
+
+    Public Function keypressphon(ByVal key As Char, ByVal shift As Boolean, ByVal box As TextBoxBase) As Integer
+        Dim typed As String = Nothing
+        Dim after As Boolean = isconsonant(textbefore(box, 1)) And Not phonvowel
+        phonvowel = False
+        If Not phonatic.TryGetValue(key, typed) Then Return AscW(key)
+        If typed(0) >= "ऄ"c And typed(0) <= "औ"c Then
+            phonvowel = after And key = "a"c
+            typed = If(after, typed.Substring(1), typed.Substring(0, 1))
+        End If
+        Return typekey(box, 0, typed)
     End Function
 
-    Public Function keypressreming(ByVal key As Char, ByVal shift As Boolean) As Integer
-        Return AscW(key)
+    ' Remington: the Hindi typewriter layout (as the Kruti Dev fonts keep it), each key the
+    ' character of its typebar. A half letter (D = क्) is whole after ा (Hk = भ), f (ि) is typed
+    ' before its letters and Z (reph) after them; the overstrikes join (vks = ओ, bZ = ई).
+    Private ReadOnly remington As Dictionary(Of Char, String) = keytable(
+        "`ृ -. =त्र qु wू eम rत tज yल uन iप oव pच [ख् ], \? aं sे dक fि gह hी jर kा lस ;य 'श्",
+        "z्र xग cब vअ bइ nद mउ ,ए .ण् /ध् ~् @/ #रु $+ %ः ^‘ &- *’ (; )द्ध _ऋ +़ Qफ Wॅ Eम् Rत्",
+        "Tज् Yल् Uन् Iप् Oव् Pच् {क्ष् }द्व |द्य A। Sै Dक् Fथ् Gळ Hभ् Jश्र Kज्ञ Lस् :रू ""ष् Zर्",
+        "Xग् Cब् Vट Bठ Nछ Mड <ढ >झ ?घ्")
+    ' Overstrikes: the character before the caret and the key's, and what they make.
+    Private ReadOnly overstrike As New Dictionary(Of String, String) From {
+        {"्ा", ""}, {"अा", "आ"}, {"ाे", "ो"}, {"ाै", "ौ"}, {"आे", "ओ"}, {"आै", "औ"}, {"एे", "ऐ"}, {"ाॅ", "ॉ"},
+        {"आॅ", "ऑ"}, {"ॅं", "ँ"}, {"ंॅ", "ँ"}, {"उू", "ऊ"}, {"इर्", "ई"}, {"ि्र", "्रि"}}
+    Private remingi As Boolean
+
+    Public Function keypressreming(ByVal key As Char, ByVal shift As Boolean, ByVal box As TextBoxBase) As Integer
+        Dim typed As String = Nothing
+        Dim before As String = textbefore(box, 12)
+        Dim waiting As Boolean = remingi And before.EndsWith("ि")
+        Dim n As Integer = 0
+        remingi = False
+        If Not remington.TryGetValue(key, typed) Then Return AscW(key)
+        If before <> "" AndAlso overstrike.ContainsKey(before.Substring(before.Length - 1) & typed) Then
+            n = 1
+            typed = overstrike(before.Substring(before.Length - 1) & typed)
+        ElseIf key = "Z"c Then
+            n = syllable(before)
+            typed &= before.Substring(before.Length - n)
+        ElseIf waiting And isconsonant(typed) Then
+            ' The letter goes before the waiting ि; after a half letter ि still waits.
+            n = 1
+            typed &= "ि"
+            remingi = typed.EndsWith("्ि")
+        ElseIf waiting And key = "k"c And before.EndsWith("्ि") Then
+            n = 2
+            typed = "ि"
+        End If
+        If key = "f"c Then remingi = True
+        Return typekey(box, n, typed)
+    End Function
+
+    ' A layout from rows of "key then what it types" words.
+    Private Function keytable(ByVal ParamArray rows() As String) As Dictionary(Of Char, String)
+        Dim table As New Dictionary(Of Char, String)
+        For Each word As String In String.Join(" ", rows).Split(" "c)
+            table(word(0)) = word.Substring(1)
+        Next
+        Return table
+    End Function
+
+    ' True when s starts with a consonant or a nukta.
+    Private Function isconsonant(ByVal s As String) As Boolean
+        If s = "" Then Return False
+        Dim c As Integer = AscW(s(0))
+        Return (c >= &H915 And c <= &H939) Or c = &H93C Or (c >= &H958 And c <= &H95F)
+    End Function
+
+    ' The last count characters before the caret of box.
+    Private Function textbefore(ByVal box As TextBoxBase, ByVal count As Integer) As String
+        Dim start As Integer = Math.Max(0, box.SelectionStart - count)
+        Return box.Text.Substring(start, box.SelectionStart - start)
+    End Function
+
+    ' The length of the syllable that ends s: its letters joined by virama, with nuktas and matras.
+    Private Function syllable(ByVal s As String) As Integer
+        Dim i As Integer = s.Length
+        Do While i > 0 AndAlso "ािीुूृॅेैॉोौंँः".IndexOf(s(i - 1)) >= 0
+            i -= 1
+        Loop
+        Do While i > 0 AndAlso isconsonant(s(i - 1))
+            i -= 1
+            If s(i) = "़"c Then Continue Do
+            If i < 2 OrElse s(i - 1) <> "्"c Then Exit Do
+            i -= 1
+        Loop
+        Return s.Length - i
+    End Function
+
+    ' Puts typed in place of the n characters before the caret of box (and of any selection): all
+    ' but its last character here, the last returned for the caller to type. When nothing is typed,
+    ' the character before those n is retyped.
+    Private Function typekey(ByVal box As TextBoxBase, ByVal n As Integer, ByVal typed As String) As Integer
+        If typed = "" Then
+            typed = textbefore(box, n + 1)
+            n = typed.Length
+            typed = typed.Substring(0, 1)
+        End If
+        If n > 0 Or typed.Length > 1 Then
+            box.Select(box.SelectionStart - n, box.SelectionLength + n)
+            box.SelectedText = typed.Substring(0, typed.Length - 1)
+        End If
+        Return AscW(typed(typed.Length - 1))
     End Function
 
     ' Fills the keyboard combo with the layouts and selects the user's default.

@@ -154,7 +154,7 @@ Partial Public Class editortv
             ' other text leaves the key press unconverted.
             If ToolStripComboBox1.Text = "Phonatic" Then
 
-                _result = keypressphon(e.KeyChar, boolshift)
+                _result = keypressphon(e.KeyChar, boolshift, txtstory)
 
                 ' Six result codes (132, 133, 137, 148, 152, 154) are replaced by a fixed
                 ' character, and every other code is used directly as the character. Code 148
@@ -181,7 +181,7 @@ Partial Public Class editortv
                     tmr_refresh.Enabled = True
                 End If
             ElseIf ToolStripComboBox1.Text = "Remington" Then
-                _result = keypressreming(e.KeyChar, boolshift)
+                _result = keypressreming(e.KeyChar, boolshift, txtstory)
                 ' This mapping repeats the one in the phonetic branch, so a change to one branch
                 ' must also be made to the other.
                 If _result = 132 Then

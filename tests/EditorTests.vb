@@ -480,6 +480,22 @@ Public Class EditorTests
     End Sub
 
     <Fact>
+    Public Sub The_Remington_keyboard_types_Hindi_into_the_story()
+        Reset("C-1-8801", 1, "N")
+        Try
+            Dim ed As editor = OpenStory("C-1-8801", "Story Assigner")
+            ed.ToolStripComboBox1.SelectedItem = "Remington"
+            ed.txtstory.Select(ed.txtstory.TextLength, 0)
+            ' f (ि) is typed before its letter, U is a half letter, /k a whole one and Z the reph.
+            TypeKeys(ed.txtstory, " fgUnh /keZ")
+            Assert.EndsWith(" हिन्दी धर्म", ed.txtstory.Text)
+        Finally
+            CloseAll()
+            Reset("C-1-8801", 1, "N")
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub Words_missing_from_the_dictionary_are_marked_as_they_are_typed()
         Reset("C-1-8802", 2, "Y")
         Dim dict As String = Path.Combine(Application.StartupPath, "dicthindi1.txt")

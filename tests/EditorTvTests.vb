@@ -367,6 +367,20 @@ Public Class EditorTvTests
     End Sub
 
     <Fact>
+    Public Sub The_Phonatic_keyboard_types_Hindi_into_the_script()
+        Dim ed As editortv = OpenScript("C-1-7911")
+        Try
+            ed.ToolStripComboBox1.SelectedItem = "Phonatic"
+            ed.txtstory.Select(ed.txtstory.TextLength, 0)
+            ' Shift gives the aspirate or long vowel, a vowel after a consonant its matra, / the virama.
+            TypeKeys(ed.txtstory, " BArat kI p/rgti")
+            Assert.EndsWith(" भारत की प्रगति", ed.txtstory.Text)
+        Finally
+            CloseScript(ed)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub The_backup_timer_writes_a_numbered_copy()
         Dim ed As editortv = OpenScript("C-1-7911")
         Dim day As String = If(Now.Hour < 4, Today.AddDays(-1), Today).ToString("ddMMyy")

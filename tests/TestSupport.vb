@@ -30,6 +30,14 @@ Friend Module TestSupport
         m.Invoke(target, args)
     End Sub
 
+    ''' <summary>Types keys into box as the keyboard does (WM_CHAR each), through its KeyPress handlers.</summary>
+    Public Sub TypeKeys(ByVal box As Control, ByVal keys As String)
+        For Each c As Char In keys
+            Dim m As Message = Message.Create(box.Handle, &H102, New IntPtr(AscW(c)), IntPtr.Zero)
+            GetType(Control).GetMethod("WndProc", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(box, New Object() {m})
+        Next
+    End Sub
+
     ''' <summary>The text of a Mono message box (its caption for any other form).</summary>
     Public Function MessageText(ByVal f As Form) As String
         Dim fld As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
