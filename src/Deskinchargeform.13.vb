@@ -17,8 +17,8 @@ Partial Public Class Deskinchargeform
                     frmpagemanager.Show()
                     frmpagepreview.TopMost = True
                 ElseIf e.Node.Text = "Local Backup" Then
-                    BackUp.Show()
                     bal1 = True
+                    BackUp.Show()
                     BackUp.TopMost = True
                     fillpictures("")
                 ElseIf e.Node.Text = "Preference" Then

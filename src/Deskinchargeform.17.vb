@@ -111,6 +111,9 @@ Partial Public Class Deskinchargeform
     Private Sub comcategory_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles comcategory.Click
     End Sub
 
+    Private Sub comsavesearch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles comsavesearch.Click
+    End Sub
+
     Private Sub cmdsavesearch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdsavesearch.Click
         Try
             Dim search As String

@@ -42,7 +42,8 @@ Partial Public Class Deskinchargeform
     ''' <summary>
     ''' The left tree (lefttreeview_AfterSelect): under "Story" the baskets whose tab sits where
     ''' the handler jumps, under "Desk" the desks of the desk-change right ('Br'), under "Bureau"
-    ''' the centres of the bureau right ('Ta').
+    ''' the user's own centre (the way back) and the centres of the bureau right ('Ta'), then the
+    ''' roots the handler opens a window for.
     ''' </summary>
     Private Sub filltreeview()
         Dim baskets() As String = {"Str_Ass", "My_Bas", "App_bas", "Rej_bas", "For_App", "Arc_Bas"}
@@ -58,13 +59,16 @@ Partial Public Class Deskinchargeform
             If ds.Tables(0).Rows.Count > 0 Then node.Nodes.Add(ds.Tables(0).Rows(0).Item("description").ToString)
         Next
         node = lefttreeview.Nodes.Add("Bureau")
+        Dim codes As String = CenterCode
         Dim rights As DataSet = conn.getqueryresult("select criteria from userpermissions where permissioncode='Ta' and employeecode=@p0", Empcode)
-        If rights.Tables(0).Rows.Count > 0 Then
-            For Each code As String In rights.Tables(0).Rows(0).Item("criteria").ToString.Split("~"c)
-                Dim ds As DataSet = conn.getqueryresult("select description from centers where centercode=@p0", code)
-                If ds.Tables(0).Rows.Count > 0 Then node.Nodes.Add(ds.Tables(0).Rows(0).Item("description").ToString)
-            Next
-        End If
+        If rights.Tables(0).Rows.Count > 0 Then codes = codes & "~" & rights.Tables(0).Rows(0).Item("criteria").ToString
+        For Each code As String In codes.Split("~"c).Distinct()
+            Dim ds As DataSet = conn.getqueryresult("select description from centers where centercode=@p0", code)
+            If ds.Tables(0).Rows.Count > 0 Then node.Nodes.Add(ds.Tables(0).Rows(0).Item("description").ToString)
+        Next
+        For Each root As String In {"Image", "Event", "Page Preview", "Local Backup", "Preference"}
+            lefttreeview.Nodes.Add(root)
+        Next
         lefttreeview.ExpandAll()
     End Sub
 
@@ -77,6 +81,22 @@ Partial Public Class Deskinchargeform
         Else
             e.Cancel = True
         End If
+    End Sub
+
+    ''' <summary>
+    ''' KeyPreview brings every key here first: the Shift state is kept in boolshift, as the
+    ''' editors' KeyDown handlers keep theirs.
+    ''' </summary>
+    Private Sub Deskinchargeform_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+        boolshift = e.Shift
+    End Sub
+
+    ''' <summary>
+    ''' Releases what the window holds besides its controls: the sockets of its two TCP clients.
+    ''' </summary>
+    Private Sub Deskinchargeform_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+        Client.Close()
+        Client1.Close()
     End Sub
 
     ''' <summary>

@@ -412,7 +412,7 @@ Public Class MainWindowTests
             ' Only the baskets whose tab sits where the tree handler jumps.
             Assert.Equal(New List(Of String) From {"Story Basket", "My  Basket", "For Approval Basket"}, names(f.lefttreeview.Nodes(0)))
             Assert.Equal(New List(Of String) From {"City", "National"}, names(f.lefttreeview.Nodes(1)))
-            Assert.Equal(New List(Of String) From {"North Bureau"}, names(f.lefttreeview.Nodes(2)))
+            Assert.Equal(New List(Of String) From {"Head Office", "North Bureau"}, names(f.lefttreeview.Nodes(2)))
             Using m As New Modals(DialogResult.Yes)
                 f.lefttreeview.SelectedNode = f.lefttreeview.Nodes(0).Nodes(2)
                 Application.DoEvents()
@@ -426,6 +426,65 @@ Public Class MainWindowTests
             Module1.userdeskcode = "1"
             f.Dispose()
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub After_another_bureau_the_own_centre_node_leads_back_and_change_desk_works()
+        Dim f As Deskinchargeform = Open()
+        Try
+            Dim bureau As TreeNode = f.lefttreeview.Nodes(2)
+            Using m As New Modals(DialogResult.OK)
+                f.lefttreeview.SelectedNode = bureau.Nodes(1)
+                Application.DoEvents()
+                Assert.Equal("2", Module1.usercentercode)
+                f.lefttreeview.SelectedNode = bureau.Nodes(0)
+                Application.DoEvents()
+                Assert.Equal("1", Module1.usercentercode)
+                Run(f, "TSCh_desk_Click")
+                Dim d As frmchangedesk = Galvevo.My.MyProject.Forms.frmchangedesk
+                d.Cmbdesks.SelectedItem = "National"
+                d.BtnChange.PerformClick()
+                Assert.Equal("2", Module1.userdeskcode)
+                Assert.Empty(m.Texts)
+            End Using
+        Finally
+            Module1.userdeskcode = "1"
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Tree_roots_open_the_picture_view_events_page_manager_backup_and_preferences()
+        Dim f As Deskinchargeform = Open()
+        ' The backup root opens the day's backup folder of the user.
+        System.IO.Directory.CreateDirectory(System.IO.Path.Combine(Application.StartupPath, "stybackup", If(Now.Hour < 4, Today.AddDays(-1), Today).ToString("ddMMyy"), "E001"))
+        Dim shown As New List(Of Form)
+        Try
+            Using m As New Modals(DialogResult.OK)
+                For Each root As TreeNode In f.lefttreeview.Nodes.Cast(Of TreeNode)().Skip(3)
+                    f.lefttreeview.SelectedNode = root
+                    Application.DoEvents()
+                Next
+                Assert.Empty(m.Texts)
+            End Using
+            shown = Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Visible And x IsNot f).ToList()
+            Dim names As List(Of String) = shown.Select(Function(x) x.GetType().Name).ToList()
+            ' The picture view in this window, or frmImage when the setting openpicinnewwindow asks for it.
+            Assert.True(Module1.showpictures Or names.Contains("frmImage"))
+            Assert.Subset(New HashSet(Of String)(names), New HashSet(Of String) From {"EventViewer", "frmpagemanager", "BackUp", "Prefrence"})
+            Assert.Equal("Backup", shown.OfType(Of BackUp)().Single().Text)
+        Finally
+            shown.ForEach(Sub(x) x.Dispose())
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Disposing_the_window_closes_the_sockets_it_holds()
+        Dim f As Deskinchargeform = Open()
+        Dim clients As List(Of Net.Sockets.TcpClient) = {"Client", "Client1"}.Select(Function(n) CType(GetType(Deskinchargeform).GetField(n, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f), Net.Sockets.TcpClient)).ToList()
+        f.Dispose()
+        Assert.All(clients, Sub(c) Assert.Null(c.Client))
     End Sub
 
     <Fact>
