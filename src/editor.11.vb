@@ -190,24 +190,15 @@ Partial Public Class editor
 
 
     Private Sub btnexpend_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnexpend.Click
-        Dim currentcursor
-        currentcursor = txtstory.SelectionStart
-        ' Selects the whole story so the indent applies to every paragraph; the caret is restored
-        ' afterwards but any earlier selection length is lost.
-        txtstory.SelectionStart = 0
-        txtstory.SelectionLength = txtstory.Text.Length
-        ' An indent under 100 is taken as collapsed. With a width of 900 the new indent is 900 -
-        ' 501.6 = 398.4. With a width under about 602 it stays below 100, so the next click takes
-        ' this branch again.
-        If txtstory.SelectionRightIndent < 100 Then
-            txtstory.SelectionRightIndent = txtstory.Width - 501.6
+        ' Collapse narrows the story to a column about 500 wide, Expand gives it its width back.
+        ' Mono keeps no right indent in a RichTextBox, so the story's pane takes the margin.
+        If btnexpend.Text = "Collapse" Then
+            splitStoryBothLang.Panel2.Padding = New Padding(0, 0, txtstory.Width - 501.6, 0)
             btnexpend.Text = "Expand"
         Else
-            txtstory.SelectionRightIndent = textindent
+            splitStoryBothLang.Panel2.Padding = New Padding(0)
             btnexpend.Text = "Collapse"
         End If
-        txtstory.SelectionStart = currentcursor
-        txtstory.SelectionLength = 0
     End Sub
 
     Private Sub Timer3_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer3.Tick
@@ -225,6 +216,9 @@ Partial Public Class editor
         Timer4.Enabled = False
         If GroupCode <> "1" Then Exit Sub
         Try
+            ' The centre's story count (NewStoryCode raises it for each story filed): "ST n" shows the
+            ' n stories filed since the last tick.
+            conterd = conn.getqueryresult("select ifnull(storycount,0) from centers where centercode=@p0", usercentercode).Tables(0).Rows(0).Item(0).ToString
 
             If conterd1 <> "" Or conterd1 = "0" Then
 
@@ -232,14 +226,14 @@ Partial Public Class editor
                 ' A non-numeric value makes CInt throw; the catch then skips the reset below but
                 ' the timer is still re-enabled.
                 If CInt(conterd) > CInt(conterd1) Then
-                    Label2.Text = "ST " & CInt(conterd1) - CInt(centerd)
+                    Label2.Text = "ST " & CInt(conterd) - CInt(conterd1)
                     conterd1 = conterd1
 
                 End If
 
             End If
             ' Becomes the baseline for the next tick.
-            conterd1 = centerd
+            conterd1 = conterd
         Catch ex As Exception
 
         End Try

@@ -160,20 +160,22 @@ Partial Public Class editor
 
 
             Dim result As DialogResult
+            ' The focus is read before the dialog: under Mono it is not back in the box when ShowDialog returns.
+            Dim storyfocused As Boolean = txtstory.Focused, headingfocused As Boolean = txttopheading.Focused
             result = Fnd.ShowDialog
             If result = Windows.Forms.DialogResult.OK Then
 
 
                 ' With no selection the font applies to the whole story; with a selection it
                 ' applies only to that text. The headline always changes as a whole. If neither
-                ' box has focus, nothing changes.
-                If txtstory.Focused = True Then
+                ' box had focus, nothing changes.
+                If storyfocused = True Then
                     If txtstory.SelectedText = "" Then
                         txtstory.Font = Fnd.Font
                     Else
                         txtstory.SelectionFont = Fnd.Font
                     End If
-                ElseIf txttopheading.Focused = True Then
+                ElseIf headingfocused = True Then
                     txttopheading.Font = Fnd.Font
                 End If
             End If

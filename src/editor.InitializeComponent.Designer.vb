@@ -720,6 +720,7 @@ Partial Class editor
         '
         'Timer4
         '
+        Me.Timer4.Enabled = True
         Me.Timer4.Interval = 60000
         '
         'tmr_refresh

@@ -50,14 +50,16 @@ Partial Public Class editortv
 
     Private Sub FontToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FontToolStripMenuItem1.Click
         Try
+            ' The focus is read before the dialog: under Mono it is not back in the box when ShowDialog returns.
+            Dim storyfocused As Boolean = txtstory.Focused, headingfocused As Boolean = txttopheading.Focused
             If Fnd.ShowDialog = Windows.Forms.DialogResult.OK Then
-                If txtstory.Focused = True Then
+                If storyfocused = True Then
                     If txtstory.SelectedText = "" Then
                         txtstory.Font = Fnd.Font
                     Else
                         txtstory.SelectionFont = Fnd.Font
                     End If
-                ElseIf txttopheading.Focused = True Then
+                ElseIf headingfocused = True Then
                     txttopheading.Font = Fnd.Font
                 End If
             End If
@@ -104,20 +106,16 @@ Partial Public Class editortv
         splitStoryBothLang.Orientation = Orientation.Horizontal
     End Sub
 
-    ' Widens the right indent of the whole story (Collapse) or sets it back to textindent (Expand).
+    ' Narrows the story to a column about 500 wide (Collapse) or gives it its width back (Expand).
+    ' Mono keeps no right indent in a RichTextBox, so the story's pane takes the margin.
     Private Sub btnexpend_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnexpend.Click
-        Dim currentcursor As Integer = txtstory.SelectionStart
-        txtstory.SelectionStart = 0
-        txtstory.SelectionLength = txtstory.Text.Length
-        If txtstory.SelectionRightIndent < 100 Then
-            txtstory.SelectionRightIndent = txtstory.Width - 501.6
+        If btnexpend.Text = "Collapse" Then
+            splitStoryBothLang.Panel2.Padding = New Padding(0, 0, txtstory.Width - 501.6, 0)
             btnexpend.Text = "Expand"
         Else
-            txtstory.SelectionRightIndent = textindent
+            splitStoryBothLang.Panel2.Padding = New Padding(0)
             btnexpend.Text = "Collapse"
         End If
-        txtstory.SelectionStart = currentcursor
-        txtstory.SelectionLength = 0
     End Sub
 
     ' Lights the B / I / U button of the style under the caret.
@@ -392,6 +390,10 @@ Partial Public Class editortv
         SendToFacebook.txthidden_head.Text = txttopheading.Text
         SendToFacebook.txtcontent.Text = txtstory.SelectedText.Replace(vbLf, Environment.NewLine)
         SendToFacebook.ShowDialog()
+    End Sub
+
+    Private Sub ToolStripButton2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton2.Click
+
     End Sub
 
     ' Agency print of the Roman version (ContextMenuStrip3), when the setting agencyprint is "Y".

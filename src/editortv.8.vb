@@ -149,6 +149,8 @@ Partial Public Class editortv
     ' ------------------Keypress event for for phonetic and remington keyboard for converting english key code into unicode---------
     Private Sub txtstory_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtstory.KeyPress
         Try
+            ' Typed text is not saved yet, so closing asks again.
+            savecheck = False
             Dim _result As Integer
             ' The layout is picked by the exact combo text "Phonatic" or "Remington", and any
             ' other text leaves the key press unconverted.

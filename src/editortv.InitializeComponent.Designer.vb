@@ -596,7 +596,7 @@ Partial Class editortv
         '
         Me.ToolStripSeparator17.Name = "ToolStripSeparator17"
         '
-        'ToolStripLabel1, ToolStripButton2, 7, 8, 9: declared without a joined handler; kept hidden
+        'ToolStripLabel1, ToolStripButton2 (a bare Click handler), 7, 8, 9: no job of their own; kept hidden
         '
         Me.ToolStripLabel1.Name = "ToolStripLabel1"
         Me.ToolStripLabel1.Text = "Headline"

@@ -408,6 +408,44 @@ Public Class EditorTests
     End Sub
 
     <Fact>
+    Public Sub Format_font_sets_the_font_of_the_story_that_had_the_focus()
+        Reset("C-1-8801", 1, "N")
+        Try
+            Dim ed As editor = OpenStory("C-1-8801", "Story Assigner")
+            ed.txtstory.Focus()
+            ed.txtstory.Select(0, 0)
+            ed.Fnd.Font = New Font(ed.txtstory.Font.Name, 20)
+            ' The font dialog is answered OK (Modals would cancel it).
+            Using t As New Timer With {.Interval = 50, .Enabled = True}
+                AddHandler t.Tick, Sub() Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal).ToList().ForEach(Sub(x) x.DialogResult = DialogResult.OK)
+                ed.FontToolStripMenuItem1.PerformClick()
+            End Using
+            Assert.Equal(20.0!, ed.txtstory.Font.Size)
+        Finally
+            CloseAll()
+            Reset("C-1-8801", 1, "N")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Collapse_narrows_the_story_and_Expand_gives_its_width_back()
+        Reset("C-1-8801", 1, "N")
+        Try
+            Dim ed As editor = OpenStory("C-1-8801", "Story Assigner")
+            Dim width As Integer = ed.txtstory.Width
+            ed.btnexpend.PerformClick()
+            Assert.Equal("Expand", ed.btnexpend.Text)
+            Assert.InRange(ed.txtstory.Width, 490, 510)
+            ed.btnexpend.PerformClick()
+            Assert.Equal("Collapse", ed.btnexpend.Text)
+            Assert.Equal(width, ed.txtstory.Width)
+        Finally
+            CloseAll()
+            Reset("C-1-8801", 1, "N")
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub Replace_all_changes_every_match_in_the_story_of_the_editor_it_came_from()
         Reset("C-1-8801", 1, "N")
         Reset("C-1-8803", 1, "Y")
@@ -797,6 +835,22 @@ Public Class EditorTests
             Assert.False(ed.StatusBarToolStripMenuItem1.Checked)
             ed.StatusBarToolStripMenuItem1.PerformClick()
             Assert.True(ed.Panel1.Visible)
+        Finally
+            CloseAll()
+            Reset("C-1-8801", 1, "N")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub The_desk_in_charge_sees_ST_and_the_stories_filed_since_the_last_tick()
+        Reset("C-1-8801", 1, "N")
+        Try
+            Dim ed As editor = OpenStory("C-1-8801", "Story Assigner")
+            Assert.True(ed.Timer4.Enabled)
+            Invoke(ed, "Timer4_Tick")
+            Module1.NewStoryCode()
+            Invoke(ed, "Timer4_Tick")
+            Assert.Equal("ST 1", ed.Label2.Text)
         Finally
             CloseAll()
             Reset("C-1-8801", 1, "N")

@@ -367,6 +367,35 @@ Public Class EditorTvTests
     End Sub
 
     <Fact>
+    Public Sub The_font_dialog_sets_the_font_of_the_script_that_had_the_focus()
+        Dim ed As editortv = OpenScript("C-1-7911")
+        Try
+            ed.txtstory.Focus()
+            ed.txtstory.Select(0, 0)
+            ed.Fnd.Font = New Font(ed.txtstory.Font.Name, 20)
+            Using d As New Dialogs()
+                ed.FontToolStripMenuItem1.PerformClick()
+            End Using
+            Assert.Equal(20.0!, ed.txtstory.Font.Size)
+        Finally
+            CloseScript(ed)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Typing_after_a_save_makes_closing_ask_to_save_again()
+        Dim ed As editortv = OpenScript("C-1-7911")
+        Try
+            Using d As New Dialogs()
+                ed.cmdsave.PerformClick()
+            End Using
+            Invoke(ed, "txtstory_KeyPress", New KeyPressEventArgs("."c))
+        Finally
+            Assert.Equal(New String() {"Do you want to save file?"}, CloseScript(ed).ToArray)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub The_backup_timer_writes_a_numbered_copy()
         Dim ed As editortv = OpenScript("C-1-7911")
         Dim day As String = If(Now.Hour < 4, Today.AddDays(-1), Today).ToString("ddMMyy")
@@ -535,9 +564,14 @@ Public Class EditorTvTests
             Assert.Equal(Orientation.Vertical, ed.splitStoryBothLang.Orientation)
             ed.LeftAlignToolStripMenuItem.PerformClick()
             Assert.Equal(Orientation.Horizontal, ed.splitStoryBothLang.Orientation)
-            ' Collapse narrows the script (Mono keeps no right indent, so Expand is not tried).
+            ' Collapse narrows the script to a column, Expand gives its width back.
+            Dim width As Integer = ed.txtstory.Width
             ed.btnexpend.PerformClick()
             Assert.Equal("Expand", ed.btnexpend.Text)
+            Assert.InRange(ed.txtstory.Width, 490, 510)
+            ed.btnexpend.PerformClick()
+            Assert.Equal("Collapse", ed.btnexpend.Text)
+            Assert.Equal(width, ed.txtstory.Width)
             ' Replace All of the find box (hidden, so its handler is called).
             ed.ComboBox1.Text = "metro"
             ed.ComboBox2.Text = "tram"
