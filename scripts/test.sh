@@ -1,10 +1,12 @@
 #!/usr/bin/env bash
-# Builds the program and its tests, starts MariaDB with db/ loaded, runs the tests under Xvfb and Mono.
+# Builds the program and its tests, starts MariaDB with db/ loaded and the printer stand-in, runs the tests under Xvfb and Mono.
 # Last line: "N passed, N failed".
 set -uo pipefail
 cd "$(dirname "$0")/.."
 dotnet build tests/Galvevo.Tests.vbproj -v q -nologo || exit 1
 scripts/db.sh start || exit 1
+# The printer stand-in (CUPS, PDF queue): Mono reads the printers as it starts.
+scripts/printer.sh || exit 1
 out=tests/bin/Debug/net48
 # The runner runs from the test folder, so the program's own files land there, not in the package cache.
 cp ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.* "$out/"

@@ -277,6 +277,9 @@ BHv:        str = "Select firstname + ' ' + lastname as name,employeecode,dbo.Lo
         PrintDocument2.Print()
     End Sub
     Private Sub PrintDocument2_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument2.PrintPage
+        ' Mono draws a printer's text in points whatever the page unit: points, scaled to hundredths of an inch.
+        e.Graphics.PageUnit = GraphicsUnit.Point
+        e.Graphics.Transform = New Drawing2D.Matrix(0.72, 0, 0, 0.72, 0, 0)
 
         Dim ds As New Data.DataSet
         Dim colsiz As String = ""
@@ -313,7 +316,8 @@ BHv:        str = "Select firstname + ' ' + lastname as name,employeecode,dbo.Lo
                         If (newpagev = True) Then
                             e.Graphics.DrawString(Me.DataGridViewStory.Columns(dgvCell.ColumnIndex).HeaderText, .Font, Brushes.Black, rectf, strFormat)
                         Else
-                            e.Graphics.DrawString(Me.DataGridViewStory.Rows(dgvCell.RowIndex).Cells(dgvCell.ColumnIndex).FormattedValue.ToString, .Font, Brushes.Black, rectf, strFormat)
+                            ' Mono gives an image cell without a picture no formatted value (Nothing).
+                            e.Graphics.DrawString(Convert.ToString(Me.DataGridViewStory.Rows(dgvCell.RowIndex).Cells(dgvCell.ColumnIndex).FormattedValue), .Font, Brushes.Black, rectf, strFormat)
 
                         End If
                         cellX += rectf.Width

@@ -390,8 +390,8 @@ stp:
             End If
 
         Catch ex As Exception
-            MsgBox("Editor_ToolStripPrint_Click :" & ex.Message)
-            getfunction.createLogFile("Editor_ToolStripPrint_Click :" & ex.Message)
+            MsgBox("Frm_Centers_News_PrintStoryToolStripMenuItem_Click :" & ex.Message)
+            getfunction.createLogFile("Frm_Centers_News_PrintStoryToolStripMenuItem_Click :" & ex.Message)
             Exit Sub
         End Try
 

@@ -162,8 +162,9 @@ Partial Public Class editor
             RichTextBoxPrintCtrl1.SelectionFont = New System.Drawing.Font("Arial", 14, FontStyle.Bold)
             RichTextBoxPrintCtrl1.SelectedText = "Story" & vbCrLf
             RichTextBoxPrintCtrl1.SelectionStart = RichTextBoxPrintCtrl1.Text.Length
-            ' The story goes in as RTF, so its bold/italic runs and sizes are printed too.
-            RichTextBoxPrintCtrl1.SelectedRtf = txtstory.Rtf
+            ' The story goes in as text in its own font: Mono's RTF loses Devanagari.
+            RichTextBoxPrintCtrl1.SelectionFont = txtstory.Font
+            RichTextBoxPrintCtrl1.SelectedText = txtstory.Text
             If PrintDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 PrintDocument1.Print()
             End If

@@ -27,7 +27,7 @@ Public Class frmimageprint
         Try
             Dim savedZoom As Integer = rtfcaption.ZoomFactor
             ' Only the vertical scroll bar is tested, read from the WS_VSCROLL bit of the
-            ' caption's window style.
+            ' caption's window style. Mono's GetWindowLong is a stub giving 0 (and its ZoomFactor does not zoom).
             Dim hasScrolls As Boolean = (GetWindowLong(rtfcaption.Handle, GWL_STYLE) And WS_VSCROLL) = WS_VSCROLL
             If hasScrolls = True Then
                 ' At most 11 passes of 0.1 each, so zoom drops by up to 1.1; if the bar remains,
@@ -49,10 +49,13 @@ Public Class frmimageprint
             ' Restore the zoom factor for the rich text box.
             rtfcaption.ZoomFactor = savedZoom
         Catch ex As Exception
-
+            ' The timer stops first, or it ticks again under the message.
+            Timer1.Enabled = False
+            MsgBox("frmimageprint_Timer1_Tick :" + ex.Message)
+            getfunction.createLogFile("frmimageprint_Timer1_Tick :" + ex.Message)
         End Try
 
-        ' Reached whether printing succeeded or threw, since the Catch discards the exception.
+        ' Reached whether printing succeeded or threw.
         Me.Close()
     End Sub
 

@@ -82,7 +82,7 @@ Partial Friend Class frmtestvb
 
 #Region "Print"
     ' Print Preview and Ctrl+P (Quark Print Preview) show the headings and the story, with the
-    ' preview's own print button; Print (cmdEPrint, shown with the Roman pane) prints that pane.
+    ' preview's own print button (Mono's prints nothing); Print (cmdEPrint, shown with the Roman pane) prints that pane.
     Private WithEvents StoryPrint As New PrintDocument
     Private printRoman As Boolean
     Private printText As String
@@ -98,6 +98,9 @@ Partial Friend Class frmtestvb
     ''' One page: as much of the rest of the text as fits the margins; HasMorePages while some is left.
     ''' </summary>
     Private Sub StoryPrint_PrintPage(ByVal sender As Object, ByVal e As PrintPageEventArgs) Handles StoryPrint.PrintPage
+        ' Mono draws a printer's text in points whatever the page unit: points, scaled to hundredths of an inch.
+        e.Graphics.PageUnit = GraphicsUnit.Point
+        e.Graphics.Transform = New Drawing2D.Matrix(0.72, 0, 0, 0.72, 0, 0)
         Dim chars, lines As Integer
         Dim rest As String = printText.Substring(printPos)
         Dim area As New RectangleF(e.MarginBounds.Left, e.MarginBounds.Top, e.MarginBounds.Width, e.MarginBounds.Height)
@@ -111,6 +114,8 @@ Partial Friend Class frmtestvb
         If Trim(If(roman, txtRomanNews.Text, text1.Text)) = "" Then MsgBox("There is no story in Editor") : Exit Sub
         printRoman = roman
         StoryPrint.DocumentName = Trim(Replace(GetHeadings(), vbLf, " "))
+        ' Mono's preview leaves its own print controller on the document, so each job starts with the standard one.
+        StoryPrint.PrintController = New StandardPrintController
         Try
             If preview Then
                 Using dlg As New PrintPreviewDialog

@@ -14,6 +14,10 @@ Namespace Global.RichTextBoxPrintCtrl2.RichTextBoxPrintCtrl
         Public Function Print(ByVal charFrom As Integer, ByVal charTo As Integer, ByVal e As PrintPageEventArgs) As Integer
             Dim g As Graphics = e.Graphics
             Dim area As Rectangle = e.MarginBounds
+            ' Mono draws a printer's text in points whatever the page unit: points scaled to hundredths of an inch.
+            Dim state As Drawing2D.GraphicsState = g.Save()
+            g.PageUnit = GraphicsUnit.Point
+            g.ScaleTransform(0.72F, 0.72F)
             Dim txt As String = Text
             If charTo > txt.Length Then charTo = txt.Length
             Dim selStart As Integer = SelectionStart, selLength As Integer = SelectionLength
@@ -51,6 +55,7 @@ Namespace Global.RichTextBoxPrintCtrl2.RichTextBoxPrintCtrl
                 End While
             End Using
             [Select](selStart, selLength)
+            g.Restore(state)
             Return pos
         End Function
     End Class

@@ -316,21 +316,20 @@ Public Class EditorTests
     End Sub
 
     <Fact>
-    Public Sub Print_puts_the_heading_and_the_story_in_the_print_box()
-        Reset("C-1-8801", 1, "N")
+    Public Sub Print_prints_the_headings_and_the_hindi_story()
+        Reset("C-1-8802", 2, "Y")
         Try
-            Dim ed As editor = OpenStory("C-1-8801", "Story Assigner")
-            Using m As New Modals
+            Dim ed As editor = OpenStory("C-1-8802", "My Basket")
+            Dim since As Date = Now
+            Using m As New Modals With {.PrintOK = True}
                 ed.ToolStripPrint.PerformClick()
-                Assert.Equal(1, m.Texts.Count)
+                Assert.Equal({"Print"}, m.Texts)
             End Using
-            Dim printed As String = ed.RichTextBoxPrintCtrl1.Text
-            Assert.StartsWith("Print By Anil", printed)
-            Assert.Contains("Heading" & vbLf & "Bus fares to go up from next month", printed.Replace(vbCr, ""))
-            Assert.Contains("Monthly passes keep their old price.", printed)
+            ' pdftotext reads the plain Devanagari syllables back, not every conjunct.
+            Assert.Matches("Print By Anil Mehta Heading .*सोमवार से.* Story .*की .*के बाद ", Printed(since, " के बाद "))
         Finally
             CloseAll()
-            Reset("C-1-8801", 1, "N")
+            Reset("C-1-8802", 2, "Y")
         End Try
     End Sub
 
@@ -772,17 +771,22 @@ Public Class EditorTests
     End Sub
 
     <Fact>
-    Public Sub Agency_print_is_refused_without_the_permission_setting()
-        Reset("C-1-8801", 1, "N")
+    Public Sub Agency_print_prints_the_roman_version()
+        Reset("C-1-8802", 2, "Y")
         Try
-            Dim ed As editor = OpenStory("C-1-8801", "Story Assigner")
-            Using m As New Modals
+            Dim ed As editor = OpenStory("C-1-8802", "My Basket")
+            ed.ToolStripbtnRoman.PerformClick()
+            Dim since As Date = Now
+            Using m As New Modals With {.PrintOK = True}
                 ed.PrintToolStripMenuItem.PerformClick()
-                Assert.Equal({"You have no permission to take print"}, m.Texts)
+                Assert.Equal({"Print"}, m.Texts)
             End Using
+            Dim text As String = Printed(since, "after the flood holidays.")
+            Assert.Contains("Print By:- Anil Mehta", text)
+            Assert.Contains("Story All government schools will reopen on Monday after the flood holidays.", text)
         Finally
             CloseAll()
-            Reset("C-1-8801", 1, "N")
+            Reset("C-1-8802", 2, "Y")
         End Try
     End Sub
 

@@ -293,26 +293,36 @@ Public Class EditorTvTests
     End Sub
 
     <Fact>
-    Public Sub Print_pages_the_print_buffer_and_agency_print_needs_the_right()
+    Public Sub Print_prints_the_headings_and_the_script()
         Dim ed As editortv = OpenScript("C-1-7911")
         Try
+            Dim since As Date = Now
+            Using d As New Dialogs()
+                ed.ToolStripPrint.PerformClick()
+                Assert.Equal(New String() {"Print"}, d.Texts.ToArray)
+            End Using
+            Dim text As String = Printed(since, "Passenger service is to start next month.")
+            Assert.Contains("Print By Anil Mehta Heading Metro trial run on the east line", text)
+            Assert.Contains("Story The metro ran its first trial on the east line on Tuesday. Passenger service is to start next month.", text)
+        Finally
+            CloseScript(ed)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Agency_print_prints_the_roman_pane()
+        Dim ed As editortv = OpenScript("C-1-7911")
+        Try
+            ed.ToolStripbtnRoman.PerformClick()
+            ed.txtRomanStory.Text = "The Roman copy of the metro script for the agency desk, long enough to reach the right edge of the page."
+            Dim since As Date = Now
             Using d As New Dialogs()
                 ed.PrintToolStripMenuItem.PerformClick()
-                Assert.Equal(New String() {"You have no permission to take print"}, d.Texts.ToArray)
+                Assert.Equal(New String() {"Print"}, d.Texts.ToArray)
             End Using
-            ' What ToolStripPrint puts in the buffer before the print dialog, over two pages.
-            ed.RichTextBoxPrintCtrl1.Text = "Heading" & vbLf & ed.txttopheading.Text & vbLf & "Story" & vbLf & String.Join(vbLf, Enumerable.Repeat(ed.txtstory.Text, 40))
-            Dim pages As Integer = 0
-            Using bmp As New Bitmap(850, 1100), g As Graphics = Graphics.FromImage(bmp)
-                Invoke(ed, "PrintDocument1_BeginPrint", New Printing.PrintEventArgs())
-                Dim e As Printing.PrintPageEventArgs
-                Do
-                    e = New Printing.PrintPageEventArgs(g, New Rectangle(100, 100, 650, 900), New Rectangle(0, 0, 850, 1100), New Printing.PageSettings())
-                    Invoke(ed, "PrintDocument1_PrintPage", e)
-                    pages += 1
-                Loop While e.HasMorePages And pages < 20
-            End Using
-            Assert.InRange(pages, 2, 19)
+            Dim text As String = Printed(since, "right edge of the page.")
+            Assert.Contains("Print By:- Anil Mehta", text)
+            Assert.Contains("Story The Roman copy of the metro script for the agency desk, long enough to reach the right edge of the page.", text)
         Finally
             CloseScript(ed)
         End Try

@@ -331,6 +331,40 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
+    Public Sub Print_story_list_prints_the_listed_stories()
+        Dim f As Deskinchargeform = Open()
+        Try
+            Dim since As Date = Now
+            Using m As New Modals With {.PrintOK = True}
+                f.ToolStripprint.PerformClick()
+                Assert.Equal({"Print"}, m.Texts)
+            End Using
+            Assert.Contains("Night market gets new rules", Printed(since, "Night market gets new rules"))
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Print_in_the_preview_prints_the_previewed_story()
+        Dim f As Deskinchargeform = Open()
+        Try
+            f.DataGridViewStory.CurrentCell = f.DataGridViewStory.Rows(RowOf(f, "C-1-9604")).Cells("Heading")
+            Application.DoEvents()
+            Dim since As Date = Now
+            Using m As New Modals With {.PrintOK = True}
+                f.Print.PerformClick()
+                Assert.Equal({"Print"}, m.Texts)
+            End Using
+            Dim text As String = Printed(since, "close by midnight under the new rules.")
+            Assert.Contains("Print By:- Anil Mehta", text)
+            Assert.Contains("Story Stalls at the night market must close by midnight under the new rules.", text)
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub Language_menu_relabels_the_menus()
         Dim f As Deskinchargeform = Open()
         Try

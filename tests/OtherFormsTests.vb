@@ -783,24 +783,7 @@ Public Class OtherFormsTests
         End Try
     End Sub
 
-    ' ---------------------------------------------------------------- printing (this machine has no printer)
-
-    ' Draws one page with the handler on a white bitmap and tells whether anything dark was drawn.
-    Private Shared Function DrawsText(ByVal target As Object, ByVal handler As String) As Boolean
-        Dim page As New Bitmap(850, 1100)
-        Using g As Graphics = Graphics.FromImage(page)
-            g.Clear(Color.White)
-            Dim args As New Printing.PrintPageEventArgs(g, New Rectangle(50, 50, 750, 1000), New Rectangle(0, 0, 850, 1100), New Printing.PageSettings)
-            Invoke(target, handler, target, args)
-            Assert.False(args.HasMorePages)
-        End Using
-        For x As Integer = 0 To page.Width - 1 Step 2
-            For y As Integer = 0 To page.Height - 1 Step 2
-                If page.GetPixel(x, y).R < 100 Then Return True
-            Next
-        Next
-        Return False
-    End Function
+    ' ---------------------------------------------------------------- printing (to the PDF printer of scripts/printer.sh)
 
     <Fact>
     Public Sub Backup_saves_the_shown_file_as_rtf_prints_it_and_previews_it()
@@ -835,11 +818,11 @@ Public Class OtherFormsTests
                 Click(b, "savetoolbackup_Click")
                 Click(b, "printtoolbackup_Click")
                 Click(b, "preview_Click")
-                Assert.Contains("BackUp_printtoolbackup_Click :No printers are installed.", m.Texts)
+                Assert.Empty(m.Texts)
             End Using
             Assert.Equal({"Save As", "Print", "PrintPreviewDialog"}, shown)
             Assert.Equal("Backup of the bridge story", File.ReadAllText(saved & ".rtf"))
-            Assert.True(DrawsText(b, "Print_PrintPage"), "the story is missing on the printed page")
+            Assert.Contains("Backup of the bridge story", Printed(since, "Backup of the bridge story"))
         Finally
             File.Delete(Path.Combine(dir, "issue14-print.sty"))
             File.Delete(saved & ".rtf")
@@ -861,6 +844,7 @@ Public Class OtherFormsTests
             c.DataGridView1.CurrentCell = row.Cells(4)
             Invoke(c, "DataGridView1_CellClick", c.DataGridView1, New DataGridViewCellEventArgs(4, row.Index))
             Dim dialog As String = Nothing
+            Dim since As Date = Now
             Using m As New Modals
                 m.OnForm = Sub(d As Form)
                                dialog = d.Text
@@ -868,14 +852,11 @@ Public Class OtherFormsTests
                            End Sub
                 Click(c, "PrintStoryToolStripMenuItem_Click")
                 Assert.Equal("Print", dialog)
-                Assert.Equal({"Editor_ToolStripPrint_Click :No printers are installed."}, m.Texts)
+                Assert.Empty(m.Texts)
             End Using
-            Dim text As String = c.RichTextBoxPrintCtrl1.Text
-            Assert.StartsWith("Print By:- Anil  Mehta", text)
-            Assert.Contains("Story" & vbLf & c.RichTextBox1.Text, text.Replace(vbCr, ""))
-            Assert.Contains("record cargo volume", text)
-            Invoke(c, "PrintDocument1_BeginPrint", c, New Printing.PrintEventArgs())
-            Assert.True(DrawsText(c, "PrintDocument1_PrintPage_1"), "the story is missing on the printed page")
+            Dim text As String = Printed(since, "record cargo volume this month.")
+            Assert.Contains("Print By:- Anil Mehta", text)
+            Assert.Contains("Story The port handled a record cargo volume this month.", text)
         Finally
             Done(c)
         End Try

@@ -645,30 +645,25 @@ Public Class PictureTests
             SelectRow(f.DataGridViewPicture, photo)
             Pump(Function() f.pbxPreview.Image IsNot Nothing)
             Dim p As frmimageprint = Galvevo.My.MyProject.Forms.frmimageprint
+            Dim since As Date = Now
             f.Button1.PerformClick()
             Assert.Equal("Printed caption", p.rtfcaption.Text)
-            ' The timer snaps the panel and prints it, then closes the form. This machine has no
-            ' printer, so the page is drawn here by the form's own PrintPage handler.
+            ' The timer snaps the panel and prints it, then closes the form.
             Pump(Function() p.IsDisposed OrElse Not p.Visible, 10)
-            Dim snap As Bitmap = CType(GetType(frmimageprint).GetField("memoryImage", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(p), Bitmap)
-            Assert.NotNull(snap)
-            Dim page As New Bitmap(850, 1100)
-            Using g As Graphics = Graphics.FromImage(page)
-                g.Clear(Color.White)
-                Dim args As New Printing.PrintPageEventArgs(g, New Rectangle(0, 0, 850, 1100), New Rectangle(0, 0, 850, 1100), New Printing.PageSettings)
-                GetType(frmimageprint).GetMethod("PrintDocument1_PrintPage", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(p, New Object() {Nothing, args})
-            End Using
-            ' The page holds the photo (its blue) and the caption text (dark pixels), not a blank.
-            Dim blue As Boolean = False, dark As Boolean = False
-            For x As Integer = 0 To page.Width - 1 Step 2
-                For y As Integer = 0 To page.Height - 1 Step 2
-                    Dim c As Color = page.GetPixel(x, y)
-                    If c.B > 150 AndAlso c.R < 120 Then blue = True
-                    If c.R < 60 AndAlso c.G < 60 AndAlso c.B < 60 Then dark = True
-                Next
-            Next
-            Assert.True(blue, "photo missing on the printed page")
-            Assert.True(dark, "caption missing on the printed page")
+            Assert.Empty(m.Texts)
+            ' The printed page holds the photo (its blue) and the caption text (dark pixels), not a blank.
+            Assert.True(PrintedPdf(since, Function(pdf)
+                                              Dim page As Bitmap = PdfPage(pdf)
+                                              Dim blue As Boolean = False, dark As Boolean = False
+                                              For x As Integer = 0 To page.Width - 1 Step 2
+                                                  For y As Integer = 0 To page.Height - 1 Step 2
+                                                      Dim c As Color = page.GetPixel(x, y)
+                                                      If c.B > 150 AndAlso c.R < 120 Then blue = True
+                                                      If c.R < 60 AndAlso c.G < 60 AndAlso c.B < 60 Then dark = True
+                                                  Next
+                                              Next
+                                              Return blue And dark
+                                          End Function), "photo or caption missing on the printed page")
         Finally
             f.Dispose()
         End Try
@@ -1085,23 +1080,20 @@ Public Class PictureTests
             Assert.Empty(d.Texts)
             Assert.Equal(IO.File.ReadAllBytes(ServerFile(photo)), IO.File.ReadAllBytes(target))
             Assert.Contains("Image download by", Rows("select description from photolog where filepath=@p0", photo).Rows(0)(0).ToString())
-            ' Print: the print dialog is cancelled (this machine has no printer); the page the
-            ' print document draws holds the photo.
+            ' Print: OK in the print dialog; the printed page holds the photo (its blue) at its corner.
             Dim printDialogs As Integer = 0
             d.OnModal = Sub(dlg As Form)
                             printDialogs += 1
-                            dlg.DialogResult = DialogResult.Cancel
+                            dlg.DialogResult = DialogResult.OK
                         End Sub
+            Dim since As Date = Now
             t.TSPrint.PerformClick()
             Assert.Equal(1, printDialogs)
-            Dim page As New Bitmap(400, 400)
-            Using g As Graphics = Graphics.FromImage(page)
-                g.Clear(Color.White)
-                Dim args As New Printing.PrintPageEventArgs(g, New Rectangle(0, 0, 400, 400), New Rectangle(0, 0, 400, 400), New Printing.PageSettings)
-                GetType(frmtoscanner).GetMethod("Print_PrintPage", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(t, New Object() {Nothing, args})
-            End Using
-            Dim c As Color = page.GetPixel(5, 5)
-            Assert.True(c.B > 150 AndAlso c.R < 120, "photo missing on the printed page")
+            Assert.True(PrintedPdf(since, Function(pdf)
+                                              Dim c As Color = PdfPage(pdf).GetPixel(5, 5)
+                                              Return c.B > 150 AndAlso c.R < 120
+                                          End Function), "photo missing on the printed page")
+            Assert.Contains("Image print has taken by", Rows("select description from photolog where filepath=@p0", photo).Rows(0)(0).ToString())
             t.Dispose()
         Finally
             f.Dispose()

@@ -61,13 +61,60 @@ Friend Module TestSupport
             DirectCast(GetType(FileDialog).GetField("openSaveButton", fl).GetValue(d), Button).PerformClick()
         End If
     End Sub
+
+    ''' <summary>
+    ''' The text (blanks and line ends made single spaces) of the PDF that the printer stand-in
+    ''' (scripts/printer.sh) has written since the given time and that holds expected, else of the
+    ''' last one read.
+    ''' </summary>
+    Public Function Printed(ByVal since As Date, ByVal expected As String) As String
+        Dim text As String = ""
+        PrintedPdf(since, Function(pdf)
+                              text = Run("pdftotext", """" & pdf & """ -")
+                              Return text.Contains(expected)
+                          End Function)
+        Return text
+    End Function
+
+    ''' <summary>
+    ''' True once a PDF that the printer stand-in has written since the given time passes the test,
+    ''' given its file (CUPS prints in the background: up to 30 s).
+    ''' </summary>
+    Public Function PrintedPdf(ByVal since As Date, ByVal test As Func(Of String, Boolean)) As Boolean
+        Dim dir As String = "/var/spool/cups-pdf/" & Environment.UserName
+        For i As Integer = 1 To 60
+            If IO.Directory.Exists(dir) AndAlso IO.Directory.GetFiles(dir, "*.pdf").Any(Function(pdf) IO.File.GetLastWriteTime(pdf) >= since.AddSeconds(-1) AndAlso test(pdf)) Then Return True
+            Threading.Thread.Sleep(500)
+        Next
+        Return False
+    End Function
+
+    ''' <summary>The first page of a PDF as a picture, 100 dots an inch.</summary>
+    Public Function PdfPage(ByVal pdf As String) As Drawing.Bitmap
+        Dim png As String = IO.Path.GetTempFileName()
+        Run("pdftoppm", "-r 100 -png -singlefile """ & pdf & """ """ & png & """")
+        Dim page As New Drawing.Bitmap(New IO.MemoryStream(IO.File.ReadAllBytes(png & ".png")))
+        IO.File.Delete(png)
+        IO.File.Delete(png & ".png")
+        Return page
+    End Function
+
+    ' What a program prints, its blanks and line ends made single spaces and ligatures (fl) letters.
+    Private Function Run(ByVal program As String, ByVal args As String) As String
+        Using p As Process = Process.Start(New ProcessStartInfo(program, args) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+            Dim output As String = p.StandardOutput.ReadToEnd()
+            p.WaitForExit()
+            Return System.Text.RegularExpressions.Regex.Replace(output, "\s+", " ").Normalize(System.Text.NormalizationForm.FormKC)
+        End Using
+    End Function
 End Module
 
 ''' <summary>
 ''' Answers the modal windows that a handler opens, while it runs: a message box's text is kept
 ''' and the box closed with Answer; a program form shown modally goes to OnForm; a file dialog is
-''' answered with FileName once it has stood 1.5 s (its type name kept); any other dialog (print,
-''' file) is cancelled and its type name kept.
+''' answered with FileName once it has stood 1.5 s (its type name kept); the print dialog is
+''' answered with OK when PrintOK is set; any other dialog (print, file) is cancelled and its type
+''' name kept.
 ''' </summary>
 Friend Class Modals
     Implements IDisposable
@@ -76,6 +123,7 @@ Friend Class Modals
     Public OnForm As Action(Of Form)
     Public FileDialog As FileDialog
     Public FileName As String
+    Public PrintOK As Boolean
     Private dialogSeen As Date = Date.MinValue
     Private ReadOnly t As New Timer With {.Interval = 30}
 
@@ -97,6 +145,9 @@ Friend Class Modals
                 If Not DialogStood(dialogSeen) Then Continue For
                 Texts.Add(FileDialog.GetType().Name)
                 AnswerFile(FileDialog, FileName)
+            ElseIf PrintOK AndAlso f.Text = "Print" Then
+                Texts.Add(f.Text)
+                f.DialogResult = DialogResult.OK
             Else
                 Texts.Add(f.GetType().Name)
                 f.DialogResult = DialogResult.Cancel

@@ -15,12 +15,14 @@ Public Class WriterTests
 
     ''' <summary>
     ''' Answers the modal windows a handler opens while it runs: a message box's text is kept and
-    ''' the box closed; a program form shown modally goes to OnForm, else it is closed.
+    ''' the box closed; a program form shown modally goes to OnForm, a print or preview dialog to
+    ''' OnPrint when set, else it is closed.
     ''' </summary>
     Private Class Modals
         Implements IDisposable
         Public ReadOnly Texts As New List(Of String)
         Public OnForm As Action(Of Form)
+        Public OnPrint As Action(Of Form)
         Public OnFile As Action
         Private fileSeen As Date = Date.MinValue
         Private ReadOnly t As New Timer With {.Interval = 30}
@@ -51,6 +53,9 @@ Public Class WriterTests
                     Catch ex As Exception
                         Texts.Add(ex.ToString())
                     End Try
+                ElseIf OnPrint IsNot Nothing AndAlso (f.Text = "Print" OrElse TypeOf f Is PrintPreviewDialog) Then
+                    Texts.Add(f.Text)
+                    OnPrint(f)
                 Else
                     Texts.Add(f.GetType().Name)
                     f.Hide()
@@ -303,27 +308,47 @@ Public Class WriterTests
     End Sub
 
     <Fact>
-    Public Sub Print_needs_a_story_and_pages_the_headings_and_story()
+    Public Sub Print_preview_shows_the_headings_and_story_over_the_pages()
         Using m As New Modals
             Dim w As frmtestvb = OpenWriter()
             Try
                 w.text1.Enabled = True
                 w.text1.Text = ""
                 w.cmdPrintPrev.PerformClick()
-                w.cmdqprint.PerformClick()
-                Assert.Equal(New String() {"There is no story in Editor", "There is no story in Editor"}, m.Texts.ToArray)
+                Assert.Equal(New String() {"There is no story in Editor"}, m.Texts.ToArray)
+                m.Texts.Clear()
                 PlaceHeading(w, "Budget session", String.Join(vbLf, Enumerable.Repeat("The house meets for the budget session on Monday.", 120)))
-                Dim pages As Integer = 0
-                Using bmp As New Bitmap(850, 1100), g As Graphics = Graphics.FromImage(bmp)
-                    Call_(w, "StoryPrint_BeginPrint", w, New Printing.PrintEventArgs())
-                    Dim e As Printing.PrintPageEventArgs
-                    Do
-                        e = New Printing.PrintPageEventArgs(g, New Rectangle(100, 100, 650, 900), New Rectangle(0, 0, 850, 1100), New Printing.PageSettings())
-                        Call_(w, "StoryPrint_PrintPage", w, e)
-                        pages += 1
-                    Loop While e.HasMorePages And pages < 50
-                End Using
-                Assert.InRange(pages, 2, 49)
+                Dim pages As New List(Of Printing.PreviewPageInfo())
+                m.OnPrint = Sub(d As Form)
+                                ' The pages the preview shows, once painted (Mono's preview has a Print button that prints nothing).
+                                Dim c As PrintPreviewControl = DirectCast(d, PrintPreviewDialog).PrintPreviewControl
+                                c.Refresh()
+                                pages.Add(CType(GetType(PrintPreviewControl).GetField("page_infos", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(c), Printing.PreviewPageInfo()))
+                                d.Close()
+                            End Sub
+                w.cmdPrintPrev.PerformClick()
+                ' Ctrl+P (Quark Print Preview) opens the same preview.
+                Call_(w, "Text1_KeyDown", w.text1, New KeyEventArgs(Keys.Control Or Keys.P))
+                Assert.Equal(2, pages.Count)
+                Assert.InRange(pages(0).Length, 2, 49)
+                Assert.Equal(pages(0).Length, pages(1).Length)
+            Finally
+                CloseWriter()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Print_prints_the_roman_pane()
+        Using m As New Modals
+            Dim w As frmtestvb = OpenWriter()
+            Try
+                w.copypaste(1, "The Roman pane holds the English copy of the budget story for the agency desk and the web team.")
+                m.OnPrint = Sub(d As Form) d.DialogResult = DialogResult.OK
+                Dim since As Date = Now
+                w.cmdEPrint.PerformClick()
+                Assert.Equal(New String() {"Print"}, m.Texts.ToArray)
+                Assert.Contains("The Roman pane holds the English copy of the budget story for the agency desk and the web team.", Printed(since, "The Roman pane"))
             Finally
                 CloseWriter()
             End Try
