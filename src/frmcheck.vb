@@ -784,7 +784,7 @@ ListAlternatesError:
             endpos = Len(RichTextEditPointer.Text)
             nEnd = endpos
 
-            adhindi = fso.OpenTextFile(inipath & "\dicthindi.txt", Scripting.IOMode.ForReading).ReadAll
+            adhindi = fso.OpenTextFile(changepath.pathchnage(inipath & "\dicthindi.txt"), Scripting.IOMode.ForReading).ReadAll
 
             ' stra2 holds the dictionary lines as stored and stra1 the same lines with the
             ' characters below stripped. The stripping never removes CR or LF, so stra1(j) and

@@ -180,9 +180,10 @@ Public Class WriterTests
                 w.cmdOnRequest.PerformClick()
                 Assert.Contains("There is no story in Editor", m.Texts)
                 w.text1.Text = "the flod waters recede"
-                Dim word As String = "", suggested As New List(Of String)
+                Dim word As String = "", suggested As New List(Of String), usable As Boolean
                 m.OnForm = Sub(dlg)
                                Dim c As frmCheck = DirectCast(dlg, frmCheck)
+                               usable = c.cmdIgnore.Enabled And c.cmdClose.Enabled
                                word = w.text1.SelectedText
                                c.txtWord.Text = word
                                suggested.AddRange(c.lstSuggestions.Items.Cast(Of Object).Select(Function(o) o.ToString))
@@ -190,8 +191,10 @@ Public Class WriterTests
                            End Sub
                 w.cmdOnRequest.PerformClick()
                 Assert.True(word = "flod", word & "|" & String.Join("|", m.Texts))
+                Assert.True(usable)
                 Assert.Contains("flood", suggested)
                 Assert.Contains("Spell check complete", m.Texts)
+                Assert.DoesNotContain(m.Texts, Function(t) t.StartsWith("Err"))
                 Assert.True(w.Enabled)
             Finally
                 CloseWriter()
