@@ -4,8 +4,9 @@
 ''' </summary>
 Public Class SendToWeb
 
-    ' The editor only calls Show, so the story is taken from it on every activation.
-    Private Sub SendToWeb_Activated(sender As Object, e As System.EventArgs) Handles Me.Activated
+    ' The editor only calls Show, so the story is taken from it when the form loads and on every
+    ' activation (Mono raises no Activated without a window manager).
+    Private Sub SendToWeb_Activated(sender As Object, e As System.EventArgs) Handles Me.Load, Me.Activated
         If edit Is Nothing OrElse edit.IsDisposed Then Exit Sub
         txthedden.Text = Replace(edit.Text, "Editor-", "")
         txthidden_head.Text = edit.txttopheading.Text

@@ -9,8 +9,9 @@ Imports System.IO
 Public Class Submit
 
     ' The editor fills the fields before Show, and the default instance is reused, so they are
-    ' read again on every activation.
-    Private Sub Submit_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
+    ' read when the form loads and again on every activation (Mono raises no Activated without a
+    ' window manager).
+    Private Sub Submit_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load, Me.Activated
         lblstory.Text = "Story: " & txthedden.Text
         lblheading.Text = txtheading
         Dim ds As DataSet = conn.getqueryresult("select priority,keywords from storyinfo where storycode=@p0 order by version desc limit 1", txthedden.Text)

@@ -767,8 +767,6 @@ Public Class OtherFormsTests
                 Click(ed, "ToolStripButton6_Click")
                 Click(ed, "ToolStripButton11_Click")
                 Dim w As SendToWeb = Galvevo.My.MyProject.Forms.SendToWeb
-                ' What the window manager's activation runs (Xvfb has none).
-                Invoke(w, "SendToWeb_Activated", w, EventArgs.Empty)
                 Assert.Equal("C-1-1407", w.txthedden.Text)
                 Click(w, "btnPost_Click")
                 Assert.Equal({"Please select matter", "Successfully Send..", "Successfully Send.."}, m.Texts)
