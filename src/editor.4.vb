@@ -15,6 +15,10 @@ Partial Public Class editor
 
                 End If
             End If
+        Catch ex As NullReferenceException
+            ' Mono keeps the undo steps of text that code has replaced (Text =, as Clear and Save do)
+            ' and fails on them; Windows drops them there, so they are dropped here.
+            If mouseclk Then txttopheading.ClearUndo() Else txtstory.ClearUndo()
         Catch ex As Exception
             MsgBox("editor_UndoToolStripMenuItem_Click :" & ex.Message)
             getfunction.createLogFile("editor_UndoToolStripMenuItem_Click :" & ex.Message)
@@ -387,6 +391,8 @@ Partial Public Class editor
             ' Comparing a String with Nothing treats Nothing as "", so this branch runs only when
             ' text is selected. Otherwise Bold toggles the whole headline.
             If txtstory.SelectedText <> Nothing Then
+                ' Mono reports the style before the selection in SelectionFont after a style change: select it again.
+                txtstory.Select(txtstory.SelectionStart, txtstory.SelectionLength)
                 ' The three-style cases come before the two-style ones, so both italic and
                 ' underline are kept. For example, italic and underlined text that is not bold
                 ' becomes bold, italic and underlined. When the selection mixes fonts,
@@ -444,6 +450,8 @@ Partial Public Class editor
 
 
             If txtstory.SelectedText <> Nothing Then
+                ' Mono reports the style before the selection in SelectionFont after a style change: select it again.
+                txtstory.Select(txtstory.SelectionStart, txtstory.SelectionLength)
                 ' The three-style cases again come before the two-style ones, so bold and
                 ' underline are both kept when italic is toggled.
                 If txtstory.SelectionFont.Italic = False And txtstory.SelectionFont.Bold = True And txtstory.SelectionFont.Underline = True Then

@@ -11,6 +11,8 @@ Partial Public Class editor
         'this procedure is used to toggle underline on the selected text or the heading.
         Try
             If txtstory.SelectedText <> Nothing Then
+                ' Mono reports the style before the selection in SelectionFont after a style change: select it again.
+                txtstory.Select(txtstory.SelectionStart, txtstory.SelectionLength)
 
                 ' Each new Font takes only the style given, so every branch restates the bold and
                 ' italic it must keep. The three-style test comes first because a bold-and-italic

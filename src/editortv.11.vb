@@ -42,6 +42,8 @@ Partial Public Class editortv
     Private Sub togglestyle(ByVal style As FontStyle)
         Dim keep As FontStyle = FontStyle.Bold Or FontStyle.Italic Or FontStyle.Underline
         If txtstory.SelectedText <> Nothing Then
+            ' Mono reports the style before the selection in SelectionFont after a style change: select it again.
+            txtstory.Select(txtstory.SelectionStart, txtstory.SelectionLength)
             txtstory.SelectionFont = New Font(txtstory.SelectionFont, (txtstory.SelectionFont.Style And keep) Xor style)
         Else
             txttopheading.Font = New Font(txttopheading.Font, (txttopheading.Font.Style And keep) Xor style)

@@ -224,6 +224,7 @@ Public Class EditorTests
             ed.cmdsubmit.PerformClick()
             Dim s As Submit = Galvevo.My.MyProject.Forms.Submit
             Assert.Equal("C-1-8803", s.txthedden.Text)
+            Assert.Equal("Story: C-1-8803", s.lblstory.Text)
             Assert.Contains("civic centre on Tuesday", CStr(s.Chlocalsave.Tag))
             Assert.True(s.SubmitStory())
             s.Close()
@@ -390,13 +391,15 @@ Public Class EditorTests
     End Sub
 
     <Fact>
-    Public Sub Bold_and_centre_apply_to_the_selection()
+    Public Sub Bold_italic_and_centre_apply_to_the_selection()
         Reset("C-1-8801", 1, "N")
         Try
             Dim ed As editor = OpenStory("C-1-8801", "Story Assigner")
-            ed.txtstory.Select(4, 5)
+            DragSelect(ed.txtstory, 4, 5)
             ed.Bold.PerformClick()
-            Assert.True(ed.txtstory.SelectionFont.Bold)
+            ed.Itelic.PerformClick()
+            ed.txtstory.Select(4, 5)
+            Assert.True(ed.txtstory.SelectionFont.Bold And ed.txtstory.SelectionFont.Italic)
             ed.CenterAllignmentToolStripMenuItem.PerformClick()
             Assert.Equal(HorizontalAlignment.Center, ed.txtstory.SelectionAlignment)
             ed.txtstory.Select(0, 3)
@@ -530,6 +533,26 @@ Public Class EditorTests
         Finally
             CloseAll()
             If Directory.Exists(folder) Then Directory.Delete(folder, True)
+            Reset("C-1-8801", 1, "N")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Undo_after_Clear_leaves_the_cleared_story_without_an_error()
+        Reset("C-1-8801", 1, "N")
+        Try
+            Dim ed As editor = OpenStory("C-1-8801", "Story Assigner")
+            Using m As New Modals
+                ed.txtstory.Select(ed.txtstory.TextLength, 0)
+                ed.txtstory.SelectedText = vbLf & "Second paragraph"
+                ed.txtstory.SelectedText = " typed"
+                ed.ClearToolStripMenuItem.PerformClick()
+                ed.UndoToolStripMenuItem.PerformClick()
+                Assert.Empty(m.Texts)
+            End Using
+            Assert.Equal("", ed.txtstory.Text)
+        Finally
+            CloseAll()
             Reset("C-1-8801", 1, "N")
         End Try
     End Sub

@@ -30,6 +30,18 @@ Friend Module TestSupport
         m.Invoke(target, args)
     End Sub
 
+    ''' <summary>
+    ''' Selects length characters of box from start with the mouse: button down, move and up go
+    ''' through the box's own message handling, as a drag does.
+    ''' </summary>
+    Public Sub DragSelect(ByVal box As RichTextBox, ByVal start As Integer, ByVal length As Integer)
+        Dim a As System.Drawing.Point = box.GetPositionFromCharIndex(start), b As System.Drawing.Point = box.GetPositionFromCharIndex(start + length)
+        Dim wndProc As MethodInfo = box.GetType().GetMethod("WndProc", BindingFlags.Instance Or BindingFlags.NonPublic, Nothing, {GetType(Message).MakeByRefType()}, Nothing)
+        For Each m As Integer() In {({&H201, 1, a.X + 1}), ({&H200, 1, b.X}), ({&H202, 0, b.X})}
+            wndProc.Invoke(box, New Object() {Message.Create(box.Handle, m(0), New IntPtr(m(1)), New IntPtr(((a.Y + 5) << 16) Or m(2)))})
+        Next
+    End Sub
+
     ''' <summary>The text of a Mono message box (its caption for any other form).</summary>
     Public Function MessageText(ByVal f As Form) As String
         Dim fld As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
