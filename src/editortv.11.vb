@@ -283,8 +283,10 @@ Partial Public Class editortv
                 MsgBox("Please select some text")
                 Exit Sub
             End If
-            ToolStripComboBox2.Text = ""
-            ToolStripComboBox2.Text = "CG"
+            ' Mono's ToolStripComboBox raises TextChanged first with the box's old style, which is then
+            ' applied again: the box itself is set.
+            ToolStripComboBox2.ComboBox.Text = ""
+            ToolStripComboBox2.ComboBox.Text = "CG"
         Catch ex As Exception
             MsgBox("editor_InsertCGToolStripMenuItem_Click :" & ex.Message)
             getfunction.createLogFile("editor_InsertCGToolStripMenuItem_Click :" & ex.Message)

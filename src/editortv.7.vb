@@ -226,6 +226,9 @@ sss:
                     End If
                 End If
 
+                ' Mono has no end mark to select past the last character (SelectionFont fails there after
+                ' an empty last line): that pass only closes colour runs, and runs open at the end close below.
+                If index = Len(txtstory.Text) Then Exit For
                 ''''''''''' collecting italic postion ''''''''''''''''
                 txtstory.SelectionStart = index
                 txtstory.SelectionLength = 1
@@ -290,8 +293,8 @@ sss:
                     End If
                 End If
 
-                ' An empty selection, as on the pass past the end, appends a line break; raising
-                ' index here also skips the next position.
+                ' An empty selection appends a line break; raising index here also skips the next
+                ' position.
                 If txtstory.SelectedText = "" Then
                     RichMatterWithBoldTags = RichMatterWithBoldTags & vbCrLf
                     index = index + 1
@@ -309,6 +312,9 @@ sss:
                     End If
                 End If
             Next
+            If e Then CG_PosString = CG_PosString & CG_start & "," & Len(txtstory.Text) + 1 & ":"
+            If g Then COM_PosString = COM_PosString & COM_start & "," & Len(txtstory.Text) + 1 & ":"
+            If d Then MED_PosString = MED_PosString & MED_start & "," & Len(txtstory.Text) + 1 & ":"
 
             GoTo ab1
 a1:

@@ -400,6 +400,8 @@ Partial Public Class editortv
     ''' and Comment both record theirs in cgStartIndex and cglengthIndex and share cgindex.
     ''' </summary>
     Private Sub cretecgandvoiceover()
+        ' Mono fails (and drops text) replacing a selection that starts with a line break: the break stays out of it.
+        If txtstory.SelectedText.StartsWith(vbLf) Then txtstory.Select(txtstory.SelectionStart + 1, txtstory.SelectionLength - 1)
         If ToolStripComboBox2.Text = "VoiceHover" Then
             ' Start and length are read before SelectedText is replaced below, because the
             ' replacement moves the selection.

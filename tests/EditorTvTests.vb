@@ -153,7 +153,8 @@ Public Class EditorTvTests
             ed.ToolStripComboBox2.Text = "CG"
             ed.txtstory.Select(0, 9)
             Assert.Equal(Color.Red.ToArgb, ed.txtstory.SelectionColor.ToArgb)
-            ed.txtstory.Select(ed.txtstory.Text.IndexOf("Passenger"), 9)
+            ' Video on the last line, to the end of the script.
+            ed.txtstory.Select(ed.txtstory.Text.IndexOf("Passenger"), ed.txtstory.TextLength - ed.txtstory.Text.IndexOf("Passenger"))
             ed.InsertVideoToolStripMenuItem.PerformClick()
             Assert.Equal(Color.Olive.ToArgb, ed.txtstory.SelectionColor.ToArgb)
             Using d As New Dialogs()
@@ -180,6 +181,28 @@ Public Class EditorTvTests
             Assert.Equal(Color.Olive.ToArgb, again.txtstory.SelectionColor.ToArgb)
         Finally
             CloseScript(again)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub A_whole_first_line_as_voice_over_and_the_last_line_as_CG_are_saved()
+        Dim ed As editortv = OpenScript("C-1-7911")
+        Try
+            Using d As New Dialogs()
+                ed.txtstory.Select(0, ed.txtstory.Text.IndexOf(vbLf))
+                ed.ToolStripComboBox2.Text = "VoiceHover"
+                ' The last line, selected from the line break before it to the end.
+                ed.txtstory.Select(ed.txtstory.Text.LastIndexOf(vbLf), ed.txtstory.TextLength - ed.txtstory.Text.LastIndexOf(vbLf))
+                ed.InsertCGToolStripMenuItem.PerformClick()
+                ed.cmdsave.PerformClick()
+                Assert.Empty(d.Texts)
+            End Using
+            Assert.EndsWith(vbLf & "Passenger service is to start next month." & vbLf, ed.txtstory.Text)
+            Dim sty As String = Cell("select styfile from storyinfo where storycode='C-1-7911' and version=2")
+            Assert.Contains("\VOPos{1,", sty)
+            Assert.DoesNotContain("\CGPos{}", sty)
+        Finally
+            CloseScript(ed)
         End Try
     End Sub
 
@@ -322,11 +345,12 @@ Public Class EditorTvTests
     Public Sub Format_edit_and_keyboard_actions_work_on_the_script()
         Dim ed As editortv = OpenScript("C-1-7911")
         Try
-            ' Bold toggles on the selection; with nothing selected it toggles the heading.
-            ed.txtstory.Select(4, 5)
+            ' Bold toggles on the selection (made with the mouse) and Italic keeps it; with nothing
+            ' selected Bold toggles the heading.
+            DragSelect(ed.txtstory, 4, 5)
             ed.Bold.PerformClick()
-            Assert.True(ed.txtstory.SelectionFont.Bold)
             ed.Itelic.PerformClick()
+            ed.txtstory.Select(4, 5)
             Assert.True(ed.txtstory.SelectionFont.Bold And ed.txtstory.SelectionFont.Italic)
             ed.Bold.PerformClick()
             Assert.False(ed.txtstory.SelectionFont.Bold)
