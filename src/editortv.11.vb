@@ -42,6 +42,8 @@ Partial Public Class editortv
     Private Sub togglestyle(ByVal style As FontStyle)
         Dim keep As FontStyle = FontStyle.Bold Or FontStyle.Italic Or FontStyle.Underline
         If txtstory.SelectedText <> Nothing Then
+            ' Mono reports the style before the selection in SelectionFont after a style change: select it again.
+            txtstory.Select(txtstory.SelectionStart, txtstory.SelectionLength)
             txtstory.SelectionFont = New Font(txtstory.SelectionFont, (txtstory.SelectionFont.Style And keep) Xor style)
         Else
             txttopheading.Font = New Font(txttopheading.Font, (txttopheading.Font.Style And keep) Xor style)
@@ -279,8 +281,10 @@ Partial Public Class editortv
                 MsgBox("Please select some text")
                 Exit Sub
             End If
-            ToolStripComboBox2.Text = ""
-            ToolStripComboBox2.Text = "CG"
+            ' Mono's ToolStripComboBox raises TextChanged first with the box's old style, which is then
+            ' applied again: the box itself is set.
+            ToolStripComboBox2.ComboBox.Text = ""
+            ToolStripComboBox2.ComboBox.Text = "CG"
         Catch ex As Exception
             MsgBox("editor_InsertCGToolStripMenuItem_Click :" & ex.Message)
             getfunction.createLogFile("editor_InsertCGToolStripMenuItem_Click :" & ex.Message)
