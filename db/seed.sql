@@ -43,13 +43,16 @@ INSERT INTO editions (description, centercode, publicationcode, defaultpagecode,
 INSERT INTO pagecodes (pagecode, noofpages) VALUES ('1', 12);
 INSERT INTO editionpages (editioncode, isdefault, pagecode) VALUES ('1', 'Y', '1');
 
+-- 2: the picture-only stories that Page Assign (Frm_Pageassign_Tool) writes from a photo caption.
 INSERT INTO language (languagecode, description, fontname, fontsize) VALUES
   ('1', 'English', 'DejaVu Sans', 12),
+  ('2', 'Picture Caption', 'DejaVu Sans', 12),
   ('3', 'Hindi', 'Lohit Devanagari', 14);
 
+-- centercode = agencycode: the photo preview finds an agency by centercode=sourcecode.
 INSERT INTO agency (agencycode, centercode, description) VALUES
   ('1', '1', 'PTI'),
-  ('2', '1', 'UNI');
+  ('2', '2', 'UNI');
 
 INSERT INTO category (categorycode, description) VALUES
   ('1', 'National'), ('2', 'City'), ('3', 'Business'), ('4', 'Sports');
@@ -113,108 +116,78 @@ INSERT INTO permissioncavar (applicable_to, shortname, cavarname, priorty) VALUE
   ('1', 'Wir_bas', 'Wire Basket', 3),
   ('1', 'App_bas', 'Approved Basket', 4),
   ('1', 'Pho_Man', 'Photo Manager', 5),
+  ('1', 'Str_evn', 'Events', 7),          -- the Events button (EventViewer), no tab
   ('2', 'My_Bas', 'My Basket', 1);
 
--- Stories of the desk, latest version of each.
-INSERT INTO master_queries (name, applicable_to, query) VALUES ('Str_Ass', '1',
-'select if(exists(select 1 from storypictures x where x.storycode=b.storycode),''{'','''') as Pic,
+-- One query family: every basket selects the same columns (@cols) and differs only in its rows.
+-- A sort on any grid column carries over to the next basket as " order by <column>", so each
+-- basket has them all (gridprep hides those a basket does not show). The table keeps its name:
+-- the filters appended for the Approved Basket name storyinfo.heading and approvedstory.author.
+-- Category is read where Change Category (frmchangecategory) writes it, the latest
+-- storycategories row, else storyinfo.category. Flow and Page are of the chosen edition
+-- (#$editioncode$#, replaced for the Approved Basket): Flow is 'Y' once the story is placed on
+-- a page of it. Sta = 1: the agency copy is already on a desk; mark = 1: urgent.
+SET @cols = 'select if(exists(select 1 from storypictures x where x.storycode=storyinfo.storycode),''{'','''') as Pic,
  '''' as Media,
- ifnull((select max(t.take) from storytake t where t.storycode=b.storycode and t.version=b.version),''-'') as Take,
- b.heading as Heading,
- date_format(b.storydate,''%H:%i'') as Time,
- b.storycode as StoryCode,
- ifnull((select concat(e.firstname,'' '',e.lastname) from employee e where e.employeecode=b.author),'''') as Author,
- ifnull((select concat(e.firstname,'' '',e.lastname) from storyassignmentdetails d, employee e where e.employeecode=d.assignedto and d.storycode=b.storycode and ifnull(d.blocked,''N'')<>''Y'' order by d.sno desc limit 1),'''') as Assigned_To,
- concat(ifnull((select a.description from agency a where a.agencycode=b.sourcecode and b.source=''Agency''),''''),
-        ifnull((select c.description from centers c where c.centercode=b.sourcecode and b.source=''Center''),'''')) as Source,
- ifnull(b.category,'''') as Category,
- ifnull((select max(w.wordcount) from wordcount w where w.storycode=b.storycode),0) as Words,
- b.status as Status,
- b.version as Version,
- ifnull(b.languagecode,''1'') as LanguageCode,
- ifnull(b.assigned,''N'') as Assigned,
- if(exists(select 1 from employeework o where o.storycode=b.storycode),''Yes'',''No'') as openstatus,
- ifnull((select concat(e.firstname,'' '',e.lastname) from storypull p, employee e where e.employeecode=p.pulledby and p.storycode=b.storycode limit 1),'''') as PulledBy
-from storyinfo b
-where b.storydate between ''#$Datefrm$#'' and ''#$Dateto$#''
- and b.deskcode=''#$Desk$#'' and b.centercode=''#$centercode$#'' and b.publicationcode=''#$publicationcode$#''
- and b.version=(select max(x.version) from storyinfo x where x.storycode=b.storycode)
- and b.status in (''New'',''Submit'',''Approved'',''Modify'',''Reject'',''Transfer'',''TempSave'',''Delete'',''Password'')');
-
--- Stories written by or assigned to the user.
-INSERT INTO master_queries (name, applicable_to, query) VALUES ('My_Bas', '1',
-'select if(exists(select 1 from storypictures x where x.storycode=b.storycode),''{'','''') as Pic,
- b.status as Status,
- b.heading as Heading,
- date_format(b.storydate,''%H:%i'') as Time,
- b.storycode as StoryCode,
- ifnull((select max(t.take) from storytake t where t.storycode=b.storycode and t.version=b.version),''-'') as Take,
- ifnull((select concat(e.firstname,'' '',e.lastname) from employee e where e.employeecode=b.author),'''') as Author,
- ifnull(b.category,'''') as Category,
- b.version as Version,
- ifnull(b.languagecode,''1'') as LanguageCode,
- ifnull(b.assigned,''N'') as Assigned,
- if(exists(select 1 from employeework o where o.storycode=b.storycode),''Yes'',''No'') as openstatus
-from storyinfo b
-where b.storydate between ''#$Datefrm$#'' and ''#$Dateto$#''
- and b.centercode=''#$centercode$#'' and b.publicationcode=''#$publicationcode$#''
- and b.version=(select max(x.version) from storyinfo x where x.storycode=b.storycode)
- and b.status<>''Delete''
- and (b.author=''#$empcode$#''
-      or exists(select 1 from storyassignmentdetails d where d.storycode=b.storycode and d.assignedto=''#$empcode$#'' and ifnull(d.blocked,''N'')<>''Y''))');
-INSERT INTO master_queries (name, applicable_to, query)
-  SELECT 'My_Bas', '2', query FROM master_queries WHERE name = 'My_Bas' AND applicable_to = '1';
-
--- Agency copy not yet on a desk. Sta=1: already pulled to a desk; mark=1: urgent.
-INSERT INTO master_queries (name, applicable_to, query) VALUES ('Wir_bas', '1',
-'select if(exists(select 1 from storyinfo w where w.wire_id=b.storycode and w.centercode=b.centercode),''1'',''0'') as Sta,
- if(b.priority=''High'',''1'',''0'') as mark,
- b.heading as Heading,
- date_format(b.storydate,''%H:%i'') as Time,
- b.storycode as StoryCode,
- ifnull((select a.description from agency a where a.agencycode=b.sourcecode),'''') as Agency,
- ifnull(b.category,'''') as Category,
- ifnull((select max(w.wordcount) from wordcount w where w.storycode=b.storycode),0) as Words,
- b.status as Status,
- b.version as Version,
- ifnull(b.languagecode,''1'') as LanguageCode,
- ifnull(b.assigned,''N'') as Assigned
-from storyinfo b
-where b.storydate between ''#$Datefrm$#'' and ''#$Dateto$#''
- and b.source=''Agency'' and ifnull(b.wire_id,'''')='''' and b.centercode=''#$centercode$#''
- and b.version=(select max(x.version) from storyinfo x where x.storycode=b.storycode)');
-
--- Approved stories of the publication. Flow is 'Y' once the story is placed
--- on a page of the chosen edition (#$editioncode$#), empty when it is not.
--- Filters appended for this tab name approvedstory.author and storyinfo.heading.
-INSERT INTO master_queries (name, applicable_to, query) VALUES ('App_bas', '1',
-'select if(exists(select 1 from storypictures x where x.storycode=storyinfo.storycode),''{'','''') as Pic,
+ if(exists(select 1 from storyinfo w where w.wire_id=storyinfo.storycode and w.centercode=storyinfo.centercode),''1'',''0'') as Sta,
+ if(storyinfo.priority=''High'',''1'',''0'') as mark,
  ifnull((select max(p.flow) from storypageassignmentdetails p where p.storycode=storyinfo.storycode and p.edsupcode=''#$editioncode$#''),'''') as Flow,
  ifnull((select max(p.pageno) from storypageassignmentdetails p where p.storycode=storyinfo.storycode and p.edsupcode=''#$editioncode$#''),'''') as Page,
+ ifnull((select max(t.take) from storytake t where t.storycode=storyinfo.storycode and t.version=storyinfo.version),''-'') as Take,
  storyinfo.heading as Heading,
  date_format(storyinfo.storydate,''%H:%i'') as Time,
  storyinfo.storycode as StoryCode,
- ifnull((select concat(e.firstname,'' '',e.lastname) from employee e where e.employeecode=approvedstory.author),'''') as Author,
- ifnull((select concat(e.firstname,'' '',e.lastname) from employee e where e.employeecode=approvedstory.assignedby),'''') as ApprovedBy,
- ifnull((select d.description from desks d where d.deskcode=approvedstory.deskcode and d.centercode=storyinfo.centercode and d.publicationcode=storyinfo.publicationcode),'''') as Desk,
- ifnull(storyinfo.category,'''') as Category,
+ ifnull((select concat(e.firstname,'' '',e.lastname) from employee e where e.employeecode=storyinfo.author),'''') as Author,
+ ifnull((select concat(e.firstname,'' '',e.lastname) from storyassignmentdetails d, employee e where e.employeecode=d.assignedto and d.storycode=storyinfo.storycode and ifnull(d.blocked,''N'')<>''Y'' order by d.sno desc limit 1),'''') as Assigned_To,
+ ifnull((select concat(e.firstname,'' '',e.lastname) from approvedstory a, employee e where e.employeecode=a.assignedby and a.storycode=storyinfo.storycode and a.version=storyinfo.version limit 1),'''') as ApprovedBy,
+ concat(ifnull((select a.description from agency a where a.agencycode=storyinfo.sourcecode and storyinfo.source=''Agency''),''''),
+        ifnull((select c.description from centers c where c.centercode=storyinfo.sourcecode and storyinfo.source=''Center''),'''')) as Source,
+ ifnull((select d.description from desks d where d.deskcode=storyinfo.deskcode and d.centercode=storyinfo.centercode and d.publicationcode=storyinfo.publicationcode),'''') as Desk,
+ ifnull((select g.description from storycategories s, category g where g.categorycode=s.category and s.storycode=storyinfo.storycode order by s.version desc limit 1),ifnull(storyinfo.category,'''')) as Category,
  ifnull((select max(w.wordcount) from wordcount w where w.storycode=storyinfo.storycode),0) as Words,
  storyinfo.status as Status,
  storyinfo.version as Version,
- ifnull(storyinfo.languagecode,''1'') as LanguageCode
-from storyinfo, approvedstory
-where approvedstory.storycode=storyinfo.storycode and approvedstory.version=storyinfo.version
- and storyinfo.storydate between ''#$Datefrm$#'' and ''#$Dateto$#''
- and storyinfo.centercode=''#$centercode$#'' and storyinfo.publicationcode=''#$publicationcode$#''
- and storyinfo.version=(select max(x.version) from storyinfo x where x.storycode=storyinfo.storycode)');
+ ifnull(storyinfo.languagecode,''1'') as LanguageCode,
+ ifnull(storyinfo.assigned,''N'') as Assigned,
+ if(exists(select 1 from employeework o where o.storycode=storyinfo.storycode),''Yes'',''No'') as openstatus,
+ ifnull((select concat(e.firstname,'' '',e.lastname) from storypull p, employee e where e.employeecode=p.pulledby and p.storycode=storyinfo.storycode limit 1),'''') as PulledBy
+from storyinfo';
+-- Today's stories of the user's centre, latest version of each.
+SET @today = 'storyinfo.storydate between ''#$Datefrm$#'' and ''#$Dateto$#''
+ and storyinfo.centercode=''#$centercode$#''
+ and storyinfo.version=(select max(x.version) from storyinfo x where x.storycode=storyinfo.storycode)';
 
--- Default column widths per tab, one per grid column (column 0 is the tick
--- box); 5 or less hides the column.
+-- Stories of the desk.
+INSERT INTO master_queries (name, applicable_to, query) VALUES ('Str_Ass', '1', CONCAT(@cols, '
+where ', @today, ' and storyinfo.deskcode=''#$Desk$#'' and storyinfo.publicationcode=''#$publicationcode$#''
+ and storyinfo.status in (''New'',''Submit'',''Approved'',''Modify'',''Reject'',''Transfer'',''TempSave'',''Delete'',''Password'')'));
+
+-- Stories written by or assigned to the user.
+INSERT INTO master_queries (name, applicable_to, query) VALUES ('My_Bas', '1', CONCAT(@cols, '
+where ', @today, ' and storyinfo.publicationcode=''#$publicationcode$#'' and storyinfo.status<>''Delete''
+ and (storyinfo.author=''#$empcode$#''
+      or exists(select 1 from storyassignmentdetails d where d.storycode=storyinfo.storycode and d.assignedto=''#$empcode$#'' and ifnull(d.blocked,''N'')<>''Y''))'));
+INSERT INTO master_queries (name, applicable_to, query)
+  SELECT 'My_Bas', '2', query FROM master_queries WHERE name = 'My_Bas' AND applicable_to = '1';
+
+-- Agency copy not yet on a desk.
+INSERT INTO master_queries (name, applicable_to, query) VALUES ('Wir_bas', '1', CONCAT(@cols, '
+where ', @today, ' and storyinfo.source=''Agency'' and ifnull(storyinfo.wire_id,'''')='''''));
+
+-- Approved stories of the publication.
+INSERT INTO master_queries (name, applicable_to, query) VALUES ('App_bas', '1', CONCAT(@cols, ', approvedstory
+where ', @today, ' and storyinfo.publicationcode=''#$publicationcode$#''
+ and approvedstory.storycode=storyinfo.storycode and approvedstory.version=storyinfo.version'));
+
+-- Default column widths per tab, one per grid column: the tick box, then Pic, Media, Sta, mark,
+-- Flow, Page, Take, Heading, Time, StoryCode, Author, Assigned_To, ApprovedBy, Source, Desk,
+-- Category, Words, Status, Version, LanguageCode, Assigned, openstatus, PulledBy; 5 or less
+-- hides the column.
 INSERT INTO gridprep (employeecode, cavar, colsizes) VALUES
-  ('default', 'Str_Ass', '40,25,25,30,330,50,85,110,110,90,80,50,70,35,0,0,0,90'),
-  ('default', 'My_Bas',  '40,25,25,330,50,85,30,110,80,35,0,0,0'),
-  ('default', 'Wir_bas', '40,0,0,380,50,85,80,80,50,70,0,0,0'),
-  ('default', 'App_bas', '40,25,0,40,330,50,85,110,110,90,80,50,70,35,0');
+  ('default', 'Str_Ass', '40,25,25,0,0,0,0,30,330,50,85,110,110,0,90,0,80,50,70,35,0,0,0,90'),
+  ('default', 'My_Bas',  '40,25,0,0,0,0,0,30,330,50,85,110,0,0,0,0,80,0,25,35,0,0,0,0'),
+  ('default', 'Wir_bas', '40,0,0,0,0,0,0,0,380,50,85,0,0,0,80,0,80,50,70,0,0,0,0,0'),
+  ('default', 'App_bas', '40,25,0,0,0,0,40,0,330,50,85,110,0,110,0,90,80,50,70,35,0,0,0,0');
 
 -- ---------------------------------------------------------------------------
 -- Today's stories (story codes C-<centre>-<n>; centers.storycount counts them).
@@ -276,6 +249,7 @@ INSERT INTO storypageassignmentdetails (storycode, edsupcode, flow, pageno, edua
 
 -- ---------------------------------------------------------------------------
 -- Today's photos: new, sent to the scanner, and scanned and attached to a story.
+-- scripts/db.sh makes a placeholder file for each seeded photo (make_pictures).
 -- ---------------------------------------------------------------------------
 INSERT INTO photoinfo (photocode, filepath, caption, filesize, format, deskcode, subject, photographer, comments,
                        photodate, employeecode, source, sourcecode, keywords, converted, category, city,
@@ -483,7 +457,7 @@ INSERT INTO savesearch (empcode, application, deskcode, searchrefrence, serchcat
   SELECT 'E001', 'N', '1', 'Cricket today', 'Str_Ass',
          CONCAT(REPLACE(REPLACE(REPLACE(REPLACE(REPLACE(query, '#$Datefrm$#', DATE_FORMAT(@day, '%Y-%m-%d %H:%i:%s')),
                 '#$Dateto$#', DATE_FORMAT(@day + INTERVAL 1 DAY, '%Y-%m-%d %H:%i:%s')), '#$Desk$#', '1'),
-                '#$centercode$#', '1'), '#$publicationcode$#', '1'), ' and b.heading like ''%cricket%''')
+                '#$centercode$#', '1'), '#$publicationcode$#', '1'), ' and heading like ''%cricket%''')
   FROM master_queries WHERE name = 'Str_Ass' AND applicable_to = '1';
 
 -- issue 14: main window's other forms (story tools, sending, chat, preferences)
@@ -564,33 +538,20 @@ INSERT INTO storyinfo (storycode, version, heading, slug, story, status, author,
 INSERT INTO permissioncavar (applicable_to, shortname, cavarname, priorty) VALUES
   ('1', 'For_App', 'For Approval', 8),
   ('1', 'Rej_bas', 'Rejected Basket', 9);
-INSERT INTO master_queries (name, applicable_to, query) VALUES ('For_App', '1',
-'select b.heading as Heading,
- date_format(b.storydate,''%H:%i'') as Time,
- b.storycode as StoryCode,
- ifnull((select concat(e.firstname,'' '',e.lastname) from employee e where e.employeecode=b.author),'''') as Author,
- ifnull(b.category,'''') as Category,
- b.status as Status,
- b.version as Version,
- ifnull(b.languagecode,''1'') as LanguageCode,
- ifnull(b.assigned,''N'') as Assigned
-from storyinfo b
-where b.storydate between ''#$Datefrm$#'' and ''#$Dateto$#''
- and b.deskcode=''#$Desk$#'' and b.centercode=''#$centercode$#'' and b.publicationcode=''#$publicationcode$#''
- and b.version=(select max(x.version) from storyinfo x where x.storycode=b.storycode)
- and b.status=''Submit''');
+INSERT INTO master_queries (name, applicable_to, query) VALUES ('For_App', '1', CONCAT(@cols, '
+where ', @today, ' and storyinfo.deskcode=''#$Desk$#'' and storyinfo.publicationcode=''#$publicationcode$#''
+ and storyinfo.status=''Submit'''));
 INSERT INTO master_queries (name, applicable_to, query)
-  SELECT 'Rej_bas', '1', REPLACE(query, 'b.status=''Submit''', 'b.status=''Reject''') FROM master_queries
+  SELECT 'Rej_bas', '1', REPLACE(query, 'storyinfo.status=''Submit''', 'storyinfo.status=''Reject''') FROM master_queries
   WHERE name = 'For_App' AND applicable_to = '1';
 -- View > Language: captions by the caption now shown (1 = Hindi, 2 = English).
 INSERT INTO controlcaption (languageid, controlname, text) VALUES
   ('1', 'File', 'फ़ाइल'), ('1', 'View', 'देखें'),
   ('2', 'फ़ाइल', 'File'), ('2', 'देखें', 'View');
--- Column widths of the two tabs (Box, Heading, Time, StoryCode, Author, Category, Status, Version;
--- LanguageCode and Assigned hidden).
+-- Column widths of the two tabs (Heading, Time, StoryCode, Author, Category, Status, Version shown).
 INSERT INTO gridprep (employeecode, cavar, colsizes) VALUES
-  ('default', 'For_App', '40,330,50,85,110,90,70,35,0,0'),
-  ('default', 'Rej_bas', '40,330,50,85,110,90,70,35,0,0');
+  ('default', 'For_App', '40,0,0,0,0,0,0,0,330,50,85,110,0,0,0,0,90,0,70,35,0,0,0,0'),
+  ('default', 'Rej_bas', '40,0,0,0,0,0,0,0,330,50,85,110,0,0,0,0,90,0,70,35,0,0,0,0');
 -- C-1-9610: taken by the desk in-charge himself (grid menu > Selfassign).
 INSERT INTO storyinfo (storycode, version, heading, slug, story, status, author, owner, source, sourcecode,
                        priority, storydate, tdate, languagecode, assigned, deskcode, styfile, newstory, textfile,

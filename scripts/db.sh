@@ -5,6 +5,7 @@
 #                         127.0.0.1:3307 (socket .run/mysqld.sock), then drop,
 #                         recreate and load database galvevo from db/schema.sql
 #                         and db/seed.sql. If the server already runs, only reload.
+#                         Then makes the seeded photos' files (make_pictures).
 #   scripts/db.sh stop    stop the server started by "start".
 #
 # Program connection string:
@@ -134,6 +135,32 @@ SQL
     echo "db.sh: ready: server=127.0.0.1;port=$PORT;database=$DB;uid=$DB_USER;pwd=$DB_PASS"
 }
 
+# The seeded photos' files (their folders are dated by the seed's news day): one placeholder
+# JPEG at each stored path, under the server folder (App.config serverpath) of each built
+# program folder. A register photo (...\CENTERSTORIES\...) also gets the copies the program
+# reads for it (thumbnail, large, semi-processed, processed); a library photo
+# (\\LibraryServerIP\...) goes where changepath.pathchnage maps the share.
+make_pictures() {
+    local img="$RUN/photo.jpg" dir server p f
+    convert -size 160x120 xc:steelblue -fill orange -draw "circle 80,60 80,25" "$img" \
+        || die "convert (ImageMagick) failed"
+    local paths
+    paths=$(sql_admin -N -r "$DB" -e "SELECT filepath FROM photoinfo UNION SELECT path FROM storypictures
+        UNION SELECT filepath FROM photoinfo_agency UNION SELECT filepath FROM photolibrary")
+    for dir in "$ROOT"/src/bin/*/net48 "$ROOT"/tests/bin/*/net48; do
+        [ -f "$dir/Galvevo.exe.config" ] || continue
+        server=$(sed -n 's/.*key="serverpath" value="\([^"]*\)".*/\1/p' "$dir/Galvevo.exe.config")
+        while IFS= read -r p; do
+            p=$(printf '%s' "$p" | sed -e 's/^\\\\[^\\]*\\//' -e 's/\\/\//g')
+            for f in "$p" "${p/CENTERSTORIES/PICTURES/THUMB}" "${p/CENTERSTORIES/PICTURES/LARGE}" \
+                     "${p/CENTERSTORIES/SEMIPROCESSEDIMAGE}" "${p/CENTERSTORIES/PROCESSEDIMAGE}"; do
+                mkdir -p "$(dirname "$dir/$server/$f")"
+                cp "$img" "$dir/$server/$f"
+            done
+        done <<<"$paths"
+    done
+}
+
 stop_server() {
     local pid
     if ! pid=$(server_pid); then
@@ -163,6 +190,7 @@ case "${1:-}" in
             start_server
         fi
         load_database
+        make_pictures
         ;;
     stop)
         find_tools

@@ -80,6 +80,22 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
+    Public Sub My_Basket_loads_after_the_Story_Assigner_is_sorted_by_Assigned_To()
+        Dim f As Deskinchargeform = Open()
+        Try
+            ' The sort column carries over to the next basket's query.
+            f.DataGridViewStory.Sort(f.DataGridViewStory.Columns("Assigned_To"), System.ComponentModel.ListSortDirection.Ascending)
+            Assert.Equal("Assigned_To", Module1.sorting)
+            SelectTab(f, "My Basket")
+            Assert.Contains("Editors meet on election coverage", Headings(f))
+        Finally
+            Module1.sorting = ""
+            Module1.ordering = ""
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub Text_search_lists_the_matches_and_clear_search_lists_all_again()
         Dim f As Deskinchargeform = Open()
         Try
@@ -200,6 +216,8 @@ Public Class MainWindowTests
             c.Listcategory.SelectedItem = "Sports"
             Run(c, "btnok_Click")
             Assert.Equal("4", Module1.conn.getqueryresult("select category from storycategories where storycode=@p0 order by version desc limit 1", "C-1-9604").Tables(0).Rows(0)(0).ToString)
+            ' The refreshed grid shows the new category.
+            Assert.Equal("Sports", f.DataGridViewStory.Rows(RowOf(f, "C-1-9604")).Cells("Category").Value.ToString)
         Finally
             f.Dispose()
         End Try
@@ -515,6 +533,28 @@ Public Class MainWindowTests
             f.Dispose()
         End Try
     End Sub
+
+    <Fact>
+    Public Sub A_story_with_a_picture_shows_its_seeded_photo()
+        Dim f As Deskinchargeform = Open()
+        Try
+            Using m As New Modals(DialogResult.Yes)
+                f.DataGridViewStory.CurrentCell = f.DataGridViewStory.Rows(RowOf(f, "C-1-5263")).Cells("Heading")
+                Application.DoEvents()
+                Assert.Empty(m.Texts)
+            End Using
+            ' scripts/db.sh makes the seeded photos' files: the photo loads, not the error image.
+            Dim until As Date = Now.AddSeconds(5)
+            Do While f.pbattachpic.Image Is Nothing And Now < until
+                Application.DoEvents()
+            Loop
+            Assert.NotNull(f.pbattachpic.Image)
+            Assert.NotSame(f.pbattachpic.ErrorImage, f.pbattachpic.Image)
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub Tv_script_and_hindi_headings_are_drawn_in_the_story_grid()
         Dim f As Deskinchargeform = Open()

@@ -183,7 +183,9 @@ Public Class OtherFormsTests
     Public Sub Events_list_the_log_lines_of_the_desks_stories_of_the_day()
         Dim f As Deskinchargeform = MainWindow()
         Galvevo.My.MyProject.Forms.EventViewer = Nothing
-        Click(f, "ToolStripbuttonevent_Click")
+        ' The desk in-charge has the Events button.
+        Assert.True(f.ToolStripbuttonevent.Available)
+        f.ToolStripbuttonevent.PerformClick()
         Dim v As EventViewer = Galvevo.My.MyProject.Forms.EventViewer
         Dim codes As List(Of String) = (From r As DataGridViewRow In v.dgvevents.Rows Select CStr(r.Cells("StoryCode").Value)).ToList()
         Done(v)

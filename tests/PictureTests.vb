@@ -317,6 +317,15 @@ Public Class PictureTests
             Dim story As String = sp.Rows(0)(0).ToString()
             Assert.Equal("1", Rows("select pageno from storypageassignmentdetails where storycode=@p0", story).Rows(0)(0).ToString())
             Assert.Equal("1", Rows("select toscanner from photoinfo where filepath=@p0", photo).Rows(0)(0).ToString())
+            ' Its picture story (language 2) opens in My Basket.
+            f.ShowStoryGroup()
+            f.CustTabStory.SelectedIndex = Module1.Select_CustTabStory(f.CustTabStory, "My Basket")
+            Application.DoEvents()
+            Dim row As DataGridViewRow = f.DataGridViewStory.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells("StoryCode").Value) = story)
+            f.DataGridViewStory.CurrentCell = row.Cells("Heading")
+            Application.DoEvents()
+            Assert.Equal(New List(Of String) From {"Picture Attached Sucessfully"}, m.Texts)
+            Assert.Equal("Page assign test photo", f.txtheading.Text)
         Finally
             f.Dispose()
         End Try
@@ -592,6 +601,25 @@ Public Class PictureTests
                 m.Texts.Clear()
                 f.TSMenuworkflow.PerformClick()
                 Assert.Equal(New List(Of String) From {"Kindly select the picture first"}, m.Texts)
+        Finally
+            f.Dispose()
+        End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Selecting_an_agency_photo_previews_it_with_its_agency()
+        Using m As New Messages
+        Dim f As Deskinchargeform = OpenPictureView()
+        Try
+            f.cmdcenter.SelectedItem = "Agency"
+            f.Refresh.PerformClick()
+            SelectRow(f.DataGridViewPicture, Rows("select filepath from photoinfo_agency where filepath like '%PTI_MONSOON_01.JPG'").Rows(0)(0).ToString())
+            Assert.Equal("Monsoon clouds over the coast", f.txtcaption.Text)
+            Assert.Equal("Agency\PTI", f.txtsource1.Text)
+            ' Its seeded file (scripts/db.sh) shows, not the error image.
+            Pump(Function() f.pbxPreview.Image IsNot Nothing)
+            Assert.NotSame(f.pbxPreview.ErrorImage, f.pbxPreview.Image)
         Finally
             f.Dispose()
         End Try
