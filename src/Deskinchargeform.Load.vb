@@ -9,9 +9,9 @@ Partial Public Class Deskinchargeform
     Private Sub Deskinchargeform_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             formtheem()
-            ' The same range the date checks fall back to: today through tomorrow, from the
-            ' release hour.
-            DTPfromdate.Value = Date.Today.AddHours(definetime1)
+            ' The news day from the release hour, through the next: before that hour it is still
+            ' yesterday's (as frmImage.Fill_DateTime has it).
+            DTPfromdate.Value = Date.Today.AddDays(If(Hour(Now) < definetime1, -1, 0)).AddHours(definetime1)
             DTPtodate.Value = DTPfromdate.Value.AddDays(1)
             Gridmouseclick = True
             ' Rows tall enough for the 14 pt regional font of Hindi and TV headings: Mono draws no text
