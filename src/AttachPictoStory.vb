@@ -146,6 +146,8 @@ Public Class attachPictoStory
             If ds.Tables(0).Rows.Count > 0 Then
                 sqll = "update storypictures set position='LEFT', storycode='" & Replace(storycode, "'", "''") & "' where path='" & imagepath.Replace("'", "''") & "'"
                 conn.executenonquery1(sqll)
+                ' The scanner's row has no processed-image path; the story's Pictures window needs it.
+                conn.getqueryresult("update storypictures set processimagepath=@p0 where path=@p1 and processimagepath is null", Replace(imagepath.ToUpper, "PICTURES\LARGE", "PROCESSEDIMAGE"), imagepath)
             Else
                 ' Example: with an extension of ".TIF", SemiImagePath ends in "\A.jpg" instead of
                 ' "\A.TIF". DATE_CREATED receives only the time of day.

@@ -68,7 +68,7 @@ Public Class Attachpicture
             If pdstorydraft.Tables(0).Rows.Count > 0 Then
                 ' All three lists are filled in row order, which keeps their indexes aligned.
                 For rowcount = 0 To pdstorydraft.Tables(0).Rows.Count - 1
-                    lstPicname.Items.Add(System.IO.Path.GetFileName(changepath.pathchnage(pdstorydraft.Tables(0).Rows(rowcount)("processimagepath"))))
+                    lstPicname.Items.Add(System.IO.Path.GetFileName(changepath.pathchnage(pdstorydraft.Tables(0).Rows(rowcount)("processimagepath").ToString)))
                     attachpicpath.Items.Add(pdstorydraft.Tables(0).Rows(rowcount)("processimagepath"))
                     piccaption.Items.Add(pdstorydraft.Tables(0).Rows(rowcount)("caption"))
                 Next
@@ -105,7 +105,7 @@ Public Class Attachpicture
             pathchanger = attachpicpath.Items(positionofitem).ToString.ToUpper
             Dim path As String = pathchanger.Replace("\CENTERSTORIES", "\PICTURES\LARGE")
             ' LoadAsync returns at once, so a failed image load is not caught by this Try.
-            Pbattachpic.LoadAsync(changepath.Add_ServerName(path))
+            Pbattachpic.LoadAsync(changepath.pathchnage(changepath.Add_ServerName(path)))
             Pbattachpic.SizeMode = PictureBoxSizeMode.Zoom
             txtcaption.Text = piccaption.Items(positionofitem).ToString
         Catch ex As Exception

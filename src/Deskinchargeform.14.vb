@@ -319,13 +319,13 @@ Partial Public Class Deskinchargeform
             imagename = Path.GetFileName(changepath.pathchnage(imgpath))
 
             frmtoscanner.Text = imagename
-            ' LoadAsync lets the scanner form show before the image has finished loading.
-            frmtoscanner.PB_image.LoadAsync(changepath.pathchnage(changepath.Add_ServerName(imgpath)))
             ' The tag is packed as path~width~height, for example "path~1024~768".
             frmtoscanner.PB_image.Tag = imgpath & "~" & width & "~" & height
 
             frmtoscanner.RTBCaption.Text = txtcaption.Text
             frmtoscanner.Show()
+            ' Loaded once the window shows: under Mono a picture loaded before it shows stays grey.
+            frmtoscanner.PB_image.LoadAsync(changepath.pathchnage(changepath.Add_ServerName(imgpath)))
 
         Catch ex As Exception
             MsgBox("pbxPreview_DoubleClick :" & ex.Message)

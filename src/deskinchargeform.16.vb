@@ -160,6 +160,10 @@ Partial Public Class Deskinchargeform
             getfunction.createLogFile("DataGridViewPicture_CellMouseDown :" & ex.Message)
         End Try
     End Sub
+    ' Mono raises CellDoubleClick, never CellContentDoubleClick, for a double click on a cell.
+    Private Sub DataGridViewPicture_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridViewPicture.CellDoubleClick
+        If OpratingSystem <> "Window" Then DataGridViewPicture_CellContentDoubleClick(sender, e)
+    End Sub
     Private Sub DataGridViewPicture_CellContentDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridViewPicture.CellContentDoubleClick
         Dim vsSql, Status, FilePath As String
         Dim Desk As String
@@ -217,11 +221,12 @@ Partial Public Class Deskinchargeform
                 fileName = System.IO.Path.GetFileName(CStr(changepath.pathchnage(str)))
                 fileExtn = System.IO.Path.GetExtension(fileName)
                 frmtoscanner.Text = fileName
-                'FOR VIEWING
-                frmtoscanner.PB_image.LoadAsync(CStr(changepath.pathchnage(CStr(changepath.Add_ServerName(str.Replace(fileExtn, ".JPG"))))))
                 frmtoscanner.PB_image.Tag = str & "~" & width & "~" & height
                 frmtoscanner.RTBCaption.Text = txtcaption.Text
                 frmtoscanner.Show()
+                'FOR VIEWING
+                ' Loaded once the window shows: under Mono a picture loaded before it shows stays grey.
+                frmtoscanner.PB_image.LoadAsync(CStr(changepath.pathchnage(CStr(changepath.Add_ServerName(str.Replace(fileExtn, ".JPG"))))))
             End If
         Catch ex As Exception
             MsgBox("DataGridViewPicture_CellContentDoubleClick :" & ex.Message)

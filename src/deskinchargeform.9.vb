@@ -15,6 +15,8 @@ Partial Public Class Deskinchargeform
             If conf = "1" Then
                 frmImage.Show()
                 frmImage.WindowState = FormWindowState.Maximized
+                ' Mono maximizes nothing without a window manager (and scales the window past the screen).
+                frmImage.Bounds = Screen.PrimaryScreen.WorkingArea
                 frmImage.Focus()
             Else
                 ShowPictureSplit()

@@ -108,6 +108,8 @@ Partial Public Class frmSearchPic
             Dim cms As New Windows.Forms.ContextMenu
             MyPicBox = sender
             If MyPicBox.ImageLocation = "" Then Exit Sub
+            ' Mono raises no Click for the right click that opens this menu: its thumbnail is taken here.
+            strfilename = MyPicBox.ImageLocation
 
             cms = CreateMyMenu()
             MyPicBox.ContextMenu = cms

@@ -116,6 +116,10 @@ Partial Public Class frmImage
 
     End Sub
 
+    ' Mono raises CellDoubleClick, never CellContentDoubleClick, for a double click on a cell.
+    Private Sub DataGridViewPicture_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridViewPicture.CellDoubleClick
+        If OpratingSystem <> "Window" Then DataGridViewPicture_CellContentDoubleClick(sender, e)
+    End Sub
     Private Sub DataGridViewPicture_CellContentDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridViewPicture.CellContentDoubleClick
         Dim desccode As String
 
@@ -214,9 +218,6 @@ Partial Public Class frmImage
                 frmtoscanner.Text = strDestinationFile
 
 
-                ' The viewer always loads the .jpg of the same name. LoadAsync returns before the
-                ' image arrives.
-                frmtoscanner.PB_image.LoadAsync(changepath.pathchnage(changepath.Add_ServerName(serverpath.Replace(extension, ".JPG"))))
                 frmtoscanner.PB_image.Tag = ""
                 ' The tag joins path, width and height with ~, for example "...\a.tif~800~600".
                 frmtoscanner.PB_image.Tag = serverpath & "~" & width & "~" & height
@@ -229,6 +230,9 @@ Partial Public Class frmImage
                 frmtoscanner.RTBCaption.Text = caption
 
                 frmtoscanner.Show()
+                ' The viewer always loads the .jpg of the same name, once the window shows (under Mono
+                ' a picture loaded before it shows stays grey). LoadAsync returns before it arrives.
+                frmtoscanner.PB_image.LoadAsync(changepath.pathchnage(changepath.Add_ServerName(serverpath.Replace(extension, ".JPG"))))
             End If
 
 

@@ -201,12 +201,10 @@ Public Class frmpagepreview
             RTBstory.Text = pbstrval
             str = DGstory.CurrentRow.Cells("pic").Value.ToString
             If Not str = "" Then
-                ' The thumbnail of a story picture lives under "pictures\thumb" where the stored
-                ' path has "CENTERSTORIES".
-                str = str.Replace("CENTERSTORIES", "pictures\thumb")
+                ' The thumbnail of a story picture lives under "PICTURES\THUMB" where the stored
+                ' path has "CENTERSTORIES", on the server.
+                str = changepath.pathchnage(changepath.Add_ServerName(str.Replace("CENTERSTORIES", "PICTURES\THUMB")))
                 Dim picfn As New System.IO.FileInfo(str)
-                ' Existence is checked on the path before changepath.pathchnage maps it for
-                ' loading.
                 If picfn.Exists Then
                     pbstyimage.LoadAsync(changepath.pathchnage(str))
                     pbstyimage.SizeMode = PictureBoxSizeMode.Zoom

@@ -731,8 +731,8 @@ a:
                                 "BYLINE,BYLINE_TITLE,CITY,COUNTRY_NAME,CATEGORY,publication,languagecode,centercode,copyright)"
             ' Photocode is always 100. The caption goes in as an N'' literal so non-Latin text is
             ' kept. FILESIZE is stored as "3000-2000" for a 3000x2000 photo.
-            inse = inse & "values(" & 100 & ",'" & Replace(Main_Path & filepathspretor & foldername & _
-                                                        filepathspretor & _
+            inse = inse & "values(" & 100 & ",'" & Replace(Main_Path & "\" & foldername & _
+                                                        "\" & _
                                                          pictureinfiostr(ad).serverpath.ToUpper, "'", "''") & "',N'" & Replace(TxtCap.Text, "'", "''") _
                        & "','" & Replace(txtFILESIZE.Text, "x", "-") _
                        & "','" & userdeskcode _
@@ -753,8 +753,8 @@ a:
             c.executenonquery1(inse)
             Dim lg As String
             lg = "-> Image uploaded by: " + EmployeeName + " at :" + Now.ToLongTimeString
-            getfunction.photolog(Replace(Main_Path & filepathspretor & foldername & _
-                                        filepathspretor & _
+            getfunction.photolog(Replace(Main_Path & "\" & foldername & _
+                                        "\" & _
                                          pictureinfiostr(ad).serverpath.ToUpper, "'", "''"), lg)
             ' Marked only after the copy, both resizes and the insert have run. A failure before
             ' here leaves the photo in the list.

@@ -260,7 +260,7 @@ Partial Public Class Frmpictures
             ' the copy.
             If filename <> Nothing Then
                 ' A Nothing source path makes File.Copy throw. The outer Catch reports it.
-                File.Copy(destfile, filename, True)
+                File.Copy(changepath.pathchnage(changepath.Add_ServerName(destfile)), filename, True)
             End If
 
         Catch ex As Exception
@@ -298,7 +298,7 @@ Partial Public Class Frmpictures
             filename = SaveFileDialog1.FileName
             ' Same flow as cmdsavepicture_Click, plus a confirmation once the copy succeeds.
             If filename <> "" Then
-                File.Copy(destpath, filename, True)
+                File.Copy(changepath.pathchnage(changepath.Add_ServerName(destpath)), filename, True)
                 MsgBox("Successfully Save", MsgBoxStyle.Information, "Galvevo")
             End If
 

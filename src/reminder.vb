@@ -26,10 +26,10 @@ Public Class reminder
             ' Timer1's 300000 ms interval.
             If alarmt >= ctimer And alarmt < stimer Then
 
-                ' These offsets put the notice in the bottom-right corner of the working area,
-                ' which leaves out the taskbar.
-                Dim xip As Integer = Screen.PrimaryScreen.WorkingArea.Width - 220
-                Dim Yip As Integer = Screen.PrimaryScreen.WorkingArea.Height - 130
+                ' The notice's own size puts it in the bottom-right corner of the working area,
+                ' which leaves out the taskbar (Mono scales it to its larger font, past 220x130).
+                Dim xip As Integer = Screen.PrimaryScreen.WorkingArea.Width - Formnotifiy.Width
+                Dim Yip As Integer = Screen.PrimaryScreen.WorkingArea.Height - Formnotifiy.Height
                 Formnotifiy.SetDesktopLocation(xip, Yip)
                 Formnotifiy.labdata.Text = rtext
                 Formnotifiy.TopMost = True

@@ -521,6 +521,7 @@ Public Class OtherFormsTests
             Assert.False(r.Visible)
             Dim n As Formnotifiy = Galvevo.My.MyProject.Forms.Formnotifiy
             Assert.True(n.Visible)
+            Assert.True(Screen.PrimaryScreen.WorkingArea.Contains(n.Bounds), n.Bounds.ToString())
             Assert.Equal("Call the engineer", n.labdata.Text)
             Click(n, "Button1_Click")
             Assert.True(n.IsDisposed)

@@ -332,6 +332,9 @@ Public Class PagesTests
         Dim code As String = "T-PG-" & Guid.NewGuid().ToString("N").Substring(0, 8)
         Module1.conn.getqueryresult("insert into storyinfo (storycode,version,heading,story,author,status) values (@p0,1,@p1,'Line one<VBCRLF>Line <DBL-QTS>two<DBL-QTS>','E001','New')", code, "Heading " & code)
         Module1.conn.getqueryresult("insert into storypageassignmentdetails (storycode,edsupcode,flow,pageno,storyflowtime,versioncode) values (@p0,'1','Y','1',now(),1)", code)
+        ' Its picture, whose thumbnail the story shows.
+        Module1.conn.getqueryresult("insert into storypictures (path,storycode,scan,deskcode,caption,col,currentdate) values (@p0,@p1,'1','1','','2',now())", "GALVEVO\CENTERSTORIES\" & code & ".JPG", code)
+        MakeImage(changepath.pathchnage(changepath.Add_ServerName("GALVEVO\PICTURES\THUMB\" & code & ".JPG")), Color.SteelBlue, 33)
         Dim f As Deskinchargeform = OpenMain()
         Dim pp As frmpagepreview = Nothing
         Using m As New Messages
@@ -361,6 +364,12 @@ Public Class PagesTests
                 pp.DGstory.CurrentCell = pp.DGstory.Rows(i).Cells("Heading")
                 Invoke(pp, "DGstory_CellContentClick", pp.DGstory, New DataGridViewCellEventArgs(0, i))
                 Assert.Equal("Line one" & vbLf & "Line ""two""", pp.RTBstory.Text.Replace(vbCr, ""))
+                Assert.True(pp.pbstyimage.Visible)
+                Dim until As Date = Now.AddSeconds(5)
+                While Not (Loaded(pp.pbstyimage) AndAlso pp.pbstyimage.Image.Width = 33) AndAlso Now < until
+                    Application.DoEvents()
+                End While
+                Assert.Equal(33, pp.pbstyimage.Image.Width)
                 Assert.Empty(m.Texts)
             Finally
                 CloseAll(pp, f)

@@ -162,12 +162,21 @@ Public Class PictureTests
         GetType(Deskinchargeform).GetMethod("DataGridViewPicture_CellMouseDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, New Object() {f.DataGridViewPicture, args})
     End Sub
 
-    ''' <summary>A double click on a row's file name: the press picks the row, then the double click runs.</summary>
-    Private Shared Sub DoubleClickRow(ByVal f As Deskinchargeform, ByVal registerPath As String)
-        Dim i As Integer = RowOf(f.DataGridViewPicture, registerPath)
-        Dim press As New DataGridViewCellMouseEventArgs(2, i, 5, 5, New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
-        GetType(Deskinchargeform).GetMethod("DataGridViewPicture_CellMouseDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, New Object() {f.DataGridViewPicture, press})
-        GetType(Deskinchargeform).GetMethod("DataGridViewPicture_CellContentDoubleClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, New Object() {f.DataGridViewPicture, New DataGridViewCellEventArgs(2, i)})
+    ''' <summary>
+    ''' A real double click on a row's file name, as Mono's X11 driver delivers it: the pointer on
+    ''' the cell, then down, up, double-click down, up.
+    ''' </summary>
+    Private Shared Sub DoubleClickRow(ByVal grid As DataGridView, ByVal registerPath As String)
+        Dim i As Integer = RowOf(grid, registerPath)
+        grid.FirstDisplayedScrollingRowIndex = i
+        Dim r As Rectangle = grid.GetCellDisplayRectangle(2, i, False)
+        Dim p As New Point(r.X + r.Width \ 2, r.Y + r.Height \ 2)
+        Cursor.Position = grid.PointToScreen(p)
+        For Each msg As Integer In New Integer() {&H201, &H202, &H203, &H202}
+            Dim m As Message = Message.Create(grid.Handle, msg, New IntPtr(If(msg = &H202, 0, 1)), New IntPtr((p.Y << 16) Or p.X))
+            GetType(Control).GetMethod("WndProc", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(grid, New Object() {m})
+        Next
+        Application.DoEvents()
     End Sub
 
     Private Shared Sub Invoke(ByVal target As Object, ByVal method As String)
@@ -473,7 +482,7 @@ Public Class PictureTests
         Try
             SelectRow(f.DataGridViewPicture, photo)
             Pump(Function() f.pbxPreview.Image IsNot Nothing)
-            DoubleClickRow(f, photo)
+            DoubleClickRow(f.DataGridViewPicture, photo)
             t = Galvevo.My.MyProject.Forms.frmtoscanner
             Assert.True(t.Visible)
             Assert.Equal("Crop test photo", t.RTBCaption.Text)
@@ -481,7 +490,7 @@ Public Class PictureTests
             Pump(Function() t.PB_image.Image IsNot Nothing)
             Assert.NotNull(t.PB_image.Image)
             t.Dispose()
-                DoubleClickRow(f, assigned)
+                DoubleClickRow(f.DataGridViewPicture, assigned)
                 Assert.Equal(New List(Of String) From {"This picture is already assigned pull the picture and send again "}, m.Texts)
         Finally
             f.Dispose()
@@ -519,6 +528,11 @@ Public Class PictureTests
             Assert.True(IO.File.Exists(ServerFile(registerPath)))
             Assert.True(IO.File.Exists(ServerFile(registerPath.Replace("CENTERSTORIES", "PICTURES\THUMB"))))
             Assert.True(IO.File.Exists(ServerFile(registerPath.Replace("CENTERSTORIES", "PICTURES\LARGE"))))
+            Assert.Equal(Module1.MAIN_PATH & "\" & If(Date.Now.Hour < 4, Date.Today.AddDays(-1), Date.Today).ToString("ddMMyy") & "\" & name & ".JPG", registerPath)
+            ' The same file a second time is refused as the upload window opens.
+            m.Texts.Clear()
+            Galvevo.My.MyProject.Forms.frmpicinfo.Show()
+            Assert.Equal(New List(Of String) From {"Photo already exists " & file}, m.Texts)
         Finally
             f.Dispose()
         End Try
@@ -526,7 +540,7 @@ Public Class PictureTests
     End Sub
 
     <Fact>
-    Public Sub Story_pictures_browse_attaches_a_scanned_photo_to_the_story()
+    Public Sub Story_pictures_browse_attaches_a_scanned_photo_the_window_shows_and_removes()
         Using m As New Messages
         Dim photo As String = NewPhoto("Scanned for a story")
         Module1.conn.getqueryresult("update photoinfo set toscanner='1', scanned='1' where filepath=@p0", photo)
@@ -558,6 +572,17 @@ Public Class PictureTests
                 Assert.Empty(m.Texts)
             Assert.Equal(story, Rows("select storycode from storypictures where path=@p0", photo).Rows(0)(0).ToString())
             Assert.True(IO.File.Exists(ServerFile(photo.Replace("CENTERSTORIES", "PROCESSEDIMAGE").Replace(Path.GetFileName(photo), "THUMB\" & Path.GetFileName(photo)))))
+            ' Back on the story's Pictures window (Windows raises Activated): it lists the picture,
+            ' previews its large copy and removes it from the story.
+            Invoke(a, "Attachpicture_Activated")
+            Assert.Empty(m.Texts)
+            Assert.Equal({Path.GetFileName(photo.Replace("\", "/"))}, a.lstPicname.Items.Cast(Of Object).Select(Function(o) o.ToString()))
+            a.lstPicname.SelectedIndex = 0
+            Pump(Function() a.Pbattachpic.Image IsNot Nothing AndAlso a.Pbattachpic.Image.Width = 160)
+            Assert.Equal(160, a.Pbattachpic.Image.Width)
+            a.Cmdremovepic.PerformClick()
+            Assert.Equal("", Rows("select storycode from storypictures where path=@p0", photo).Rows(0)(0).ToString())
+            Assert.Empty(m.Texts)
         Finally
             If t IsNot Nothing Then t.Dispose()
             a.Dispose()
@@ -623,6 +648,7 @@ Public Class PictureTests
             Application.DoEvents()
             f = Galvevo.My.MyProject.Forms.frmImage
             Assert.True(f.Visible)
+            Assert.True(Screen.PrimaryScreen.WorkingArea.Contains(f.Bounds), f.Bounds.ToString())
             Assert.Contains("WATER_TANK_01.JPG", ListedFiles(f.DataGridViewPicture))
             Assert.Equal("City", f.cmddesk.Text)
         Finally
@@ -696,6 +722,27 @@ Public Class PictureTests
     End Sub
 
     <Fact>
+    Public Sub Photo_manager_double_click_opens_a_new_photo_for_cropping()
+        Using m As New Messages
+        Dim photo As String = NewPhoto("Photo manager crop photo")
+        Dim f As frmImage = OpenPhotoManager()
+        Try
+            SelectRow(f.DataGridViewPicture, photo)
+            Pump(Function() f.pbxPreview.Image IsNot Nothing)
+            DoubleClickRow(f.DataGridViewPicture, photo)
+            Dim t As frmtoscanner = Galvevo.My.MyProject.Forms.frmtoscanner
+            Assert.True(t.Visible)
+            Assert.Equal("Photo manager crop photo", t.RTBCaption.Text)
+            Pump(Function() t.PB_image.Image IsNot Nothing AndAlso t.PB_image.Image.Width = 160)
+            Assert.Equal(160, t.PB_image.Image.Width)
+            t.Dispose()
+        Finally
+            f.Dispose()
+        End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub Photo_manager_transfer_moves_the_ticked_photo_and_refreshes_its_list()
         Using m As New Messages
         Dim photo As String = NewPhoto("Photo manager transfer photo")
@@ -749,6 +796,32 @@ Public Class PictureTests
         Finally
             If p IsNot Nothing Then p.Dispose()
             f.Dispose()
+        End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Story_library_save_copies_the_selected_photo_to_the_chosen_file()
+        Dim photo As String = NewPhoto("Story library saved photo")
+        Dim target As String = Path.Combine(Path.GetTempPath(), "galvevo-storysave-" & Guid.NewGuid().ToString("N") & ".jpg")
+        Using d As New Dialogs With {.FileName = target}
+        Dim f As Deskinchargeform = OpenPictureView()
+        Dim p As Frmpictures = Nothing
+        Try
+            Invoke(f, "btnstorylibrary_Click")
+            p = Galvevo.My.MyProject.Forms.Frmpictures
+            Application.DoEvents()
+            Dim row As DataGridViewRow = p.DataGridViewPicture.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("Filename").Value) = Path.GetFileName(photo.Replace("\", "/")))
+            p.DataGridViewPicture.ClearSelection()
+            p.DataGridViewPicture.CurrentCell = row.Cells(2)
+            ' Save on the "Search Parameters" tab, as its click would.
+            Invoke(p, "cmdsave_Click")
+            Assert.Equal(New List(Of String) From {"Successfully Save"}, d.Texts)
+            Assert.Equal(IO.File.ReadAllBytes(ServerFile(photo)), IO.File.ReadAllBytes(target))
+        Finally
+            If p IsNot Nothing Then p.Dispose()
+            f.Dispose()
+            IO.File.Delete(target)
         End Try
         End Using
     End Sub
@@ -1030,7 +1103,7 @@ Public Class PictureTests
     ''' <summary>The crop window of a new photo, opened by a double click in the picture view.</summary>
     Private Shared Function OpenCropWindow(ByVal main As Deskinchargeform, ByVal photo As String) As frmtoscanner
         SelectRow(main.DataGridViewPicture, photo)
-        DoubleClickRow(main, photo)
+        DoubleClickRow(main.DataGridViewPicture, photo)
         Dim t As frmtoscanner = Galvevo.My.MyProject.Forms.frmtoscanner
         Pump(Function() t.PB_image.Image IsNot Nothing AndAlso t.PB_image.Image.Width = 160)
         Assert.Equal(160, t.PB_image.Image.Width)
@@ -1414,6 +1487,31 @@ Public Class PictureTests
         Finally
             f.Dispose()
             File.Delete(target & ".jpg")
+        End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Library_thumbnail_menu_imports_the_right_clicked_photo()
+        Dim tag As String = "Mole " & Guid.NewGuid().ToString("N").Substring(0, 6)
+        LibraryFile(LibraryPhoto(tag & " one"), 33)
+        LibraryFile(LibraryPhoto(tag & " two"), 44)
+        Using d As New Dialogs
+        Dim f As Deskinchargeform = OpenPictureView()
+        Try
+            Dim s As frmSearchPic = SearchLibrary(f, tag)
+            ' A left click on the first thumbnail, then a right click on the second opens the menu
+            ' (closed again once it shows), and "Import Picture" is chosen from it.
+            GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(s.AxImagN, New Object() {EventArgs.Empty})
+            s.BeginInvoke(New MethodInvoker(Sub() DirectCast(GetType(Menu).GetField("Wnd", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(s.AxImagN1.ContextMenu), Control).Hide()))
+            GetType(Control).GetMethod("OnMouseDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(s.AxImagN1, New Object() {New MouseEventArgs(MouseButtons.Right, 1, 10, 10, 0)})
+            s.AxImagN1.ContextMenu.MenuItems(1).PerformClick()
+            Assert.Equal(New List(Of String) From {"Save Successfully"}, d.Texts)
+            Assert.Equal(1, Rows("select * from photoinfo where filepath like @p0", "%" & Path.GetFileName(s.AxImagN1.ImageLocation.Replace("\", "/"))).Rows.Count)
+            Assert.Equal(0, Rows("select * from photoinfo where filepath like @p0", "%" & Path.GetFileName(s.AxImagN.ImageLocation.Replace("\", "/"))).Rows.Count)
+            s.Dispose()
+        Finally
+            f.Dispose()
         End Try
         End Using
     End Sub
