@@ -562,34 +562,34 @@ INSERT INTO storyinfo (storycode, version, heading, slug, story, status, author,
 
 -- issue 11: pages (page manager, page preview, full previews, ad plan)
 -- The desk in-charge has the Page Preview basket (Options menu item, opens the page manager;
--- it also shows the "Page Progress" button). The page manager's date is tomorrow (from 04:00):
--- its thumbnails are the previews of the day before (today), its full preview (double-click)
--- reads the previews of the date itself (tomorrow), and the ad dummies are for the date.
+-- it also shows the "Page Progress" button). The page manager's date is the day after the news day:
+-- its thumbnails are the previews of the day before (the news day), its full preview (double-click)
+-- reads the previews of the date itself, and the ad dummies are for the date.
 -- Preview paths are relative to the program folder (server folder); the images are not in git
 -- (the tests make them).
 INSERT INTO permissioncavar (applicable_to, shortname, cavarname, priorty) VALUES
   ('1', 'Page_prev', 'Page Preview', 10);
 INSERT INTO pagepreview (pageno, editioncode, previewdate, previewimagepath) VALUES
-  (1, '1', CURDATE() + INTERVAL 10 HOUR, 'server/GALVEVO/PAGES/CTY01.jpg'),
-  (2, '1', CURDATE() + INTERVAL 11 HOUR, 'server/GALVEVO/PAGES/CTY02.jpg'),
-  (1, '1', CURDATE() + INTERVAL 1 DAY + INTERVAL 10 HOUR, 'server/GALVEVO/PAGES/CTY01.jpg'),
-  (2, '1', CURDATE() + INTERVAL 1 DAY + INTERVAL 11 HOUR, 'server/GALVEVO/PAGES/CTY02.jpg');
+  (1, '1', DATE(@day) + INTERVAL 10 HOUR, 'server/GALVEVO/PAGES/CTY01.jpg'),
+  (2, '1', DATE(@day) + INTERVAL 11 HOUR, 'server/GALVEVO/PAGES/CTY02.jpg'),
+  (1, '1', DATE(@day) + INTERVAL 1 DAY + INTERVAL 10 HOUR, 'server/GALVEVO/PAGES/CTY01.jpg'),
+  (2, '1', DATE(@day) + INTERVAL 1 DAY + INTERVAL 11 HOUR, 'server/GALVEVO/PAGES/CTY02.jpg');
 -- Page 1 is out (green); page 2 is taken up on machine MAC-07 and still under process.
 INSERT INTO tbl_pageout (editioncode, empcode, filename, pagedate, pageno) VALUES
-  ('1', 'E001', 'CTY01.eps', CURDATE() + INTERVAL 12 HOUR, '1');
+  ('1', 'E001', 'CTY01.eps', DATE(@day) + INTERVAL 12 HOUR, '1');
 INSERT INTO pagerelease (pageno, eduorsupcode, employeecode, machine, pagedate, pagestarttime, userid) VALUES
-  (1, '1', 'E001', 'MAC-03', CURDATE(), CURDATE() + INTERVAL 9 HOUR, 'E001'),
-  (2, '1', 'E002', 'MAC-07', CURDATE(), CURDATE() + INTERVAL 10 HOUR, 'E002');
+  (1, '1', 'E001', 'MAC-03', DATE(@day), DATE(@day) + INTERVAL 9 HOUR, 'E001'),
+  (2, '1', 'E002', 'MAC-07', DATE(@day), DATE(@day) + INTERVAL 10 HOUR, 'E002');
 -- Ad dummies of the City Edition (short name CTY) for tomorrow: page 1 released in version 2 with
 -- one ad image (Mixed), page 2 received only (Editorial).
 INSERT INTO ad_ppi_info_multiple (status, pagedate, editionname, pageno, pagetitle, receivetime, releasedby, releasetime, version) VALUES
-  ('Received', CURDATE() + INTERVAL 1 DAY, 'CTY', '1', 'Front Page', CURDATE() + INTERVAL 8 HOUR, NULL, NULL, 1),
-  ('Released', CURDATE() + INTERVAL 1 DAY, 'CTY', '1', 'Front Page', CURDATE() + INTERVAL 9 HOUR, 'Anil Mehta', CURDATE() + INTERVAL 13 HOUR, 2),
-  ('Received', CURDATE() + INTERVAL 1 DAY, 'CTY', '2', 'City', CURDATE() + INTERVAL 8 HOUR, NULL, NULL, 1);
+  ('Received', DATE(@day) + INTERVAL 1 DAY, 'CTY', '1', 'Front Page', DATE(@day) + INTERVAL 8 HOUR, NULL, NULL, 1),
+  ('Released', DATE(@day) + INTERVAL 1 DAY, 'CTY', '1', 'Front Page', DATE(@day) + INTERVAL 9 HOUR, 'Anil Mehta', DATE(@day) + INTERVAL 13 HOUR, 2),
+  ('Received', DATE(@day) + INTERVAL 1 DAY, 'CTY', '2', 'City', DATE(@day) + INTERVAL 8 HOUR, NULL, NULL, 1);
 INSERT INTO ad_ppi_info_image_multiple (editionname, pagedate, pageno, version) VALUES
-  ('CTY', CURDATE() + INTERVAL 1 DAY, '1', 2);
+  ('CTY', DATE(@day) + INTERVAL 1 DAY, '1', 2);
 INSERT INTO ad_edit_comparison (ad_space, editing_space, editioncode, page_date, pageno) VALUES
-  ('40', '60', 'CTY', CURDATE() + INTERVAL 1 DAY, '1');
+  ('40', '60', 'CTY', DATE(@day) + INTERVAL 1 DAY, '1');
 
 -- issue 6: main window (session 2)
 -- C-1-9611 (submitted, For Approval) is pulled back with "Pull Story"; C-1-9612 (deleted) is

@@ -4,7 +4,7 @@
 Public Class EventViewer
 
     Private Sub EventViewer_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        dtpdate.Value = Date.Today
+        dtpdate.Value = Date.Today.AddDays(If(Hour(Now) < definetime1, -1, 0))
         ShowEvents()
     End Sub
 

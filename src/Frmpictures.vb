@@ -230,10 +230,10 @@ Partial Public Class Frmpictures
     Private Function startingdate() As Object
         Try
             Dim newtime As String
-            If Format(DTPtotime.Value, "hh:mm:ss") = definetime And Format(DTPfromtime.Value, "hh:mm:ss") = definetime Then
+            If Format(DTPtotime.Value, " hh:mm:ss") = definetime And Format(DTPfromtime.Value, " hh:mm:ss") = definetime Then
                 newtime = Format(DTPfromdate.Value, dformat1 + definetime)
             Else
-                newtime = Format(Date.Today, dformat1 + " " + Format(DTPtotime.Text, "hh:mm:ss"))
+                newtime = Format(Date.Today, dformat1 + " " + Format(DTPtotime.Value, "HH:mm:ss"))
             End If
             Return newtime
         Catch ex As Exception
@@ -244,12 +244,12 @@ Partial Public Class Frmpictures
     Private Function endingdate() As Object
         Try
             Dim newtime As String
-            If Format(DTPfromtime.Value, "hh:mm:ss") = definetime And Format(DTPtotime.Value, "hh:mm:ss") = definetime Then
+            If Format(DTPfromtime.Value, " hh:mm:ss") = definetime And Format(DTPtotime.Value, " hh:mm:ss") = definetime Then
                 ' The upper bound is the day after the to-date, so the whole to-date is included.
                 ' For example, a to-date of the 3rd gives a bound on the 4th.
                 newtime = Format(DTPtodate.Value.AddDays(1), dformat1 + definetime)
             Else
-                newtime = Format(Date.Today.AddDays(1), dformat1 + " " + Format(DTPtotime.Text, "hh:mm:ss"))
+                newtime = Format(Date.Today.AddDays(1), dformat1 + " " + Format(DTPtotime.Value, "HH:mm:ss"))
             End If
             Return newtime
         Catch ex As Exception

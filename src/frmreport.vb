@@ -9,6 +9,8 @@ Public Class frmreport
         Dim edition As String = frmpagepreview.cmbedition.Text
         Dim day As Date = frmpagepreview.dtpeddate.Value.Date
         lbltitle.Text = "Page Report  " & edition & "  " & day.ToString(dformat1)
+        ' The stories from 04:00 to 04:00 as frmpagepreview shows them: up to 04:59 from the day before the edition date.
+        If Now.Hour <= 4 Then day = day.AddDays(-1)
         Dim ds As DataSet = conn.getqueryresult("select p.pageno as Page_No,s.heading as Heading,(select displayname from employee e where e.employeecode=s.author) as Author,p.storyflowtime as Flow_Time from storyinfo s,storypageassignmentdetails p where s.storycode=p.storycode and s.version=p.versioncode and p.storyflowtime>=@p0 and p.storyflowtime<@p1 and p.edsupcode=(select editioncode from editions where description=@p2 limit 1) order by p.pageno", _
             day.ToString("yyyy-MM-dd") & " 04:00:00", day.AddDays(1).ToString("yyyy-MM-dd") & " 04:00:00", edition)
         DataGridView1.DataSource = ds.Tables(0)

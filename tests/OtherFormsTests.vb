@@ -659,6 +659,9 @@ Public Class OtherFormsTests
             End Using
             c.cmb_center.SelectedIndex = c.cmb_center.FindStringExact("South Printing Centre")
             c.cmb_desk.SelectedIndex = 0
+            ' A night user searches the news day.
+            c.dtp_from.Value = NewsDay()
+            c.dtp_dateto.Value = NewsDay().AddDays(1)
             Click(c, "btnsearch_Click")
             Dim row As DataGridViewRow = c.DataGridView1.Rows.Cast(Of DataGridViewRow)().Single(Function(x) CStr(x.Cells("StoryCode").Value) = "C-3-1406")
             Assert.Equal("Port handles record cargo", CStr(row.Cells("Heading").Value))
@@ -840,6 +843,9 @@ Public Class OtherFormsTests
         Try
             c.cmb_center.SelectedIndex = c.cmb_center.FindStringExact("South Printing Centre")
             c.cmb_desk.SelectedIndex = 0
+            ' A night user searches the news day.
+            c.dtp_from.Value = NewsDay()
+            c.dtp_dateto.Value = NewsDay().AddDays(1)
             Click(c, "btnsearch_Click")
             Dim row As DataGridViewRow = c.DataGridView1.Rows.Cast(Of DataGridViewRow)().Single(Function(x) CStr(x.Cells("StoryCode").Value) = "C-3-1406")
             c.DataGridView1.CurrentCell = row.Cells(4)

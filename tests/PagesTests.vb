@@ -310,7 +310,7 @@ Public Class PagesTests
                 Assert.Equal(New String() {"Please select edition"}, m.Texts.ToArray())
                 ' The log is of the day the previews show (the date before the page manager's).
                 pm.cmbeditions.SelectedIndex = 0
-                pm.dtfrom.Value = Today.AddDays(1)
+                pm.dtfrom.Value = NewsDay().AddDays(1)
                 Invoke(pm, "btnlog_Click")
                 log = Galvevo.My.MyProject.Forms.Page_Log
                 Application.DoEvents()
@@ -506,11 +506,13 @@ Public Class PagesTests
                 f.ToolStripadstatus.PerformClick()
                 ap = Galvevo.My.MyProject.Forms.frmadplan
                 Application.DoEvents()
+                ' The ad dummies are for the day after the news day (a night user picks it).
+                ap.dtfrom.Value = NewsDay().AddDays(1)
                 Assert.Equal(New String() {"CTY"}, ap.cmbedition.Items.Cast(Of Object).Select(Function(o) o.ToString).ToArray())
                 ' Another date lists the editions of that date (none here).
                 ap.dtfrom.Value = Today.AddDays(5)
                 Assert.Empty(ap.cmbedition.Items)
-                ap.dtfrom.Value = Today.AddDays(1)
+                ap.dtfrom.Value = NewsDay().AddDays(1)
                 Assert.Equal(1, ap.cmbedition.Items.Count)
                 ap.btnsearch.PerformClick()
                 Assert.Equal(New String() {"Please select Edition"}, m.Texts.ToArray())

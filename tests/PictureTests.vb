@@ -580,7 +580,9 @@ Public Class PictureTests
                 t.BtnAttach.PerformClick()
                 Assert.Empty(m.Texts)
             Assert.Equal(story, Rows("select storycode from storypictures where path=@p0", photo).Rows(0)(0).ToString())
-            Assert.True(IO.File.Exists(ServerFile(photo.Replace("CENTERSTORIES", "PROCESSEDIMAGE").Replace(Path.GetFileName(photo), "THUMB\" & Path.GetFileName(photo)))))
+            ' The processed copy goes under THUMB in today's folder; a night upload sits in the news day's folder, without THUMB.
+            Dim day As String = Date.Today.ToString("ddMMyy")
+            Assert.True(IO.File.Exists(ServerFile(photo.Replace("CENTERSTORIES", "PROCESSEDIMAGE").Replace(day, day & "\THUMB"))))
             ' Back on the story's Pictures window (Windows raises Activated): it lists the picture,
             ' previews its large copy and removes it from the story.
             Invoke(a, "Attachpicture_Activated")
@@ -800,6 +802,9 @@ Public Class PictureTests
                 Invoke(f, "btnstorylibrary_Click")
                 p = Galvevo.My.MyProject.Forms.Frmpictures
                 Application.DoEvents()
+                ' A night user searches from the news day.
+                p.DTPfromdate.Value = NewsDay()
+                p.Search.PerformClick()
                 Assert.True(m.Texts.Count = 0, String.Join(" | ", m.Texts))
             Assert.True(p.Visible)
             Dim names As New List(Of String)
@@ -834,6 +839,8 @@ Public Class PictureTests
             Invoke(f, "btnstorylibrary_Click")
             p = Galvevo.My.MyProject.Forms.Frmpictures
             Application.DoEvents()
+            p.DTPfromdate.Value = NewsDay()
+            p.Search.PerformClick()
             Dim row As DataGridViewRow = p.DataGridViewPicture.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("Filename").Value) = Path.GetFileName(photo.Replace("\", "/")))
             p.DataGridViewPicture.ClearSelection()
             p.DataGridViewPicture.CurrentCell = row.Cells(2)

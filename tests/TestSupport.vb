@@ -13,6 +13,11 @@ Friend Module TestSupport
         End Using
     End Sub
 
+    ''' <summary>The news day: before the release hour (definetime1) a night user still works on the day before.</summary>
+    Public Function NewsDay() As Date
+        Return Date.Now.AddHours(-Module1.definetime1).Date
+    End Function
+
     ''' <summary>The rows of a query (values as @p0, @p1, ...).</summary>
     Public Function Rows(ByVal sql As String, ByVal ParamArray values() As Object) As DataTable
         Return Module1.conn.getqueryresult(sql, values).Tables(0)
