@@ -10,8 +10,8 @@ Partial Public Class Deskinchargeform
         Try
             formtheem()
             ' The news day from the release hour, through the next: before that hour it is still
-            ' yesterday's (as frmImage.Fill_DateTime has it).
-            DTPfromdate.Value = Date.Today.AddDays(If(Hour(Now) < definetime1, -1, 0)).AddHours(definetime1)
+            ' yesterday's (functionclass.Get_Current_DateTime).
+            DTPfromdate.Value = CDate(getfunction.Get_Current_DateTime(definetime1, 0))
             DTPtodate.Value = DTPfromdate.Value.AddDays(1)
             Gridmouseclick = True
             ' Rows tall enough for the 14 pt regional font of Hindi and TV headings: Mono draws no text

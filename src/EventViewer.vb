@@ -4,7 +4,7 @@
 Public Class EventViewer
 
     Private Sub EventViewer_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        dtpdate.Value = Date.Today.AddDays(If(Hour(Now) < definetime1, -1, 0))
+        dtpdate.Value = CDate(getfunction.Get_Current_DateTime(definetime1, 0)).Date
         ShowEvents()
     End Sub
 

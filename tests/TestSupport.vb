@@ -15,7 +15,7 @@ Friend Module TestSupport
 
     ''' <summary>The news day: before the release hour (definetime1) a night user still works on the day before.</summary>
     Public Function NewsDay() As Date
-        Return Date.Now.AddHours(-Module1.definetime1).Date
+        Return CDate(Module1.getfunction.Get_Current_DateTime(Module1.definetime1, 0)).Date
     End Function
 
     ''' <summary>The rows of a query (values as @p0, @p1, ...).</summary>
