@@ -36,7 +36,7 @@ Partial Public Class editor
             ' Typed text is not saved yet, so closing asks again.
             savecheck = False
             Dim asc As Integer
-            If ToolStripComboBox1.Text = "Phonatic" Then
+            If ToolStripComboBox1.Text = "Phonatic" And txtstory.Font.Name = regionalfont Then
                 ' ChrW would treat the mapped value as a Unicode code point. The codes below are
                 ' given literal characters instead.
                 asc = keypressphon(e.KeyChar, boolshift, txtstory)
@@ -59,7 +59,7 @@ Partial Public Class editor
                 ' turns the timer off, so repeated keys do not queue more repaints.
                 If asc = 71 Or asc = 200 Or asc = 212 Or asc = 203 Or asc = 96 Or asc = 133 Or asc = 222 Or asc = 90 Or asc = 208 _
                         Or asc = 132 Or asc = 97 Or asc = 209 Or asc = 202 Or asc = 105 Or asc = 104 Or asc = 106 Then tmr_refresh.Enabled = True
-            ElseIf ToolStripComboBox1.Text = "Remington" Then
+            ElseIf ToolStripComboBox1.Text = "Remington" And txtstory.Font.Name = regionalfont Then
                 asc = keypressreming(e.KeyChar, boolshift, txtstory)
                 If asc = 132 Then
                     e.KeyChar = "„"

@@ -166,6 +166,7 @@ Partial Public Class editor
             Dim result As DialogResult
             ' The focus is read before the dialog: under Mono it is not back in the box when ShowDialog returns.
             Dim storyfocused As Boolean = txtstory.Focused, headingfocused As Boolean = txttopheading.Focused
+            ' The boxes get copies: Mono's font dialog frees its Font when the choice changes in its next use.
             result = Fnd.ShowDialog
             If result = Windows.Forms.DialogResult.OK Then
 
@@ -175,12 +176,12 @@ Partial Public Class editor
                 ' box had focus, nothing changes.
                 If storyfocused = True Then
                     If txtstory.SelectedText = "" Then
-                        txtstory.Font = Fnd.Font
+                        txtstory.Font = CType(Fnd.Font.Clone(), Font)
                     Else
-                        txtstory.SelectionFont = Fnd.Font
+                        txtstory.SelectionFont = CType(Fnd.Font.Clone(), Font)
                     End If
                 ElseIf headingfocused = True Then
-                    txttopheading.Font = Fnd.Font
+                    txttopheading.Font = CType(Fnd.Font.Clone(), Font)
                 End If
             End If
 

@@ -54,15 +54,16 @@ Partial Public Class editortv
         Try
             ' The focus is read before the dialog: under Mono it is not back in the box when ShowDialog returns.
             Dim storyfocused As Boolean = txtstory.Focused, headingfocused As Boolean = txttopheading.Focused
+            ' The boxes get copies: Mono's font dialog frees its Font when the choice changes in its next use.
             If Fnd.ShowDialog = Windows.Forms.DialogResult.OK Then
                 If storyfocused = True Then
                     If txtstory.SelectedText = "" Then
-                        txtstory.Font = Fnd.Font
+                        txtstory.Font = CType(Fnd.Font.Clone(), Font)
                     Else
-                        txtstory.SelectionFont = Fnd.Font
+                        txtstory.SelectionFont = CType(Fnd.Font.Clone(), Font)
                     End If
                 ElseIf headingfocused = True Then
-                    txttopheading.Font = Fnd.Font
+                    txttopheading.Font = CType(Fnd.Font.Clone(), Font)
                 End If
             End If
         Catch ex As Exception
@@ -235,7 +236,7 @@ Partial Public Class editortv
         End Try
     End Sub
 
-    ' One of Hindi / English stays checked: unchecking one checks the other.
+    ' One of the three language items stays checked: unchecking Hindi or English checks the other unless Hindi Unicode is.
     Private Sub HindiToolStripMenuItem_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HindiToolStripMenuItem.CheckedChanged
         Try
             If HindiToolStripMenuItem.Checked = True Then
@@ -246,7 +247,7 @@ Partial Public Class editortv
                 txtfind.Font = New Font(regionalfont, regionalfontsize)
                 EnglishToolStripMenuItem.Checked = False
                 HindiUniToolStripMenuItem.Checked = False
-            Else
+            ElseIf Not HindiUniToolStripMenuItem.Checked Then
                 EnglishToolStripMenuItem.Checked = True
             End If
         Catch ex As Exception
@@ -263,7 +264,7 @@ Partial Public Class editortv
                 ComboBox1.Font = New Font(englishfont, englishfontsize)
                 ComboBox2.Font = New Font(englishfont, englishfontsize)
                 txtfind.Font = New Font(englishfont, englishfontsize)
-            Else
+            ElseIf Not HindiUniToolStripMenuItem.Checked Then
                 HindiToolStripMenuItem.Checked = True
             End If
         Catch ex As Exception

@@ -152,9 +152,9 @@ Partial Public Class editortv
             ' Typed text is not saved yet, so closing asks again.
             savecheck = False
             Dim _result As Integer
-            ' The layout is picked by the exact combo text "Phonatic" or "Remington", and any
-            ' other text leaves the key press unconverted.
-            If ToolStripComboBox1.Text = "Phonatic" Then
+            ' The layout is picked by the exact combo text "Phonatic" or "Remington" where the story is
+            ' in the regional font; any other text or font leaves the key press unconverted.
+            If ToolStripComboBox1.Text = "Phonatic" And txtstory.Font.Name = regionalfont Then
 
                 _result = keypressphon(e.KeyChar, boolshift, txtstory)
 
@@ -182,7 +182,7 @@ Partial Public Class editortv
                 If _result = 71 Or _result = 200 Or _result = 212 Or _result = 203 Or _result = 96 Or _result = 133 Or _result = 222 Or _result = 90 Or _result = 208 Or _result = 132 Or _result = 97 Or _result = 209 Or _result = 202 Or _result = 105 Or _result = 104 Or _result = 106 Then
                     tmr_refresh.Enabled = True
                 End If
-            ElseIf ToolStripComboBox1.Text = "Remington" Then
+            ElseIf ToolStripComboBox1.Text = "Remington" And txtstory.Font.Name = regionalfont Then
                 _result = keypressreming(e.KeyChar, boolshift, txtstory)
                 ' This mapping repeats the one in the phonetic branch, so a change to one branch
                 ' must also be made to the other.

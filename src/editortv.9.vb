@@ -282,9 +282,9 @@ Partial Public Class editortv
 
                 Dim txt6 = CType(Me.Controls.Find("txtstory", True)(0), RichTextBox)
 
-                ' The story goes in as RTF so its formatting, such as drop caps and sizes,
-                ' survives in the printout.
-                RichTextBoxPrintCtrl1.SelectedRtf = txt6.Rtf
+                ' The story goes in as text in its own font: Mono's RTF loses Devanagari.
+                RichTextBoxPrintCtrl1.SelectionFont = txt6.Font
+                RichTextBoxPrintCtrl1.SelectedText = txt6.Text
                 RichTextBoxPrintCtrl1.SelectionStart = RichTextBoxPrintCtrl1.Text.Length
                 RichTextBoxPrintCtrl1.SelectionLength = 0
                 RichTextBoxPrintCtrl1.SelectedText = vbCrLf
@@ -360,8 +360,14 @@ Partial Public Class editortv
 
     Private Sub txtstory_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtstory.Click
         ' Stores the caret position in sel_cur_pos for use outside this handler, and clears the
-        ' second combo box.
+        ' second combo box. Mono raises its TextChanged only when another item is picked: it passes
+        ' through a blank item first, unheard, so that picking the same style again is a change.
         sel_cur_pos = txtstory.SelectionStart
+        RemoveHandler ToolStripComboBox2.TextChanged, AddressOf ToolStripComboBox2_TextChanged
+        ToolStripComboBox2.Items.Add(" ")
+        ToolStripComboBox2.Text = " "
+        ToolStripComboBox2.Items.Remove(" ")
         ToolStripComboBox2.Text = ""
+        AddHandler ToolStripComboBox2.TextChanged, AddressOf ToolStripComboBox2_TextChanged
     End Sub
 End Class

@@ -446,6 +446,9 @@ Public Class EditorTests
                 ed.FontToolStripMenuItem1.PerformClick()
             End Using
             Assert.Equal(20.0!, ed.txtstory.Font.Size)
+            ' A new choice in the dialog's next use frees the dialog's font; the story's stays drawable.
+            GetType(FontDialog).GetMethod("UpdateExamplePanel", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(ed.Fnd, Nothing)
+            Assert.True(ed.txtstory.CreateGraphics().MeasureString("x", ed.txtstory.Font).Width > 0)
         Finally
             CloseAll()
             Reset("C-1-8801", 1, "N")
@@ -543,15 +546,18 @@ Public Class EditorTests
     End Sub
 
     <Fact>
-    Public Sub The_Remington_keyboard_types_Hindi_into_the_story()
+    Public Sub The_Remington_keyboard_types_Hindi_where_the_story_is_in_the_regional_font()
         Reset("C-1-8801", 1, "N")
         Try
             Dim ed As editor = OpenStory("C-1-8801", "Story Assigner")
             ed.ToolStripComboBox1.SelectedItem = "Remington"
             ed.txtstory.Select(ed.txtstory.TextLength, 0)
+            ' The English story types English.
+            TypeKeys(ed.txtstory, " Undo")
+            ed.HindiToolStripMenuItem.PerformClick()
             ' f (ि) is typed before its letter, U is a half letter, /k a whole one and Z the reph.
             TypeKeys(ed.txtstory, " fgUnh /keZ")
-            Assert.EndsWith(" हिन्दी धर्म", ed.txtstory.Text)
+            Assert.EndsWith(" Undo हिन्दी धर्म", ed.txtstory.Text)
         Finally
             CloseAll()
             Reset("C-1-8801", 1, "N")

@@ -207,6 +207,22 @@ Public Class EditorTvTests
     End Sub
 
     <Fact>
+    Public Sub VoiceHover_picked_again_after_a_click_in_the_script_marks_the_next_line()
+        Dim ed As editortv = OpenScript("C-1-7911")
+        Try
+            ed.txtstory.Select(0, 10)
+            ed.ToolStripComboBox2.SelectedItem = "VoiceHover"
+            Dim last As Integer = ed.txtstory.Text.LastIndexOf("Passenger")
+            DragSelect(ed.txtstory, last, 9)
+            ed.ToolStripComboBox2.SelectedItem = "VoiceHover"
+            ed.txtstory.Select(ed.txtstory.Text.LastIndexOf("Passenger"), 9)
+            Assert.Equal(Color.DarkBlue.ToArgb, ed.txtstory.SelectionColor.ToArgb)
+        Finally
+            CloseScript(ed)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub Update_and_delete_CG_and_delete_video_change_the_marks()
         Dim ed As editortv = OpenScript("C-1-7911")
         Try
@@ -335,14 +351,15 @@ Public Class EditorTvTests
     Public Sub Print_prints_the_headings_and_the_script()
         Dim ed As editortv = OpenScript("C-1-7911")
         Try
+            ed.txtstory.AppendText(vbLf & "सोमवार से")
             Dim since As Date = Now
             Using d As New Dialogs()
                 ed.ToolStripPrint.PerformClick()
                 Assert.Equal(New String() {"Print"}, d.Texts.ToArray)
             End Using
-            Dim text As String = Printed(since, "Passenger service is to start next month.")
+            Dim text As String = Printed(since, "सोमवार से")
             Assert.Contains("Print By Anil Mehta Heading Metro trial run on the east line", text)
-            Assert.Contains("Story The metro ran its first trial on the east line on Tuesday. Passenger service is to start next month.", text)
+            Assert.Contains("Story The metro ran its first trial on the east line on Tuesday. Passenger service is to start next month. सोमवार से", text)
         Finally
             CloseScript(ed)
         End Try
@@ -417,14 +434,19 @@ Public Class EditorTvTests
     End Sub
 
     <Fact>
-    Public Sub The_Phonatic_keyboard_types_Hindi_into_the_script()
+    Public Sub The_Phonatic_keyboard_types_Hindi_where_the_script_is_in_Hindi_Unicode()
+        ' The TV script's language font, as the story grid sets it.
+        Module1.Sel_story_font = Module1.englishfont
         Dim ed As editortv = OpenScript("C-1-7911")
         Try
             ed.ToolStripComboBox1.SelectedItem = "Phonatic"
             ed.txtstory.Select(ed.txtstory.TextLength, 0)
+            TypeKeys(ed.txtstory, " Undo")
+            ed.HindiUniToolStripMenuItem.PerformClick()
+            Assert.Equal({False, False, True}, {ed.HindiToolStripMenuItem.Checked, ed.EnglishToolStripMenuItem.Checked, ed.HindiUniToolStripMenuItem.Checked})
             ' Shift gives the aspirate or long vowel, a vowel after a consonant its matra, / the virama.
             TypeKeys(ed.txtstory, " BArat kI p/rgti")
-            Assert.EndsWith(" भारत की प्रगति", ed.txtstory.Text)
+            Assert.EndsWith(" Undo भारत की प्रगति", ed.txtstory.Text)
         Finally
             CloseScript(ed)
         End Try
@@ -441,6 +463,9 @@ Public Class EditorTvTests
                 ed.FontToolStripMenuItem1.PerformClick()
             End Using
             Assert.Equal(20.0!, ed.txtstory.Font.Size)
+            ' A new choice in the dialog's next use frees the dialog's font; the script's stays drawable.
+            GetType(FontDialog).GetMethod("UpdateExamplePanel", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(ed.Fnd, Nothing)
+            Assert.True(ed.txtstory.CreateGraphics().MeasureString("x", ed.txtstory.Font).Width > 0)
         Finally
             CloseScript(ed)
         End Try
