@@ -324,7 +324,6 @@ Partial Public Class Deskinchargeform
 
             frmtoscanner.RTBCaption.Text = txtcaption.Text
             frmtoscanner.Show()
-            ' Loaded once the window shows: under Mono a picture loaded before it shows stays grey.
             frmtoscanner.PB_image.LoadAsync(changepath.pathchnage(changepath.Add_ServerName(imgpath)))
 
         Catch ex As Exception

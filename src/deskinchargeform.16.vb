@@ -225,7 +225,6 @@ Partial Public Class Deskinchargeform
                 frmtoscanner.RTBCaption.Text = txtcaption.Text
                 frmtoscanner.Show()
                 'FOR VIEWING
-                ' Loaded once the window shows: under Mono a picture loaded before it shows stays grey.
                 frmtoscanner.PB_image.LoadAsync(CStr(changepath.pathchnage(CStr(changepath.Add_ServerName(str.Replace(fileExtn, ".JPG"))))))
             End If
         Catch ex As Exception

@@ -301,7 +301,6 @@ Partial Public Class frmImage
             frmtoscanner.PB_image.Tag = path & "~" & st_wid & "~" & st_hgt
             frmtoscanner.RTBCaption.Text = txtcaption.Text
             frmtoscanner.Show()
-            ' Loaded once the window shows: under Mono a picture loaded before it shows stays grey.
             frmtoscanner.PB_image.LoadAsync(pathchnage(Add_ServerName(path)))
 
         Catch ex As Exception

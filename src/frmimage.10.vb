@@ -230,8 +230,7 @@ Partial Public Class frmImage
                 frmtoscanner.RTBCaption.Text = caption
 
                 frmtoscanner.Show()
-                ' The viewer always loads the .jpg of the same name, once the window shows (under Mono
-                ' a picture loaded before it shows stays grey). LoadAsync returns before it arrives.
+                ' The viewer always loads the .jpg of the same name. LoadAsync returns before it arrives.
                 frmtoscanner.PB_image.LoadAsync(changepath.pathchnage(changepath.Add_ServerName(serverpath.Replace(extension, ".JPG"))))
             End If
 

@@ -177,7 +177,7 @@ Public Class frmpagepreview
                 RTBstory.Clear()
                 dss3.Dispose()
             Else
-                DGstory.DataSource = ""
+                DGstory.DataSource = Nothing
                 dss3.Dispose()
             End If
         Catch ex As Exception
@@ -367,6 +367,7 @@ Public Class frmpagepreview
                         ' pb_click splits this Tag on "~", so neither part may contain "~".
                         pb.Tag = nsource & "~" & dss4.Tables(0).Rows(0).Item(1)
                         AddHandler pb.Click, AddressOf pb_click
+                        AddHandler pb.LoadCompleted, AddressOf pb_LoadCompleted
                         Panelpage.Controls.Add(lb)
                         Panelpage.Controls.Add(pb)
                         pgyp += 140
@@ -421,6 +422,13 @@ Public Class frmpagepreview
             MsgBox("resize_pb" & ex.Message)
             getfunction.createLogFile("frmpagepreview_Load :" & ex.Message)
         End Try
+    End Sub
+    ''' <summary>
+    ''' Mono does not draw a JPEG's 24-bit thumbnail at the box's own size (the box stays blank);
+    ''' a 32-bit copy of it is drawn.
+    ''' </summary>
+    Private Sub pb_LoadCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.AsyncCompletedEventArgs)
+        CType(sender, PictureBox).Image = New Bitmap(CType(sender, PictureBox).Image)
     End Sub
     Private Sub Panelpage_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Panelpage.Paint
 

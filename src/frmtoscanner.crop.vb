@@ -17,4 +17,12 @@ Partial Public Class frmtoscanner
         End Try
     End Sub
 
+    ''' <summary>
+    ''' resizepb sizes PB_image to the picture itself, and Mono does not draw a JPEG's 24-bit
+    ''' picture at its own size (the box stays grey); a 32-bit copy of it is drawn.
+    ''' </summary>
+    Private Sub PB_image_LoadCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.AsyncCompletedEventArgs) Handles PB_image.LoadCompleted
+        PB_image.Image = New Bitmap(PB_image.Image)
+    End Sub
+
 End Class

@@ -20,10 +20,10 @@ Public Class PagesTests
     End Function
 
     ''' <summary>A small JPEG at a path under the program folder (the server folders of the settings).</summary>
-    Private Shared Sub MakeImage(ByVal file As String, ByVal colour As Color, Optional ByVal width As Integer = 40)
+    Private Shared Sub MakeImage(ByVal file As String, ByVal colour As Color, Optional ByVal width As Integer = 40, Optional ByVal height As Integer = 56)
         Dim full As String = If(Path.IsPathRooted(file), file, Path.Combine(Application.StartupPath, file))
         Directory.CreateDirectory(Path.GetDirectoryName(full))
-        Using b As New Bitmap(width, 56)
+        Using b As New Bitmap(width, height)
             Using g As Graphics = Graphics.FromImage(b)
                 g.Clear(colour)
             End Using
@@ -371,6 +371,33 @@ Public Class PagesTests
                 End While
                 Assert.Equal(33, pp.pbstyimage.Image.Width)
                 Assert.Empty(m.Texts)
+            Finally
+                CloseAll(pp, f)
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Page_preview_draws_a_thumbnail_of_its_boxs_size_and_a_page_without_stories_lists_none()
+        MakeImage("server/GALVEVO/PAGES/CTY0110.jpg", Color.SteelBlue, 90, 100)
+        Dim f As Deskinchargeform = OpenMain()
+        Dim pp As frmpagepreview = Nothing
+        Using m As New Messages
+            Try
+                f.btnpageprogress.PerformClick()
+                pp = Galvevo.My.MyProject.Forms.frmpagepreview
+                pp.cmbcenter.SelectedIndex = 0
+                ' The day after the news day has page previews but no placed stories.
+                pp.dtpeddate.Value = NewsDay().AddDays(1)
+                pp.cmbedition.SelectedIndex = 0
+                pp.Btngo.PerformClick()
+                Dim thumb As PictureBox = pp.Panelpage.Controls.OfType(Of PictureBox)().First(Function(p) p.Name.StartsWith("picturebox0"))
+                Assert.True(Loaded(thumb))
+                Dim c As Color = ScreenColor(thumb)
+                Assert.True(c.B > 150 AndAlso c.R < 120, c.ToString())
+                ClickOn(thumb)
+                Assert.Empty(m.Texts)
+                Assert.Equal(0, pp.DGstory.Rows.Cast(Of DataGridViewRow).Count(Function(r) Not r.IsNewRow))
             Finally
                 CloseAll(pp, f)
             End Try

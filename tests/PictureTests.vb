@@ -481,7 +481,7 @@ Public Class PictureTests
     End Sub
 
     <Fact>
-    Public Sub Double_click_opens_a_new_photo_for_cropping_and_refuses_an_assigned_one()
+    Public Sub Double_click_shows_a_new_photo_in_the_crop_window_and_refuses_an_assigned_one()
         Using m As New Messages
         Dim photo As String = NewPhoto("Crop test photo")
         Dim assigned As String = NewPhoto("Assigned crop photo")
@@ -497,7 +497,9 @@ Public Class PictureTests
             Assert.Equal("Crop test photo", t.RTBCaption.Text)
             Assert.StartsWith(photo.Replace("CENTERSTORIES", "PICTURES\LARGE") & "~160~120", CStr(t.PB_image.Tag))
             Pump(Function() t.PB_image.Image IsNot Nothing)
-            Assert.NotNull(t.PB_image.Image)
+            ' Drawn on the screen: the orange middle of the photo, not the grey of the window.
+            Dim c As Color = ScreenColor(t.PB_image)
+            Assert.True(c.R > 200 AndAlso c.B < 100, c.ToString())
             t.Dispose()
                 DoubleClickRow(f.DataGridViewPicture, assigned)
                 Assert.Equal(New List(Of String) From {"This picture is already assigned pull the picture and send again "}, m.Texts)

@@ -114,6 +114,20 @@ Friend Module TestSupport
         Return False
     End Function
 
+    ''' <summary>The colour on the screen at the middle of a control, once it has painted (as the user sees it).</summary>
+    Public Function ScreenColor(ByVal c As Control) As Drawing.Color
+        Dim until As Date = Now.AddMilliseconds(500)
+        While Now < until
+            Application.DoEvents()
+        End While
+        Using b As New Drawing.Bitmap(1, 1)
+            Using g As Drawing.Graphics = Drawing.Graphics.FromImage(b)
+                g.CopyFromScreen(c.PointToScreen(New Drawing.Point(c.Width \ 2, c.Height \ 2)), Drawing.Point.Empty, New Drawing.Size(1, 1))
+            End Using
+            Return b.GetPixel(0, 0)
+        End Using
+    End Function
+
     ''' <summary>The first page of a PDF as a picture, 100 dots an inch.</summary>
     Public Function PdfPage(ByVal pdf As String) As Drawing.Bitmap
         Dim png As String = IO.Path.GetTempFileName()
