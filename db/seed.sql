@@ -250,18 +250,19 @@ INSERT INTO storypageassignmentdetails (storycode, edsupcode, flow, pageno, edua
 -- ---------------------------------------------------------------------------
 -- Today's photos: new, sent to the scanner, and scanned and attached to a story.
 -- scripts/db.sh makes a placeholder file for each seeded photo (make_pictures).
+-- filesize is the photo's pixel size WIDTHxHEIGHT, as the upload (frmpicinfo) stores it.
 -- ---------------------------------------------------------------------------
 INSERT INTO photoinfo (photocode, filepath, caption, filesize, format, deskcode, subject, photographer, comments,
                        photodate, employeecode, source, sourcecode, keywords, converted, category, city,
                        toscanner, photoopen, col, scanned, parentdeskcode, languagecode, place, event, resolution,
                        publication, centercode) VALUES
-  (1, CONCAT(@pics, 'WATER_TANK_01.JPG'), 'New overhead tank in the eastern wards', '2.1 MB', 'JPG', '1', 'Water supply',
+  (1, CONCAT(@pics, 'WATER_TANK_01.JPG'), 'New overhead tank in the eastern wards', '3000x2000', 'JPG', '1', 'Water supply',
    'Ramesh Kumar', '', @t150, 'E001', 'Center', '1', 'water, tank', '1', 'News', 'City',
    '0', '0', '2', '0', '', '1', 'Eastern wards', '', '300', '1', '1'),
-  (2, CONCAT(@pics, 'RAIN_TRAFFIC_01.JPG'), 'Buses wade through a flooded road near the market', '3.4 MB', 'JPG', '1', 'Rain',
+  (2, CONCAT(@pics, 'RAIN_TRAFFIC_01.JPG'), 'Buses wade through a flooded road near the market', '4000x2667', 'JPG', '1', 'Rain',
    'Ramesh Kumar', '', @t120, 'E001', 'Center', '1', 'rain, traffic', '1', 'News', 'City',
    '1', '0', '2', '0', '', '1', 'Old city', '', '300', '1', '1'),
-  (3, CONCAT(@pics, 'CRICKET_FINAL_01.JPG'), 'The city captain lifts the trophy after the final', '2.8 MB', 'JPG', '1', 'Cricket',
+  (3, CONCAT(@pics, 'CRICKET_FINAL_01.JPG'), 'The city captain lifts the trophy after the final', '3600x2400', 'JPG', '1', 'Cricket',
    'Ramesh Kumar', '', @t60, 'E001', 'Center', '1', 'cricket, final', '1', 'Sports', 'City',
    '1', '0', '2', '1', '', '1', 'Stadium', 'Inter-district final', '300', '1', '1');
 
@@ -385,13 +386,13 @@ INSERT INTO photoinfo (photocode, filepath, caption, filesize, format, deskcode,
                        photodate, employeecode, source, sourcecode, keywords, converted, category, city,
                        toscanner, photoopen, col, scanned, parentdeskcode, languagecode, place, event, resolution,
                        publication, centercode) VALUES
-  (71, CONCAT(@pics, 'MARKET_FIRE_01.JPG'), 'Fire tenders at the vegetable market', '1.2 MB', 'JPG', '1', 'Fire',
+  (71, CONCAT(@pics, 'MARKET_FIRE_01.JPG'), 'Fire tenders at the vegetable market', '2400x1600', 'JPG', '1', 'Fire',
    'Ramesh Kumar', '', @t45, 'E001', 'Center', '1', 'fire, market', '1', 'News', 'City',
    '0', '0', '2', '0', '', '1', 'Vegetable market', '', '300', '1', '1'),
-  (72, CONCAT(@pics, 'BRIDGE_OPENING_01.JPG'), 'The new bridge over the canal opens to traffic', '1.5 MB', 'JPG', '1', 'Roads',
+  (72, CONCAT(@pics, 'BRIDGE_OPENING_01.JPG'), 'The new bridge over the canal opens to traffic', '2800x1867', 'JPG', '1', 'Roads',
    'Ramesh Kumar', '', @t40, 'E001', 'Center', '1', 'bridge', '1', 'News', 'City',
    '0', '0', '2', '0', '', '1', 'Canal road', '', '300', '1', '1'),
-  (73, CONCAT(@pics, 'SCHOOL_RESULT_01.JPG'), 'Students check their board results', '0.9 MB', 'JPG', '1', 'Education',
+  (73, CONCAT(@pics, 'SCHOOL_RESULT_01.JPG'), 'Students check their board results', '1800x1200', 'JPG', '1', 'Education',
    'Ramesh Kumar', '', @t30, 'E001', 'Center', '1', 'school, results', '1', 'News', 'City',
    '0', '0', '2', '0', '', '1', 'Model school', '', '300', '1', '1');
 INSERT INTO userpermissions (employeecode, permissioncode, criteria) VALUES ('E001', 'Bo', '1~2');
@@ -428,7 +429,7 @@ INSERT INTO tbl_asset_general_details (asset_physical_location_path, asset_type_
 INSERT INTO photoinfo_agency (photocode, filepath, caption, filesize, format, deskcode, photographer, photodate, employeecode,
                               source, sourcecode, converted, toscanner, scanned, languagecode, city, country_name) VALUES
   (1, CONCAT('GALVEVO\AGENCY\CENTERSTORIES\', DATE_FORMAT(@day, '%d%m%y'), '\PTI_MONSOON_01.JPG'), 'Monsoon clouds over the coast',
-   '1.8 MB', 'JPG', '1', 'PTI', @t30, 'E001', 'Agency', '1', '1', '0', '0', '1', 'Mumbai', 'India');
+   '3000x2000', 'JPG', '1', 'PTI', @t30, 'E001', 'Agency', '1', '1', '0', '0', '1', 'Mumbai', 'India');
 
 -- issue 6: story desk of the main window (Deskinchargeform)
 -- Stories the desk tests act on, one per job that changes a story: C-1-9601 is assigned, C-1-9602

@@ -1215,7 +1215,8 @@ Public Class PictureTests
     <Fact>
     Public Sub Crop_window_sends_the_photo_to_the_scanner_with_its_column()
         Dim photo As String = NewPhoto("Photo sent from the crop window")
-        Module1.conn.getqueryresult("update photoinfo set filesize='3000-2000' where filepath=@p0", photo)
+        ' The size of a seeded photo.
+        Module1.conn.getqueryresult("update photoinfo set filesize=@p1 where filepath=@p0", photo, Rows("select filesize from photoinfo where filepath like '%MARKET_FIRE_01.JPG'").Rows(0)(0))
         Using d As New Dialogs
         Dim f As Deskinchargeform = OpenPictureView()
         Try
