@@ -111,7 +111,7 @@ Partial Public Class frmImage
                                     End If
                                 End If
                             End If
-                            versiono = versiono + " DATETIME :  " + dsverstory.Tables(0).Rows(i).Item("Storycode").ToString
+                            versiono = versiono + " DATETIME :  " + dsverstory.Tables(0).Rows(i).Item("storydate").ToString
                             versiono = versiono + " STATUS :  " + dsverstory.Tables(0).Rows(i).Item("Status").ToString
                             versiono = versiono + "      VERSION :    " + dsverstory.Tables(0).Rows(i).Item("Version").ToString
 

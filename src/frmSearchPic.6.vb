@@ -236,8 +236,8 @@ Partial Public Class frmSearchPic
             sub_category = ""
             version = "2"
             If chkingnore.Checked = False Then
-                photodate = Me.datefrom1.Value
-                to_date1 = Me.dateto1.Value
+                photodate = Me.datefrom1.Value.ToString("yyyy/MM/dd")
+                to_date1 = Me.dateto1.Value.ToString("yyyy/MM/dd")
             Else
                 photodate = ""
                 to_date1 = ""
@@ -247,7 +247,7 @@ Partial Public Class frmSearchPic
             rgnCopy = "Y"
             licence = "exact"
 
-            dtset = conn.fillGridserch(version, software, keywords, pub_license, agency, Convert.ToDateTime(photodate).ToString("yyyy/MM/dd"), Convert.ToDateTime(to_date1).ToString("yyyy/MM/dd"), caption, or_logic, previous_cap, regionname, contact1, contact2, copyright, credit, source, place, eventname, rgnCopy, licence, personality, mood, photographer, desk, category, sub_category)
+            dtset = conn.fillGridserch(version, software, keywords, pub_license, agency, photodate, to_date1, caption, or_logic, previous_cap, regionname, contact1, contact2, copyright, credit, source, place, eventname, rgnCopy, licence, personality, mood, photographer, desk, category, sub_category)
             ReDim ObjectName(dtset.Tables(0).Rows.Count)
             ReDim filenamearr(dtset.Tables(0).Rows.Count)
 

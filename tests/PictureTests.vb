@@ -871,6 +871,12 @@ Public Class PictureTests
             s.txtSearchText.Text = "lighthouse"
             s.cmdsearch_Click(Nothing, EventArgs.Empty)
             Assert.Equal("Total photos found  :  1", s.lblphotos.Text.Trim())
+            ' Ignore Date finds it whatever the dates.
+            s.chkingnore.Checked = True
+            s.datefrom1.Value = Today.AddDays(-3)
+            s.cmdsearch_Click(Nothing, EventArgs.Empty)
+            Assert.Equal("Total photos found  :  1", s.lblphotos.Text.Trim())
+            Assert.Empty(m.Texts)
         Finally
             If s IsNot Nothing Then s.Dispose()
             f.Dispose()
@@ -1023,6 +1029,20 @@ Public Class PictureTests
         Application.DoEvents()
         Return f
     End Function
+
+    <Fact>
+    Public Sub Photo_manager_version_history_dates_each_version()
+        Dim f As frmImage = OpenPhotoManager()
+        Try
+            f.versionhistory("C-1-2348")
+            Dim vd As versiondetails = Application.OpenForms.OfType(Of versiondetails)().Last()
+            Dim text As String = String.Join("|", vd.lstversionhistory.Items.Cast(Of Object))
+            vd.Close()
+            Assert.Contains(" DATETIME :  " & Rows("select storydate from storyinfo where storycode='C-1-2348' and version=2").Rows(0)(0).ToString & " STATUS", text)
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
 
     <Fact>
     Public Sub Photo_manager_drop_uploads_the_dropped_photo_once()
