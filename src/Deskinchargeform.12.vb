@@ -337,7 +337,7 @@ Partial Public Class Deskinchargeform
     Private Sub DataGridViewStory_ColumnWidthChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewColumnEventArgs) Handles DataGridViewStory.ColumnWidthChanged
         Try
             If (cavarcode <> "" Or cavarcode <> Nothing) And Gridmouseclick = True Then
-
+                setgridvaluesindatabase()
             End If
         Catch ex As Exception
             MsgBox("DataGridViewStory_ColumnWidthChanged," & ex.Message)

@@ -326,12 +326,11 @@ BHv:        str = "Select firstname + ' ' + lastname as name,employeecode,dbo.Lo
                     End If
                     colIdx += 1
                 Next
+                If Not newpagev Then mRowv += 1
                 newpagev = False
                 topMargin += cellY
-                mRowv += 1
                 If topMargin + cellY > e.MarginBounds.Bottom Then
                     e.HasMorePages = True
-                    mRowv -= 1
                     newpagev = True
                     Exit Sub
 

@@ -274,10 +274,12 @@ Partial Public Class Deskinchargeform
     ''' <summary>
     ''' Applies saved widths in this order: the employee's own row, then the group's row, then the
     ''' 'default' row. If no 'default' row exists either, Rows(0) throws and the error is caught
-    ''' below.
+    ''' below. The widths it sets are not the user's: Gridmouseclick is off meanwhile, so
+    ''' DataGridViewStory_ColumnWidthChanged does not save them half restored.
     ''' </summary>
     Function restoregridsize()
         Dim d As Object
+        Gridmouseclick = False
         Try
             Dim dgvpreview As DataGridView
             dgvpreview = DataGridViewStory
@@ -338,6 +340,7 @@ Partial Public Class Deskinchargeform
             MsgBox("restoregridsize " & ex.Message)
             getfunction.createLogFile("restoregridsize :" & ex.Message)
         End Try
+        Gridmouseclick = True
         Return d
     End Function
 #End Region

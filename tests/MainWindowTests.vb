@@ -357,9 +357,39 @@ Public Class MainWindowTests
                 f.ToolStripprint.PerformClick()
                 Assert.Equal({"Print"}, m.Texts)
             End Using
-            Assert.Contains("Night market gets new rules", Printed(since, "Night market gets new rules"))
+            ' Every listed story, the first one too.
+            Dim text As String = Printed(since, "Night market gets new rules")
+            For Each r As DataGridViewRow In f.DataGridViewStory.Rows
+                Assert.Contains(r.Cells("StoryCode").Value.ToString, text)
+            Next
         Finally
             f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub A_dragged_column_width_stays_with_the_basket_after_a_tab_switch_and_a_new_login()
+        Dim f As Deskinchargeform = Open()
+        Dim wire As Integer = Module1.Select_CustTabStory(f.CustTabStory, "Wire Basket")
+        Try
+            f.CustTabStory.SelectedIndex = wire
+            Application.DoEvents()
+            f.DataGridViewStory.Columns("Heading").Width = 222
+            f.CustTabStory.SelectedIndex = 0
+            Application.DoEvents()
+            f.CustTabStory.SelectedIndex = wire
+            Application.DoEvents()
+            Assert.Equal(222, f.DataGridViewStory.Columns("Heading").Width)
+            f.Dispose()
+            f = Open()
+            f.CustTabStory.SelectedIndex = wire
+            Application.DoEvents()
+            Assert.Equal(222, f.DataGridViewStory.Columns("Heading").Width)
+            ' The basket's hidden columns stay hidden.
+            Assert.False(f.DataGridViewStory.Columns("Version").Visible)
+        Finally
+            f.Dispose()
+            Module1.conn.getqueryresult("delete from gridprep where employeecode=@p0", Module1.Empcode)
         End Try
     End Sub
 

@@ -6,8 +6,12 @@ Imports System.Reflection
 ''' </summary>
 Friend Module TestSupport
 
-    ''' <summary>Logs in through FrmLogin (the seeded logins have the user name as password).</summary>
+    ''' <summary>
+    ''' Logs in through FrmLogin (the seeded logins have the user name as password), as at the
+    ''' program's start: no basket chosen yet, so a main window built next saves no column widths.
+    ''' </summary>
     Public Sub Login(Optional ByVal user As String = "admin")
+        Module1.cavarcode = ""
         Using l As New FrmLogin
             Assert.Equal("", l.Login(user, user))
         End Using
