@@ -481,7 +481,7 @@ Public Class PictureTests
     End Sub
 
     <Fact>
-    Public Sub Double_click_opens_a_new_photo_for_cropping_and_refuses_an_assigned_one()
+    Public Sub Double_click_shows_a_new_photo_in_the_crop_window_and_refuses_an_assigned_one()
         Using m As New Messages
         Dim photo As String = NewPhoto("Crop test photo")
         Dim assigned As String = NewPhoto("Assigned crop photo")
@@ -497,7 +497,9 @@ Public Class PictureTests
             Assert.Equal("Crop test photo", t.RTBCaption.Text)
             Assert.StartsWith(photo.Replace("CENTERSTORIES", "PICTURES\LARGE") & "~160~120", CStr(t.PB_image.Tag))
             Pump(Function() t.PB_image.Image IsNot Nothing)
-            Assert.NotNull(t.PB_image.Image)
+            ' Drawn on the screen: the orange middle of the photo, not the grey of the window.
+            Dim c As Color = ScreenColor(t.PB_image)
+            Assert.True(c.R > 200 AndAlso c.B < 100, c.ToString())
             t.Dispose()
                 DoubleClickRow(f.DataGridViewPicture, assigned)
                 Assert.Equal(New List(Of String) From {"This picture is already assigned pull the picture and send again "}, m.Texts)
@@ -869,6 +871,12 @@ Public Class PictureTests
             s.txtSearchText.Text = "lighthouse"
             s.cmdsearch_Click(Nothing, EventArgs.Empty)
             Assert.Equal("Total photos found  :  1", s.lblphotos.Text.Trim())
+            ' Ignore Date finds it whatever the dates.
+            s.chkingnore.Checked = True
+            s.datefrom1.Value = Today.AddDays(-3)
+            s.cmdsearch_Click(Nothing, EventArgs.Empty)
+            Assert.Equal("Total photos found  :  1", s.lblphotos.Text.Trim())
+            Assert.Empty(m.Texts)
         Finally
             If s IsNot Nothing Then s.Dispose()
             f.Dispose()
@@ -1021,6 +1029,20 @@ Public Class PictureTests
         Application.DoEvents()
         Return f
     End Function
+
+    <Fact>
+    Public Sub Photo_manager_version_history_dates_each_version()
+        Dim f As frmImage = OpenPhotoManager()
+        Try
+            f.versionhistory("C-1-2348")
+            Dim vd As versiondetails = Application.OpenForms.OfType(Of versiondetails)().Last()
+            Dim text As String = String.Join("|", vd.lstversionhistory.Items.Cast(Of Object))
+            vd.Close()
+            Assert.Contains(" DATETIME :  " & Rows("select storydate from storyinfo where storycode='C-1-2348' and version=2").Rows(0)(0).ToString & " STATUS", text)
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
 
     <Fact>
     Public Sub Photo_manager_drop_uploads_the_dropped_photo_once()
@@ -1213,7 +1235,8 @@ Public Class PictureTests
     <Fact>
     Public Sub Crop_window_sends_the_photo_to_the_scanner_with_its_column()
         Dim photo As String = NewPhoto("Photo sent from the crop window")
-        Module1.conn.getqueryresult("update photoinfo set filesize='3000-2000' where filepath=@p0", photo)
+        ' The size of a seeded photo.
+        Module1.conn.getqueryresult("update photoinfo set filesize=@p1 where filepath=@p0", photo, Rows("select filesize from photoinfo where filepath like '%MARKET_FIRE_01.JPG'").Rows(0)(0))
         Using d As New Dialogs
         Dim f As Deskinchargeform = OpenPictureView()
         Try
