@@ -6,9 +6,10 @@ cd "$(dirname "$0")/.."
 dotnet build tests/Galvevo.Tests.vbproj -v q -nologo || exit 1
 # The tests' MariaDB and Mono run with the clock at noon of today (libfaketime, the same offset for both): the
 # program's news day turns at 04:00, and a run that starts before it or in the hour after would not see the seeded day.
-fake=$(printf '%+d' $(( $(date -d 12:00 +%s) - $(date +%s) )))
+# (The library itself: the faketime command would wait for the server it starts to close its pipe.)
+fake=(env LD_PRELOAD="$(dpkg -L libfaketime | grep 'libfaketime.so.1$')" FAKETIME="$(printf '%+d' $(( $(date -d 12:00 +%s) - $(date +%s) )))")
 scripts/db.sh stop > /dev/null || exit 1
-faketime -f "$fake" scripts/db.sh start || exit 1
+"${fake[@]}" scripts/db.sh start || exit 1
 # The printer stand-in (CUPS, PDF queue): Mono reads the printers as it starts.
 scripts/printer.sh || exit 1
 out=tests/bin/Debug/net48
@@ -20,7 +21,7 @@ cp "$out/Galvevo.Tests.dll.config" "$runner.config"
 rm -f .run/tests.xml
 # MONO_DEBUG: no crash report, so a crash as Mono exits ends the run instead of holding it.
 timeout -k 30 1800 env MONO_IOMAP=all MONO_DEBUG=no-gdb-backtrace xvfb-run -a -s "-screen 0 1280x1024x24" \
-  faketime -f "$fake" mono "$runner" "$out/Galvevo.Tests.dll" -noshadow -noappdomain -parallel none -xml .run/tests.xml
+  "${fake[@]}" mono "$runner" "$out/Galvevo.Tests.dll" -noshadow -noappdomain -parallel none -xml .run/tests.xml
 # The verdict is the runner's report: Mono may still crash in GDI+ finalizers as the process exits.
 python3 - <<'PY'
 import sys, xml.etree.ElementTree as ET
