@@ -357,10 +357,11 @@ Public Class MainWindowTests
                 f.ToolStripprint.PerformClick()
                 Assert.Equal({"Print"}, m.Texts)
             End Using
-            ' Every listed story, the first one too.
+            ' Every listed story, the first one too (a long code is cut short at its column's width).
             Dim text As String = Printed(since, "Night market gets new rules")
+            Assert.Contains(f.DataGridViewStory.Rows(0).Cells("StoryCode").Value.ToString, text)
             For Each r As DataGridViewRow In f.DataGridViewStory.Rows
-                Assert.Contains(r.Cells("StoryCode").Value.ToString, text)
+                Assert.Contains(Left(r.Cells("StoryCode").Value.ToString, 8), text)
             Next
         Finally
             f.Dispose()
