@@ -77,6 +77,17 @@ Public Class PagesTests
         Return Path.Combine(changepath.pathchnage(changepath.Add_ServerName(Module1.AppSetting("AdPreview_path", ""))), day.ToString("yyyyMMdd"), "CTY")
     End Function
 
+    ''' <summary>Page Progress from the main window, on the first centre and edition of the day.</summary>
+    Private Shared Function PageProgress(ByVal f As Deskinchargeform, ByVal day As Date) As frmpagepreview
+        f.btnpageprogress.PerformClick()
+        Dim pp As frmpagepreview = Galvevo.My.MyProject.Forms.frmpagepreview
+        pp.cmbcenter.SelectedIndex = 0
+        pp.dtpeddate.Value = day
+        pp.cmbedition.SelectedIndex = 0
+        pp.Btngo.PerformClick()
+        Return pp
+    End Function
+
     ''' <summary>The main window, as after login.</summary>
     Private Shared Function OpenMain() As Deskinchargeform
         Login()
@@ -384,13 +395,8 @@ Public Class PagesTests
         Dim pp As frmpagepreview = Nothing
         Using m As New Messages
             Try
-                f.btnpageprogress.PerformClick()
-                pp = Galvevo.My.MyProject.Forms.frmpagepreview
-                pp.cmbcenter.SelectedIndex = 0
                 ' The day after the news day has page previews but no placed stories.
-                pp.dtpeddate.Value = NewsDay().AddDays(1)
-                pp.cmbedition.SelectedIndex = 0
-                pp.Btngo.PerformClick()
+                pp = PageProgress(f, NewsDay().AddDays(1))
                 Dim thumb As PictureBox = pp.Panelpage.Controls.OfType(Of PictureBox)().First(Function(p) p.Name.StartsWith("picturebox0"))
                 Assert.True(Loaded(thumb))
                 Dim c As Color = ScreenColor(thumb)
@@ -411,12 +417,7 @@ Public Class PagesTests
         Dim pp As frmpagepreview = Nothing
         Using m As New Messages
             Try
-                f.btnpageprogress.PerformClick()
-                pp = Galvevo.My.MyProject.Forms.frmpagepreview
-                pp.cmbcenter.SelectedIndex = 0
-                pp.dtpeddate.Value = Today
-                pp.cmbedition.SelectedIndex = 0
-                pp.Btngo.PerformClick()
+                pp = PageProgress(f, Today)
                 Dim thumbs As Func(Of Integer) = Function() pp.Panelpage.Controls.OfType(Of PictureBox)().Count(Function(p) p.Name.StartsWith("picturebox0"))
                 Assert.Equal(1, thumbs())
                 ' A date without previews shows none; back on today, page 1 is there once.
@@ -472,12 +473,7 @@ Public Class PagesTests
         Dim pp As frmpagepreview = Nothing
         Using m As New Messages
             Try
-                f.btnpageprogress.PerformClick()
-                pp = Galvevo.My.MyProject.Forms.frmpagepreview
-                pp.cmbcenter.SelectedIndex = 0
-                pp.dtpeddate.Value = Today
-                pp.cmbedition.SelectedIndex = 0
-                pp.Btngo.PerformClick()
+                pp = PageProgress(f, Today)
                 ' No page open yet: nothing to download, and no error.
                 pp.Btndownload.PerformClick()
                 Assert.Empty(m.Texts)
