@@ -129,8 +129,8 @@ Partial Public Class editortv
                 EnglishToolStripMenuItem.Checked = False
                 HindiToolStripMenuItem.Checked = False
 
-            Else
-                ' Unchecking this item checks Hindi again, so one layout item stays checked.
+            ElseIf Not EnglishToolStripMenuItem.Checked Then
+                ' Unchecking this item, unless for English, checks Hindi again, so one layout item stays checked.
                 HindiToolStripMenuItem.Checked = True
             End If
         Catch ex As Exception

@@ -421,6 +421,10 @@ Public Class EditorTvTests
             Assert.False(ed.HindiToolStripMenuItem.Checked)
             ed.EnglishToolStripMenuItem.Checked = False
             Assert.True(ed.HindiToolStripMenuItem.Checked)
+            ' English picked after Hindi Unicode stays checked.
+            ed.HindiUniToolStripMenuItem.Checked = True
+            ed.EnglishToolStripMenuItem.Checked = True
+            Assert.Equal({False, True, False}, {ed.HindiToolStripMenuItem.Checked, ed.EnglishToolStripMenuItem.Checked, ed.HindiUniToolStripMenuItem.Checked})
             ' The Roman pane (no English version of this script) and the status bar.
             ed.ToolStripbtnRoman.PerformClick()
             Assert.False(ed.splitStoryBothLang.Panel1Collapsed)
