@@ -750,7 +750,8 @@ CREATE TABLE `tbl_asset_general_details` (
   `asset_filename` varchar(255),
   `asset_headline` varchar(255),
   `asset_keywords` varchar(255),
-  `asset_place` varchar(255)
+  `asset_place` varchar(255),
+  `asset_photodate` datetime
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
 CREATE TABLE `tbl_autocorrect_word` (

@@ -422,9 +422,9 @@ INSERT INTO wordcount (storycode, wordcount) VALUES ('C-1-8801', 21), ('C-1-8802
 INSERT INTO storylenght (storycode, storylenght) VALUES ('C-1-8801', '100');
 -- A word the desk may not print: saving a story with it is refused.
 INSERT INTO bannedword (word) VALUES ('bloody');
--- Picture library (frmSearchPic): one archived photo (asset type 2).
-INSERT INTO tbl_asset_general_details (asset_physical_location_path, asset_type_unique_id, asset_category_name, asset_event, asset_filename, asset_headline, asset_keywords, asset_place) VALUES
-  ('LIBRARY\PHOTOS\2019\LIGHTHOUSE_01.JPG', '2', 'City', 'Heritage walk', 'LIGHTHOUSE_01.JPG', 'The old lighthouse at dusk', 'lighthouse, heritage', 'Harbour');
+-- Picture library (frmSearchPic): one archived photo (asset type 2), taken in 2019.
+INSERT INTO tbl_asset_general_details (asset_physical_location_path, asset_type_unique_id, asset_category_name, asset_event, asset_filename, asset_headline, asset_keywords, asset_place, asset_photodate) VALUES
+  ('LIBRARY\PHOTOS\2019\LIGHTHOUSE_01.JPG', '2', 'City', 'Heritage walk', 'LIGHTHOUSE_01.JPG', 'The old lighthouse at dusk', 'lighthouse, heritage', 'Harbour', '2019-11-09 17:45:00');
 -- An agency photo of today (Centers "Agency" in the picture view; "Send To Workflow" pulls it in).
 INSERT INTO photoinfo_agency (photocode, filepath, caption, filesize, format, deskcode, photographer, photodate, employeecode,
                               source, sourcecode, converted, toscanner, scanned, languagecode, city, country_name) VALUES

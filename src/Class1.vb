@@ -72,7 +72,8 @@ Public Class Class1
 
     ' Library search from the fields of frmSearchPic (photos are Asset_Type_Unique_ID '2');
     ' column 4 of the result is the asset path under \\LibraryServer\. Empty fields do not narrow
-    ' the search; or_logic joins the caption words, licence "exact" keeps the caption whole.
+    ' the search; or_logic joins the caption words, licence "exact" keeps the caption whole;
+    ' photodate and to_date (yyyy/MM/dd) keep to the photos of those days.
     Public Function fillGridserch(ByVal version As String, ByVal software As String, ByVal keywords As String, ByVal pub_license As String, ByVal agency As String, ByVal photodate As String, ByVal to_date As String, ByVal caption As String, ByVal or_logic As String, ByVal previous_cap As String, ByVal regionname As String, ByVal contact1 As String, ByVal contact2 As String, ByVal copyright As String, ByVal credit As String, ByVal source As String, ByVal place As String, ByVal eventname As String, ByVal rgnCopy As String, ByVal licence As String, ByVal personality As String, ByVal mood As String, ByVal photographer As String, ByVal desk As String, ByVal category As String, ByVal sub_category As String) As DataSet
         Dim sql As String = "select Asset_filename, Asset_Headline, Asset_category_name, Asset_place, Asset_Physical_Location_Path from tbl_asset_general_details where Asset_Type_Unique_ID = '2'"
         Dim values As New List(Of Object)
@@ -84,6 +85,14 @@ Public Class Class1
                 values.Add("%" & given(i) & "%")
             End If
         Next
+        If photodate <> "" Then
+            sql &= " and date(Asset_Photodate) >= @p" & values.Count
+            values.Add(photodate)
+        End If
+        If to_date <> "" Then
+            sql &= " and date(Asset_Photodate) <= @p" & values.Count
+            values.Add(to_date)
+        End If
         If caption <> "" Then
             Dim words() As String = If(licence = "exact", New String() {caption}, caption.Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries))
             Dim joined As New List(Of String)

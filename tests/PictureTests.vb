@@ -868,12 +868,18 @@ Public Class PictureTests
             s = Galvevo.My.MyProject.Forms.frmSearchPic
             Application.DoEvents()
             Assert.True(s.Visible)
+            ' The seeded lighthouse photo is of 2019: the window's range (today) does not find it, 2019's does.
             s.txtSearchText.Text = "lighthouse"
+            s.cmdsearch_Click(Nothing, EventArgs.Empty)
+            Assert.Equal("Total photos found  :  0", s.lblphotos.Text.Trim())
+            s.datefrom1.Value = New Date(2019, 1, 1)
+            s.dateto1.Value = New Date(2019, 11, 9)
             s.cmdsearch_Click(Nothing, EventArgs.Empty)
             Assert.Equal("Total photos found  :  1", s.lblphotos.Text.Trim())
             ' Ignore Date finds it whatever the dates.
             s.chkingnore.Checked = True
             s.datefrom1.Value = Today.AddDays(-3)
+            s.dateto1.Value = Today
             s.cmdsearch_Click(Nothing, EventArgs.Empty)
             Assert.Equal("Total photos found  :  1", s.lblphotos.Text.Trim())
             Assert.Empty(m.Texts)
@@ -1270,11 +1276,12 @@ Public Class PictureTests
         Return "\\" & Module1.LibraryServer & "\" & asset
     End Function
 
-    ''' <summary>The library window opened from the main window, after a search for the text.</summary>
+    ''' <summary>The library window opened from the main window, after a search for the text on any date.</summary>
     Private Shared Function SearchLibrary(ByVal main As Deskinchargeform, ByVal text As String) As frmSearchPic
         main.ToolStrip3.Items("btnpicturelibrary").PerformClick()
         Dim s As frmSearchPic = Galvevo.My.MyProject.Forms.frmSearchPic
         Application.DoEvents()
+        s.chkingnore.Checked = True
         s.txtSearchText.Text = text
         s.cmdsearch.PerformClick()
         Return s
