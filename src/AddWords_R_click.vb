@@ -30,7 +30,7 @@ Public Class addwords_r_click
             ' comes first.
             st = securestart.IndexOf(" ", Edit.txtstory.SelectionStart)
             ed = secureend.IndexOf(Chr(10), Edit.txtstory.SelectionStart)
-            If st > ed And ed > 0 Then
+            If (st > ed Or st < 0) And ed > 0 Then
                 st = ed
             End If
 
@@ -38,14 +38,14 @@ Public Class addwords_r_click
             ' instead.
             If st > 1 Then
                 Dim d As Integer = securestart.LastIndexOf(" ", st - 1)
-                Dim x As Integer = securestart.LastIndexOf(" ", st - 1)
+                Dim x As Integer = securestart.LastIndexOfAny(New Char() {" "c, Chr(10)}, st - 1)
                 Dim o As Integer = st - x - 1
 
                 ' With "the cat sat" and the cursor at 5: st = 7, x = 3, o = 3, giving "cat".
                 sp = securestart.Substring((x + 1), o)
             Else
                 st = Edit.txtstory.Text.Length
-                Dim p As Integer = securestart.LastIndexOf(" ", st - 1)
+                Dim p As Integer = securestart.LastIndexOfAny(New Char() {" "c, Chr(10)}, st - 1)
                 Dim q As Integer = st - p - 1
                 sp = securestart.Substring((p + 1), q)
             End If
@@ -71,6 +71,7 @@ Public Class addwords_r_click
                 ' non-Latin letters intact.
                 Dim sql As String = "select word from tbl_word where word=N'" + Replace(txtwrd.Text, "'", "''") + "'"
                 dt = conn.getqueryresult(sql)
+                If conn.err1 <> "" Then Throw New Exception(conn.err1)
                 If dt.Tables(0).Rows.Count > 0 Then
                     MsgBox("Word already exist", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "Dictionary Module")
                     txtwrd.Text = ""
@@ -79,13 +80,16 @@ Public Class addwords_r_click
 
                 Dim sat As String = "insert into tbl_word(wordid,word)values('" + Replace(txtcode.Text, "'", "''") + "',N'" + Replace(txtwrd.Text, "'", "''") + "')"
                 conn.executenonquery1(sat)
+                If conn.err1 <> "" Then Throw New Exception(conn.err1)
                 ' The log row is written only after the word row, tagged with the current Empcode.
                 conn.executenonquery1("insert into tbl_wordadd_log (word,empcode,typeofmodification)values(N'" + Replace(txtwrd.Text, "'", "''") + "','" + Replace(Empcode, "'", "''") + "','Add')")
+                If conn.err1 <> "" Then Throw New Exception(conn.err1)
                 MsgBox("Word Inserted Successfully", MsgBoxStyle.OkOnly + MsgBoxStyle.Information, "Dictionary Module")
                 txtwrd.Text = ""
                 txtcode.Text = ""
 
             Catch ex As Exception
+                MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Dictionary Module")
 
             End Try
         End If
