@@ -57,7 +57,9 @@ Public Class attachPictoStory
             End If
             Return False
         Catch ex As Exception
-
+            ' Logged only: the grid raises its state change while it rebinds, before its columns
+            ' exist, and a message there would show each time the window opens.
+            getfunction.createLogFile("attachPictoStory_picFillRight :" & ex.Message)
         End Try
     End Function
     Private Sub DgvScannedPic_CellStateChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellStateChangedEventArgs) Handles DgvScannedPic.CellStateChanged
@@ -151,7 +153,7 @@ Public Class attachPictoStory
             Else
                 ' Example: with an extension of ".TIF", SemiImagePath ends in "\A.jpg" instead of
                 ' "\A.TIF". DATE_CREATED receives only the time of day.
-                sqll = "insert into StoryPictures(storycode,MergePicture,path,no,version,processimagepath,SemiImagePath,DATE_CREATED,Col,DeskCode,IsColor,ImageCaption,caption,urgency,scan) values ('" & Replace(storycode, "'", "''") & "','N','" & Replace(imagepath.ToUpper, "PICTURES\LARGE", "CENTERSTORIES").Replace("'", "''") & "',0,0,'" & Replace(imagepath.ToUpper, "PICTURES\LARGE", "PROCESSEDIMAGE").Replace("'", "''") & "','" & imagepath.ToUpper.Replace("CENTERSTORIES", "SEMIPROCESSEDIMAGE").Replace("PICTURES\LARGE", "SEMIPROCESSEDIMAGE").Replace(ext.ToUpper, ".jpg").Replace("'", "''") & "','" & Format(Now, "hh:mm:ss") & "','2','" & Replace(deskcod, "'", "''") & " ','1',N'" & Replace(Trim(RTBCaption.Text), "'", "''") & "',N'" & Replace(Trim(RTBCaption.Text), "'", "''") & "','','2')"
+                sqll = "insert into StoryPictures(storycode,MergePicture,path,no,version,processimagepath,SemiImagePath,DATE_CREATED,Col,DeskCode,IsColor,ImageCaption,caption,urgency,scan) values ('" & Replace(storycode, "'", "''") & "','N','" & Replace(imagepath.ToUpper, "PICTURES\LARGE", "CENTERSTORIES").Replace("'", "''") & "',0,0,'" & Replace(imagepath.ToUpper, "PICTURES\LARGE", "PROCESSEDIMAGE").Replace("'", "''") & "','" & imagepath.ToUpper.Replace("CENTERSTORIES", "SEMIPROCESSEDIMAGE").Replace("PICTURES\LARGE", "SEMIPROCESSEDIMAGE").Replace(ext.ToUpper, ".jpg").Replace("'", "''") & "','" & Format(Now, "HH:mm:ss") & "','2','" & Replace(deskcod, "'", "''") & " ','1',N'" & Replace(Trim(RTBCaption.Text), "'", "''") & "',N'" & Replace(Trim(RTBCaption.Text), "'", "''") & "','','2')"
                 conn.executenonquery1(sqll)
                 sqll = "update photoinfo set headline='A',ToScanner='1',Scanned='0' where filepath='" & imagepath.Replace("'", "''") & "'"
                 conn.executenonquery1(sqll)
@@ -207,12 +209,12 @@ Public Class attachPictoStory
         sqll = convertquery.changequery(sqll)
 
         dss = conn.getqueryresult(sqll)
-        ' An empty result leaves the grid and preview as they were.
+        ' An empty result empties the grid and leaves the preview as it was. The extra new-row
+        ' line is off before binding, or the loop below would count it and row i would have no
+        ' matching row in dss.
+        DgvScannedPic.AllowUserToAddRows = False
+        DgvScannedPic.DataSource = dss.Tables(0)
         If dss.Tables(0).Rows.Count > 0 Then
-            DgvScannedPic.DataSource = dss.Tables(0)
-            ' This must be off before the loop below, or the extra new-row line would be counted
-            ' and row i would have no matching row in dss.
-            DgvScannedPic.AllowUserToAddRows = False
 
             For i As Integer = 0 To DgvScannedPic.RowCount - 1
                 'Display only file name And hide path
