@@ -134,10 +134,10 @@ Public Class Attachpicture
             conn.executenonquery1(pstrupdate)
             ' Clears the headline under the upper-cased path with the folder segment swapped as
             ' well.
-            pstrupdate = "update photoinfo set headline=null where filepath='" & attachpicpath.Items(lstmentioner).ToString.ToUpper.Replace("\PROCESSIMAGEPATH", "\CENTERSTORIES").Replace("'", "''") & "'"
+            pstrupdate = "update photoinfo set headline=null where filepath='" & attachpicpath.Items(lstmentioner).ToString.ToUpper.Replace("\PROCESSEDIMAGE", "\CENTERSTORIES").Replace("'", "''") & "'"
             conn.executenonquery1(pstrupdate)
             Dim logmessage As String = "-> Picture remove from story attachment by : " & EmployeeName & " at :" & Now
-            getfunction.photolog(Replace(attachpicpath.Items(lstmentioner), "PROCESSEDIMAGE", "CENTERSTORIES"), logmessage)
+            getfunction.photolog(Replace(attachpicpath.Items(lstmentioner), "PROCESSEDIMAGE", "CENTERSTORIES", 1, -1, CompareMethod.Text), logmessage)
             ' Reloading drops the removed picture and disables Remove when none are left.
             fillstypic()
         Catch ex As Exception
