@@ -2,6 +2,7 @@ Public Class BackUp
     Dim backuppath As String = Application.StartupPath & filepathspretor & "stybackup"
     Dim folderdate As String
     Dim fpath As String
+    Dim printoffset As Integer
 
     Private Sub BackUp_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
@@ -32,11 +33,11 @@ Public Class BackUp
 
             End If
 
-            ' A missing folder closes the form while it is still loading. Exit Sub stops the
-            ' listing from running on a disposed form.
+            ' A missing folder closes the form once loading has finished. Exit Sub stops the
+            ' listing from running.
             If Not System.IO.Directory.Exists(fpath) Then
                 MsgBox(" Sorry,there are no files available", MsgBoxStyle.Information, "Galvevo")
-                Me.Dispose()
+                Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
                 Exit Sub
             Else
                 listbackup.Items.Clear()
@@ -88,20 +89,21 @@ Public Class BackUp
             folderdate = DTPbackup.Text
             folderdate = Trim(folderdate.Replace("/", ""))
 
-            ' fpath changes before the folder checks. Empcode is added only once the date folder
+            ' fpath changes only after the folder checks. Empcode is added only once the date folder
             ' is known to exist.
-            fpath = backuppath & filepathspretor & folderdate
+            Dim datepath As String = backuppath & filepathspretor & folderdate
 
-            If Not System.IO.Directory.Exists(fpath) Then
+            If Not System.IO.Directory.Exists(datepath) Then
                 MsgBox(" Sorry,there are no backup available", MsgBoxStyle.Information, "Galvevo")
                 Exit Sub
             Else
 
-                fpath = fpath & filepathspretor & Empcode
-                If Not System.IO.Directory.Exists(fpath) Then
+                datepath = datepath & filepathspretor & Empcode
+                If Not System.IO.Directory.Exists(datepath) Then
                     MsgBox(" Sorry,there are no backup available", MsgBoxStyle.Information, "Galvevo")
                     Exit Sub
                 End If
+                fpath = datepath
                 ' The list is cleared only when the user's folder for that date exists, so a
                 ' failed pick leaves the previous names showing.
                 listbackup.Items.Clear()
@@ -132,9 +134,10 @@ Public Class BackUp
                 Exit Sub
             End If
             Dim filepath As String = sfd.FileName
-            ' The name chosen in the dialog always gets ".rtf" added, but the box's plain text is
-            ' what gets written.
-            Dim sw As New IO.StreamWriter(filepath & ".rtf")
+            ' The name chosen in the dialog gets ".rtf" added unless it already ends with it, and
+            ' the box's plain text is what gets written, as in the editors' backups.
+            If Not filepath.EndsWith(".rtf", StringComparison.OrdinalIgnoreCase) Then filepath = filepath & ".rtf"
+            Dim sw As New IO.StreamWriter(filepath)
             sw.Write(RTBbackup.Text)
             sw.Close()
         Catch ex As Exception
@@ -169,13 +172,22 @@ Public Class BackUp
     End Function
     Private Sub Print_PrintPage(ByVal sender As Object, ByVal e As Printing.PrintPageEventArgs)
         Try
-            Dim myString As String = RTBbackup.Text
+            Dim myString As String = RTBbackup.Text.Substring(printoffset)
+            Dim charsfitted As Integer
+            Dim linesfilled As Integer
+            Dim area As New RectangleF(50, 50, e.PageBounds.Width - 100, e.PageBounds.Height - 100)
 
-            ' The whole story is drawn at 50,50 on a single page. HasMorePages is False, so no
-            ' further pages follow.
-            e.Graphics.DrawString(myString, RTBbackup.Font, Brushes.Black, 50, 50)
-            e.HasMorePages = False
+            ' Each page draws from 50,50 as much of the story as fits, and further pages follow
+            ' until all of it has been drawn.
+            Using fmt As New StringFormat(StringFormatFlags.LineLimit)
+                e.Graphics.MeasureString(myString, RTBbackup.Font, area.Size, fmt, charsfitted, linesfilled)
+                e.Graphics.DrawString(myString, RTBbackup.Font, Brushes.Black, area, fmt)
+            End Using
+            printoffset += charsfitted
+            e.HasMorePages = charsfitted > 0 AndAlso printoffset < RTBbackup.Text.Length
+            If Not e.HasMorePages Then printoffset = 0
         Catch ex As Exception
+            printoffset = 0
             MsgBox("BackUp_Print_PrintPage :" + ex.Message)
             getfunction.createLogFile("BackUp_Print_PrintPage :" + ex.Message)
         End Try
@@ -214,6 +226,8 @@ Public Class BackUp
         Catch ex As Exception
             MsgBox("BackUp_preview_Click :" + ex.Message)
             getfunction.createLogFile("BackUp_preview_Click :" + ex.Message)
+        Finally
+            previewdia.Dispose()
         End Try
 
     End Sub
