@@ -9,6 +9,7 @@ Partial Public Class Deskinchargeform
         Dim msg As String = ""
         Dim counts, mergeans As Int32
         Dim ret As String
+        Dim refill As Boolean = False
         Try
 
 
@@ -123,10 +124,9 @@ Partial Public Class Deskinchargeform
                                         End If
 
                                         DataGridViewStory.Rows(i).Cells(0).Value = False
-                                        ' The grid is refilled inside the loop, but a For upper
-                                        ' bound is read only once. Later iterations read whatever
-                                        ' row the refill leaves at each index.
-                                        fillstoryassigner()
+                                        ' The grid is refilled after the loop, so later iterations
+                                        ' still read the rows that were ticked.
+                                        refill = True
                                     End If
                                 End If
                             End If
@@ -140,7 +140,7 @@ Partial Public Class Deskinchargeform
                             End If
 
                             DataGridViewStory.Rows(i).Cells(0).Value = False
-                            fillstoryassigner()
+                            refill = True
 
                         End If
                     End If
@@ -173,9 +173,13 @@ Partial Public Class Deskinchargeform
                             End If
                         End If
                         newsds.Dispose()
-                        ' This branch passes the priority text as it is, so it can be empty or
-                        ' "Priority". The other branches replace those values with "Low".
-                        getfunction.assignstory(storycode, assignid, msg, "no")
+                        ' An empty priority, or the combo's "Priority" placeholder, falls
+                        ' back to "Low", as in the other branches.
+                        If msg <> "" And msg <> "Priority" Then
+                            getfunction.assignstory(storycode, assignid, msg, "no")
+                        Else
+                            getfunction.assignstory(storycode, assignid, "Low", "no")
+                        End If
                         Dim logst As New DataSet
                         ' block_pop comes from LOGTRACK_NEW for the same employee. Its part after
                         ' "~" controls the message.
@@ -224,7 +228,7 @@ Partial Public Class Deskinchargeform
                         End If
                         newsds.Dispose()
                         Call getfunction.rejectedstoryassign(storycode, assignid, msg)
-                        fillstoryassigner()
+                        refill = True
                     ElseIf DataGridViewStory.Rows(i).Cells(0).Value = True And cavarcode = "Wir_bas" Then
                         DataGridViewStory.Rows(i).Cells(0).Value = False
                         storycode = getfunction.getgridval(DataGridViewStory, "Storycode", i)
@@ -390,8 +394,11 @@ Partial Public Class Deskinchargeform
                     End If
                 End If
             Next
+            If refill And cavarcode <> "Str_Ass" Then
+                fillstoryassigner()
+            End If
             ' The success message and refill appear only in Str_Ass mode. The other modes finish
-            ' silently apart from the reload below.
+            ' silently apart from the reloads below.
             If cavarcode = "Str_Ass" Then
                 MsgBox("Story successfully assigned", MsgBoxStyle.Information, "Galvevo")
                 fillstoryassigner()
