@@ -77,7 +77,7 @@ Partial Public Class Deskinchargeform
                             Dim strQuery As String = "select status,isnull(assigned,'N') as assigned from storyinfo  where storycode='" + Replace(r, "'", "''") + "' and version='" + CStr(Latest) + "'"
                             ds = conn.getqueryresult(strQuery)
                             If ds.Tables(0).Rows.Count > 0 Then
-                                If ds.Tables(0).Rows(0).Item("status").ToString = "New" And ds.Tables(0).Rows(0).Item("assigned").ToString = "N" Or ds.Tables(0).Rows(0).Item("assigned").ToString = " " Then
+                                If ds.Tables(0).Rows(0).Item("status").ToString = "New" And (ds.Tables(0).Rows(0).Item("assigned").ToString = "N" Or ds.Tables(0).Rows(0).Item("assigned").ToString = " ") Then
 
                                     getfunction.deletestory(r, Latest)
 
@@ -314,6 +314,8 @@ Partial Public Class Deskinchargeform
 
             If DataGridViewStory.RowCount > 0 Then
                 suchi = False
+                If e.RowIndex < 0 Then Exit Sub
+                mrow = e.RowIndex
                 Dim cellColor As Color
                 cellColor = DataGridViewStory.Rows(mrow).Cells(e.ColumnIndex).Style.BackColor
                 Dim colorName As Object = cellColor.Name
