@@ -321,7 +321,11 @@ Partial Public Class Deskinchargeform
             Else
                 DGVmultyversionstory.Visible = True
                 ' Pushes the splitter to the far edge so the lower panel is effectively hidden.
-                SplitContainer1.SplitterDistance = SplitContainer1.Width
+                If SplitContainer1.Orientation = Windows.Forms.Orientation.Vertical Then
+                    SplitContainer1.SplitterDistance = SplitContainer1.Width - SplitContainer1.Panel2MinSize - SplitContainer1.SplitterWidth
+                Else
+                    SplitContainer1.SplitterDistance = SplitContainer1.Height - SplitContainer1.Panel2MinSize - SplitContainer1.SplitterWidth
+                End If
                 ' Clears the previous story's versions from the grid.
                 DGVmultyversionstory.DataSource = Nothing
                 Multitakeframe.Visible = True
@@ -407,11 +411,14 @@ Partial Public Class Deskinchargeform
         End Try
     End Sub
 
+    Private comcategory_filling As Boolean
+
     ''' <summary>
     ''' Fills comcategory from the agency or centers table, depending on comsource. Any other source
     ''' leaves the list as it is.
     ''' </summary>
     Private Sub comcategory_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles comcategory.SelectedIndexChanged
+        If comcategory_filling Then Exit Sub
         Try
             Dim ds As DataSet
             Dim str As String
@@ -429,12 +436,15 @@ Partial Public Class Deskinchargeform
 
             ' An empty result keeps the old items instead of clearing the list.
             If ds.Tables(0).Rows.Count > 0 Then
+                Dim picked As String = comcategory.Text
+                comcategory_filling = True
                 comcategory.Items.Clear()
 
                 For i As Integer = 0 To ds.Tables(0).Rows.Count - 1
                     ' Only the first column (description) of each row is added.
                     comcategory.Items.Add(ds.Tables(0).Rows(i).ItemArray(0).ToString)
                 Next
+                comcategory.SelectedIndex = comcategory.Items.IndexOf(picked)
             End If
 
         Catch ex As Exception
@@ -442,6 +452,8 @@ Partial Public Class Deskinchargeform
             MsgBox("comcategory_SelectedIndexChanged," & ex.Message)
             getfunction.createLogFile("comcategory_SelectedIndexChanged :" & ex.Message)
 
+        Finally
+            comcategory_filling = False
         End Try
     End Sub
 
