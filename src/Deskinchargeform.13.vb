@@ -15,7 +15,7 @@ Partial Public Class Deskinchargeform
                     EventViewer.TopMost = True
                 ElseIf e.Node.Text = "Page Preview" Then
                     frmpagemanager.Show()
-                    frmpagepreview.TopMost = True
+                    frmpagemanager.TopMost = True
                 ElseIf e.Node.Text = "Local Backup" Then
                     bal1 = True
                     BackUp.Show()
@@ -168,7 +168,7 @@ Partial Public Class Deskinchargeform
                     txtedition.Text = ""
                     txtpage.Text = ""
                 End If
-                If ststus.ToLower = "assigned" Or ststus.ToLower = "attached" Then
+                If LCase(cmdcenter.Text) <> "agency" And (ststus.ToLower = "assigned" Or ststus.ToLower = "attached") Then
                     txtedition.Text = dsimages.Tables(0).Rows(0).Item("editionname").ToString()
                     txtpage.Text = dsimages.Tables(0).Rows(0).Item("pageno").ToString()
                 End If
@@ -189,7 +189,7 @@ Partial Public Class Deskinchargeform
                     Me.DTPtodate.Value = Me.DTPfromdate.Value.AddDays(1)
                     Me.DTPtodate.Enabled = True
                     Me.DTPfromdate.Enabled = True
-                ElseIf Me.DTPfromdate.Value > Format(Date.Today.AddDays(-1), dformat1 & definetime) Then
+                ElseIf Me.DTPfromdate.Value > Format(Date.Today, dformat1 & definetime) Then
                     MsgBox("Date cann't be greater then today's date", MsgBoxStyle.Critical, "Galvevo")
                     Me.DTPtodate.Enabled = False
                     Me.DTPfromdate.Enabled = False
