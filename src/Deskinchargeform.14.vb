@@ -8,7 +8,7 @@ Partial Public Class Deskinchargeform
 
     ''' <summary>
     ''' Checks the story date range whenever the end date changes. The upper limit and the messages
-    ''' depend on cavarcode, and a rejected range is reset to today through tomorrow.
+    ''' depend on cavarcode, and a rejected range is reset to yesterday through today.
     ''' </summary>
     Private Sub DTPtodate_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles DTPtodate.ValueChanged
 
@@ -22,8 +22,8 @@ Partial Public Class Deskinchargeform
                     DTPtodate.Enabled = False
                     DTPfromdate.Enabled = False
                     ' The from date is reset first and the to date is then set from it, so the
-                    ' range always comes out as one day. For example, from today to tomorrow.
-                    DTPfromdate.Value = Format(Date.Today, dformat1 & definetime)
+                    ' range always comes out as one day. For example, from yesterday to today.
+                    DTPfromdate.Value = Format(Date.Today.AddDays(-1), dformat1 & definetime)
                     DTPtodate.Value = DTPfromdate.Value.AddDays(1)
                     DTPtodate.Enabled = True
                     DTPfromdate.Enabled = True
