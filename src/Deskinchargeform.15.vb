@@ -47,9 +47,9 @@ Partial Public Class Deskinchargeform
                 End If
                 If ds.Tables(0).Rows(0).ItemArray(0).ToString = deskcod Then
                     If strAss.ToLower = "assigned" Then
-                        ' The day counts from 04:00. Only a story link made after 04:00 today
-                        ' keeps an assigned picture from being pulled back.
-                        StrQuery = ("select storycode from storypictures where path='" & SqlText(PicPath) & "' and currentdate>'" & Date.Today.ToString("yyyy/MM/dd 04:00:00") & "'")
+                        ' The day counts from 04:00. Only a story link made after 04:00 on the
+                        ' current working day keeps an assigned picture from being pulled back.
+                        StrQuery = ("select storycode from storypictures where path='" & SqlText(PicPath) & "' and currentdate>'" & Date.Now.AddHours(-4).ToString("yyyy/MM/dd 04:00:00") & "'")
                         StrQuery = convertquery.changequery(StrQuery)
                         ' This fills the form-level ds. The local ds disposed below still holds
                         ' the photoinfo result.
