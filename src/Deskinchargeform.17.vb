@@ -48,9 +48,9 @@ Partial Public Class Deskinchargeform
                     storycode = getfunction.getgridval(DataGridViewStory, "Storycode", i)
                     getfunction.rejectStory(storycode)
                     DataGridViewStory.Rows(i).Cells(0).Value = False
-                    fillstoryassigner()
                 End If
             Next i
+            fillstoryassigner()
         Else
             MsgBox("You can't reject this story", MsgBoxStyle.Exclamation, "Galvevo")
         End If
@@ -116,7 +116,7 @@ Partial Public Class Deskinchargeform
 
     Private Sub cmdsavesearch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdsavesearch.Click
         Try
-            Dim search As String
+            Dim search As String = ""
             Dim ds1 As DataSet
             datefrom = startingdate()
             enddate = endingdate()
