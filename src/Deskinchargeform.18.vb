@@ -77,14 +77,14 @@ Partial Public Class Deskinchargeform
                         System.IO.File.Copy(changepath.pathchnage(changepath.Add_ServerName(agencyPath.Replace("\CENTERSTORIES", "\PICTURES\LARGE"))), changepath.pathchnage(changepath.Add_ServerName(DeskCenterPicturePath).Replace("\CENTERSTORIES", "\PICTURES\LARGE")))
                         System.IO.File.Copy(changepath.pathchnage(changepath.Add_ServerName(agencyPath.Replace("\CENTERSTORIES", "\PICTURES\THUMB"))), changepath.pathchnage(changepath.Add_ServerName(DeskCenterPicturePath).Replace("\CENTERSTORIES", "\PICTURES\THUMB")))
                         ' Copies the agency row and overrides the desk, user, time, centre,
-                        ' publication and source path. userdeskcode, usercentercode and
-                        ' publicationcode go in unquoted, so they must be numeric text. If no
+                        ' publication and source path. userdeskcode and usercentercode go in
+                        ' unquoted, so they must be numeric text. If no
                         ' agency row has this filepath, nothing is inserted although the files are
                         ' already copied.
                         sqlstring = ("insert into Photoinfo select 100, '" & DeskCenterPicturePath.Replace("'", "''") & "', CAPTION, FILESIZE, FORMAT, " & userdeskcode & ", SUBJECT, " _
                                 & "'" & EmployeeName.Replace("'", "''") & "', COMMENTS, now(), '" & Convert.ToString(Empcode).Replace("'", "''") & "', REFERENCEINFO, ISMULTIPLECENTER, 'Center', " & usercentercode & ", KEYWORDS, " _
                                 & "CONVERTED, CAPTION_WRITER, HEADLINE, SPECIAL_INSTRUCTIONS, CATEGORY, URGENCY, BYLINE, BYLINE_TITLE, CREDIT, OBJECT_NAME, DATE_CREATED, " _
-                                & "CITY, PROVINCE_STATE, COUNTRY_NAME, COPYRIGHT_NOTICE, IMAGE_URL, SUPPLEMENT_CATEGORY, TOSCANNER, photoopen, col, Scanned, ParentDeskcode, languagecode, place, event, personality, copyright, resolution, " & publicationcode & ", " & usercentercode & ", '" & agencyPath.Replace("'", "''") & "' from photoinfo_agency where filepath='" & agencyPath.Replace("'", "''") & "'")
+                                & "CITY, PROVINCE_STATE, COUNTRY_NAME, COPYRIGHT_NOTICE, IMAGE_URL, SUPPLEMENT_CATEGORY, TOSCANNER, photoopen, col, Scanned, ParentDeskcode, languagecode, place, event, personality, copyright, resolution, '" & publicationcode.Replace("'", "''") & "', " & usercentercode & ", '" & agencyPath.Replace("'", "''") & "' from photoinfo_agency where filepath='" & agencyPath.Replace("'", "''") & "'")
                         conn.executenonquery1(sqlstring)
                         comment = "-> Pulled From Agency By : " + EmployeeName + " at :" & Now.ToLongTimeString()
                         getfunction.photolog(agencyPath, comment)
