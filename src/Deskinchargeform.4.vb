@@ -266,7 +266,7 @@ k:
             If ds.Tables(0).Rows.Count > 0 Then
                 ToolStripButton3.Visible = True
             Else
-                ToolStripButton3.Visible = True
+                ToolStripButton3.Visible = False
             End If
 
             'code for dictonoty permission
