@@ -1,5 +1,6 @@
 Public Class Frm_Centers_News
     Dim storycode_cent As String
+    Dim rowFonts As New System.Collections.Generic.Dictionary(Of String, Font)
     Private Sub PictureBox1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox1.Click
         Me.Close()
     End Sub
@@ -58,7 +59,11 @@ Public Class Frm_Centers_News
     Private Sub set_font()
         Dim i As Integer = 0
         For Each r As DataGridViewRow In DataGridView1.Rows
-            Dim f1 As New Font(fill_language.Fontnames(DataGridView1(8, i).Value), Convert.ToInt32(fill_language.Fontsizes(DataGridView1(8, i).Value)), FontStyle.Regular)
+            Dim fontKey As String = Convert.ToString(DataGridView1(8, i).Value)
+            If Not rowFonts.ContainsKey(fontKey) Then
+                rowFonts(fontKey) = New Font(fill_language.Fontnames(DataGridView1(8, i).Value), Convert.ToInt32(fill_language.Fontsizes(DataGridView1(8, i).Value)), FontStyle.Regular)
+            End If
+            Dim f1 As Font = rowFonts(fontKey)
             r.Cells(4).Style.Font = f1
             r.Height = 25
             If DataGridView1.Rows(i).Cells("Status").Value.ToString = "Approved" Then
@@ -159,7 +164,7 @@ Public Class Frm_Centers_News
             End If
 
         Catch ex As Exception
-
+            getfunction.createLogFile("DataGridView1_CellClick :" & ex.Message)
         End Try
 
     End Sub
@@ -230,7 +235,7 @@ Public Class Frm_Centers_News
                     Assign_to = Empcode
                     owner = Assign_to
                 Else
-                    MsgBox("This story with storycode=" & CreateNewStory_centerasstorycode & " can't be pull from archive", MsgBoxStyle.Critical, "Assign/Reassign")
+                    MsgBox("This story with storycode=" & storycode_cent & " can't be pull from archive", MsgBoxStyle.Critical, "Assign/Reassign")
                     GoTo stp
                 End If
                 ds2.Dispose()
@@ -266,7 +271,7 @@ Public Class Frm_Centers_News
                 Dim Sno_ds As DataSet = New DataSet
                 sqltext = "Select max(sno) from StoryAssignment"
                 Sno_ds = conn.getqueryresult(sqltext)
-                If Sno_ds.Tables(0).Rows.Count > 0 Then
+                If Sno_ds.Tables(0).Rows.Count > 0 AndAlso Not IsDBNull(Sno_ds.Tables(0).Rows(0).ItemArray(0)) Then
 
                     assignment_sno = Sno_ds.Tables(0).Rows(0).ItemArray(0) + 1
                 Else
@@ -278,14 +283,14 @@ Public Class Frm_Centers_News
                 If gdata Then
                     sqltext = "Insert into StoryAssignment(Sno,AssignedBy,AssignedDate,CENTERCODE) values(" & assignment_sno & ",'" & Empcode & "',getdate()," & usercentercode & ")"
                 Else
-                    sqltext = "Insert into StoryAssignment(Sno,AssignedBy,AssignedDate,CENTERCODE) values(" & assignment_sno & ",'" & Empcode & "',to_date('" & Format(Now, "dd-mmm-yyyy hh:mm:ss") & "','dd-mon-yyyy hh24:mi:ss')," & usercentercode & ")"
+                    sqltext = "Insert into StoryAssignment(Sno,AssignedBy,AssignedDate,CENTERCODE) values(" & assignment_sno & ",'" & Empcode & "',to_date('" & Format(Now, "dd-MMM-yyyy HH:mm:ss") & "','dd-mon-yyyy hh24:mi:ss')," & usercentercode & ")"
                 End If
                 convertquery.changequery(sqltext)
                 conn.getqueryresult(sqltext)
                 sqltext = "Insert into StoryAssignmentdetails(Sno,AssignedTo,StoryCode,VersionCode,DueDate,InchargePriority) values (" & assignment_sno & ",'" & Trim(Assign_to) & "','" & Trim(story_number) & "',1,'" & Format(DateAdd("h", 2, Now), dformat) & "','Low')"
                 conn.executenonquery1(sqltext)
                 Dim objCommon As clsCommon = New clsCommon
-                Dim wordsinstory As String = UBound(referenceinfo.Split(" "))
+                Dim wordsinstory As String = UBound(referenceinfo.Split(" ")) + 1
                 If wordsinstory = "" Then
                     wordsinstory = "01"
                 End If
@@ -312,6 +317,9 @@ stp:
 
     Private Sub PullStoryToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PullStoryToolStripMenuItem.Click
         Dim r As Integer
+        If DataGridView1.CurrentRow Is Nothing Then
+            Exit Sub
+        End If
         r = DataGridView1.CurrentRow.Index
 
         If MessageBox.Show("Do you want pull this story" & vbCrLf & DataGridView1.Item(4, r).Value, "Galvevo", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
