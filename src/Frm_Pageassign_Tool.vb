@@ -18,6 +18,7 @@ Public Class Frm_Pageassign_Tool
         Try
             Dim edition As String
             edition = Me.Cmb_page_edition.SelectedItem
+            Cmb_page_no.Items.Clear()
             query = "select distinct pageno from quarkcomposingright where edutitle='" & Replace(edition, "'", "''") & "' and cperson='" & Empcode & "'"
             query = convertquery.changequery(query)
             dss = conn.getqueryresult(query)
@@ -57,6 +58,7 @@ Public Class Frm_Pageassign_Tool
                             caption = ""
                         End If
                         storycode = entryStoryInfo_Page()
+                        If String.IsNullOrEmpty(storycode) Then Exit Sub
                         entryApprovedStory_Page(storycode)
                         entryPageAssignmentDetails_Page(storycode)
                         pic_SendToScanner(storycode)
@@ -137,6 +139,7 @@ Public Class Frm_Pageassign_Tool
         Catch ex As Exception
             MsgBox("Frm_Pageassign_Tool_entryPageAssignmentDetails_Page :" + ex.Message)
             getfunction.createLogFile("Frm_Pageassign_Tool_entryPageAssignmentDetails_Page :" + ex.Message)
+            Throw
         End Try
 
     End Function
@@ -152,7 +155,7 @@ Public Class Frm_Pageassign_Tool
             Else
                 qrystory = "insert into StoryPictures(MergePicture,path,no,version,storycode,SemiImagePath,DATE_CREATED,Col,DeskCode,IsColor,ImageCaption,caption) values ('N','" + _
                                            Replace(pagePic, "'", "''") + "',0,'" + version + "','" + storycode + "',N'" + Replace(Replace(pagePic, "CENTERSTORIES", "SEMIPROCESSEDIMAGE"), "'", "''") + "','" + _
-                                           Format(Now, "hh:mm:ss") + "','2','" + deskcod + " ','Y',N'" + Replace(Trim(caption), "'", "''") + "','" + Replace(Trim(caption), "'", "''") + "')"
+                                           Format(Now, "HH:mm:ss") + "','2','" + deskcod + " ','Y',N'" + Replace(Trim(caption), "'", "''") + "','" + Replace(Trim(caption), "'", "''") + "')"
                 query = "update photoinfo set TOSCANNER='1',employeecode='" & Empcode & "' where filepath='" & Replace(pagePic, "'", "''") & "' and photodate>'" & datestart & "' and photodate<'" & dateend & "'"
             End If
             logmessage = "->Image attached to pageno:" + Cmb_page_no.Text + " by:" + EmployeeName + " at:" + Date.Now.ToLongTimeString
