@@ -25,6 +25,7 @@ Public Class Frm_SendPicture
             qur = "select description,centercode from centers where centercode not in(" & usercentercode & ") and isprintingcenter=1 order by description"
 
             ds = conn.getqueryresult(qur)
+            If conn.err1 <> "" Then Throw New Exception(conn.err1)
             For i As Integer = 0 To ds.Tables(0).Rows.Count - 1
 
                 ' The node Name holds the centercode, which the send step reads back as Cid, and
@@ -36,7 +37,7 @@ Public Class Frm_SendPicture
             Me.tvcenter.Nodes.Item(0).ExpandAll()
             ds.Dispose()
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Galvevo")
         End Try
     End Sub
 
@@ -125,9 +126,14 @@ Public Class Frm_SendPicture
             qur = qur & "','Center','" & SqlText(usercentercode) & "','0','','','','',''," & _
                 "" & publicationcode & ",'" & SqlText(Cid) & "','" & SqlText(pic_lan_trans) & "')"
 
-            ' The copy is made before any insert, so a later resend to this center stops at the
-            ' exists check whatever these inserts did.
+            ' The copy is made before any insert. If the photo record insert fails, the copy is
+            ' removed so a later resend to this center can run again.
             conn.executenonquery1(qur)
+            If conn.err1 <> "" Then
+                File.Delete(pathchnage(Add_ServerName(fn)))
+                MsgBox(conn.err1, MsgBoxStyle.Critical, "Galvevo")
+                Exit Sub
+            End If
 
 
             Dim strlog As String
