@@ -67,14 +67,16 @@ Public Class Frm_photohistory
 
             Dim denum As Integer
             For denum = 0 To DGV_photohistory.Rows.Count - 1
-                ' The employee code in each cell is overwritten with the full name, so every later
+                ' The employee code in each cell that has an employee record is overwritten with the full name, so every later
                 ' read of ChangedBy gets the name. Parts are joined with single spaces, so an
                 ' empty middle name gives two spaces.
                 If DGV_photohistory.Rows(denum).Cells("ChangedBy").Value <> "XYZ" Then
 
                     str = "Select firstname,Middlename,lastname from employee where employeecode='" & Replace(DGV_photohistory.Rows(denum).Cells("ChangedBy").Value.ToString(), "'", "''") & "'"
                     ds = conn.getqueryresult(str)
-                    DGV_photohistory.Rows(denum).Cells("ChangedBy").Value = ds.Tables(0).Rows(0).Item(0).ToString & " " & ds.Tables(0).Rows(0).Item(1).ToString & " " & ds.Tables(0).Rows(0).Item(2).ToString
+                    If ds.Tables(0).Rows.Count > 0 Then
+                        DGV_photohistory.Rows(denum).Cells("ChangedBy").Value = ds.Tables(0).Rows(0).Item(0).ToString & " " & ds.Tables(0).Rows(0).Item(1).ToString & " " & ds.Tables(0).Rows(0).Item(2).ToString
+                    End If
                 End If
             Next
 
