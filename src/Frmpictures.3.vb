@@ -139,7 +139,7 @@ Partial Public Class Frmpictures
 
             sqlquery = convertquery.changequery(sqlquery)
             da = conn.getqueryresult(sqlquery)
-            If da.Tables(0).Rows.Count >= 0 Then
+            If da.Tables(0).Rows.Count = 0 Then
                 IsPictureAssignEarlier = False
             ElseIf IsDBNull(da.Tables(0).Rows(0)("Scan").ToString) And da.Tables(0).Rows(0)("ProcessImagePath").ToString <> "" Then
                 IsPictureAssignEarlier = False
