@@ -57,7 +57,11 @@ Public Class Frmsrch
 
                 Else
 
-                    ' Boxes are not cleared, so the previous result stays shown.
+                    ' Boxes are cleared, so no previous result stays shown.
+                    txthindi.Text = ""
+                    txtgen.Text = ""
+                    txtmean.Text = ""
+                    txtcom.Text = ""
                     MsgBox("No such Word exist", MsgBoxStyle.Exclamation, "Dictionary Module")
 
                     Exit Sub
@@ -68,6 +72,7 @@ Public Class Frmsrch
             End If
 
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Dictionary Module")
         End Try
     End Sub
 
