@@ -42,7 +42,7 @@ Partial  Public Class functionclass
             qry = convertquery.changequery(qry)
             ds = conn.getqueryresult(qry)
             If ds.Tables(0).Rows.Count > 0 Then
-                result = ds.Tables(0).Rows(0).Item("employeecode").ToString()
+                result = ds.Tables(0).Rows(0).ItemArray(0).ToString()
             End If
 
             Return result
@@ -234,6 +234,10 @@ Partial  Public Class functionclass
             ds = conn.getqueryresult(qry)
             If ds.Tables(0).Rows.Count > 0 Then
                 storycode1 = ds.Tables(0).Rows(0).Item("stcodemain").ToString()
+                qry = "select max(version) from storyinfo where storycode='" & Replace(storycode1, "'", "''") & "'"
+                qry = convertquery.changequery(qry)
+                ds = conn.getqueryresult(qry)
+                versioencode = ds.Tables(0).Rows(0).ItemArray(0).ToString()
             Else
             End If
 
