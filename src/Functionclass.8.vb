@@ -131,16 +131,16 @@ Partial Public Class functionclass
 
                 check = "Insert into StoryInfo(StoryCode,Heading,Comments,Keywords,Source,Referenceinfo,status,Version,Multiplecenters,Published,Author,Owner,FilePath,DateIntended,Priority,SourceCode,storyDate,Story,LanguageCode,Assigned,DeskCode,DeskPriority,StyFile,slug,pickedby,cols,publicationcode,centercode) values ('" & newstorycode & "','" _
                  & Replace(heading, "'", "''") & "', ' ','" & Referenceinfo & "','" & source & "','" & category _
-                 & "','" & status & "','" & newversion1 & "','" & oldseriescode & "',' ','" & ReporterName _
-                 & "','" & os & "','" & UCase(reporter) & "','" & storyentrydate & "','" _
-                 & prty & "','" & sourcecode1 & "','" & Format(Now, dformat) & "' ,'" & story & "'," & languagecode & ",'Y','" & To_deskcode & " ','" & slug & "','','" & Replace(heading, "'", "''") & "','" & Empcode & "','" & cols & "','" & publicationcode & "','" & usercentercode & "')"
+                 & "','" & status & "','" & newversion1 & "','" & oldseriescode & "',' ','" & Replace(ReporterName, "'", "''") _
+                 & "','" & os & "','" & Replace(UCase(reporter), "'", "''") & "','" & storyentrydate & "','" _
+                 & prty & "','" & sourcecode1 & "','" & Format(Now, dformat) & "' ,'" & story & "'," & languagecode & ",'Y','" & To_deskcode & " ','" & slug & "','','" & Replace(heading, "'", "''") & "','" & Empcode & "','" & Replace(cols, "'", "''") & "','" & publicationcode & "','" & usercentercode & "')"
 
             Else
                 check = "Insert into StoryInfo(StoryCode,Heading,Comments,Keywords,Source,Referenceinfo,status,Version,Multiplecenters,Published,Author,Owner,FilePath,DateIntended,Priority,SourceCode,storyDate,Story,LanguageCode,Assigned,DeskCode,DeskPriority,StyFile,slug,no_of_story,pickedby,cols,publicationcode,centercode) values ('" & newstorycode & "',N'" _
                   & Replace(heading, "'", "''") & "', ' ','" & Referenceinfo & "','" & source & "','" & category _
-                  & "','" & status & "','" & newversion1 & "','" & oldseriescode & "', '','" & ReporterName _
-                  & "','" & os & "','" & UCase(reporter) & "','" & storyentrydate & "','" _
-                  & prty & "','" & sourcecode1 & "','" & Format(Now, dformat) & "' ,'" & story.Replace("'", "''") & "'," & languagecode & ",'Y','" & To_deskcode & " ','" & slug & "','',N'" & Replace(heading, "'", "''") & "','" & no_of_story & "','" & Empcode & "','" & cols & "','" & publicationcode & "','" & usercentercode & "')"
+                  & "','" & status & "','" & newversion1 & "','" & oldseriescode & "', '','" & Replace(ReporterName, "'", "''") _
+                  & "','" & os & "','" & Replace(UCase(reporter), "'", "''") & "','" & storyentrydate & "','" _
+                  & prty & "','" & sourcecode1 & "','" & Format(Now, dformat) & "' ,'" & story.Replace("'", "''") & "'," & languagecode & ",'Y','" & To_deskcode & " ','" & slug & "','',N'" & Replace(heading, "'", "''") & "','" & no_of_story & "','" & Empcode & "','" & Replace(cols, "'", "''") & "','" & publicationcode & "','" & usercentercode & "')"
 
             End If
             conn.executenonquery1(check)
@@ -210,7 +210,7 @@ Partial Public Class functionclass
             querystr = "Select max(sno) from StoryAssignment"
 
             rs = conn.getqueryresult(querystr)
-            If rs.Tables(0).Rows.Count > 0 Then
+            If rs.Tables(0).Rows.Count > 0 AndAlso Not IsDBNull(rs.Tables(0).Rows(0).ItemArray(0)) Then
 
                 tstoryserial = rs.Tables(0).Rows(0).ItemArray(0) + 1
             Else
@@ -222,9 +222,9 @@ Partial Public Class functionclass
             If gdata = True Then
                 assignedby = "Insert into StoryAssignment(Sno,AssignedBy,AssignedDate,centercode) values(" & tstoryserial & ",'" & Empcode & "',getdate()," & usercentercode & ")"
             Else
-                assignedby = "Insert into StoryAssignment(Sno,AssignedBy,AssignedDate,centercode) values(" & tstoryserial & ",'" & Empcode & "',to_date('" & Format(Now, "dd-mmm-yyyy hh:mm:ss") & "','dd-mon-yyyy hh24:mi:ss')," & usercentercode & ")"
+                assignedby = "Insert into StoryAssignment(Sno,AssignedBy,AssignedDate,centercode) values(" & tstoryserial & ",'" & Empcode & "',to_date('" & Format(Now, "dd-MMM-yyyy HH:mm:ss") & "','dd-mon-yyyy hh24:mi:ss')," & usercentercode & ")"
             End If
-            convertquery.changequery(assignedby)
+            assignedby = convertquery.changequery(assignedby)
             conn.getqueryresult(assignedby)
             eg = "Insert into StoryAssignmentdetails(Sno,AssignedTo,StoryCode,VersionCode,DueDate,InchargePriority) values (" & tstoryserial & ",'" & Trim(To_user) & "','" & Trim(newstorycode) & "',1,'" & Format(DateAdd("h", 2, Now), dformat) & "','Low')"
             conn.executenonquery1(eg)
@@ -238,7 +238,7 @@ Partial Public Class functionclass
             conn.executenonquery1("insert into wordcount(Storycode,wordcount) values('" & newstorycode & "'," & newwordcount & ")")
 
             conn.executenonquery1("INSERT INTO STORYCATEGORIES(STORYCODE,VERSION,CATEGORY) VALUES('" & newstorycode & "'," & newversion1 & ",'" & oldcat & "')")
-            conn.executenonquery1("insert into archivecurtab(storycode,empcode,empname) values('" & oldstorycode & "','" & Empcode & "','" & EmployeeName & "')")
+            conn.executenonquery1("insert into archivecurtab(storycode,empcode,empname) values('" & oldstorycode & "','" & Empcode & "','" & Replace(EmployeeName, "'", "''") & "')")
             If Not newsubcat.Trim = "" Then
                 conn.executenonquery1("INSERT INTO STORYSUBCATEGORIES(STORYCODE,VERSION,SUBCATEGORY) VALUES('" & newstorycode & "'," & newversion1 & ",'" & newsubcat & "')")
             End If
