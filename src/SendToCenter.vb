@@ -13,12 +13,14 @@ Public Class SendToCenter
             Dim i As Integer
             str = "select description,centercode from centers where centercode not in(" & usercentercode & ") and isprintingcenter=1 order by description"
             mrs = conn.getqueryresult(str)
+            If conn.err1 <> "" Then Throw New Exception(conn.err1)
             For i = 0 To mrs.Tables(0).Rows.Count - 1
                 tvcenter.Nodes(0).Nodes.Add(mrs.Tables(0).Rows(i).Item(1).ToString, mrs.Tables(0).Rows(i).Item(0).ToString)
             Next
             tvcenter.Nodes(0).ExpandAll()
             mrs.Dispose()
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Galvevo")
         End Try
     End Sub
 
@@ -102,11 +104,11 @@ Public Class SendToCenter
             Insertinstory = ""
             If db_name = "sql" Then
                 Insertinstory = "insert into storyinfo (STORYCODE, HEADING, COMMENTS, KEYWORDS, SOURCE, REFERENCEINFO, STATUS, VERSION, MULTIPLECENTERS, PUBLISHED, AUTHOR, OWNER, FILEPATH, DATEINTENDED, PRIORITY, SOURCECODE, STORYDATE, STORY, LANGUAGECODE, ASSIGNED, DESKCODE, DESKPRIORITY, STYFILE, NEWSTORY, TEXTFILE, TDATE, SLUG, COLS, DEPTH, ISPRESSRELEASE, NO_OF_STORY, MARKER, ArchiveStoryCode, TransferStoryCode, Pickedby, mergecoode, category, Publicationcode, Manual_Filename, Article_type, Email_Reference, Reference_Filename, Mail_To, Action_TakenBy, Is_Reference, Is_Accepted, Is_Hardcopy, Page_Acquired, Article_Reference_Number, Acknowledgement_Sent, ProofReadBy, Original_Author, Wire_Id,centercode"
-                str1 = ") select '" & newstycodev & "', HEADING, COMMENTS, KEYWORDS, '" & "Center" & "', REFERENCEINFO, '" & "New" & "', " & 1 & ", MULTIPLECENTERS, PUBLISHED, NULL, NULL, FILEPATH, DATEINTENDED, PRIORITY, " & mcen & ", getdate(), STORY, LANGUAGECODE, NULL, DESKCODE, DESKPRIORITY, STYFILE, NEWSTORY, TEXTFILE, TDATE, SLUG, COLS, DEPTH, ISPRESSRELEASE, NO_OF_STORY, MARKER, ArchiveStoryCode, TransferStoryCode, Pickedby, mergecoode, category, " & dest_pub_code & ", Manual_Filename, Article_type, Email_Reference, Reference_Filename, Mail_To, Action_TakenBy, '" & "Y" & "', Is_Accepted, Is_Hardcopy, Page_Acquired, '" & EmployeeName & "', Acknowledgement_Sent, ProofReadBy, Original_Author, Wire_Id," & mcenc & " from storyinfo where storycode='" & scngstry & "' and version='" & ver & "'"
+                str1 = ") select '" & newstycodev & "', HEADING, COMMENTS, KEYWORDS, '" & "Center" & "', REFERENCEINFO, '" & "New" & "', " & 1 & ", MULTIPLECENTERS, PUBLISHED, NULL, NULL, FILEPATH, DATEINTENDED, PRIORITY, " & mcen & ", getdate(), STORY, LANGUAGECODE, NULL, DESKCODE, DESKPRIORITY, STYFILE, NEWSTORY, TEXTFILE, TDATE, SLUG, COLS, DEPTH, ISPRESSRELEASE, NO_OF_STORY, MARKER, ArchiveStoryCode, TransferStoryCode, Pickedby, mergecoode, category, " & dest_pub_code & ", Manual_Filename, Article_type, Email_Reference, Reference_Filename, Mail_To, Action_TakenBy, '" & "Y" & "', Is_Accepted, Is_Hardcopy, Page_Acquired, '" & Replace(EmployeeName, "'", "''") & "', Acknowledgement_Sent, ProofReadBy, Original_Author, Wire_Id," & mcenc & " from storyinfo where storycode='" & scngstry & "' and version='" & ver & "'"
                 Insertinstory = Insertinstory & str1
             Else
                 Insertinstory = "insert into storyinfo (STORYCODE, HEADING, COMMENTS, KEYWORDS, SOURCE, REFERENCEINFO, STATUS, VERSION, MULTIPLECENTERS, PUBLISHED, AUTHOR, OWNER, FILEPATH, DATEINTENDED, PRIORITY, SOURCECODE, STORYDATE, STORY, LANGUAGECODE, ASSIGNED, DESKCODE, DESKPRIORITY, STYFILE, NEWSTORY, TEXTFILE, TDATE, SLUG, COLS, DEPTH, ISPRESSRELEASE, NO_OF_STORY, MARKER, ArchiveStoryCode, TransferStoryCode, Pickedby, mergecoode, category, Publicationcode, Manual_Filename, Article_type, Email_Reference, Reference_Filename, Mail_To, Action_TakenBy, Is_Reference, Is_Accepted, Is_Hardcopy, Page_Acquired, Article_Reference_Number, Acknowledgement_Sent, ProofReadBy, Original_Author, Wire_Id,centercode"
-                str1 = ") select '" & newstycodev & "', HEADING, COMMENTS, KEYWORDS, '" & "Center" & "', REFERENCEINFO, '" & "New" & "', " & 1 & ", MULTIPLECENTERS, PUBLISHED, NULL, NULL, FILEPATH, DATEINTENDED, PRIORITY, " & mcen & ", now(), STORY, LANGUAGECODE, NULL, DESKCODE, DESKPRIORITY, STYFILE, NEWSTORY, TEXTFILE, TDATE, SLUG, COLS, DEPTH, ISPRESSRELEASE, NO_OF_STORY, MARKER, ArchiveStoryCode, TransferStoryCode, Pickedby, mergecoode, category, " & dest_pub_code & ", Manual_Filename, Article_type, Email_Reference, Reference_Filename, Mail_To, Action_TakenBy, '" & "Y" & "', Is_Accepted, Is_Hardcopy, Page_Acquired, '" & EmployeeName & "', Acknowledgement_Sent, ProofReadBy, Original_Author, Wire_Id," & mcenc & " from storyinfo where storycode='" & scngstry & "' and version='" & ver & "'"
+                str1 = ") select '" & newstycodev & "', HEADING, COMMENTS, KEYWORDS, '" & "Center" & "', REFERENCEINFO, '" & "New" & "', " & 1 & ", MULTIPLECENTERS, PUBLISHED, NULL, NULL, FILEPATH, DATEINTENDED, PRIORITY, " & mcen & ", now(), STORY, LANGUAGECODE, NULL, DESKCODE, DESKPRIORITY, STYFILE, NEWSTORY, TEXTFILE, TDATE, SLUG, COLS, DEPTH, ISPRESSRELEASE, NO_OF_STORY, MARKER, ArchiveStoryCode, TransferStoryCode, Pickedby, mergecoode, category, " & dest_pub_code & ", Manual_Filename, Article_type, Email_Reference, Reference_Filename, Mail_To, Action_TakenBy, '" & "Y" & "', Is_Accepted, Is_Hardcopy, Page_Acquired, '" & Replace(EmployeeName, "'", "''") & "', Acknowledgement_Sent, ProofReadBy, Original_Author, Wire_Id," & mcenc & " from storyinfo where storycode='" & scngstry & "' and version='" & ver & "'"
                 Insertinstory = Insertinstory & str1
             End If
             conn.executenonquery1(Insertinstory)
