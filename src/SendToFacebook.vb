@@ -22,9 +22,11 @@ Public Class SendToFacebook
             End If
 
             conn.executenonquery1(query)
+            If conn.err1 <> "" Then Throw New Exception(conn.err1)
 
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "GalveVo")
+            Exit Sub
         End Try
         MsgBox("Successfully Send..", MsgBoxStyle.Information, "GalveVo")
         Me.Close()
