@@ -136,14 +136,14 @@ Partial Class Showvedio
         'nextToolStripMenuItem
         '
         Me.nextToolStripMenuItem.Name = "nextToolStripMenuItem"
-        Me.nextToolStripMenuItem.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.Left), System.Windows.Forms.Keys)
+        Me.nextToolStripMenuItem.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.Right), System.Windows.Forms.Keys)
         Me.nextToolStripMenuItem.Size = New System.Drawing.Size(181, 22)
         Me.nextToolStripMenuItem.Text = "Next"
         '
         'prevToolStripMenuItem
         '
         Me.prevToolStripMenuItem.Name = "prevToolStripMenuItem"
-        Me.prevToolStripMenuItem.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.Right), System.Windows.Forms.Keys)
+        Me.prevToolStripMenuItem.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.Left), System.Windows.Forms.Keys)
         Me.prevToolStripMenuItem.Size = New System.Drawing.Size(181, 22)
         Me.prevToolStripMenuItem.Text = "Previous"
         '
