@@ -83,6 +83,12 @@ Partial Public Class Deskinchargeform
     End Function
 
 
+    Private Function LoadThumbnail(ByVal filePath As String) As Image
+        Using img As Image = Image.FromFile(filePath)
+            Return New Bitmap(img)
+        End Using
+    End Function
+
 #Region "Fill All Picture in Grid"
     Public Function fillpictures(ByVal srchTxt As String)
 
@@ -99,6 +105,14 @@ Partial Public Class Deskinchargeform
         sql = convertquery.changequery(sql)
 
         pictureDS = conn.getqueryresult(sql)
+
+        For Each oldRow As DataGridViewRow In DataGridViewPicture.Rows
+            If Not oldRow.IsNewRow Then
+                Dim oldImage As Image = TryCast(oldRow.Cells(1).Value, Image)
+                oldRow.Cells(1).Value = Nothing
+                If oldImage IsNot Nothing Then oldImage.Dispose()
+            End If
+        Next
 
 
         If Not pictureDS.Tables(0).Rows.Count > 0 Then
@@ -129,7 +143,7 @@ Partial Public Class Deskinchargeform
                     DataGridViewPicture.Rows(i).Cells("Status").Style.BackColor = Color.LightBlue
                     Dim thumbnailPath As String = clsfuc.Convert_PicThumb((pictureDS.Tables(0).Rows(i)("filename").ToString)).Replace(PathInfo, ".JPG")
                     Dim newthumbnailpath As String = changepath.pathchnage(changepath.Add_ServerName(thumbnailPath))
-                    CType(DataGridViewPicture.Rows(i).Cells(1), DataGridViewImageCell).Value = Image.FromFile(newthumbnailpath)
+                    CType(DataGridViewPicture.Rows(i).Cells(1), DataGridViewImageCell).Value = LoadThumbnail(newthumbnailpath)
                     DataGridViewPicture.Rows(i).Cells(2).Value = Path.GetFileName(changepath.pathchnage(changepath.Add_ServerName(pictureDS.Tables(0).Rows(i)("filename").ToString.Replace(PathInfo, ".jpg"))))
                 Else
                     If status = "Scanned" And cmdadvsorting.Text = "Scanned" Or status = "Scanned" Then
@@ -138,7 +152,7 @@ Partial Public Class Deskinchargeform
                         DataGridViewPicture.Rows(i).Cells("Status").Style.BackColor = Color.YellowGreen
                         Dim thumbnailPath As String = clsfuc.Convert_PicThumb((pictureDS.Tables(0).Rows(i)("filename").ToString)).Replace(PathInfo, ".JPG")
                         Dim newthumbnailpath As String = changepath.pathchnage(changepath.Add_ServerName(thumbnailPath))
-                        CType(DataGridViewPicture.Rows(i).Cells(1), DataGridViewImageCell).Value = Image.FromFile(newthumbnailpath)
+                        CType(DataGridViewPicture.Rows(i).Cells(1), DataGridViewImageCell).Value = LoadThumbnail(newthumbnailpath)
                         DataGridViewPicture.Rows(i).Cells(2).Value = Path.GetFileName(changepath.pathchnage(changepath.Add_ServerName(pictureDS.Tables(0).Rows(i)("filename").ToString.Replace(PathInfo, ".jpg"))))
                     Else
                         If status = "Attached" And cmdadvsorting.Text = "Attached" Or status = "Attached" Then
@@ -147,7 +161,7 @@ Partial Public Class Deskinchargeform
                             DataGridViewPicture.Rows(i).Cells("Status").Style.BackColor = Color.Green
                             Dim thumbnailPath As String = clsfuc.Convert_PicThumb((pictureDS.Tables(0).Rows(i)("filename").ToString)).Replace(PathInfo, ".JPG")
                             Dim newthumbnailpath As String = changepath.pathchnage(changepath.Add_ServerName(thumbnailPath))
-                            CType(DataGridViewPicture.Rows(i).Cells(1), DataGridViewImageCell).Value = Image.FromFile(newthumbnailpath)
+                            CType(DataGridViewPicture.Rows(i).Cells(1), DataGridViewImageCell).Value = LoadThumbnail(newthumbnailpath)
                             DataGridViewPicture.Rows(i).Cells(2).Value = Path.GetFileName(changepath.pathchnage(changepath.Add_ServerName(pictureDS.Tables(0).Rows(i)("filename").ToString.Replace(PathInfo, ".jpg"))))
                         Else
                             If pictureDS.Tables(0).Rows(i)("Deskcode").ToString <> deskcod And cmdadvsorting.Text = "Transfer" Or pictureDS.Tables(0).Rows(i)("Deskcode").ToString <> deskcod And pictureDS.Tables(0).Rows(i)("transferby").ToString <> "" Then
@@ -156,14 +170,14 @@ Partial Public Class Deskinchargeform
                                 DataGridViewPicture.Rows(i).Height = 50
                                 Dim thumbnailPath As String = clsfuc.Convert_PicThumb((pictureDS.Tables(0).Rows(i)("filename").ToString)).Replace(PathInfo, ".JPG")
                                 Dim newthumbnailpath As String = changepath.pathchnage(changepath.Add_ServerName(thumbnailPath))
-                                CType(DataGridViewPicture.Rows(i).Cells(1), DataGridViewImageCell).Value = Image.FromFile(newthumbnailpath)
+                                CType(DataGridViewPicture.Rows(i).Cells(1), DataGridViewImageCell).Value = LoadThumbnail(newthumbnailpath)
                                 DataGridViewPicture.Rows(i).Cells(2).Value = Path.GetFileName(changepath.pathchnage(changepath.Add_ServerName(pictureDS.Tables(0).Rows(i)("filename").ToString.Replace(PathInfo, ".jpg"))))
                             Else
                                 PathInfo = Path.GetExtension(pictureDS.Tables(0).Rows(i)("filename").ToString)
                                 DataGridViewPicture.Rows(i).Height = 50
                                 Dim thumbnailPath As String = clsfuc.Convert_PicThumb((pictureDS.Tables(0).Rows(i)("filename").ToString)).Replace(PathInfo, ".JPG")
                                 Dim newthumbnailpath As String = changepath.pathchnage(changepath.Add_ServerName(thumbnailPath))
-                                CType(DataGridViewPicture.Rows(i).Cells(1), DataGridViewImageCell).Value = Image.FromFile(newthumbnailpath)
+                                CType(DataGridViewPicture.Rows(i).Cells(1), DataGridViewImageCell).Value = LoadThumbnail(newthumbnailpath)
                                 DataGridViewPicture.Rows(i).Cells(2).Value = Path.GetFileName(changepath.pathchnage(changepath.Add_ServerName(pictureDS.Tables(0).Rows(i)("filename").ToString).Replace(PathInfo, ".jpg")))
                             End If
                         End If
