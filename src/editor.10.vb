@@ -184,6 +184,9 @@ Partial Public Class editor
                 contm.Tag = controlname & "~" & controlvalue
                 contm.Text = "Remove " & controlvalue
                 cms.Items.Add(contm)
+                If CType(sender, Label).ContextMenuStrip IsNot Nothing Then
+                    CType(sender, Label).ContextMenuStrip.Dispose()
+                End If
                 CType(sender, Label).ContextMenuStrip = cms
                 AddHandler contm.Click, AddressOf removets_click
             End If
@@ -275,8 +278,12 @@ Partial Public Class editor
                 ' one.
                 SplitContainer1.SplitterDistance = objControl.Top + objControl.Height + 10
             End If
+            Dim lblgone As Control = SplitContainer2.Panel1.Controls(lblcontrol)
+            Dim rtbgone As Control = SplitContainer2.Panel2.Controls(rtbname)
             SplitContainer2.Panel1.Controls.RemoveByKey(lblcontrol)
             SplitContainer2.Panel2.Controls.RemoveByKey(rtbname)
+            If lblgone IsNot Nothing Then lblgone.Dispose()
+            If rtbgone IsNot Nothing Then rtbgone.Dispose()
         Catch ex As Exception
             MsgBox("editor_removets_click :" & ex.Message)
             getfunction.createLogFile("editor_removets_click :" & ex.Message)
@@ -307,10 +314,12 @@ Partial Public Class editor
         Try
             ' The height is measured before the typed key reaches the text, so it reflects the
             ' text as it was before this key.
-            sender.Height = (Me.CreateGraphics.MeasureString(sender.Text, sender.Font, sender.Width)).Height
+            Using g As Graphics = Me.CreateGraphics
+                sender.Height = (g.MeasureString(sender.Text, sender.Font, sender.Width)).Height
+            End Using
             ' Controls.Find searches child containers, and control keys match without regard to
             ' case, so "txtintro" also finds the "txtIntro" box made by makecontrol.
-            Dim controls() As Control = Me.Controls.Find("txtheading", True)
+            Dim controls() As Control = Me.Controls.Find("txtsubheading", True)
             If controls.Length > 0 Then
                 Dim headingtext As RichTextBox = CType(controls(0), Windows.Forms.RichTextBox)
                 If headingtext.Name <> sender.Name.ToString Then
@@ -431,11 +440,13 @@ Partial Public Class editor
             txtstory.SelectionStart = txtstory.Text.Length + 1
             txtstory.SelectionLength = txtstory.SelectionStart + 1
             txtstory.SelectionFont = New Font(txtstory.Font.Name, fontsize + 4, FontStyle.Regular)
+            Exit Sub
         End If
 
         ' The caret is moved past the enlarged part and the base size and black colour are set
         ' again, so text typed afterwards returns to normal.
         txtstory.SelectionStart = txtstory.SelectionStart + txtstory.SelectionLength
+        txtstory.SelectionLength = 0
         txtstory.SelectionFont = New Font(txtstory.Font.Name, fontsize, FontStyle.Regular)
         txtstory.SelectionColor = Color.Black
     End Sub
