@@ -20,7 +20,7 @@ Partial Public Class editor
                 Underline.BackColor = Color.Transparent
             ElseIf LCase(sel) = "3" Then
                 Itelic.BackColor = Color.LightBlue
-                Bold.BackColor = Color.Transparent
+                Bold.BackColor = Color.LightBlue
                 Underline.BackColor = Color.Transparent
             ElseIf LCase(sel) = "4" Then
                 Underline.BackColor = Color.LightBlue
