@@ -23,16 +23,18 @@ Partial Public Class editor
                 ' non-empty text.
                 If curr <> 0 Then
                     strposition = sender.Text.LastIndexOf(" ", curr - 1)
-                    strposition1 = sender.Text.LastIndexOf(Chr(13) + Chr(10), curr - 1)
+                    strposition1 = sender.Text.LastIndexOf(vbLf, curr - 1)
                     If strposition < 0 Then
 
-                        If strposition1 > 0 Then
-                            strposition = strposition1 + 2
+                        If strposition1 >= 0 Then
+                            strposition = strposition1 + 1
+                        Else
+                            strposition = 0
                         End If
                         If strposition > curr Then
                             Exit Sub
                         End If
-                        If strposition = 0 Then
+                        If strposition >= 0 Then
                             If curr - strposition < 2 Then
                                 Exit Sub
                             Else
@@ -43,7 +45,7 @@ Partial Public Class editor
                             Else
 
 
-                                If Array.IndexOf(dictinfoarr, cursplit.Replace("।", "").Replace(",", "").Replace("-", "").Replace(":", "").Replace("’", "").Replace(")", "").Replace("(", "").Replace(".", "")) <= False Then
+                                If Array.IndexOf(dictinfoarr, cursplit.Replace("।", "").Replace(",", "").Replace("-", "").Replace(":", "").Replace("’", "").Replace(")", "").Replace("(", "").Replace(".", "")) < 0 Then
 
 
                                     sender.Select(strposition, cursplit.Length)
@@ -76,6 +78,7 @@ Partial Public Class editor
                                             End If
                                             If curr > 1 Then
                                                 k = Bu.LastIndexOf(" ", curr - 1)
+                                                k = Math.Max(k, Bu.LastIndexOf(vbLf, curr - 1))
                                                 Tu = Bu.Substring(k + 1, curr - k - 1)
                                             Else
                                                 curr = edit.txtstory.Text.Length
@@ -137,11 +140,11 @@ Partial Public Class editor
 
                     Else
                         ' A line break after the last space means the word starts on the new line,
-                        ' two characters past the CR of the CrLf pair. Otherwise it starts one
-                        ' past the space. For "ab cd" with the caret at 5, the space is at 2, the
-                        ' word starts at 3 and cursplit is "cd".
+                        ' one past its line feed (the box's text breaks lines with LF alone).
+                        ' Otherwise it starts one past the space. For "ab cd" with the caret at 5,
+                        ' the space is at 2, the word starts at 3 and cursplit is "cd".
                         If strposition1 > strposition Then
-                            strposition = strposition1 + 2
+                            strposition = strposition1 + 1
                         Else
                             strposition = strposition + 1
                         End If
@@ -163,7 +166,7 @@ Partial Public Class editor
                             ' The lookup key drops danda, comma, hyphen, colon, right single
                             ' quote, brackets and period. cursplit keeps them, so the highlight
                             ' below spans the whole token with its punctuation.
-                            If Array.IndexOf(dictinfoarr, cursplit.Replace("।", "").Replace(",", "").Replace("-", "").Replace(":", "").Replace("’", "").Replace(")", "").Replace("(", "").Replace(".", "")) <= False Then
+                            If Array.IndexOf(dictinfoarr, cursplit.Replace("।", "").Replace(",", "").Replace("-", "").Replace(":", "").Replace("’", "").Replace(")", "").Replace("(", "").Replace(".", "")) < 0 Then
 
 
                                 sender.Select(strposition, cursplit.Length)
@@ -202,13 +205,14 @@ Partial Public Class editor
                                         If curr > nl And nl > 0 Then
                                             curr = nl
                                         End If
-                                        ' The word runs from one past the last space before the
-                                        ' caret up to the caret. With no space, k is -1 and the
+                                        ' The word runs from one past the last space or line feed
+                                        ' before the caret up to the caret. With neither, k is -1 and the
                                         ' word starts at 0. For "ab cd" with the caret at 5, k is
                                         ' 2 and Tu is "cd". A caret at 0 or 1 uses the end of the
                                         ' text as the word's end instead.
                                         If curr > 1 Then
                                             k = Bu.LastIndexOf(" ", curr - 1)
+                                            k = Math.Max(k, Bu.LastIndexOf(vbLf, curr - 1))
                                             Tu = Bu.Substring(k + 1, curr - k - 1)
                                         Else
                                             curr = edit.txtstory.Text.Length
@@ -308,8 +312,8 @@ Partial Public Class editor
 
 
                     Else
-                        If strStart1 > strStart Then
-                            strStart = strStart1 + 2
+                        If strStart1 >= 0 And strStart1 < strStart Then
+                            strStart = strStart1
                         Else
                             strStart = strStart
                         End If
@@ -328,16 +332,17 @@ Partial Public Class editor
                     strEnd1 = sender.Text.LastIndexOf(Chr(13) + Chr(10), currloc)
                     If strEnd < 0 Then
 
-                        If strEnd1 > 0 Then
+                        If strEnd1 >= 0 Then
                             strEnd = strEnd1 + 2
-
+                        Else
+                            strEnd = 0
                         End If
                         startloc = strEnd
                         If endloc - startloc < 2 Then
                             Exit Sub
                         End If
 
-                        If startloc = 0 Then
+                        If startloc >= 0 Then
 
                             cursplit = sender.Text.Substring(startloc, endloc - startloc)
 
