@@ -435,19 +435,19 @@ Partial Public Class editor
         Dim strResults As String
         Dim s As String
         Dim i As Integer
-        Dim Start As Integer
+        Dim Start As Integer = -1
         Dim newWordText As String
         Dim ignoreword As String
         Dim wrl As Underline1 = New Underline1(CType(sender, RichTextBox))
 
         words.Append(sender.text.ToString())
+        words.Append(" ")
         ' Space, CR, LF and tab end a word. A word is only checked when such a separator follows
-        ' it, so a final word with no separator after it is not checked.
+        ' it, so a trailing space is appended and the final word is checked too.
         For i = 0 To words.Length - 1
             If (CType(words(i), String) = " " Or CType(words(i), String) = Chr(13) Or CType(words(i), String) = Chr(10) Or CType(words(i), String) = Chr(9)) Then
                 ' Start = -1 means no word is open, so a run of separators ends only one word.
-                ' Start begins at 0, so a separator as the very first character ends an empty
-                ' word.
+                ' Start begins at -1, so leading separators end no word.
                 If Start > -1 Then
                     newWordText = newWord.ToString()
                     newWord.Remove(0, newWord.Length)
