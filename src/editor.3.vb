@@ -31,11 +31,11 @@ Partial Public Class editor
             ' The box is disabled while the caret is moved word by word and is re-enabled after
             ' the loop.
             txtstory.Enabled = False
+            Dim oldstart As Long = txtstory.SelectionStart
             txtstory.SelectionStart = 0
             Dim st As Long
-            ' This is read after the caret was set to 0, so the caret always returns to the start
-            ' of the story.
-            Dim oldstart As Long = txtstory.SelectionStart
+            ' oldstart is read before the caret is set to 0, so the caret returns to where it was
+            ' before the check.
             ' The ignore list is reset on every run to one empty entry (slot 0), which Ignore All
             ' adds after. While it holds only that entry, the lookup below is skipped.
             ignorearr = New String() {""}
@@ -97,8 +97,12 @@ Partial Public Class editor
 
 
 
-                ' When no separator follows the caret, the caret moves two characters forward and
-                ' no word is checked.
+                If n <= 0 And InStr(ct + 1, txtstory.Text, vbLf) = 0 Then
+                    n = txtstory.TextLength + 1
+                End If
+                ' When no separator follows the caret but a line break still does, the caret moves
+                ' two characters forward and no word is checked. Otherwise the last word runs to
+                ' the end of the text.
                 If n <= 0 Then
                     st = txtstory.SelectionStart + 2
                     txtstory.SelectionStart = st
@@ -160,11 +164,11 @@ Partial Public Class editor
                                 If dchange = True Then
 
                                     ' The selection still holds the raw token with its
-                                    ' punctuation, so the stripped punctuation is replaced
-                                    ' together with the word.
-                                    txtstory.SelectedText = "" & dchange1 & ""
-                                    txtstory.SelectionStart = txtstory.Text.IndexOf(dchange1)
-                                    txtstory.SelectionLength = dchange1.Length
+                                    ' punctuation, so only the word inside it is replaced and
+                                    ' the punctuation is kept.
+                                    txtstory.SelectedText = Replace(aa, mychar, dchange1, 1, 1)
+                                    txtstory.SelectionStart = ct
+                                    txtstory.SelectionLength = aa.Length - mychar.Length + dchange1.Length
                                 End If
                             End If
                         End If
@@ -209,7 +213,7 @@ exitcurrentword:
         Dim lparam As New IntPtr(0)
         ' Per EM_FORMATRANGE, a zero lParam releases the formatting information cached by earlier
         ' format-range calls.
-        SendMessage(MyBase.Handle, EM_FORMATRANGE, Nothing, lparam)
+        SendMessage(txtstory.Handle, EM_FORMATRANGE, Nothing, lparam)
     End Sub
     Private Sub editor_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
         Dim existFrm As System.Windows.Forms.Form() = MDIEDITOR.MdiChildren
@@ -448,11 +452,10 @@ exitcurrentword:
                 filepath = ofd.FileName
                 Dim Stream As System.IO.Stream
                 fi = New FileInfo(filepath)
-                fi.Open(FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
+                fi.Open(FileMode.Open, FileAccess.Read, FileShare.ReadWrite).Close()
                 sr = fi.OpenText()
-                ' The ".sty" test is case-sensitive and matches anywhere in the path, so ".STY"
-                ' files load as plain text.
-                If InStr(1, filepath, ".sty") Then
+                ' The ".sty" test ignores case and matches anywhere in the path.
+                If InStr(1, LCase(filepath), ".sty") Then
                     OpenSTYFile(sr.ReadToEnd(), "", "", "", Empcode, "", "Center", Empcode, "", "", "", "", 0, 0)
                 Else
                     txtstory.Text = sr.ReadToEnd()
