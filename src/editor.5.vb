@@ -207,9 +207,10 @@ Partial Public Class editor
                     If InStr(1, filename1, findtext, CompareMethod.Binary) Then
                         Count = Count + 1
                         ' Takes the text between the first "~" and the first ".", so
-                        ' "Budget~07.rtf" gives "07". The last matching file in GetFiles order
-                        ' sets the value.
-                        counter = Mid(filename1, InStr(1, filename1, "~", CompareMethod.Binary) + 1, InStr(1, filename1, ".", CompareMethod.Binary) - InStr(1, filename1, "~", CompareMethod.Binary) - 1)
+                        ' "Budget~07.rtf" gives "07". The highest number among the matching
+                        ' files sets the value.
+                        Dim foundcounter As String = Mid(filename1, InStr(1, filename1, "~", CompareMethod.Binary) + 1, InStr(1, filename1, ".", CompareMethod.Binary) - InStr(1, filename1, "~", CompareMethod.Binary) - 1)
+                        If Val(foundcounter) > Val(counter) Then counter = foundcounter
 
                     End If
 
@@ -273,6 +274,7 @@ Partial Public Class editor
             If Trim(result) = "Y" Then
                 txtstory.Text = txtstory.Text & "ક્કक"
                 txtstory.Text = txtstory.Text.Replace("ક્કक", "")
+                txtstory.Rtf = savertf
             End If
             ' Reassigning Text moves the caret, so the saved position is restored and the
             ' selection is cleared.
