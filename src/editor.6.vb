@@ -7,7 +7,7 @@ Partial Public Class editor
 
 #Region "save"
     Private Sub Save1(ByVal storycod As String, ByVal versioncod As Integer, ByVal styfile As String)
-        On Error Resume Next
+        On Error GoTo SaveFailed
         editorstorycode = Me.Text.Replace("Editor-", "")
         Dim lastautor As String
         Dim multipleempcode() As String
@@ -38,11 +38,11 @@ Partial Public Class editor
 
         storyquery = "SELECT Storycode,Version,Story,Author,heading,cols,owner,source,depth,languagecode,storydate,filepath FROM storyinfo where storycode='" & Replace(editorstorycode, "'", "''") & "' and version=(Select max(version) from storyinfo where storycode='" & Replace(editorstorycode, "'", "''") & "')"
         ds1 = conn.getqueryresult(storyquery)
-        multiplecenters = Split(data(2), ",")
+        multiplecenters = Split(mcenters, ",")
         lastversion = ds1.Tables(0).Rows(0)("Version").ToString
         heading = ds1.Tables(0).Rows(0)("heading").ToString
-        cols = CInt(ds1.Tables(0).Rows(0)("cols"))
-        depth = CInt(ds1.Tables(0).Rows(0)("depth"))
+        cols = Val(ds1.Tables(0).Rows(0)("cols").ToString)
+        depth = Val(ds1.Tables(0).Rows(0)("depth").ToString)
         lastautor = ds1.Tables(0).Rows(0)("Author").ToString
         Author = ds1.Tables(0).Rows(0)("Author").ToString
         datestory = ds1.Tables(0).Rows(0)("storydate").ToString
@@ -74,7 +74,7 @@ Partial Public Class editor
         strbodytext = Replace(strbodytext, Chr(10), "<VBCRLF>")
 
         Dim checin As String
-        checin = "~~~" & Empcode & "~" & lastversion & "~" & ds1.Tables(0).Rows(0)("source").ToString & "~" & lastautor & "~" & datestory & "~" & editorstorycode & "~~~~~" & cols & "~" & "0" & "~"
+        checin = "~~~" & Empcode & "~" & lastversion & "~" & ds1.Tables(0).Rows(0)("source").ToString & "~" & lastautor & "~" & datestory & "~" & editorstorycode & "~~~~~" & cols & "~" & depth & "~"
         If InStr(1, checin, "~") = 0 Then
             MsgBox("Due to an environmental setback the data could not be saved. Please contact the administrator.", 16, "Err")
             Exit Sub
@@ -126,8 +126,8 @@ Partial Public Class editor
             Dim status1 As Boolean
             status1 = True
             query = query & "','" & "TempSave"
-            query = query & "'," & versioncod + 1 & ",'" & mcenters & "','" & "Y" & "','" & data(3) & "','" & Replace(Author, "'", "''") & "','" & Replace(filepath, "'", "''") & "','" & Format(storydate, "dd-mm-yy") & "','" & data(11) & "'," & sourcecode & ",'"
-            query = query & "',fontname,'" & "Y" & "'," & deskcode & ",'" & priority & "','','N','" & Trim(Replace(Replace(Replace(" " & txttopheading.Text, "'", "' || chr(39) ||'"), "€", "' || chr(128) || '"), "&", "' || chr(38) ||'")) & "'," & cols & ",'" & depth & "','" & ifpressrelease & "','" & publicationcode & "','" & usercentercode & "')"
+            query = query & "'," & versioncod + 1 & ",'" & mcenters & "','" & "Y" & "','" & data(3) & "','" & Replace(Author, "'", "''") & "','" & Replace(filepath, "'", "''") & "','" & Format(Now, "dd-MM-yy") & "','" & data(11) & "'," & sourcecode & ",'"
+            query = query & Replace(Replace(Replace(strbodytext, "'", "' || chr(39) ||'"), "€", "' || chr(128) || '"), "&", "' || chr(38) ||'") & "'," & languagecode & ",'" & "Y" & "'," & deskcode & ",'" & priority & "','','N','" & Trim(Replace(Replace(Replace(" " & txttopheading.Text, "'", "' || chr(39) ||'"), "€", "' || chr(128) || '"), "&", "' || chr(38) ||'")) & "'," & cols & ",'" & depth & "','" & ifpressrelease & "','" & publicationcode & "','" & usercentercode & "')"
         End If
 
         If localstory = True Then
@@ -145,6 +145,9 @@ Partial Public Class editor
             conn.executenonquery1(updatequery2)
         Else
         End If
+        Exit Sub
+SaveFailed:
+        MsgBox("Due to an environmental setback the data could not be saved. Please contact the administrator.", 16, "Err")
     End Sub
 #End Region
 End Class
