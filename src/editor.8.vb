@@ -244,9 +244,8 @@ Partial Public Class editor
             Num_Matters = Num_Matters + 1
 
             ' The arrays run from 0 to Num_Matters and the loop fills them from 1 upward, so slot
-            ' 0 stays empty. Matters(2) is read for the subheading, so Num_Matters must be at
-            ' least 2, that is "\Headlines" of 1 or more. Otherwise that read fails into the Catch
-            ' after the body and page are filled.
+            ' 0 stays empty. Matters(2) is read for the subheading only when Num_Matters is at
+            ' least 2, that is "\Headlines" of 1 or more. Otherwise the subheading is skipped.
             ReDim Matters(Num_Matters)
             ReDim BodyTextArray(Num_Matters)
             ReDim NTmpVar(Num_Matters)
@@ -274,7 +273,7 @@ Partial Public Class editor
                             End If
                             findBodyText = findBodyText + 1
                         Loop
-                        NTmpVar(index) = kis
+                        NTmpVar(index) = Val(kis)
 
 
                     Else
@@ -412,8 +411,8 @@ Partial Public Class editor
                 bodykptext = STYDoc.Substring(findBodyText - 1, Len(STYDoc) - findBodyText + 1)
                 findBodyText = InStr(1, bodykptext, "\Matter{", CompareMethod.Text)
 
-                mto_as = InStr(findBodyText, bodykptext, "}EndOfMatter", CompareMethod.Text)
-                If mto_as = 0 Then mto_as = Len(STYDoc) - 10
+                mto_as = InStr(findBodyText + 1, bodykptext, "}EndOfMatter", CompareMethod.Text)
+                If mto_as = 0 Then mto_as = Len(bodykptext) - 10
 
                 If findBodyText > 0 Then
                     findBodyText = findBodyText + 8
@@ -484,7 +483,7 @@ Partial Public Class editor
                 lblhead.Text = "Heading-" & fontsize
 
             End If
-            If Not String.IsNullOrEmpty(Matters(2)) Then
+            If UBound(Matters) >= 2 AndAlso Not String.IsNullOrEmpty(Matters(2)) Then
                 If Not (Matters(2).ToString.Trim = "") Then
                     If InStr(1, Matters(2).ToString, "Matter", CompareMethod.Binary) Then
 
