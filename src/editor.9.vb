@@ -61,7 +61,7 @@ Partial Public Class editor
             Dim itali2 As Boolean
             Dim romebold As Boolean
             Dim selstart As Integer
-            Dim zmValue As Integer
+            Dim zmValue As Single
             Dim idd As Integer
             Dim nonformat As Boolean = False
             Dim nonformatb As Boolean = False
@@ -96,6 +96,7 @@ Partial Public Class editor
             ' The box is disabled while the loop below moves the selection one character at a
             ' time, so typing cannot change the text mid-scan. Every exit path re-enables it.
             txtstory.Enabled = False
+            itali2 = False
             txtstory.SelectionStart = 0
             txtstory.SelectionLength = Len(txtstory.Text)
             If IsDBNull(txtstory.SelectionCharOffset) Then
@@ -197,27 +198,26 @@ Partial Public Class editor
 restore:
             RichMatterWithBoldTags = txtstory.Text
 
-' Each closing marker is appended once when any bold, italic or Roman character was seen, whether
-' or not the loop already closed that run. A run that lasts to the last character gets no position
-' pair.
+' A bold, italic or Roman run still open after the last character is closed here, and its
+' position pair ends at the text length.
 indexo:
-            If nonformat = True Then
+            If boldi = True Then
                 RichMatterWithBoldTags = RichMatterWithBoldTags + "\B"
-                BoldPosString = BoldPosString
+                BoldPosString = BoldPosString + CStr(boldstart) + "," + CStr(Len(txtstory.Text)) + ":"
             End If
-            If nonformatb = True Then
+            If itali2 = True Then
                 RichMatterWithBoldTags = RichMatterWithBoldTags + "\I"
-                italicPosString = italicPosString
+                italicPosString = italicPosString + CStr(italicstart) + "," + CStr(Len(txtstory.Text)) + ":"
             End If
-            If rchk = True Then
+            If rome = True Then
                 RichMatterWithBoldTags = RichMatterWithBoldTags + "\S"
-                RomePosString = RomePosString
+                RomePosString = RomePosString + CStr(romestart) + "," + CStr(Len(txtstory.Text)) + ":"
             End If
 
             ' Puts the caret back where it was. The scan left the last character selected.
             txtstory.SelectionStart = selstart
-            ' ZoomFactor rejects 0. The value was held as an Integer, so a zoom of 1.25 comes back
-            ' as 1.
+            txtstory.SelectionLength = 0
+            ' ZoomFactor rejects 0.
             If zmValue = 0 Then
                 zmValue = 1
 
@@ -489,7 +489,7 @@ indexo:
     Private Sub btfind_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btfind.Click
         Try
             If Checkmatch.Checked = True And Checkword.Checked = True Then
-                txtstory.Find(txtfind.Text, 4, RichTextBoxFinds.WholeWord)
+                txtstory.Find(txtfind.Text, RichTextBoxFinds.WholeWord Or RichTextBoxFinds.MatchCase)
             ElseIf Checkword.Checked = True Then
                 txtstory.Find(txtfind.Text, RichTextBoxFinds.WholeWord)
             ElseIf CheckBox1.Checked = True Then
