@@ -62,12 +62,12 @@ Partial Public Class editortv
             ' means none, so the space is taken.
             If ChrPos = 0 Then
                 SpacePos = InStr(1, txtstory.Text, vbLf) 'find the next newline
-                If InStr(1, txtstory.Text, " ") < SpacePos Or SpacePos = 0 Then
+                If (InStr(1, txtstory.Text, " ") < SpacePos And InStr(1, txtstory.Text, " ") > 0) Or SpacePos = 0 Then
                     SpacePos = InStr(1, txtstory.Text, " ") 'find the next space
                 End If
             Else
                 SpacePos = InStr(ChrPos, txtstory.Text, vbLf) 'find the next newline
-                If InStr(ChrPos, txtstory.Text, " ") < SpacePos Or SpacePos = 0 Then
+                If (InStr(ChrPos, txtstory.Text, " ") < SpacePos And InStr(ChrPos, txtstory.Text, " ") > 0) Or SpacePos = 0 Then
                     SpacePos = InStr(ChrPos, txtstory.Text, " ") 'find the next space
                 End If
             End If
@@ -154,11 +154,11 @@ Partial Public Class editortv
                             frmspellnew.TopMost = True
 
                             If dchange = True Then
+                                Dim replaceStart As Integer = txtstory.SelectionStart
                                 txtstory.SelectedText = "" & dchange1 & ""
-                                ' IndexOf finds the first occurrence of the replacement anywhere
-                                ' in the story, so the walk resumes after that occurrence, which
-                                ' may lie before the word just replaced.
-                                txtstory.SelectionStart = txtstory.Text.IndexOf(dchange1)
+                                ' The replacement is selected where it was inserted, so the walk
+                                ' resumes after the word just replaced.
+                                txtstory.SelectionStart = replaceStart
                                 txtstory.SelectionLength = dchange1.Length
                             End If
                         End If
@@ -401,7 +401,7 @@ ExitSub:
             filepath = ofd.FileName
             Dim fl3 As FileInfo
             fl3 = New FileInfo(filepath)
-            fl3.Open(FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
+            fl3.Open(FileMode.Open, FileAccess.Read, FileShare.ReadWrite).Close()
             Dim sr As StreamReader
             sr = fl3.OpenText
             ' Any path containing ".sty", even in a folder name, is parsed as a story file. Other
