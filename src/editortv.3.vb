@@ -29,9 +29,9 @@ Partial Public Class editortv
             Dim bannedqry As String = "select * from bannedword"
             dutytbl = conn.getqueryresult(bannedqry)
             Dim str As String = GetALLHeadings() & vbCrLf & getstory()
-            str = LCase(str)
+            str = " " & LCase(str)
             For wordindex As Integer = 0 To dutytbl.Tables(0).Rows.Count - 1
-                If InStr(str, " " & LCase(dutytbl.Tables(0).Rows(wordindex).Item(0).ToString) & " ") > 0 Or InStr(str, "," & LCase(dutytbl.Tables(0).Rows(wordindex).Item(0).ToString) & " ") > 0 Or InStr(str, " " & LCase(dutytbl.Tables(0).Rows(wordindex).Item(0).ToString) & ",") > 0 Or InStr(str, " " & LCase(dutytbl.Tables(0).Rows(wordindex).Item(0).ToString) & "'") > 0 Or InStr(str, " " & LCase(dutytbl.Tables(0).Rows(wordindex).Item(0).ToString) & vbCrLf) > 0 Or InStr(str, vbCrLf & LCase(dutytbl.Tables(0).Rows(wordindex).Item(0).ToString) & " ") > 0 Then
+                If InStr(str, " " & LCase(dutytbl.Tables(0).Rows(wordindex).Item(0).ToString) & " ") > 0 Or InStr(str, "," & LCase(dutytbl.Tables(0).Rows(wordindex).Item(0).ToString) & " ") > 0 Or InStr(str, " " & LCase(dutytbl.Tables(0).Rows(wordindex).Item(0).ToString) & ",") > 0 Or InStr(str, " " & LCase(dutytbl.Tables(0).Rows(wordindex).Item(0).ToString) & "'") > 0 Or InStr(str, " " & LCase(dutytbl.Tables(0).Rows(wordindex).Item(0).ToString) & vbCrLf) > 0 Or InStr(str, vbCrLf & LCase(dutytbl.Tables(0).Rows(wordindex).Item(0).ToString) & " ") > 0 Or InStr(str, " " & LCase(dutytbl.Tables(0).Rows(wordindex).Item(0).ToString) & ".") > 0 Then
                     MsgBox("The word " & dutytbl.Tables(0).Rows(wordindex).Item(0).ToString & " is a banned word.Please remove it.", , "Galvevo Banned Words")
                     Exit Sub
                 End If
@@ -57,6 +57,7 @@ Partial Public Class editortv
                     conn.executenonquery1("delete from wordcount where storycode='" & storycodesql & "'")
                     conn.executenonquery1("delete from durationcount where storycode='" & storycodesql & "'")
                     Dim keepstime As String = geteditorduration(CStr(wordn), Empcode)
+                    keeptime = keepstime
                     lblstduration.Text = "Story: " & keepstime
                     Dim STR2 As String = txttopheading.Text
                     Dim wordn1 As Integer = UBound(Split(Replace(Replace(Replace(voiceovertext, vbCrLf, " "), vbTab, " "), "  ", " "), " "))
