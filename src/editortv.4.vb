@@ -114,15 +114,15 @@ Partial Public Class editortv
             savequery = savequery & Replace(Replace(Replace(GetALLHeadings(), "'", "''"), "€", "' + char(128) + '"), "&", "' + char(38) + '") & "','" & Replace(Replace(Replace(GetComments(), "'", "''"), "€", "' + char(128) + '"), "&", "' + char(38) +'") & "','" & Replace(Replace(Replace(progresstext(9), "'", "''"), "€", "' + char(128) + '"), "&", "' + char(38) +'") & "','" & Replace(Replace(Replace(Replace(progresstext(5), "18", "Center"), "'", "''"), "€", "' + char(128) + '"), "&", "' + char(38) +'") & "','" & Replace(Replace(Replace(progresstext(10), "'", "''"), "€", "' + char(128) + '"), "&", "' + char(38) +'")
             asstd = True
             savequery = savequery & "','TempSave"
-            savequery = savequery & "'," & ivers + 1 & ",'" & fstatus & "','Y','" & Module1.Author_code & "','" & credits & "','\\','" & Format(Now, Module1.dformat1) & "','" & progresstext(11) & "'," & sccode & ",'"
+            savequery = savequery & "'," & ivers + 1 & ",'" & fstatus & "','Y','" & Module1.Author_code & "','" & Replace(credits, "'", "''") & "','\\','" & Format(Now, Module1.dformat1) & "','" & progresstext(11) & "'," & sccode & ",'"
             savequery = savequery & Replace(Replace(Replace(filen, "'", "''"), "€", "€"), "&", "&")
             savequery = savequery & "'," & languagecode & ",'Y'," & deskcode & ",'" & priority & "','','N','" & Trim(Replace(Replace(Replace(" " & txttopheading.Text, "€", "€"), "&", "&"), "'", "''")) & "'," & cols & ",'" & depth & "','" & comments & "','" & Module1.publicationcode & "','" & Module1.usercentercode & "')"
         Else
             savequery = savequery & Replace(Replace(Replace(GetALLHeadings(), "'", "' || chr(39) ||'"), "€", "' || chr(128) || '"), "&", "' || chr(38) ||'") & "','" & Replace(Replace(Replace(GetComments(), "'", "' || chr(39) ||'"), "€", "' || chr(128) || '"), "&", "' || chr(38) ||'") & "','" & Replace(Replace(Replace(progresstext(9), "'", "' || chr(39) ||'"), "€", "' || chr(128) || '"), "&", "' || chr(38) ||'") & "','" & Replace(Replace(Replace(progresstext(5), "'", "' || chr(39) ||'"), "€", "' || chr(128) || '"), "&", "' || chr(38) ||'") & "','" & Replace(Replace(Replace(progresstext(10), "'", "' || chr(39) ||'"), "€", "' || chr(128) || '"), "&", "' || chr(38) ||'")
             asstd = True
             savequery = savequery & "','TempSave"
-            savequery = savequery & "'," & versioncod + 1 & ",'" & fstatus & "','Y','" & progresstext(3) & "','" & credits & "','\\','" & Format(dateintended, "dd-mm-yy") & "','" & progresstext(11) & "'," & sccode & ",'"
-            savequery = savequery & "',fontname,'Y'," & deskcode & ",'" & priority & "','','N','" & Trim(Replace(Replace(Replace(" " & txttopheading.Text, "'", "' || chr(39) ||'"), "€", "' || chr(128) || '"), "&", "' || chr(38) ||'")) & "'," & cols & ",'" & depth & "','" & comments & "','" & Module1.publicationcode & "','" & Module1.usercentercode & "')"
+            savequery = savequery & "'," & versioncod + 1 & ",'" & fstatus & "','Y','" & progresstext(3) & "','" & credits & "','\\','" & Format(Now, "dd-MM-yy") & "','" & progresstext(11) & "'," & sccode & ",'"
+            savequery = savequery & Replace(Replace(Replace(filen, "'", "' || chr(39) ||'"), "€", "' || chr(128) || '"), "&", "' || chr(38) ||'") & "'," & languagecode & ",'Y'," & deskcode & ",'" & priority & "','','N','" & Trim(Replace(Replace(Replace(" " & txttopheading.Text, "'", "' || chr(39) ||'"), "€", "' || chr(128) || '"), "&", "' || chr(38) ||'")) & "'," & cols & ",'" & depth & "','" & comments & "','" & Module1.publicationcode & "','" & Module1.usercentercode & "')"
         End If
 
         If Module1.localstory = True Then
