@@ -148,14 +148,17 @@ Partial Public Class editortv
             txtstory.SelectionFont = New Font(txtstory.Font.Name, newFontSize + 4, FontStyle.Regular)
         Else
 
+            ' With nothing selected, the larger font sits at the insertion point at the end, for
+            ' the letter typed next.
             txtstory.SelectionStart = txtstory.Text.Length + 1
             txtstory.SelectionLength = txtstory.SelectionStart + 1
             txtstory.SelectionFont = New Font(txtstory.Font.Name, newFontSize + 4, FontStyle.Regular)
-
+            Exit Sub
         End If
         ' Puts the caret after the enlarged text. The base font and black colour are then reset
         ' there, so text typed next returns to the story size.
         txtstory.SelectionStart = txtstory.SelectionStart + txtstory.SelectionLength
+        txtstory.SelectionLength = 0
 
         txtstory.SelectionFont = New Font(txtstory.Font.Name, newFontSize, FontStyle.Regular)
         txtstory.SelectionColor = Color.Black
@@ -177,6 +180,7 @@ Partial Public Class editortv
             ' held.
             If ds.Tables(0).Rows.Count > 0 Then
                 txtRomanStory.Text = ds.Tables(0).Rows(0).Item("story").ToString
+                txtRomanStory.SelectAll()
                 txtRomanStory.SelectionFont = New System.Drawing.Font(englishfont, englishfontsize, FontStyle.Regular)
                 txtRomanStory.ReadOnly = False
                 splitStoryBothLang.Panel1Collapsed = False
