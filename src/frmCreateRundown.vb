@@ -58,7 +58,8 @@ Public Class frmCreateRundown
                 ' End times are shifted by one second, so a slot ending exactly at the new start
                 ' is no clash.
                 sql = "select * from slot_master where (slot_starttime between '" + Convert.ToDateTime(runstartTime).ToString("yyyy/MM/dd HH:mm:ss") + "' and '" + Convert.ToDateTime(runEndTime).ToString("yyyy/MM/dd HH:mm:ss") + "')" _
-                      + "or(slot_endtime between '" + Convert.ToDateTime(runstartTime.AddSeconds(1)).ToString("yyyy/MM/dd HH:mm:ss") + "' and '" + Convert.ToDateTime(runEndTime.AddSeconds(1)).ToString("yyyy/MM/dd HH:mm:ss") + "')"
+                      + "or(slot_endtime between '" + Convert.ToDateTime(runstartTime.AddSeconds(1)).ToString("yyyy/MM/dd HH:mm:ss") + "' and '" + Convert.ToDateTime(runEndTime.AddSeconds(1)).ToString("yyyy/MM/dd HH:mm:ss") + "')" _
+                      + "or(slot_starttime < '" + Convert.ToDateTime(runstartTime).ToString("yyyy/MM/dd HH:mm:ss") + "' and slot_endtime > '" + Convert.ToDateTime(runEndTime).ToString("yyyy/MM/dd HH:mm:ss") + "')"
                 ds = obj.getqueryresult(sql)
 
                 If ds.Tables(0).Rows.Count > 0 Then
