@@ -98,6 +98,11 @@ Partial Public Class frmImage
 
         ds = conn.getqueryresult(queryString)
 
+        For Each oldRow As DataGridViewRow In DataGridViewPicture.Rows
+            Dim oldImage As Drawing.Image = TryCast(oldRow.Cells(1).Value, Drawing.Image)
+            If oldImage IsNot Nothing Then oldImage.Dispose()
+        Next
+
         If ds.Tables(0).Rows.Count <= 0 Then
             DataGridViewPicture.DataSource = Nothing
         End If
@@ -161,9 +166,9 @@ Partial Public Class frmImage
                         Else
                             ' A row counts as transferred when its desk differs from deskcod and
                             ' either the Transfer sort is chosen, or it has a Transfered_by value
-                            ' outside the Agency centre. This test matches "Agency" exactly, while
-                            ' the query choice above ignores case.
-                            If (ds.Tables(0).Rows(i)("Deskcode").ToString() <> deskcod And cmdadvsorting.Text = "Transfer") Or (ds.Tables(0).Rows(i)("Deskcode").ToString() <> deskcod And ds.Tables(0).Rows(i)("Transfered_by").ToString() <> "" And cmdcenter.Text <> "Agency") Then
+                            ' outside the Agency centre. This test and the query choice above
+                            ' both ignore case.
+                            If (ds.Tables(0).Rows(i)("Deskcode").ToString() <> deskcod And cmdadvsorting.Text = "Transfer") Or (ds.Tables(0).Rows(i)("Deskcode").ToString() <> deskcod And ds.Tables(0).Rows(i)("Transfered_by").ToString() <> "" And LCase(cmdcenter.Text) <> "agency") Then
                                 ext = Path.GetExtension(ds.Tables(0).Rows(i)("filename").ToString())
                                 DataGridViewPicture.Rows(i).Cells("Status").Style.BackColor = Color.Purple
                                 DataGridViewPicture.Rows(i).Height = Thumbviewheightsize
