@@ -20,11 +20,11 @@ Partial Public Class frmImage
             Dim fdatetime As String
             Dim Tdatetime As String
             Dim SqlString() As String
-            ' The "/" in this custom format is the culture's date separator, not a literal slash.
+            ' The invariant culture keeps "/" as the date separator whatever the regional setting.
             ' Both bounds get the same definetime suffix, and the same strings feed the status
             ' function and the final range filter.
-            fdatetime = DTPpicturefromdate.Value.ToString("yyyy/MM/dd") + definetime
-            Tdatetime = DTPpicturetodate.Value.ToString("yyyy/MM/dd") + definetime
+            fdatetime = DTPpicturefromdate.Value.ToString("yyyy/MM/dd", System.Globalization.CultureInfo.InvariantCulture) + definetime
+            Tdatetime = DTPpicturetodate.Value.ToString("yyyy/MM/dd", System.Globalization.CultureInfo.InvariantCulture) + definetime
             Dim Sql As String
             Sql = ""
             Sql = ""
@@ -121,9 +121,9 @@ Partial Public Class frmImage
                     ' Transfer-in and transfer-out change the query only when a specific desk is
                     ' chosen. With no desk selected they return the same rows as all.
                     If LCase(cmdadvsorting.Text) = "transfer-in" Then
-                        Sql = Sql & " and p.deskcode=(select deskcode from desks where description='" & Replace(cmddesk.Text, "'", "''") & "' and centercode='" & usercentercode & "' and publicationcode='" & publicationcode & "') and (p.parentdeskcode<>'' or p.parentdeskcode<>'" & userdeskcode & "' )"
+                        Sql = Sql & " and p.deskcode=(select deskcode from desks where description='" & Replace(cmddesk.Text, "'", "''") & "' and centercode='" & usercentercode & "' and publicationcode='" & publicationcode & "') and (p.parentdeskcode<>'' and p.parentdeskcode<>'" & userdeskcode & "' )"
                     ElseIf LCase(cmdadvsorting.Text) = "transfer-out" Then
-                        Sql = Sql & " and p.deskcode<>(select deskcode from desks where description='" & Replace(cmddesk.Text, "'", "''") & "' and centercode='" & usercentercode & "' and publicationcode='" & publicationcode & "') and (p.parentdeskcode<>'' or p.parentdeskcode='" & userdeskcode & "' )"
+                        Sql = Sql & " and p.deskcode<>(select deskcode from desks where description='" & Replace(cmddesk.Text, "'", "''") & "' and centercode='" & usercentercode & "' and publicationcode='" & publicationcode & "') and (p.parentdeskcode<>'' and p.parentdeskcode='" & userdeskcode & "' )"
                     Else
                         Sql = Sql & " and p.deskcode=(select deskcode from desks where description='" & Replace(cmddesk.Text, "'", "''") & "' and centercode='" & usercentercode & "' and publicationcode='" & publicationcode & "')"
 
@@ -204,7 +204,7 @@ Partial Public Class frmImage
             ' Source names are fixed per query: 'Agency' here and 'Center' in Create_Query.
             Sql = Sql & " and p.Source='Agency'"
             If LCase(cmbsubsource.Text) <> "" And LCase(cmbsubsource.Text) <> "all" Then
-                If LCase(cmddesk.Text) = "all" Or cmddesk.Text = "" Then
+                If LCase(cmbsubsource.Text) = "all" Or cmbsubsource.Text = "" Then
                     Sql = Sql & ""
                 Else
                     Sql = Sql & " and p.sourcecode=(select agencycode from agency where description='" & Replace(cmbsubsource.Text, "'", "''") & "')"
