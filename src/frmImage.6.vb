@@ -58,7 +58,7 @@ Partial Public Class frmImage
             lblcountry.Width = lblcopyright.Width
             txtcountry.Top = lblcountry.Top + 1
             txtcountry.Left = lblcountry.Left + lblcountry.Width + 1
-            txtcountry.Width = txtcity.Width + txtcity.Left + 1
+            txtcountry.Width = txtcopyright.Width
             lblfilesize.Top = lblcity.Top + lblcity.Height + 1
             lblfilesize.Left = lblcity.Left
             lblfilesize.Width = lblcity.Width
@@ -70,7 +70,7 @@ Partial Public Class frmImage
             lblsource1.Width = lblcountry.Width
             txtsource1.Top = lblsource1.Top + 1
             txtsource1.Left = lblcountry.Left + lblcountry.Width + 1
-            txtsource1.Width = txtfilesize.Width + txtfilesize.Left + 1
+            txtsource1.Width = txtcountry.Width
 
             lbledition.Top = lblfilesize.Top + lblfilesize.Height + 1
             lbledition.Left = lblfilesize.Left
@@ -83,7 +83,7 @@ Partial Public Class frmImage
             lblpage.Width = lblsource1.Width
             txtpage.Top = lblpage.Top + 1
             txtpage.Left = lblsource1.Left + lblsource1.Width + 1
-            txtpage.Width = txtedition.Width + txtedition.Left + 1
+            txtpage.Width = txtsource1.Width
             lblfilename.Top = lbledition.Top + lbledition.Height + 1
             lblfilename.Left = lbledition.Left
             ' Rows below the edition row span the whole panel width minus 1 px.
