@@ -269,9 +269,12 @@ Partial Public Class frmImage
             path1 = Replace(path1, "'", "''")
 
             Dim ay As String
-            ay = "Select getphotohead(filepath,'" & datefrom & "','" & enddate & "','" & usercentercode & "') as Status,deskcode,photodate from photoinfo where filepath='" & path1 & "'and photodate>'" & datefrom & "' and photodate<'" & enddate & "'"
+            ay = "Select getphotohead(filepath,'" & datefrom & "','" & enddate & "','" & usercentercode & "') as Status,deskcode,photodate from photoinfo where filepath='" & path1 & "'and photodate>='" & datefrom & "' and photodate<='" & enddate & "'"
             ay = convertquery.changequery(ay)
             ds = conn.getqueryresult(ay)
+            If ds.Tables(0).Rows.Count = 0 Then
+                Exit Sub
+            End If
             Dim st As String
             st = ds.Tables(0).Rows(0).ItemArray(0).ToString
             desk = ds.Tables(0).Rows(0).Item(1).ToString
@@ -304,7 +307,8 @@ Partial Public Class frmImage
             frmtoscanner.PB_image.LoadAsync(pathchnage(Add_ServerName(path)))
 
         Catch ex As Exception
-
+            MsgBox("pbxPreview_DoubleClick," & ex.Message)
+            getfunction.createLogFile("pbxPreview_DoubleClick :" & ex.Message)
         End Try
 
     End Sub
