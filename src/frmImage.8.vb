@@ -222,7 +222,7 @@ Partial Public Class frmImage
                         sql = "select storycode from storypictures where path='" + Replace(photopath, "'", "''") + "' and currentdate>'" + Date.Today.ToString("yyyy/MM/dd 04:00:00") + "'"
                         sql = convertquery.changequery(sql)
                         ds = conn.getqueryresult(sql)
-                        If ds.Tables(0).Rows.Count = 0 Or ds.Tables(0).Rows(0).Item("storycode").ToString = "" Then
+                        If ds.Tables(0).Rows.Count = 0 OrElse ds.Tables(0).Rows(0).Item("storycode").ToString = "" Then
                             PicturePullbackToolStripMenuItem.Visible = True
                             TSMenuPicPullCDNew.Visible = False
                             TSMenuPullCDModify.Visible = False
