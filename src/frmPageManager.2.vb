@@ -502,9 +502,13 @@ Partial Public Class frmpagemanager
 
         dspage = conn.getqueryresult(strquery)
         cmbpageno.Items.Clear()
+        If dspage.Tables(0).Rows.Count = 0 Then
+            dspage.Dispose()
+            Exit Sub
+        End If
 
-        ' Only the first default row is read. With no default page for the edition, Rows(0) throws
-        ' before the page list is filled. A pagecode of 1 or less takes a fixed 12 pages instead
+        ' Only the first default row is read. With no default page for the edition, the handler
+        ' returns and the page list stays empty. A pagecode of 1 or less takes a fixed 12 pages instead
         ' of a pagecodes lookup.
         If dspage.Tables(0).Rows(0)("pagecode") <= 1 Then
             strmaxpage = 12
