@@ -105,13 +105,16 @@ Partial Public Class frmSearchPic
     Sub MouseDownEventProc(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
         If e.Button = Windows.Forms.MouseButtons.Right Then
             Dim MyPicBox As PictureBox
-            Dim cms As New Windows.Forms.ContextMenu
+            Dim cms As Windows.Forms.ContextMenu
             MyPicBox = sender
             If MyPicBox.ImageLocation = "" Then Exit Sub
             ' Mono raises no Click for the right click that opens this menu: its thumbnail is taken here.
             strfilename = MyPicBox.ImageLocation
 
             cms = CreateMyMenu()
+            If MyPicBox.ContextMenu IsNot Nothing AndAlso MyPicBox.ContextMenu IsNot cms AndAlso MyPicBox.ContextMenu IsNot ContextMenu1 Then
+                MyPicBox.ContextMenu.Dispose()
+            End If
             MyPicBox.ContextMenu = cms
             ' The new menu is not ContextMenu1, so its Popup handler is called directly before
             ' showing. e.X and e.Y are relative to the box, which is the frame Show expects for
