@@ -24,12 +24,12 @@ Partial Public Class frmSearchPic
                 cmdmovelast.Enabled = True
             End If
 
-            ' A page holds 14 thumbnails: slot i shows entry i + (pageno - 1) * 14, so page 3,
-            ' slot 0 shows entry 28.
-            For i = 0 To 13
+            ' A page holds 21 thumbnails: slot i shows entry i + (pageno - 1) * 21, so page 3,
+            ' slot 0 shows entry 42.
+            For i = 0 To 20
                 ' Only entries up to UBound - 1 are shown; reaching that bound disables next/last,
                 ' overriding the first-page settings above.
-                If UBound(filenamearr) - 1 < i + (pageno - 1) * 14 Then
+                If UBound(filenamearr) - 1 < i + (pageno - 1) * 21 Then
                     cmdmovelast.Enabled = False
                     cmdmovenext.Enabled = False
                     cmdmoveprev.Enabled = True
@@ -38,7 +38,7 @@ Partial Public Class frmSearchPic
                 End If
                 ' Only the last two path segments (folder and file name) are used, so a stored
                 ' "x\y\z.tif" is looked up as thumb_path_lib\y\z.tif.
-                picsplitarr = Split(filenamearr(i + (pageno - 1) * 14), "\")
+                picsplitarr = Split(filenamearr(i + (pageno - 1) * 21), "\")
 
                 If File.Exists(thumb_path_lib & "\" & picsplitarr(UBound(picsplitarr) - 1) & "\" & picsplitarr(UBound(picsplitarr))) Then
                     ' The name is lowercased first so ".TIF" also matches; every "tif" in it
@@ -49,18 +49,19 @@ Partial Public Class frmSearchPic
                     If picresult Then
                         lblfilename(i).Text = "Archive"
                     Else
-                        lblfilename(i).Text = ObjectName(i + (pageno - 1) * 14)
+                        lblfilename(i).Text = ObjectName(i + (pageno - 1) * 21)
                     End If
                     img(i).ImageLocation = thumb_path_lib & "\" & picsplitarr(UBound(picsplitarr) - 1) & "\" & picsplitarr(UBound(picsplitarr))
                 End If
             Next
 
-            ' After a full page the loop leaves i at 14, so nothing is cleared.
-            If i - 1 < 13 Then
+            ' After a full page the loop leaves i at 21, so nothing is cleared.
+            If i - 1 < 20 Then
                 i = i - 1
-                While i <= 13
-                    img(i).ImageLocation = ""
+                While i < 20
                     i = i + 1
+                    lblfilename(i).Text = ""
+                    img(i).ImageLocation = ""
                 End While
             End If
 
@@ -109,7 +110,7 @@ Partial Public Class frmSearchPic
                         If picresult Then
                             lblfilename(i).Text = "Archive"
                         Else
-                            lblfilename(i).Text = "Archive"
+                            lblfilename(i).Text = ObjectName(i + (pageno - 1) * 21)
                         End If
                         img(i).ImageLocation = thumb_path_lib & "\" & picsplitarr(UBound(picsplitarr) - 1) & "\" & picsplitarr(UBound(picsplitarr))
                     End If
