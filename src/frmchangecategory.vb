@@ -42,6 +42,9 @@ Public Class frmchangecategory
 
         For i = 0 To ds1.Tables(0).Rows.Count - 1
             Listcategory.Items.Add(ds1.Tables(0).Rows(i).Item(0).ToString)
+            If Category = ds1.Tables(0).Rows(i).Item(0).ToString Then
+                Listcategory.SelectedIndex = Listcategory.Items.Count - 1
+            End If
         Next
         ds1.Dispose()
         ds1 = Nothing

@@ -350,6 +350,9 @@ Public Class OtherFormsTests
         Dim c As frmchangecategory = Galvevo.My.MyProject.Forms.frmchangecategory
         Try
             Assert.Equal({"C-1-1402", "C-1-1402", "1"}, {c.txthedden.Text, c.txthidden_storycodes.Text, c.txthiddenver.Text})
+            ' The story's own category (City) is preselected.
+            Assert.Equal("City", c.Listcategory.SelectedItem)
+            c.Listcategory.SelectedIndex = -1
             Using m As New Modals
                 Click(c, "btnok_Click")
                 Assert.Equal({"Please select the category"}, m.Texts)
