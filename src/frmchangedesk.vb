@@ -27,11 +27,12 @@ Public Class frmchangedesk
     Private Sub BtnChange_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnChange.Click
         Dim rs As New DataSet
         Dim strdesk As String = Cmbdesks.SelectedItem
-        ' The view is cleared first and refilled only after the new desk code is stored in both
-        ' globals.
-        deskinchargeform.clearData()
+        ' The view is cleared only once the new desk code is found, and refilled after it is stored
+        ' in both globals.
         sql = "select deskcode from desks where description='" & Replace(strdesk, "'", "''") & "' and centercode='" & Replace(usercentercode, "'", "''") & "'"
         rs = conn.getqueryresult(sql)
+        If rs.Tables(0).Rows.Count = 0 Then Exit Sub
+        deskinchargeform.clearData()
         deskcod = rs.Tables(0).Rows(0)("deskcode").ToString()
         userdeskcode = rs.Tables(0).Rows(0)("deskcode").ToString()
 
