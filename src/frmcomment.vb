@@ -11,6 +11,7 @@ Public Class frmcomment
             query = "select isnull(description,'') as description,version from storycomments where storycode='" & stdcode & "' order by version desc"
             query = convertquery.changequery(query)
             dr = conn.getqueryresult(query)
+            rtfcomment.Text = ""
             If dr.Tables(0).Rows.Count > 0 Then
                 If Trim(dr.Tables(0).Rows(0).Item("description").ToString) <> "" Then
                     rtfcomment.Text = dr.Tables(0).Rows(0).Item("description").ToString
