@@ -30,8 +30,7 @@ Partial Public Class frmImage
                 ' Rows older than the fromdate cutoff offer only the pull-CD items. Newer rows go
                 ' to the pullback and workflow branches.
                 If CDate(DataGridViewPicture.Rows(rowindex).Cells(3).Value) < CDate(conversiondatefrom) Then
-                    ' Any status other than these four leaves every item as the previous row set
-                    ' it, because no branch runs.
+                    ' Any status other than these four offers only the log.
                     If pullstory = "New" Or pullstory = "Assigned" Then
 
 
@@ -48,6 +47,14 @@ Partial Public Class frmImage
                         TSMenuPicPullCDNew.Visible = False
                         TSMenuPullCDModify.Visible = True
                         TSMenuPullCDOrignal.Visible = True
+                        TSMenuworkflow.Visible = False
+                        TSMenuPhLog.Visible = True
+                        DataGridViewPicture.ContextMenuStrip = ContextMenuStrip2
+                    Else
+                        PicturePullbackToolStripMenuItem.Visible = False
+                        TSMenuPicPullCDNew.Visible = False
+                        TSMenuPullCDModify.Visible = False
+                        TSMenuPullCDOrignal.Visible = False
                         TSMenuworkflow.Visible = False
                         TSMenuPhLog.Visible = True
                         DataGridViewPicture.ContextMenuStrip = ContextMenuStrip2
@@ -98,6 +105,7 @@ Partial Public Class frmImage
 
     Private Sub DataGridViewPicture_CellMouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles DataGridViewPicture.CellMouseDown
         Try
+            If e.RowIndex < 0 Then Exit Sub
             rowi = e.RowIndex
             sel_row = rowi
             ' Only a right-click moves the selection. It clears the other rows first so the menu
@@ -199,7 +207,7 @@ Partial Public Class frmImage
                             ' Replace is case-sensitive here, so only an upper-case CENTERSTORIES
                             ' segment is redirected.
                             serverpath = Replace(serverpath, "CENTERSTORIES", "PICTURES\LARGE")
-                        ElseIf tmpstatus.ToLower = "scaned" Then
+                        ElseIf tempstatus.ToLower = "scanned" Then
                             serverpath = Replace(serverpath, "CENTERSTORIES", "PROCESSEDIMAGE")
                         End If
                     End If
@@ -298,9 +306,10 @@ Partial Public Class frmImage
 
     Private Sub mnuStrip_SGridHeader_Opening(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles mnuStrip_SGridHeader.Opening
         Try
-            Dim bitmap As Bitmap = New Bitmap(Application.StartupPath & "\ProgressSkip.ico")
-            If cavarcode = "Str_Ass" Then
-            End If
+            Using bitmap As Bitmap = New Bitmap(Application.StartupPath & "\ProgressSkip.ico")
+                If cavarcode = "Str_Ass" Then
+                End If
+            End Using
         Catch ex As Exception
             MsgBox("mnuStrip_SGridHeader_Opening :" & ex.Message)
             getfunction.createLogFile("mnuStrip_SGridHeader_Opening :" & ex.Message)
