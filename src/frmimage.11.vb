@@ -84,11 +84,21 @@ Partial Public Class frmImage
                         File.Copy(changepath.Add_ServerName(imagenamepath), changepath.Add_ServerName(photopathaddress), False)
 
 
-                        ' If this copy or the THUMB copy throws, the main copy above stays on
-                        ' disk. No database row or log entry is written for it.
-                        File.Copy(changepath.Add_ServerName(imagenamepath.Replace("\CENTERSTORIES", "\PICTURES\LARGE")), changepath.Add_ServerName(photopathaddress).Replace("\CENTERSTORIES", "\PICTURES\LARGE"))
+                        ' If this copy or the THUMB copy throws, the copies made above are removed
+                        ' from disk. No database row or log entry is written for it.
+                        Dim largecopied As Boolean = False
+                        Try
+                            File.Copy(changepath.Add_ServerName(imagenamepath.Replace("\CENTERSTORIES", "\PICTURES\LARGE")), changepath.Add_ServerName(photopathaddress).Replace("\CENTERSTORIES", "\PICTURES\LARGE"))
+                            largecopied = True
 
-                        File.Copy(changepath.Add_ServerName(imagenamepath.Replace("\CENTERSTORIES", "\PICTURES\THUMB")), changepath.Add_ServerName(photopathaddress).Replace("\CENTERSTORIES", "\PICTURES\THUMB"))
+                            File.Copy(changepath.Add_ServerName(imagenamepath.Replace("\CENTERSTORIES", "\PICTURES\THUMB")), changepath.Add_ServerName(photopathaddress).Replace("\CENTERSTORIES", "\PICTURES\THUMB"))
+                        Catch
+                            If largecopied Then
+                                File.Delete(changepath.Add_ServerName(photopathaddress).Replace("\CENTERSTORIES", "\PICTURES\LARGE"))
+                            End If
+                            File.Delete(changepath.Add_ServerName(photopathaddress))
+                            Throw
+                        End Try
 
 
                         ' This copies the agency row into Photoinfo in one INSERT ... SELECT. It
@@ -275,6 +285,8 @@ Partial Public Class frmImage
             dsdesk = conn.getqueryresult(deskfromdept)
             If dsdesk.Tables(0).Rows.Count > 0 Then
                 cmddesk.Text = dsdesk.Tables(0).Rows(0).ItemArray(0).ToString
+            Else
+                cmddesk.Text = ""
             End If
             ' A placeholder keeps the desk box from being empty when no desk description is found.
             If cmddesk.Text = "" Then
