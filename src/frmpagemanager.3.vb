@@ -19,6 +19,7 @@ Partial Public Class frmpagemanager
         nextdatereleasetimes = CStr(dtfrom.Value) & " 04:00:00"
 
         '=============for unproc data end
+        editiondescription = Replace(editiondescription, "'", "''")
         If db_name = "sql" Then
             sqlstring = "select 'Page-' + ' ' + tbl_pageout.pageno as PageNo ,tbl_pageout.PageDate as ReleaseTime,employee.firstname as Name,replace(tbl_pageout.FileName,'.eps','') as FileName,tbl_pageout.pageno from tbl_pageout,employee where employee.EMPLOYEECODE=tbl_pageout.EmpCode and PageDate  between '" & Convert.ToDateTime(releasetimes).AddDays(ad_days).ToString(dformat) & "' and '" & Convert.ToDateTime(nextdatereleasetimes).AddDays(ad_days).ToString(dformat) & "' and editioncode=(select editioncode from editions where description='" & editiondescription & "') order by convert(int,tbl_pageout.pageno) "
         Else
@@ -53,7 +54,7 @@ Partial Public Class frmpagemanager
         Next
         ds_pageout.Dispose()
 
-        lblpagecomplite.Text = "Total Completed Pages  " + cmbeditions.Text
+        lblpagecomplite.Text = "Total Completed Pages  " & i & "  " + cmbeditions.Text
 
         If flag = True Then
             machine = Mid(machine, 1, Len(machine) - 1)
@@ -140,7 +141,7 @@ Partial Public Class frmpagemanager
         End If
         disppreview = New FullPreview
         If Trim(cmbeditions.Text) <> "" Then
-            desc = "select EDSHORTNAME,editioncode from editions where description='" & Trim(cmbeditions.Text) & "' and centercode='" & centercode & "'"
+            desc = "select EDSHORTNAME,editioncode from editions where description='" & Replace(Trim(cmbeditions.Text), "'", "''") & "' and centercode='" & centercode & "'"
             rs = conn.getqueryresult(desc)
             desc = rs.Tables(0).Rows(0).Item(0)
             editioncode = rs.Tables(0).Rows(0).Item(1)
@@ -151,7 +152,7 @@ Partial Public Class frmpagemanager
         End If
         prv_ds = New DataSet
         sqlstring = ""
-        sqlstring = "Select * from pagepreview where editioncode=(select editioncode from editions where description='" & Trim(cmbeditions.Text) & "' and centercode='" & centercode & "') and pageno=" & CInt(mystr) & "  and previewdate>='" & Format(dtfrom.Value.AddDays(0), dformat1) & "' and previewdate<'" & Format(dtfrom.Value.AddDays(1), dformat1) & "'"
+        sqlstring = "Select * from pagepreview where editioncode=(select editioncode from editions where description='" & Replace(Trim(cmbeditions.Text), "'", "''") & "' and centercode='" & centercode & "') and pageno=" & CInt(mystr) & "  and previewdate>='" & Format(dtfrom.Value.AddDays(-1), dformat1) & "' and previewdate<'" & Format(dtfrom.Value, dformat1) & "'"
         prv_ds = conn.getqueryresult(sqlstring)
         If prv_ds.Tables(0).Rows.Count > 0 Then
             previewimagepath = prv_ds.Tables(0).Rows(0).Item("previewimagepath")
@@ -173,9 +174,9 @@ Partial Public Class frmpagemanager
         prv_ds = New DataSet
 
         If db_name = "sql" Then
-            sqlstring = "Select top 1 machine,(select displayname from employee e where e.employeecode=userid) as designer from pagerelease where eduorsupcode=(select editioncode from editions where description='" & Trim(cmbeditions.Text) & "' and centercode='" & centercode & "') and pageno=" & CInt(mystr) & "  and pagedate>='" & Convert.ToDateTime(pagereleasetime).ToString(dformat1) & "' and pagedate<'" & Convert.ToDateTime(nextdaypagereleasetime).ToString(dformat1) & "'"
+            sqlstring = "Select top 1 machine,(select displayname from employee e where e.employeecode=userid) as designer from pagerelease where eduorsupcode=(select editioncode from editions where description='" & Replace(Trim(cmbeditions.Text), "'", "''") & "' and centercode='" & centercode & "') and pageno=" & CInt(mystr) & "  and pagedate>='" & Convert.ToDateTime(pagereleasetime).ToString(dformat1) & "' and pagedate<'" & Convert.ToDateTime(nextdaypagereleasetime).ToString(dformat1) & "'"
         Else
-            sqlstring = "Select machine,(select displayname from employee e where e.employeecode=userid) as designer from pagerelease where eduorsupcode=(select editioncode from editions where description='" & Trim(cmbeditions.Text) & "' and centercode='" & centercode & "') and pageno=" & CInt(mystr) & "  and pagedate>='" & Format(dtfrom.Value.AddDays(-1), dformat1) & "' and pagedate<'" & Format(dtfrom.Value, dformat1) & "' limit 1"
+            sqlstring = "Select machine,(select displayname from employee e where e.employeecode=userid) as designer from pagerelease where eduorsupcode=(select editioncode from editions where description='" & Replace(Trim(cmbeditions.Text), "'", "''") & "' and centercode='" & centercode & "') and pageno=" & CInt(mystr) & "  and pagedate>='" & Format(dtfrom.Value.AddDays(-1), dformat1) & "' and pagedate<'" & Format(dtfrom.Value, dformat1) & "' limit 1"
         End If
         prv_ds = conn.getqueryresult(sqlstring)
 
@@ -296,7 +297,7 @@ Partial Public Class frmpagemanager
         nextdatereleasetimes = CStr(dtfrom.Value) & " 04:00:00"
         ad_date = CStr(dtfrom.Value.AddDays(-1))
 
-        sqlstring = "select centercode from centers where description='" & Cmb_center.Text & "'"
+        sqlstring = "select centercode from centers where description='" & Replace(Cmb_center.Text, "'", "''") & "'"
         ds = conn.getqueryresult(sqlstring)
         If ds.Tables(0).Rows.Count > 0 Then
             centercode = ds.Tables(0).Rows(0).Item(0).ToString()
