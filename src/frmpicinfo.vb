@@ -290,6 +290,11 @@ a:
             If p.WaitForExit(30000) Then
                 Return readTask.Result
             End If
+            Try
+                p.Kill()
+                p.WaitForExit()
+            Catch ex As InvalidOperationException
+            End Try
             Return ""
         End Using
     End Function
@@ -381,7 +386,7 @@ a:
             txtFILESIZE.Text = pictureinfiostr(1).FILESIZE
 
             loadpic(pictureinfiostr(1).path)
-            Labfilename.Text = IO.Path.GetFileName(filenm(0))
+            Labfilename.Text = IO.Path.GetFileName(pictureinfiostr(1).path)
             count = 0
         Catch ex As Exception
             MsgBox("frmpicinfo_Load" + ex.Message)
@@ -562,6 +567,7 @@ a:
                 ' A photo already saved is marked checked so navigation skips it. The form stays
                 ' on it.
                 pictureinfiostr(ad).checked = 1
+                Me.Cursor = Cursors.Arrow
 
                 Exit Sub
             End If
@@ -574,90 +580,90 @@ a:
             ' The name checks below stop the save without marking the photo checked, so it stays
             ' in the list. The name is tested without its extension, so a "." here means more than
             ' one dot in the full name.
-            If System.IO.Path.GetFileNameWithoutExtension(pictureinfiostr(1).path).IndexOf("~") >= 0 Then
+            If System.IO.Path.GetFileNameWithoutExtension(pictureinfiostr(ad).path).IndexOf("~") >= 0 Then
                 MsgBox("Please remove special character.." + vbCrLf + filen + vbCrLf + "~ ! @ # $ % ^ & * ( ) ' , . [ ]", MsgBoxStyle.Information, "GalveVo")
                 Me.Cursor = Cursors.Arrow
                 Exit Sub
             End If
-            If System.IO.Path.GetFileNameWithoutExtension(pictureinfiostr(1).path).IndexOf("!") >= 0 Then
-                MsgBox("Please remove special character.." + vbCrLf + filen + vbCrLf + "~ ! @ # $ % ^ & * ( ) ' , . [ ]", MsgBoxStyle.Information, "GalveVo")
-                Me.Cursor = Cursors.Arrow
-
-                Exit Sub
-            End If
-            If System.IO.Path.GetFileNameWithoutExtension(pictureinfiostr(1).path).IndexOf("@") >= 0 Then
+            If System.IO.Path.GetFileNameWithoutExtension(pictureinfiostr(ad).path).IndexOf("!") >= 0 Then
                 MsgBox("Please remove special character.." + vbCrLf + filen + vbCrLf + "~ ! @ # $ % ^ & * ( ) ' , . [ ]", MsgBoxStyle.Information, "GalveVo")
                 Me.Cursor = Cursors.Arrow
 
                 Exit Sub
             End If
-            If System.IO.Path.GetFileNameWithoutExtension(pictureinfiostr(1).path).IndexOf("#") >= 0 Then
+            If System.IO.Path.GetFileNameWithoutExtension(pictureinfiostr(ad).path).IndexOf("@") >= 0 Then
                 MsgBox("Please remove special character.." + vbCrLf + filen + vbCrLf + "~ ! @ # $ % ^ & * ( ) ' , . [ ]", MsgBoxStyle.Information, "GalveVo")
                 Me.Cursor = Cursors.Arrow
 
                 Exit Sub
             End If
-            If System.IO.Path.GetFileNameWithoutExtension(pictureinfiostr(1).path).IndexOf("$") >= 0 Then
+            If System.IO.Path.GetFileNameWithoutExtension(pictureinfiostr(ad).path).IndexOf("#") >= 0 Then
                 MsgBox("Please remove special character.." + vbCrLf + filen + vbCrLf + "~ ! @ # $ % ^ & * ( ) ' , . [ ]", MsgBoxStyle.Information, "GalveVo")
                 Me.Cursor = Cursors.Arrow
 
                 Exit Sub
             End If
-            If System.IO.Path.GetFileNameWithoutExtension(pictureinfiostr(1).path).IndexOf("%") >= 0 Then
+            If System.IO.Path.GetFileNameWithoutExtension(pictureinfiostr(ad).path).IndexOf("$") >= 0 Then
                 MsgBox("Please remove special character.." + vbCrLf + filen + vbCrLf + "~ ! @ # $ % ^ & * ( ) ' , . [ ]", MsgBoxStyle.Information, "GalveVo")
                 Me.Cursor = Cursors.Arrow
 
                 Exit Sub
             End If
-            If System.IO.Path.GetFileNameWithoutExtension(pictureinfiostr(1).path).IndexOf("^") >= 0 Then
+            If System.IO.Path.GetFileNameWithoutExtension(pictureinfiostr(ad).path).IndexOf("%") >= 0 Then
                 MsgBox("Please remove special character.." + vbCrLf + filen + vbCrLf + "~ ! @ # $ % ^ & * ( ) ' , . [ ]", MsgBoxStyle.Information, "GalveVo")
                 Me.Cursor = Cursors.Arrow
 
                 Exit Sub
             End If
-            If System.IO.Path.GetFileNameWithoutExtension(pictureinfiostr(1).path).IndexOf("*") >= 0 Then
+            If System.IO.Path.GetFileNameWithoutExtension(pictureinfiostr(ad).path).IndexOf("^") >= 0 Then
                 MsgBox("Please remove special character.." + vbCrLf + filen + vbCrLf + "~ ! @ # $ % ^ & * ( ) ' , . [ ]", MsgBoxStyle.Information, "GalveVo")
                 Me.Cursor = Cursors.Arrow
 
                 Exit Sub
             End If
-            If System.IO.Path.GetFileNameWithoutExtension(pictureinfiostr(1).path).IndexOf("(") >= 0 Then
+            If System.IO.Path.GetFileNameWithoutExtension(pictureinfiostr(ad).path).IndexOf("*") >= 0 Then
                 MsgBox("Please remove special character.." + vbCrLf + filen + vbCrLf + "~ ! @ # $ % ^ & * ( ) ' , . [ ]", MsgBoxStyle.Information, "GalveVo")
                 Me.Cursor = Cursors.Arrow
 
                 Exit Sub
             End If
-            If System.IO.Path.GetFileNameWithoutExtension(pictureinfiostr(1).path).IndexOf(")") >= 0 Then
+            If System.IO.Path.GetFileNameWithoutExtension(pictureinfiostr(ad).path).IndexOf("(") >= 0 Then
                 MsgBox("Please remove special character.." + vbCrLf + filen + vbCrLf + "~ ! @ # $ % ^ & * ( ) ' , . [ ]", MsgBoxStyle.Information, "GalveVo")
                 Me.Cursor = Cursors.Arrow
 
                 Exit Sub
             End If
-            If System.IO.Path.GetFileNameWithoutExtension(pictureinfiostr(1).path).IndexOf("'") >= 0 Then
+            If System.IO.Path.GetFileNameWithoutExtension(pictureinfiostr(ad).path).IndexOf(")") >= 0 Then
                 MsgBox("Please remove special character.." + vbCrLf + filen + vbCrLf + "~ ! @ # $ % ^ & * ( ) ' , . [ ]", MsgBoxStyle.Information, "GalveVo")
                 Me.Cursor = Cursors.Arrow
 
                 Exit Sub
             End If
-            If System.IO.Path.GetFileNameWithoutExtension(pictureinfiostr(1).path).IndexOf(",") >= 0 Then
+            If System.IO.Path.GetFileNameWithoutExtension(pictureinfiostr(ad).path).IndexOf("'") >= 0 Then
                 MsgBox("Please remove special character.." + vbCrLf + filen + vbCrLf + "~ ! @ # $ % ^ & * ( ) ' , . [ ]", MsgBoxStyle.Information, "GalveVo")
                 Me.Cursor = Cursors.Arrow
 
                 Exit Sub
             End If
-            If System.IO.Path.GetFileNameWithoutExtension(pictureinfiostr(1).path).IndexOf("[") >= 0 Then
+            If System.IO.Path.GetFileNameWithoutExtension(pictureinfiostr(ad).path).IndexOf(",") >= 0 Then
                 MsgBox("Please remove special character.." + vbCrLf + filen + vbCrLf + "~ ! @ # $ % ^ & * ( ) ' , . [ ]", MsgBoxStyle.Information, "GalveVo")
                 Me.Cursor = Cursors.Arrow
 
                 Exit Sub
             End If
-            If System.IO.Path.GetFileNameWithoutExtension(pictureinfiostr(1).path).IndexOf("]") >= 0 Then
+            If System.IO.Path.GetFileNameWithoutExtension(pictureinfiostr(ad).path).IndexOf("[") >= 0 Then
                 MsgBox("Please remove special character.." + vbCrLf + filen + vbCrLf + "~ ! @ # $ % ^ & * ( ) ' , . [ ]", MsgBoxStyle.Information, "GalveVo")
                 Me.Cursor = Cursors.Arrow
 
                 Exit Sub
             End If
-            If System.IO.Path.GetFileNameWithoutExtension(pictureinfiostr(1).path).IndexOf(".") >= 0 Then
+            If System.IO.Path.GetFileNameWithoutExtension(pictureinfiostr(ad).path).IndexOf("]") >= 0 Then
+                MsgBox("Please remove special character.." + vbCrLf + filen + vbCrLf + "~ ! @ # $ % ^ & * ( ) ' , . [ ]", MsgBoxStyle.Information, "GalveVo")
+                Me.Cursor = Cursors.Arrow
+
+                Exit Sub
+            End If
+            If System.IO.Path.GetFileNameWithoutExtension(pictureinfiostr(ad).path).IndexOf(".") >= 0 Then
                 MsgBox("Please remove special character.." + vbCrLf + filen + vbCrLf + "~ ! @ # $ % ^ & * ( ) ' , . [ ]", MsgBoxStyle.Information, "GalveVo")
                 Me.Cursor = Cursors.Arrow
 
@@ -734,7 +740,7 @@ a:
             inse = inse & "values(" & 100 & ",'" & Replace(Main_Path & "\" & foldername & _
                                                         "\" & _
                                                          pictureinfiostr(ad).serverpath.ToUpper, "'", "''") & "',N'" & Replace(TxtCap.Text, "'", "''") _
-                       & "','" & Replace(txtFILESIZE.Text, "x", "-") _
+                       & "','" & Replace(Replace(txtFILESIZE.Text, "x", "-"), "'", "''") _
                        & "','" & userdeskcode _
                        & "','" & Replace(Txtphg.Text, "'", "''") _
                        & "','" & Empcode
@@ -829,7 +835,7 @@ a:
 
                 sql = sql & "values('100','" & Main_Path & "\" & foldername & "\" & Replace(filename, "'", "''") & "','" & Replace(caption(i), "'", "''") & _
                       "','" & deskcod & _
-                             "','" & filesize(i) & "','" & Replace(photog(i), "'", "''") & "','" & Date.Today.ToString("yyyy-MM-dd hh:mm:ss") & "'"
+                             "','" & filesize(i) & "','" & Replace(photog(i), "'", "''") & "','" & Date.Now.ToString("yyyy-MM-dd HH:mm:ss") & "'"
                 sql = sql & ",'" & Empcode & "','" & Replace(capwri(i), "'", "''") & "','Center','1','" & publicationcode & "','" & Replace(pcity(i), "'", "''") & _
                     "','" & Replace(pcountry(i), "'", "''") & "','1')"
 
