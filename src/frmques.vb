@@ -3,12 +3,12 @@ Public Class Frmques
         Dim qry As String
         Dim ds As DataSet
         Try
-            If txtques.Text = "" Then
+            If txtques.Text.Trim() = "" Then
                 MsgBox("Please enter Any Question", MsgBoxStyle.Information, "Dictionary Module")
                 Exit Sub
             End If
             ' Doubling single quotes keeps the text inside one SQL string literal.
-            qry = "select question from tbl_ques where question='" & Replace(txtques.Text, "'", "''") & "'"
+            qry = "select question from tbl_ques where question='" & Replace(Trim(txtques.Text), "'", "''") & "'"
             ds = conn.getqueryresult(qry)
             If ds.Tables(0).Rows.Count > 0 Then
                 MsgBox("This Question already exist In DataBase!", MsgBoxStyle.Exclamation, "Dictionary Module")
