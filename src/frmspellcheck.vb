@@ -53,6 +53,7 @@ Public Class frmspellcheck
         If (edit.txtstory.Text() = "") Then
             MsgBox("There is no story in Editor", MsgBoxStyle.Exclamation, "Editor")
             Me.Close()
+            Exit Sub
         End If
 
         Dim nxtpos, prevpos As Integer
@@ -62,29 +63,26 @@ Public Class frmspellcheck
         ' prevwrd is a 1-based character position for InStr; Substring below is 0-based, hence
         ' prevwrd - 1. With "ab cd" and prevwrd 1: nxtpos 3, word "ab", prevwrd becomes 4.
         nxtpos = InStr(prevwrd, edit.txtstory.Text(), " ")
+        ' With no space left, the end of the text ends the last word.
+        If nxtpos = 0 And prevwrd <= Len(edit.txtstory.Text()) Then nxtpos = Len(edit.txtstory.Text()) + 1
 
-        ' Whichever of space or CRLF comes first ends the word, but only when a CRLF exists
-        ' further on.
-        If nxtpos > InStr(prevwrd, edit.txtstory.Text(), vbCrLf) And InStr(prevwrd, edit.txtstory.Text(), vbCrLf) > 0 Then nxtpos = InStr(prevwrd, edit.txtstory.Text(), vbCrLf)
+        ' Whichever of space or line feed comes first ends the word, but only when a line feed
+        ' exists further on.
+        If nxtpos > InStr(prevwrd, edit.txtstory.Text(), vbLf) And InStr(prevwrd, edit.txtstory.Text(), vbLf) > 0 Then nxtpos = InStr(prevwrd, edit.txtstory.Text(), vbLf)
 
         While nxtpos > 0
             prevpos = prevwrd - 1
             If prevpos < 0 Then prevpos = 0
             gettextwrd = edit.txtstory.Text.Substring(prevpos, nxtpos - prevwrd)
-            ' An empty token, as from two spaces in a row, ends the walk and falls through to the
-            ' completion message.
-            If gettextwrd = "" Then
-                Exit While
-            End If
+            ' An empty token, as from two spaces in a row, is passed over without a lookup.
 
-
-            gettextwrd = Replace(gettextwrd, vbCr, "").Replace(vbLf, "")
+            gettextwrd = gettextwrd.Replace(vbCr, "").Replace(vbLf, "")
             ' Advancing before the lookup lets the next Ignore Once call resume after this word.
             prevwrd = nxtpos + 1
 
-            ' The match is against the raw file text with CRLF on both sides, so an entry counts
-            ' only as a whole line of a CRLF file.
-            If InStr(dictinfo, vbCrLf + gettextwrd + vbCrLf) <= 0 Then
+            ' The match is against whole lines of the dictionary, ignoring CR and a trailing space.
+            ' Words set to Ignore All are passed over.
+            If gettextwrd <> "" AndAlso Array.IndexOf(ignorearr, gettextwrd) < 0 AndAlso Not isdictword(dictinfo, gettextwrd, CompareMethod.Binary) Then
                 TxtWordto.Text = gettextwrd
                 selpos = prevpos
                 edit.txtstory().SelectionStart = selpos
@@ -93,7 +91,8 @@ Public Class frmspellcheck
             End If
 
             nxtpos = InStr(prevwrd, edit.txtstory.Text(), " ")
-            If nxtpos > InStr(prevwrd, edit.txtstory.Text(), vbCrLf) And InStr(prevwrd, edit.txtstory.Text(), vbCrLf) > 0 Then nxtpos = InStr(prevwrd, edit.txtstory.Text(), vbCrLf)
+            If nxtpos = 0 And prevwrd <= Len(edit.txtstory.Text()) Then nxtpos = Len(edit.txtstory.Text()) + 1
+            If nxtpos > InStr(prevwrd, edit.txtstory.Text(), vbLf) And InStr(prevwrd, edit.txtstory.Text(), vbLf) > 0 Then nxtpos = InStr(prevwrd, edit.txtstory.Text(), vbLf)
 
         End While
         MsgBox("spell complete ")
@@ -109,16 +108,18 @@ Public Class frmspellcheck
         ' The new word goes into the current last slot and a fresh empty slot is kept at the end.
         Dim n As Integer = UBound(ignorearr)
         ReDim Preserve ignorearr(n + 1)
-        ignorearr(n) = words(prevwrd)
+        ignorearr(n) = TxtWordto.Text
         checkword(False)
     End Sub
 
     Private Sub Btn_change_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_change.Click
         Try
-            Dim Str As String = CStr(listsuggestion.SelectedItem)
+            Dim Str As String = TextBox1.Text.TrimEnd(ChrW(13))
             If Str = "" Then Exit Sub
-            wordReplace(Str)
-            words(prevwrd) = Str
+            ' The saved scan position moves by the change in length of the replaced word.
+            prevwrd = prevwrd + Str.Length - edit.txtstory().SelectionLength
+            wordReplace(Str & vbCr)
+            words = edit.txtstory.Text.Split(" ")
             checkword(False)
         Catch ex As Exception
         End Try
@@ -132,6 +133,9 @@ Public Class frmspellcheck
         cutword = Mid(replaceword, 1, replaceword.Length - 1)
         edit.txtstory().SelectedText = "" & cutword & ""
     End Sub
+    Private Function isdictword(ByVal dict As String, ByVal wrd As String, ByVal cmp As CompareMethod) As Boolean
+        Return InStr(1, Replace(vbLf & Replace(dict, vbCr, "") & vbLf, " " & vbLf, vbLf), vbLf & wrd & vbLf, cmp) > 0
+    End Function
     Sub wordignour()
         If strt >= UBound(words) Then
             MsgBox("Spelling check has complete", MsgBoxStyle.Information, "Editor")
@@ -189,16 +193,18 @@ Public Class frmspellcheck
         strread = sr.ReadToEnd()
         sr.Close()
         sr.Dispose()
-        ' The check looks for the word followed by a space, the form written below;
+        ' The check looks for the word as a whole line, with or without a trailing space;
         ' CompareMethod.Text ignores case.
-        If InStr(1, strread, TxtWordto.Text + " ", CompareMethod.Text) Then
+        If isdictword(strread, TxtWordto.Text, CompareMethod.Text) Then
             MsgBox("Word is already exists", MsgBoxStyle.Exclamation, "Editor")
-            nextword()
+            checkword(False)
             Exit Sub
         End If
         Dim objwriter As New System.IO.StreamWriter(dictpath, True)
-        objwriter.WriteLine(TxtWordto.Text + " " + vbCrLf)
+        objwriter.Write(TxtWordto.Text & vbCrLf)
         objwriter.Close()
+        dictinfo = strread & vbCrLf & TxtWordto.Text & vbCrLf
+        dictwords = Split(dictinfo, vbLf)
         checkword(True)
     End Sub
 
@@ -258,7 +264,7 @@ Public Class frmspellcheck
             End If
 
             ' ElseIf puts each entry in at most one group, the longest prefix that matches, and
-            ' groups are listed in that order. Indexes 0 to 41 are scanned, so 42 entries at most.
+            ' groups are listed in that order. Every entry is scanned.
             For i = 0 To UBound(dictwords)
                 ' Prefixes that were never set are Nothing, which equals "" here, so their branch
                 ' never matches.
@@ -271,7 +277,6 @@ Public Class frmspellcheck
                 ElseIf InStr(dictwords(i), word4) > 0 And word4 <> "" Then
                     chk4 = chk4 + dictwords(i) + ","
                 End If
-                If i > 40 Then Exit For
             Next i
 
             Dim str, arrstr() As String
