@@ -181,8 +181,8 @@ Public Class frmstorypreview
       ' The template is the last \Template{ before the block's end, whether it lies inside or
       ' before the block.
       Dim sttindex As Integer = str2.LastIndexOf("\Template{", endindex)
-      sttindex = sttindex + "\Template{".Length
-      If (sttindex > 0) Then
+      If (sttindex >= 0) Then
+        sttindex = sttindex + "\Template{".Length
         Dim endindex1 As Integer = CInt(str2.IndexOf("}", sttindex))
         styleattr = str2.Substring(sttindex, (endindex1 - sttindex))
       End If
