@@ -470,7 +470,7 @@ sdf:
 ddf:
                 ' Moves the selection through Combo1 from index 0 until an item containing
                 ' "Introbox" is selected. Crossers always get Normal, left, 14, 1, 1.
-                If InStr(1, VB6GetItemString(Combo1.Text), "Introbox", CompareMethod.Text) = 0 And Combo1.SelectedIndex < Combo1.Items.Count Then GoTo sdf
+                If InStr(1, VB6GetItemString(Combo1.Text), "Introbox", CompareMethod.Text) = 0 And m < Combo1.Items.Count Then GoTo sdf
                 Combo1.SelectedIndex = m
                 PlaceHeadingBox(allstr4(j), "Normal", "left", 14, 1, 1)
                 Err.Clear()
@@ -495,6 +495,7 @@ ddf1:
         ' Range offsets are positions in the stripped body text. The text must be in place
         ' before any bold, subscript, superscript, italic or font range is applied.
         text1.Text = bodytextstr
+        Err.Clear()
         'boldPos begins below
         desirableentry = InStr(1, temp, "\BoldPos", CompareMethod.Text)
         If desirableentry > 0 Then
