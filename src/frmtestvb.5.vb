@@ -52,6 +52,7 @@ Partial Friend Class frmtestvb
             RichHeading(IndexForHeadChange).BackColor = System.Drawing.ColorTranslator.FromOle(RGB(255, 255, 255))
 
             lblHeading(IndexForHeadChange).ForeColor = System.Drawing.ColorTranslator.FromOle(RGB(0, 0, 0))
+            If InStrRev(lblHeading(IndexForHeadChange).Text, "%") > InStrRev(lblHeading(IndexForHeadChange).Text, "<") Then s = Mid(lblHeading(IndexForHeadChange).Text, InStrRev(lblHeading(IndexForHeadChange).Text, "<") + 1, InStrRev(lblHeading(IndexForHeadChange).Text, "%") - InStrRev(lblHeading(IndexForHeadChange).Text, "<") - 1)
             If VB6.GetItemData(Combo1, Combo1.SelectedIndex) = 99 Then
                 lblHeading(IndexForHeadChange).Text = "Introbox"
             ElseIf VB6.GetItemData(Combo1, Combo1.SelectedIndex) = 999 Then
@@ -355,7 +356,7 @@ Partial Friend Class frmtestvb
         If NoOfLinesFirstResize < 1 Then NoOfLinesFirstResize = 1
         NoOfLinesFirstResize = System.Math.Round(NoOfLinesFirstResize, 2)
         For HeadLineCounterSmallFonts = 12 To 45
-            If InStr(lblHeading(IndexForHeadChange).Text, HeadLineCounterSmallFonts) > 0 Then
+            If InStr(lblHeading(NoOfHeadlineBoxes).Text, HeadLineCounterSmallFonts) > 0 Then
                 If headarr(HeadLineCounterSmallFonts) <> 0 Then
                     Changedfont = Replace((txtColEnd.Text + 1) - txtColStart.Text, 0, 1)
                     temp = sgetini(inipath & "SETUP.INI", "Quark", "column", "0")
@@ -369,6 +370,7 @@ Partial Friend Class frmtestvb
                         Exit For
                     End If
                     Changedfont = Changedfont * 43 + (Changedfont - 1) * 3
+                    RichHeading(NoOfHeadlineBoxes).RightMargin = VB6.TwipsToPixelsX(headarr(HeadLineCounterSmallFonts) * Changedfont)
                     Exit For
                 End If
             End If
