@@ -32,9 +32,9 @@ Partial Friend Class frmtestvb
         End If
         Dim quotestart As Int16
         quotestart = InStr(1, text1.Text, """")
-        ' Replace turns a zero (not found) position into one past the other match, so a missing
+        ' A zero (not found) position is taken as one past the other match, so a missing
         ' character does not win; the result is the first of ", ' and %.
-        If InStr(1, text1.Text, "'") < Replace(quotestart, 0, InStr(1, text1.Text, "'") + 1) And InStr(1, text1.Text, "'") <> 0 Then quotestart = InStr(1, text1.Text, "'")
+        If InStr(1, text1.Text, "'") < IIf(quotestart = 0, InStr(1, text1.Text, "'") + 1, quotestart) And InStr(1, text1.Text, "'") <> 0 Then quotestart = InStr(1, text1.Text, "'")
         If InStr(1, text1.Text, "%") < Replace(quotestart, 0, InStr(1, text1.Text, "%") + 1) And InStr(1, text1.Text, "%") Then quotestart = InStr(1, text1.Text, "%")
         While quotestart > 0
             Me.text1.SelectionStart = quotestart - 1
@@ -52,8 +52,8 @@ Partial Friend Class frmtestvb
                 quotestart = InStr(quotestart + 1, text1.Text, """")
             ElseIf InStr(quotestart + 1, text1.Text, "'") < Replace(InStr(quotestart + 1, text1.Text, """"), 0, InStr(quotestart + 1, text1.Text, "'") + 1) And InStr(quotestart + 1, text1.Text, "'") < Replace(InStr(quotestart + 1, text1.Text, "%"), 0, InStr(quotestart + 1, text1.Text, "'") + 1) And InStr(quotestart + 1, text1.Text, "'") <> 0 Then
                 quotestart = InStr(quotestart + 1, text1.Text, "'")
-            ElseIf InStr(quotestart + 1, text1.Text, "%") < Replace(InStr(quotestart + 1, text1.Text, """"), 0, InStr(quotestart + 1, text1.Text, "%") + 1) And InStr(quotestart + 1, text1.Text, "%") < Replace(InStr(quotestart + 1, text1.Text, "'"), 0, InStr(quotestart + 1, text1.Text, "%") + 1) And InStr(quotestart + 1, text1.Text, "" & ChrW(&H93S) & "") <> 0 Then
-                quotestart = InStr(quotestart + 1, text1.Text, "" & ChrW(&H93S) & "")
+            ElseIf InStr(quotestart + 1, text1.Text, "%") < Replace(InStr(quotestart + 1, text1.Text, """"), 0, InStr(quotestart + 1, text1.Text, "%") + 1) And InStr(quotestart + 1, text1.Text, "%") < Replace(InStr(quotestart + 1, text1.Text, "'"), 0, InStr(quotestart + 1, text1.Text, "%") + 1) And InStr(quotestart + 1, text1.Text, "%") <> 0 Then
+                quotestart = InStr(quotestart + 1, text1.Text, "%")
             Else
                 quotestart = 0
             End If
@@ -63,7 +63,18 @@ Partial Friend Class frmtestvb
         Me.text1.SelectionStart = 0
         Me.text1.SelectionLength = Len(text1.Text)
         ' Resets every run to the control's font size and left alignment after the swaps.
-        Me.text1.SelectionFont = VB6.FontChangeSize(Me.text1.SelectionFont, text1.Font.SizeInPoints)
+        If Me.text1.SelectionFont Is Nothing Then
+            Dim fontpos As Integer
+            For fontpos = 0 To Len(text1.Text) - 1
+                Me.text1.SelectionStart = fontpos
+                Me.text1.SelectionLength = 1
+                Me.text1.SelectionFont = VB6.FontChangeSize(Me.text1.SelectionFont, text1.Font.SizeInPoints)
+            Next
+            Me.text1.SelectionStart = 0
+            Me.text1.SelectionLength = Len(text1.Text)
+        Else
+            Me.text1.SelectionFont = VB6.FontChangeSize(Me.text1.SelectionFont, text1.Font.SizeInPoints)
+        End If
         Me.text1.SelectionAlignment = HorizontalAlignment.Left
         Me.text1.SelectionStart = 0
         Me.text1.SelectionLength = 0
@@ -232,10 +243,12 @@ Partial Friend Class frmtestvb
         If isBold = True Then
             RichMatterWithBoldTags &= "\B"
             BoldPosString &= boldstart & "," & Len(Me.text1.Text) & ":"
-        ElseIf isRomeFont = True Then
+        End If
+        If isRomeFont = True Then
             RichMatterWithBoldTags &= "\S"
             RomePosString &= RomeStart & "," & Len(Me.text1.Text) & ":"
-        ElseIf isitalic = True Then
+        End If
+        If isitalic = True Then
             RichMatterWithBoldTags &= "\I"
             italicPosString &= italicstart & "," & Len(Me.text1.Text) & ":"
         End If
