@@ -55,7 +55,7 @@ Partial Public Class functionclass
             Dim semiphotoname As String = Path.GetFileName(changepath.pathchnage(semiimagepath)).ToString
 
             Dim photothumpath As String = ""
-            photothumpath = processimagepath.Substring(0, processimagepath.LastIndexOf("\")) + "\THUMB\" + photoname.ToUpper().Replace(".TIF", "")
+            photothumpath = processimagepath.Substring(0, processimagepath.LastIndexOf("\")) + "\THUMB\" + smallphotoname.ToUpper().Replace(".TIF", "")
 
             If Hour(Now()) > 4 Then
                 If semiphotoname <> "" Then
@@ -83,7 +83,7 @@ Partial Public Class functionclass
                 Dim pic_index As String = Savestyfile(imgstorycode, Empcode, caption, caption, Convert.ToInt32("1"), col, Empcode, imgcount, caption.Length, DateTime.Now.ToString("yyyy/MM/dd HH:mm:ss"), sourcestr, "", "0", "0")
                 saveInStroyinfo(imgstorycode, pic_index, caption, col, photopath, storycode)
                 quer = "insert into storypictures(storycode,version,no,path,caption,position,date_created,imagecaption,col,processimagepath,scan,SemiImagePath,DeskCode,IsColor,parentdeskcode,mergepicture) values("
-                quer = quer + "'" + Replace(imgstorycode, "'", "''") + "','" + Replace(version, "'", "''") + "','0','" + Replace(photopath, "'", "''") + "','" + caption + "','CAPTION','" + Format(Now, "HH:mm:ss") + "','" + caption + "','" + Replace(col, "'", "''") + "','" + Replace(docpath, "'", "''") + "','" + Replace(scanpath, "'", "''") + "',"
+                quer = quer + "'" + Replace(imgstorycode, "'", "''") + "','" + Replace(version, "'", "''") + "','0','" + Replace(photopath, "'", "''") + "','" + caption + "','CAPTION','" + Format(Now, "HH:mm:ss") + "','" + imagecaption.Replace("'", "''") + "','" + Replace(col, "'", "''") + "','" + Replace(docpath, "'", "''") + "','" + Replace(scanpath, "'", "''") + "',"
                 quer = quer + "'" + Replace(semipath, "'", "''") + "','" + Replace(deskcode, "'", "''") + "','" + Replace(iscolor, "'", "''") + "','" + Replace(parentdeskcode, "'", "''") + "','" + Replace(mergePic, "'", "''") + "')"
                 conn.executenonquery1(quer)
             End If
@@ -223,9 +223,12 @@ Partial Public Class functionclass
         Try
             Dim rtfwriter As StreamWriter
             rtfwriter = New StreamWriter(rtfpath)
-            rtfwriter.Write(rtfmatter)
-            rtfwriter.Close()
-            rtfwriter.Dispose()
+            Try
+                rtfwriter.Write(rtfmatter)
+            Finally
+                rtfwriter.Close()
+                rtfwriter.Dispose()
+            End Try
         Catch ex As Exception
             MsgBox("functionclass_createRtf :" & ex.Message)
             getfunction.createLogFile("functionclass_createRtf :" & ex.Message)
@@ -236,9 +239,12 @@ Partial Public Class functionclass
         Try
             Dim rtfwriter As StreamWriter
             rtfwriter = New StreamWriter(styPath)
-            rtfwriter.Write(styMatter)
-            rtfwriter.Close()
-            rtfwriter.Dispose()
+            Try
+                rtfwriter.Write(styMatter)
+            Finally
+                rtfwriter.Close()
+                rtfwriter.Dispose()
+            End Try
         Catch ex As Exception
             MsgBox("functionclass_createSTY :" & ex.Message)
             getfunction.createLogFile("functionclass_createSTY :" & ex.Message)
