@@ -42,6 +42,12 @@ Partial Public Class functionclass
 
             version = ds.Tables(0).Rows(0)("version").ToString()
 
+        Else
+
+            ds.Clear()
+
+            Exit Function
+
         End If
 
         ds.Clear()
