@@ -284,7 +284,7 @@ Partial Public Class functionclass
                     If hdlnTemplate > 0 Then
                         Do While HdlnSection.Substring(hdlnTemplate + 6, 1) <> "}"
 
-                            TempHdln(HdlnPosStart) = TempHdln(HdlnPosStart) & HdlnSection.Substring(hdlnTemplate + 7, 1)
+                            TempHdln(HdlnPosStart) = TempHdln(HdlnPosStart) & HdlnSection.Substring(hdlnTemplate + 6, 1)
                             hdlnTemplate += 1
                         Loop
                     Else
@@ -328,11 +328,11 @@ Partial Public Class functionclass
                 strtPosMatter = InStr(1, MatterContent, "\Matter{", CompareMethod.Text)
 
 
-                ' If there is no "}EndOfMatter", the end falls back to a length taken from the
-                ' whole file rather than from MatterContent.
-                endpos = InStr(strtPosMatter, MatterContent, "}EndOfMatter", CompareMethod.Text)
+                ' If there is no "}EndOfMatter", the end falls back to ten characters before the
+                ' end of MatterContent.
+                endpos = InStr(strtPosMatter + 1, MatterContent, "}EndOfMatter", CompareMethod.Text)
                 If endpos = 0 Then
-                    endpos = Len(StyFile) - 10
+                    endpos = Len(MatterContent) - 10
                 End If
 
                 If strtPosMatter > 0 Then
