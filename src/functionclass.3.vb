@@ -43,7 +43,7 @@ Partial Public Class functionclass
             If Not pPos = 0 Then
                 pPos = pPos + 10
                 pPos1 = InStr(pPos, tmp, "}", vbBinaryCompare)
-                Keywords = tmp.Substring(pPos, pPos1 - pPos)
+                Keywords = tmp.Substring(pPos - 1, pPos1 - pPos)
             End If
             pPos = 0
 
@@ -214,7 +214,7 @@ Partial Public Class functionclass
                     pPos2 = InStr(1, pVersionMain, "\lines", vbTextCompare)
                     If pPos2 > 0 Then
                         Do While Not pVersionMain.Substring(pPos2 + 6, 1) = "}"
-                            pLinesPerColumn(K) = pLinesPerColumn(K) & pVersionMain.Substring(pPos2 + 7, 1)
+                            pLinesPerColumn(K) = pLinesPerColumn(K) & pVersionMain.Substring(pPos2 + 6, 1)
                             pPos2 = pPos2 + 1
                         Loop
                     Else
@@ -249,7 +249,7 @@ Partial Public Class functionclass
             pPos = 0
             ' These searches start at %Bodytext but run to the end of StyFile, so the first
             ' \Lines{ or \Characters{ after that marker is used.
-            pPos = InStr(pPos2, StyFile, "\Lines{", vbTextCompare)
+            If pPos2 > 0 Then pPos = InStr(pPos2, StyFile, "\Lines{", vbTextCompare)
             If Not pPos = 0 Then
                 pPos = pPos + 7
                 pPos1 = InStr(pPos + 1, StyFile, "}", vbBinaryCompare)
@@ -258,7 +258,7 @@ Partial Public Class functionclass
                 Modifier = Val(StyFile.Substring(pPos - 1, pPos1 - pPos))
             End If
             pPos = 0
-            pPos = InStr(pPos2, StyFile, "\Characters{", vbTextCompare)
+            If pPos2 > 0 Then pPos = InStr(pPos2, StyFile, "\Characters{", vbTextCompare)
             If Not pPos = 0 Then
                 pPos = pPos + 12
                 pPos1 = InStr(pPos + 1, StyFile, "}", vbBinaryCompare)
@@ -271,9 +271,9 @@ Partial Public Class functionclass
                 ' belongs to the body and not to a headline.
                 BodyText = StyFile.Substring(pPos2 - 1, Len(StyFile) - pPos2 + 1)
                 pPos2 = InStr(1, BodyText, "\Matter{", vbTextCompare)
-                pEndPos = InStr(pPos2, BodyText, "}EndOfMatter", vbTextCompare)
+                pEndPos = InStr(Max(pPos2, 1), BodyText, "}EndOfMatter", vbTextCompare)
 
-                If pEndPos = 0 Then pEndPos = Len(StyFile) - 10
+                If pEndPos = 0 Then pEndPos = Len(BodyText) - 10
                 If pPos2 > 0 Then
                     ' Skips the 8 characters of "\Matter{" so the body starts at its first content
                     ' character.
@@ -311,9 +311,8 @@ Partial Public Class functionclass
 
             ' Nine "#"-terminated fields: desks, words, page width, lines per column, author,
             ' source, the \Lines value, dateline, msc. Apostrophes are dropped from author and
-            ' source. If \Author{ or \Source{ is absent, that variable is Nothing, Replace throws,
-            ' and the catch runs instead.
-            GetMetaData = "desks#words#" & pPageWidth & "#" & pNoOfLinerPerColumn & "#" & pAuther.Replace("'", "") & "#" & source.Replace("'", "") & "#" & Modifier & "#dateline#msc#"
+            ' source. If \Author{ or \Source{ is absent, that field is left empty.
+            GetMetaData = "desks#words#" & pPageWidth & "#" & pNoOfLinerPerColumn & "#" & Replace(pAuther, "'", "") & "#" & Replace(source, "'", "") & "#" & Modifier & "#dateline#msc#"
 
         Catch ex As Exception
             ' On any error the user sees a message, the error is logged, and the function returns
