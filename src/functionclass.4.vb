@@ -32,7 +32,7 @@ Partial Public Class functionclass
             stkno1 = Trim(Storycode)
 
             '*************
-            str = "select count(*) from StoryAssignmentDetails where  Blocked<>'Y' and StoryCode='" & stkno1 & "' and ASSIGNEDTO='" & empname & "' and duedate>'" & Date.Now.ToString(dformat) & "'"
+            str = "select count(*) from StoryAssignmentDetails where  Blocked<>'Y' and StoryCode='" & stkno1.Replace("'", "''") & "' and ASSIGNEDTO='" & empname.Replace("'", "''") & "' and duedate>'" & Date.Now.ToString(dformat) & "'"
             ds = conn.getqueryresult(str)
 
             If ds.Tables(0).Rows(0).ItemArray(0) <> 0 Then
@@ -42,7 +42,7 @@ Partial Public Class functionclass
             ds.Dispose()
             ds = Nothing
             '*************
-            str = "select count(*) from employeework where StoryCode='" & stkno1 & "'"
+            str = "select count(*) from employeework where StoryCode='" & stkno1.Replace("'", "''") & "'"
             ds = conn.getqueryresult(str)
             If ds.Tables(0).Rows(0).ItemArray(0) <> 0 Then
                 MsgBox(stkno1 & "story is already in use")
@@ -54,7 +54,7 @@ Partial Public Class functionclass
             '*****************************
             str = "Select max(sno) from StoryAssignment"
             ds = conn.getqueryresult(str)
-            If ds.Tables(0).Rows.Count > 0 Then
+            If ds.Tables(0).Rows.Count > 0 AndAlso Not IsDBNull(ds.Tables(0).Rows(0).ItemArray(0)) Then
                 maxid = CInt(ds.Tables(0).Rows(0).ItemArray(0) + 1)
             Else
                 maxid = 1
@@ -63,7 +63,7 @@ Partial Public Class functionclass
             ds = Nothing
             '***************
             '**************change the storycode to maincode as the assignment is done in main code****
-            str = "select stcodemain  from multitakeassignment where (stcodemain='" & stkno1 & "' or charindex('" & stkno1 & "',stcodes)>0 ) and  tdate='" & dat & definetime & "' "
+            str = "select stcodemain  from multitakeassignment where (stcodemain='" & stkno1.Replace("'", "''") & "' or charindex('" & stkno1.Replace("'", "''") & "',stcodes)>0 ) and  tdate='" & dat & definetime & "' "
             ds = conn.getqueryresult(str)
             If ds.Tables(0).Rows.Count > 0 Then
                 stkno1 = ds.Tables(0).Rows(0).Item("stcodemain").ToString
@@ -75,15 +75,15 @@ Partial Public Class functionclass
             If gdata = True Then
                 str = "Insert into StoryAssignment(Sno,AssignedBy,AssignedDate,centercode) values('" & maxid & "','" & Empcode & "','" & Date.Now.ToString(dformat) & "'," & usercentercode & ")"
             Else
-                str = "Insert into StoryAssignment(Sno,AssignedBy,AssignedDate,centercode) values(" & maxid & ",'" & Empcode & "',to_date('" & Format(Now(), "dd-mmm-yyyy hh:mm:ss") & "','dd-mon-yyyy hh24:mi:ss')," & usercentercode & ")"
+                str = "Insert into StoryAssignment(Sno,AssignedBy,AssignedDate,centercode) values(" & maxid & ",'" & Empcode & "',to_date('" & Format(Now(), "dd-MMM-yyyy HH:mm:ss") & "','dd-mon-yyyy hh24:mi:ss')," & usercentercode & ")"
             End If
             conn.executenonquery1(str)
-            str = "UpDate StoryAssignmentDetails Set Blocked='Y' where StoryCode='" & stkno1 & "'"
+            str = "UpDate StoryAssignmentDetails Set Blocked='Y' where StoryCode='" & stkno1.Replace("'", "''") & "'"
             conn.executenonquery1(str)
-            str = "UpDate StoryInfo Set Status='New' , assigned= 'Y', deskcode='" & userdeskcode & "',owner='" & empname & "',PRIORITY='" & Priority & "' Where StoryCode='" & stkno1 & "' and Version=getmaxversion('" & stkno1 & "')"
+            str = "UpDate StoryInfo Set Status='New' , assigned= 'Y', deskcode='" & userdeskcode & "',owner='" & empname.Replace("'", "''") & "',PRIORITY='" & Priority.Replace("'", "''") & "' Where StoryCode='" & stkno1.Replace("'", "''") & "' and Version=getmaxversion('" & stkno1.Replace("'", "''") & "')"
             str = convertquery.changequery(str)
             conn.executenonquery1(str)
-            str = "Insert into StoryAssignmentDetails(Sno,Assignedto,StoryCode,VersionCode,DueDate,InchargePriority,Comments) values ('" & maxid & "','" & empname & "','" & stkno1 & "',1,'" & Date.Now.ToString(dformat) & "','" & Priority & "','" & msg & "')"
+            str = "Insert into StoryAssignmentDetails(Sno,Assignedto,StoryCode,VersionCode,DueDate,InchargePriority,Comments) values ('" & maxid & "','" & empname.Replace("'", "''") & "','" & stkno1.Replace("'", "''") & "',1,'" & Date.Now.ToString(dformat) & "','" & Priority.Replace("'", "''") & "','" & msg & "')"
             conn.executenonquery1(str)
 
             q = getemployeename(empname)
@@ -115,7 +115,7 @@ Partial Public Class functionclass
             msg = "Reassigned"
             stkno1 = Trim(Storycode)
             '*************
-            str = "select count(*) from StoryAssignmentDetails where  Blocked<>'Y' and StoryCode='" & stkno1 & "' and ASSIGNEDTO='" & empname & "' and duedate>'" & Date.Now.ToString(dformat) & "'"
+            str = "select count(*) from StoryAssignmentDetails where  Blocked<>'Y' and StoryCode='" & stkno1.Replace("'", "''") & "' and ASSIGNEDTO='" & empname.Replace("'", "''") & "' and duedate>'" & Date.Now.ToString(dformat) & "'"
             ds = conn.getqueryresult(str)
 
             If ds.Tables(0).Rows(0).ItemArray(0) <> 0 Then
@@ -125,7 +125,7 @@ Partial Public Class functionclass
             ds.Dispose()
             ds = Nothing
             '*************
-            str = "select count(*) from employeework where StoryCode='" & stkno1 & "'"
+            str = "select count(*) from employeework where StoryCode='" & stkno1.Replace("'", "''") & "'"
             ds = conn.getqueryresult(str)
             If ds.Tables(0).Rows(0).ItemArray(0) <> 0 Then
                 MsgBox(stkno1 & "story is already in use")
@@ -138,7 +138,7 @@ Partial Public Class functionclass
             '*****************************
             str = "Select max(sno) from StoryAssignment"
             ds = conn.getqueryresult(str)
-            If ds.Tables(0).Rows.Count > 0 Then
+            If ds.Tables(0).Rows.Count > 0 AndAlso Not IsDBNull(ds.Tables(0).Rows(0).ItemArray(0)) Then
                 maxid = CInt(ds.Tables(0).Rows(0).ItemArray(0) + 1)
             Else
                 maxid = 1
@@ -147,7 +147,7 @@ Partial Public Class functionclass
             ds = Nothing
             '***************
             '**************change the storycode to maincode as the assignment is done in main code****
-            str = "select stcodemain  from multitakeassignment where (stcodemain='" & stkno1 & "' or charindex('" & stkno1 & "',stcodes)>0 ) and  tdate='" & dat & definetime & "' "
+            str = "select stcodemain  from multitakeassignment where (stcodemain='" & stkno1.Replace("'", "''") & "' or charindex('" & stkno1.Replace("'", "''") & "',stcodes)>0 ) and  tdate='" & dat & definetime & "' "
             ds = conn.getqueryresult(str)
             If ds.Tables(0).Rows.Count > 0 Then
                 stkno1 = ds.Tables(0).Rows(0).Item("stcodemain").ToString
@@ -159,15 +159,15 @@ Partial Public Class functionclass
             If gdata = True Then
                 str = "Insert into StoryAssignment(Sno,AssignedBy,AssignedDate,centercode) values('" & maxid & "','" & Empcode & "','" & Date.Now.ToString(dformat) & "'," & usercentercode & ")"
             Else
-                str = "Insert into StoryAssignment(Sno,AssignedBy,AssignedDate,centercode) values(" & maxid & ",'" & Empcode & "',to_date('" & Format(Now(), "dd-mmm-yyyy hh:mm:ss") & "','dd-mon-yyyy hh24:mi:ss')," & usercentercode & ")"
+                str = "Insert into StoryAssignment(Sno,AssignedBy,AssignedDate,centercode) values(" & maxid & ",'" & Empcode & "',to_date('" & Format(Now(), "dd-MMM-yyyy HH:mm:ss") & "','dd-mon-yyyy hh24:mi:ss')," & usercentercode & ")"
             End If
             conn.executenonquery1(str)
-            str = "UpDate StoryAssignmentDetails Set Blocked='Y' where StoryCode='" & stkno1 & "'"
+            str = "UpDate StoryAssignmentDetails Set Blocked='Y' where StoryCode='" & stkno1.Replace("'", "''") & "'"
             conn.executenonquery1(str)
-            str = "UpDate StoryInfo Set Status='New' , assigned= 'Y', deskcode='" & userdeskcode & "',owner='" & empname & "',PRIORITY='" & Priority & "' Where StoryCode='" & stkno1 & "' and Version=getmaxversion('" & stkno1 & "')"
+            str = "UpDate StoryInfo Set Status='New' , assigned= 'Y', deskcode='" & userdeskcode & "',owner='" & empname.Replace("'", "''") & "',PRIORITY='" & Priority.Replace("'", "''") & "' Where StoryCode='" & stkno1.Replace("'", "''") & "' and Version=getmaxversion('" & stkno1.Replace("'", "''") & "')"
             str = convertquery.changequery(str)
             conn.executenonquery1(str)
-            str = "Insert into StoryAssignmentDetails(Sno,Assignedto,StoryCode,VersionCode,DueDate,InchargePriority,Comments) values ('" & maxid & "','" & empname & "','" & stkno1 & "',1,'" & Date.Now.ToString(dformat) & "','" & Priority & "','" & msg & "')"
+            str = "Insert into StoryAssignmentDetails(Sno,Assignedto,StoryCode,VersionCode,DueDate,InchargePriority,Comments) values ('" & maxid & "','" & empname.Replace("'", "''") & "','" & stkno1.Replace("'", "''") & "',1,'" & Date.Now.ToString(dformat) & "','" & Priority.Replace("'", "''") & "','" & msg & "')"
             conn.executenonquery1(str)
 
             q = getemployeename(empname)
@@ -233,7 +233,7 @@ Partial Public Class functionclass
             '*****************************
             str = "Select max(sno) from StoryAssignment"
             ds = conn.getqueryresult(str)
-            If ds.Tables(0).Rows.Count > 0 Then
+            If ds.Tables(0).Rows.Count > 0 AndAlso Not IsDBNull(ds.Tables(0).Rows(0).ItemArray(0)) Then
                 maxid = CInt(ds.Tables(0).Rows(0).ItemArray(0) + 1)
             Else
                 maxid = 1
@@ -251,10 +251,14 @@ Partial Public Class functionclass
             End If
             ds.Dispose()
             ds = Nothing
+            str = "select max(version) from storyinfo where storycode='" & stkno1 & "'"
+            ds = conn.getqueryresult(str)
+            Version = ds.Tables(0).Rows(0).ItemArray(0).ToString
+            ds = Nothing
             If gdata = True Then
                 str = "Insert into StoryAssignment(Sno,AssignedBy,AssignedDate,centercode) values('" & maxid & "','" & Empcode & "','" & Date.Now.ToString(dformat) & "'," & usercentercode & ")"
             Else
-                str = "Insert into StoryAssignment(Sno,AssignedBy,AssignedDate,centercode) values(" & maxid & ",'" & Empcode & "',to_date('" & Format(Now(), "dd-mmm-yyyy hh:mm:ss") & "','dd-mon-yyyy hh24:mi:ss')," & usercentercode & ")"
+                str = "Insert into StoryAssignment(Sno,AssignedBy,AssignedDate,centercode) values(" & maxid & ",'" & Empcode & "',to_date('" & Format(Now(), "dd-MMM-yyyy HH:mm:ss") & "','dd-mon-yyyy hh24:mi:ss')," & usercentercode & ")"
             End If
             conn.executenonquery1(str)
             str = "UpDate StoryAssignmentDetails Set Blocked='Y' where StoryCode='" & stkno1 & "'"
