@@ -73,7 +73,7 @@ Partial Public Class functionclass
 
             sql = "Select max(sno) from StoryAssignment"
             ds = conn.getqueryresult(sql)
-            If ds.Tables(0).Rows.Count > 0 Then
+            If ds.Tables(0).Rows.Count > 0 AndAlso Not IsDBNull(ds.Tables(0).Rows(0).ItemArray(0)) Then
                 count = ds.Tables(0).Rows(0).ItemArray(0) + 1
             Else
                 count = 1
@@ -92,7 +92,7 @@ Partial Public Class functionclass
             If gdata = True Then
                 sql = "Insert into StoryAssignment(Sno,AssignedBy,AssignedDate,centercode) values('" & count & "','" & Empcode & "','" & Date.Now.ToString(dformat) & "'," & usercentercode & ")"
             Else
-                sql = "Insert into StoryAssignment(Sno,AssignedBy,AssignedDate,centercode) values(" & count & ",'" & Empcode & "',to_date('" & Format(Now(), "dd-mmm-yyyy hh:mm:ss") & "','dd-mon-yyyy hh24:mi:ss')," & usercentercode & ")"
+                sql = "Insert into StoryAssignment(Sno,AssignedBy,AssignedDate,centercode) values(" & count & ",'" & Empcode & "',to_date('" & Now().ToString("dd-MMM-yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "','dd-mon-yyyy hh24:mi:ss')," & usercentercode & ")"
             End If
 
             conn.executenonquery1(sql)
@@ -259,7 +259,7 @@ Partial Public Class functionclass
             ds = Nothing
             sql = "Select max(sno) from StoryAssignment"
             ds = conn.getqueryresult(sql)
-            If ds.Tables(0).Rows.Count > 0 Then
+            If ds.Tables(0).Rows.Count > 0 AndAlso Not IsDBNull(ds.Tables(0).Rows(0).ItemArray(0)) Then
                 count = ds.Tables(0).Rows(0).ItemArray(0) + 1
             Else
                 count = 1
@@ -272,7 +272,7 @@ Partial Public Class functionclass
 
             sql = "Select max(Sno) from storypull"
             ds = conn.getqueryresult(sql)
-            If ds.Tables(0).Rows.Count = 0 Then
+            If ds.Tables(0).Rows.Count = 0 OrElse IsDBNull(ds.Tables(0).Rows(0)(0)) Then
                 sno = 1
             Else
                 sno = Convert.ToInt64(ds.Tables(0).Rows(0)(0)) + 1
@@ -300,7 +300,7 @@ Partial Public Class functionclass
             If gdata = True Then
                 sql = "Insert into StoryAssignment(Sno,AssignedBy,AssignedDate,centercode) values(" & count & ",'" & Empcode & "','" & Format(Now(), dformat) & "'," & usercentercode & ")"
             Else
-                sql = "Insert into StoryAssignment(Sno,AssignedBy,AssignedDate,centercode) values(" & count & ",'" & Empcode & "',to_date('" & Format(Now(), "dd-mmm-yyyy hh:mm:ss") & "','dd-mon-yyyy hh24:mi:ss')," & usercentercode & ")"
+                sql = "Insert into StoryAssignment(Sno,AssignedBy,AssignedDate,centercode) values(" & count & ",'" & Empcode & "',to_date('" & Now().ToString("dd-MMM-yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "','dd-mon-yyyy hh24:mi:ss')," & usercentercode & ")"
             End If
             conn.executenonquery1(sql)
 
