@@ -136,9 +136,9 @@ Partial Public Class functionclass
                 query = "Insert into StoryInfo(StoryCode,Heading,Comments,Keywords,Source,Referenceinfo,status,Version,Multiplecenters,Published," + _
                     "Author,Owner,FilePath,DateIntended,Priority,SourceCode,storyDate,Story,LanguageCode,Assigned,DeskCode,DeskPriority," + _
                     "StyFile,slug,no_of_story,pickedby,publicationcode,centercode,Wire_Id) " + _
-                    "values ('" + Replace(newstorycode, "'", "''") + "','"
+                    "values ('" + Replace(newstorycode, "'", "''") + "',N'"
                 query = query & Replace(storyheading, "'", "''") & "', ' ','" & storyslugchange & "','" & storysource & "','" & referenceinfo & "','" & storyinfostatus & "','" & version & "','" & multiplecenters & "', '','" & Replace(storyauthor, "'", "''") & "','" & _
-                    Replace(Owner, "'", "''") & "','" & UCase(Replace(storystoryslug, "'", "''")) & "','" & goi & "','Medium','" & sourcecode & "','" & Format(Now, dformat) & "' ,''," & storylanguagecode & ",'','" & DeskCode & " ','" & deskpriority & "','','" & Replace(storyheading, "'", "''") & "','" & Replace(no_of_story, "'", "''") & "','" & Replace(pickedby, "'", "''") & "','" & publicationcode & "','" & usercentercode & "','" & Replace(Oldstoryinfo, "'", "''") & "')"
+                    Replace(Owner, "'", "''") & "','" & UCase(Replace(storystoryslug, "'", "''")) & "','" & goi & "','Medium','" & sourcecode & "','" & Format(Now, dformat) & "' ,''," & storylanguagecode & ",'','" & DeskCode & " ','" & deskpriority & "','',N'" & Replace(storyheading, "'", "''") & "','" & Replace(no_of_story, "'", "''") & "','" & Replace(pickedby, "'", "''") & "','" & publicationcode & "','" & usercentercode & "','" & Replace(Oldstoryinfo, "'", "''") & "')"
             End If
             conn.executenonquery1(query)
             If mysql = True Or db_name = "sql" Then
@@ -198,7 +198,7 @@ Partial Public Class functionclass
                 Dim dsassigncount As New DataSet
                 query = "Select max(sno) from StoryAssignment"
                 dsassigncount = conn.getqueryresult(query)
-                If dsassigncount.Tables(0).Rows.Count > 0 Then
+                If dsassigncount.Tables(0).Rows.Count > 0 AndAlso Not IsDBNull(dsassigncount.Tables(0).Rows(0).ItemArray(0)) Then
                     MaxAssignSno = dsassigncount.Tables(0).Rows(0).ItemArray(0) + 1
                 Else
                     MaxAssignSno = 1
@@ -213,7 +213,7 @@ Partial Public Class functionclass
                     "values(" & MaxAssignSno & ",'" + Replace(Empcode, "'", "''") + "',getdate()," & CenterCode & ")"
                 Else
                     query = "Insert into StoryAssignment(Sno,AssignedBy,AssignedDate,centercode) " + _
-                    "values(" & MaxAssignSno & ",'" + Replace(Empcode, "'", "''") + "',to_date('" & Format(Now(), "dd-mmm-yyyy hh:mm:ss") & "','dd-mon-yyyy hh24:mi:ss')," & CenterCode & ")"
+                    "values(" & MaxAssignSno & ",'" + Replace(Empcode, "'", "''") + "',to_date('" & Format(Now(), "dd-MMM-yyyy HH:mm:ss") & "','dd-mon-yyyy hh24:mi:ss')," & CenterCode & ")"
                 End If
                 query = convertquery.changequery(query)
                 conn.getqueryresult(query)
