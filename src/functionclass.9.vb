@@ -102,12 +102,12 @@ Partial Public Class functionclass
             If parentcode = "" Then
 
                 query = "Insert into Photoinfo (Photocode,filepath,Caption,Filesize,format,Deskcode,PhotoGrapher,Photodate,Employeecode,Source,SourceCode,Converted,Object_Name,ToScanner,Scanned)"
-                query = query & "values(" & photocode & ",'" & LocalPhotoPath & "','" & Replace(Caption, "'", "") & "','" & filesize & "','" & fileformat & "','" & Deskcode & "','" & PhotoGrapher & "',getdate(),'" & Employeecode & "','" & source & "','" & Trim(sourcecode) & "',1,'" & HeadLine & "',1,1)"
+                query = query & "values(" & photocode & ",'" & LocalPhotoPath & "','" & Replace(Caption, "'", "") & "','" & filesize & "','" & fileformat & "','" & Deskcode & "','" & Replace(PhotoGrapher, "'", "''") & "',getdate(),'" & Employeecode & "','" & Replace(source, "'", "''") & "','" & Trim(sourcecode) & "',1,'" & Replace(HeadLine, "'", "''") & "',1,1)"
                 query = Module1.convertquery.changequery(query)
                 conn.getqueryresult(query)
             Else
                 query = "Insert into Photoinfo (Photocode,filepath,Caption,Filesize,format,Deskcode,PhotoGrapher,Photodate,Employeecode,Source,SourceCode,Converted,Object_Name,parentDeskcode,ToScanner,Scanned)"
-                query = query & "values(" & photocode & ",'" & LocalPhotoPath & "','" & Replace(Caption, "'", "") & "','" & filesize & "','" & fileformat & "','" & Deskcode & "','" & PhotoGrapher & "',getdate(),'" & Employeecode & "','" & source & "','" & Trim(sourcecode) & "',1,'" & HeadLine & "'," & parentcode & ",1,1)"
+                query = query & "values(" & photocode & ",'" & LocalPhotoPath & "','" & Replace(Caption, "'", "") & "','" & filesize & "','" & fileformat & "','" & Deskcode & "','" & Replace(PhotoGrapher, "'", "''") & "',getdate(),'" & Employeecode & "','" & Replace(source, "'", "''") & "','" & Trim(sourcecode) & "',1,'" & Replace(HeadLine, "'", "''") & "'," & parentcode & ",1,1)"
                 query = Module1.convertquery.changequery(query)
                 conn.getqueryresult(query)
             End If
@@ -125,7 +125,7 @@ Partial Public Class functionclass
                 Else
                     Image_Height = 0
                 End If
-                Image_Height = ds.Tables(0).Rows(0).Item("Image_Height").ToString
+                If Image_Height = "" Then Image_Height = 0
                 If ds.Tables(0).Rows(0).Item("Image_Width").ToString <> "" Or IsDBNull(ds.Tables(0).Rows(0).Item("Image_Width").ToString) Then
                     Image_Width = ds.Tables(0).Rows(0).Item("Image_Width").ToString
                 Else
@@ -155,14 +155,14 @@ Partial Public Class functionclass
 
             photopath = Split(Real_processed_path, "\")
             tmppath = FileIO.FileSystem.GetDirectoryInfo(changepath.Add_ServerName(Real_processed_path)).Extension
-            path1 = Processed_Image_path & "\" & photopath(UBound(photopath) - 1) & "\thumb\" & Replace(FileIO.FileSystem.GetDirectoryInfo(changepath.Add_ServerName(Processed_path_full)).Name, FileIO.FileSystem.GetDirectoryInfo(changepath.Add_ServerName(Processed_path_full)).Extension, ".jpg")
-            temppath = Processed_Image_path & "\" & localpath(UBound(localpath) - 1) & "\thumb\" & Replace(FileIO.FileSystem.GetDirectoryInfo(changepath.Add_ServerName(Real_processed_path)).Name, FileIO.FileSystem.GetDirectoryInfo(changepath.Add_ServerName(Real_processed_path)).Extension, ".jpg")
+            path1 = Processed_Image_path & "\" & localpath(UBound(localpath) - 1) & "\thumb\" & Replace(FileIO.FileSystem.GetDirectoryInfo(changepath.Add_ServerName(Processed_path_full)).Name, FileIO.FileSystem.GetDirectoryInfo(changepath.Add_ServerName(Processed_path_full)).Extension, ".jpg")
+            temppath = Processed_Image_path & "\" & photopath(UBound(photopath) - 1) & "\thumb\" & Replace(FileIO.FileSystem.GetDirectoryInfo(changepath.Add_ServerName(Real_processed_path)).Name, FileIO.FileSystem.GetDirectoryInfo(changepath.Add_ServerName(Real_processed_path)).Extension, ".jpg")
             If FileIO.FileSystem.FileExists(changepath.Add_ServerName(path1)) Then
                 FileIO.FileSystem.CopyFile(changepath.Add_ServerName(path1), changepath.Add_ServerName(temppath), True)
             End If
 
-            path1 = Processed_Image_path & "\" & photopath(UBound(photopath) - 1) & "\" & localpath(UBound(localpath))
-            temppath = Processed_Image_path & "\" & localpath(UBound(localpath) - 1) & "\" & FileIO.FileSystem.GetDirectoryInfo(changepath.Add_ServerName(Real_processed_path)).Name
+            path1 = Processed_Image_path & "\" & localpath(UBound(localpath) - 1) & "\" & localpath(UBound(localpath))
+            temppath = Processed_Image_path & "\" & photopath(UBound(photopath) - 1) & "\" & FileIO.FileSystem.GetDirectoryInfo(changepath.Add_ServerName(Real_processed_path)).Name
 
             If FileIO.FileSystem.FileExists(changepath.Add_ServerName(path1)) Then
                 FileIO.FileSystem.CopyFile(changepath.Add_ServerName(path1), changepath.Add_ServerName(temppath), True)
@@ -172,13 +172,13 @@ Partial Public Class functionclass
             If parentcode = "" Then
 
                 query = "Insert into storypictures (path,Caption,ImageCaption,Image_Height,Image_Width,Deskcode,Object_Name,Scan,Storycode,No,Version,ProcessImagePath)"
-                query = query & "values('" & Real_processed_path & "','" & Replace(Caption, "'", "") & "','" & Replace(Caption, "'", "") & "','" & Image_Height & "','" & Image_Width & "','" & Deskcode.Trim & "','" & HeadLine & "',1,'',1,1,'" & filepath & "')"
+                query = query & "values('" & Real_processed_path & "','" & Replace(Caption, "'", "") & "','" & Replace(Caption, "'", "") & "','" & Image_Height & "','" & Image_Width & "','" & Deskcode.Trim & "','" & Replace(HeadLine, "'", "''") & "',1,'',1,1,'" & filepath & "')"
 
                 conn.getqueryresult(query)
             Else
 
                 query = "Insert into storypictures (path,Caption,ImageCaption,Image_Height,Image_Width,Deskcode,Object_Name,Scan,Storycode,No,Version,ParentDeskCode,ProcessImagePath)"
-                query = query & "values('" & Real_processed_path & "','" & Replace(Caption, "'", "") & "','" & Replace(Caption, "'", "") & "','" & Image_Height & "','" & Image_Width & "','" & Deskcode & "','" & HeadLine & "',1,'',1,1,'" & parentcode & "','" & Replace(UCase(filepath), "CENTERSTORIES", "PROCESSEDIMAGE") & "')"
+                query = query & "values('" & Real_processed_path & "','" & Replace(Caption, "'", "") & "','" & Replace(Caption, "'", "") & "','" & Image_Height & "','" & Image_Width & "','" & Deskcode & "','" & Replace(HeadLine, "'", "''") & "',1,'',1,1,'" & parentcode & "','" & Replace(UCase(filepath), "CENTERSTORIES", "PROCESSEDIMAGE") & "')"
 
                 conn.getqueryresult(query)
 
@@ -253,7 +253,7 @@ Partial Public Class functionclass
         actstory = actstory & ds.Tables(0).Rows(0).Item("story").ToString
         query = ""
         Dim da1 As New DataSet
-        query = "select count(*) from multitakeassignment where stcodemain='" & ds.Tables(0).Rows(0).Item("storycode").ToString & "' or (charindex(stcodes,'" & ds.Tables(0).Rows(0).Item("storycode").ToString & "') >0 and len(isnull(stcodes,' '))>2)"
+        query = "select count(*) from multitakeassignment where stcodemain='" & ds.Tables(0).Rows(0).Item("storycode").ToString & "' or (charindex('" & ds.Tables(0).Rows(0).Item("storycode").ToString & "',stcodes) >0 and len(isnull(stcodes,' '))>2)"
         query = Module1.convertquery.changequery(query)
 
 
@@ -283,7 +283,7 @@ Partial Public Class functionclass
         query = ""
         query = "Select max(sno) from StoryAssignment"
         da1 = conn.getqueryresult(query)
-        If IsDBNull(da1.Tables(0).Rows(0).ItemArray(0).ToString) Then
+        If IsDBNull(da1.Tables(0).Rows(0).ItemArray(0)) Then
 
             sno = 1
 
@@ -313,7 +313,7 @@ Partial Public Class functionclass
         query = ""
         query = "Select max(SCount) from Assignment where Login_Name='" & Replace(empname, "'", "''") & "' "
         da1 = conn.getqueryresult(query)
-        If IsDBNull(da1.Tables(0).Rows(0).ItemArray(0).ToString) Then
+        If IsDBNull(da1.Tables(0).Rows(0).ItemArray(0)) Then
             query = "Insert into Assignment(Login_Name,SCount) values('" & Replace(empname, "'", "''") & "',1)"
             conn.executenonquery1(query)
         Else
