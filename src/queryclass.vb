@@ -38,6 +38,7 @@ Public Class queryclass
                 cmd.Connection = con
                 cmd.CommandType = CommandType.Text
                 cmd.ExecuteNonQuery()
+                Return True
             Catch ex As Exception
                 err1 = Err.Description
             Finally
