@@ -98,7 +98,7 @@ Public Class refrenceebtryform
             Dim querystring As String
             ' Doubling single quotes keeps the text inside the SQL literal, for example O'Neil
             ' becomes 'O''Neil'. The match is on the exact word.
-            querystring = "select word from tbl_dic where word='" & Replace(txtword.Text, "'", "''") & "'"
+            querystring = "select word from tbl_dic where word='" & Replace(Trim(txtword.Text), "'", "''") & "'"
             mydataset = conn.getqueryresult(querystring)
             ' The duplicate check matters only for inserts. In edit mode the result is not used.
             If editflag = 0 Then
@@ -135,6 +135,11 @@ Public Class refrenceebtryform
         ' Deletes every row whose word matches exactly.
         querystring = "delete from tbl_dic where word='" & Replace(txtword.Text, "'", "''") & "'"
         mydataset = conn.getqueryresult(querystring)
+        ' Drop the deleted word from the loaded results so navigation no longer reaches it.
+        For Each r As DataRow In dd.Tables(0).Select("word = '" & Replace(txtword.Text, "'", "''") & "'")
+            If dd.Tables(0).Rows.IndexOf(r) < i Then i = i - 1
+            dd.Tables(0).Rows.Remove(r)
+        Next
         MsgBox("Word Deleted Successfully", MsgBoxStyle.Information, "Dictionary Module")
         txtword.Text = ""
         txthindi.Text = ""
@@ -172,6 +177,7 @@ Public Class refrenceebtryform
 
     Private Sub btnsrch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnsrch.Click
         Dim querystring As String
+        i = 0
         ' Only the first non-empty field is searched, in the order word, Hindi, gender, meaning,
         ' comment. The other fields are ignored.
         If txtword.Text <> "" Then
@@ -230,7 +236,7 @@ Public Class refrenceebtryform
                 Exit Sub
             End If
         ElseIf txtcom.Text <> "" Then
-            querystring = "select word,hindi,gender,meaning,comment from tbl_dic where comment like '%" & Replace(txtcom.Text.Trim, "'", "''") & "%'"
+            querystring = "select word,hindi,gender,meaning,comment from tbl_dic where comment like N'%" & Replace(txtcom.Text.Trim, "'", "''") & "%'"
             dd = conn.getqueryresult(querystring)
             If dd.Tables(0).Rows.Count > 0 Then
                 txtword.Text = dd.Tables(0).Rows(0).Item("word").ToString
