@@ -41,6 +41,12 @@ Public Class versioncontrol
             Dim ds As DataSet
             Dim assignedtimeds As DataSet
             timeout = 0
+            txtsubmittime.Text = ""
+            txtreceivedtime.Text = ""
+            txtapprovedtime.Text = ""
+            txtauthor.Text = ""
+            txtassignedtime.Text = ""
+            txtassignedby.Text = ""
             ds = New DataSet
             assignedtimeds = New DataSet
             query = "Select heading,languagecode,status,(select storydate from storyinfo where storycode= '" & storycodeversion & "' and version =" & comversion.Text & " and source is not null) as sdate,(select storydate from storyinfo where storycode= '" & storycodeversion & "' and version =" & comversion.Text & " and source is null) submitdate,styfile,author from storyinfo where storycode = '" & storycodeversion & "' and version =" & comversion.Text
