@@ -470,13 +470,13 @@ Public Class frmtoscanner
                 sql = "insert into StoryPictures(MergePicture,path,no,version,storycode,SemiImagePath,DATE_CREATED,Col,DeskCode,IsColor,ImageCaption,caption) values ('N'," _
                     + "'" + Replace(Replace(oldImage, "PICTURES\LARGE", "CENTERSTORIES", 1, -1, CompareMethod.Binary), "'", "''") + "'," _
                     + "0,0,''," _
-                    + "'" + Replace(oldImage.Replace("CENTERSTORIES", "SEMIPROCESSEDIMAGE").Replace("PICTURES\LARGE", "SEMIPROCESSEDIMAGE").Replace(exten, ".jpg"), "'", "''") + "','" + Format(Now, ("hh:mm:ss")) + "','" + TSComb_col.Text + "','" + deskcod + " ','" + scntp + "'," + "N'" + Replace(Trim(RTBCaption.Text), "'", "''") + "','" + Replace(Trim(RTBCaption.Text), "'", "''") + "')"
+                    + "'" + Replace(oldImage.Replace("CENTERSTORIES", "SEMIPROCESSEDIMAGE").Replace("PICTURES\LARGE", "SEMIPROCESSEDIMAGE").Replace(exten, ".jpg"), "'", "''") + "','" + Format(Now, ("HH:mm:ss")) + "','" + TSComb_col.Text + "','" + deskcod + " ','" + scntp + "'," + "N'" + Replace(Trim(RTBCaption.Text), "'", "''") + "','" + Replace(Trim(RTBCaption.Text), "'", "''") + "')"
 
             Else
                 msg = "-> Image assigned to page no :" + Trim(TSCPagenno.Text) + " by" + EmployeeName + " at :" + Now.ToLongTimeString()
                 sql = "insert into StoryPictures(storycode,MergePicture,path,no,version,processimagepath,SemiImagePath,DATE_CREATED,Col,DeskCode,IsColor,ImageCaption,caption,urgency,scan) values ('" + prpath + "','N'," _
                     + "'" + Replace(Replace(oldImage, "PICTURES\LARGE", "CENTERSTORIES", 1, -1, CompareMethod.Binary), "'", "''") + "'," _
-                    + "0,0,'" + Replace(Replace(oldImage, "PICTURES\LARGE", "PROCESSEDIMAGE", 1, -1, CompareMethod.Binary), "'", "''") + "','" + Replace(oldImage.Replace("CENTERSTORIES", "SEMIPROCESSEDIMAGE").Replace("PICTURES\LARGE", "SEMIPROCESSEDIMAGE").Replace(exten, ".jpg"), "'", "''") + "','" + Format(Now, ("hh:mm:ss")) + "','" + TSComb_col.Text + "','" + deskcod + " ','" + scntp + "'," + "N'" + Replace(Trim(RTBCaption.Text), "'", "''") + "',N'" + Replace(Trim(RTBCaption.Text), "'", "''") + "','" + Replace(TSCEdition.Text, "'", "''") + "-" + Replace(TSCPagenno.Text, "'", "''") + "','2')"
+                    + "0,0,'" + Replace(Replace(oldImage, "PICTURES\LARGE", "PROCESSEDIMAGE", 1, -1, CompareMethod.Binary), "'", "''") + "','" + Replace(oldImage.Replace("CENTERSTORIES", "SEMIPROCESSEDIMAGE").Replace("PICTURES\LARGE", "SEMIPROCESSEDIMAGE").Replace(exten, ".jpg"), "'", "''") + "','" + Format(Now, ("HH:mm:ss")) + "','" + TSComb_col.Text + "','" + deskcod + " ','" + scntp + "'," + "N'" + Replace(Trim(RTBCaption.Text), "'", "''") + "',N'" + Replace(Trim(RTBCaption.Text), "'", "''") + "','" + Replace(TSCEdition.Text, "'", "''") + "-" + Replace(TSCPagenno.Text, "'", "''") + "','2')"
 
             End If
 
