@@ -12,7 +12,10 @@ Public Class SendToTweetwer
     Private Sub btnPost_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPost.Click
         Try
             conn.getqueryresult("insert into Tbl_Social_Media(storycode,empcode,send_date,heading,send_text,send_type,status) values(@p0,@p1,now(),@p2,@p3,'Twitter','N')", txthedden.Text, Empcode, txthidden_head.Text, txtcontent.Text)
+            If conn.err1 <> "" Then Throw New Exception(conn.err1)
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "GalveVo")
+            Exit Sub
         End Try
         MsgBox("Successfully Send..", MsgBoxStyle.Information, "GalveVo")
         Me.Close()
