@@ -41,8 +41,8 @@ Public Class Frmaddwrd
             MsgBox("Please enter the Word", MsgBoxStyle.Information, "Dictionary Module")
             Exit Sub
         End If
-        ' Any exception from the duplicate check or either insert ends in the empty Catch with no
-        ' message, and both text boxes keep their values.
+        ' An error in the duplicate check or either insert is shown, and both text boxes keep
+        ' their values.
         Try
             Dim sql As String
             ' The N prefix makes the literal Unicode so Devanagari compares as typed. Doubling
@@ -50,6 +50,7 @@ Public Class Frmaddwrd
             ' exact match counts as a duplicate.
             sql = "select word from tbl_word where word=N'" & txtwrd.Text.Replace("'", "''") & "'"
             Dim rds As DataSet = conn.getqueryresult(sql)
+            If conn.err1 <> "" Then Throw New Exception(conn.err1)
             If rds.Tables(0).Rows.Count > 0 Then
                 MsgBox("Word already exist", MsgBoxStyle.Exclamation, "Dictionary Module")
                 ' On a duplicate only the word is cleared, so txtcode keeps the id from New for
@@ -61,15 +62,18 @@ Public Class Frmaddwrd
             ' it.
             sql = "insert into tbl_word(wordid,word)values('" & txtcode.Text.Replace("'", "''") & "',N'" & txtwrd.Text.Replace("'", "''") & "')"
             conn.executenonquery1(sql)
+            If conn.err1 <> "" Then Throw New Exception(conn.err1)
             ' The log row records the word, the employee code held in Empcode and the type 'Add'.
             ' It is written only after the word insert returns.
             conn.executenonquery1("insert into tbl_wordadd_log (word,empcode,typeofmodification)values(N'" & txtwrd.Text.Replace("'", "''") & "','" & Empcode & "','Add')")
+            If conn.err1 <> "" Then Throw New Exception(conn.err1)
             MsgBox("Word Inserted Successfully", MsgBoxStyle.Information, "Dictionary Module")
             txtwrd.Text = ""
             txtcode.Text = ""
             ' New turned Search off; a completed save turns it back on.
             btnsrch.Enabled = True
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Dictionary Module")
         End Try
        
     End Sub
