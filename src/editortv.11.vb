@@ -125,7 +125,7 @@ Partial Public Class editortv
     Private Sub txtstory_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles txtstory.MouseClick
         Try
             Dim sel As Integer = txtstory.SelectionFont.Style
-            Bold.BackColor = IIf(sel = 1, Color.LightBlue, Color.Transparent)
+            Bold.BackColor = IIf(sel = 1 Or sel = 3, Color.LightBlue, Color.Transparent)
             Itelic.BackColor = IIf(sel = 2 Or sel = 3, Color.LightBlue, Color.Transparent)
             Underline.BackColor = IIf(sel = 4, Color.LightBlue, Color.Transparent)
         Catch ex As Exception
