@@ -62,7 +62,7 @@ Partial Public Class editortv
         filen = Replace(filen, Chr(13), "<VBCRLF>")
         filen = Replace(filen, Chr(10), "<VBCRLF>")
 
-        login = "~~~" & Module1.Empcode & "~" & ivers & "~" & ival.Tables(0).Rows(0)("source").ToString() & "~" & author & "~" & nowdates & "~" & editorstorycode & "~~~~~" & cols & "~0~"
+        login = "~~~" & Module1.Empcode & "~" & ivers & "~" & ival.Tables(0).Rows(0)("source").ToString() & "~" & author & "~" & nowdates & "~" & editorstorycode & "~~~~~" & cols & "~" & depth & "~"
 
         If InStr(1, login, "~") = 0 Then
             MsgBox("Due to an environmental setback the data could not be saved. Please contact the administrator.", MsgBoxStyle.Critical, "Err")
