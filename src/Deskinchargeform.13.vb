@@ -104,8 +104,8 @@ Partial Public Class Deskinchargeform
         Dim ststus As String
         Dim strarr() As String
         Dim fname As String
-        Dim strfromdate As String = Me.DTPpicturefromdate.Value.ToString("yyyy/MM/dd") & definetime
-        Dim strtodate As String = Me.DTPpicturetodate.Value.ToString("yyyy/MM/dd") & definetime
+        Dim strfromdate As String = Me.DTPpicturefromdate.Value.ToString("yyyy/MM/dd", System.Globalization.CultureInfo.InvariantCulture) & definetime
+        Dim strtodate As String = Me.DTPpicturetodate.Value.ToString("yyyy/MM/dd", System.Globalization.CultureInfo.InvariantCulture) & definetime
         Dim centercode As String = Replace(usercentercode, "'", "''")
         Try
             rowid = getfunction.getgridrowid(DataGridViewPicture)
@@ -185,7 +185,7 @@ Partial Public Class Deskinchargeform
                     MsgBox("Fromdate cann't be greater then Todate", MsgBoxStyle.Critical, "Galvevo")
                     Me.DTPtodate.Enabled = False
                     Me.DTPfromdate.Enabled = False
-                    Me.DTPfromdate.Value = Format(Date.Today, dformat1 & definetime)
+                    Me.DTPfromdate.Value = Format(Date.Today.AddDays(-1), dformat1 & definetime)
                     Me.DTPtodate.Value = Me.DTPfromdate.Value.AddDays(1)
                     Me.DTPtodate.Enabled = True
                     Me.DTPfromdate.Enabled = True
@@ -193,7 +193,7 @@ Partial Public Class Deskinchargeform
                     MsgBox("Date cann't be greater then today's date", MsgBoxStyle.Critical, "Galvevo")
                     Me.DTPtodate.Enabled = False
                     Me.DTPfromdate.Enabled = False
-                    Me.DTPfromdate.Value = Format(Date.Today, dformat1 & definetime)
+                    Me.DTPfromdate.Value = Format(Date.Today.AddDays(-1), dformat1 & definetime)
                     Me.DTPtodate.Value = Me.DTPfromdate.Value.AddDays(1)
                     Me.DTPtodate.Enabled = True
                     Me.DTPfromdate.Enabled = True
