@@ -33,7 +33,7 @@ Partial Public Class Deskinchargeform
                     MsgBox("Fromdate cann't be greater then Todate", MsgBoxStyle.Critical, "Galvevo")
                     DTPtodate.Enabled = False
                     DTPfromdate.Enabled = False
-                    DTPfromdate.Value = Format(Date.Today, dformat1 & definetime)
+                    DTPfromdate.Value = Format(Date.Today.AddDays(-1), dformat1 & definetime)
                     DTPtodate.Value = DTPfromdate.Value.AddDays(1)
                     DTPtodate.Enabled = True
                     DTPfromdate.Enabled = True
@@ -246,8 +246,8 @@ Partial Public Class Deskinchargeform
         Dim status As String
         Dim test As String
         ' These bounds come from the picture date pickers as yyyy/MM/dd followed by definetime.
-        datefrom = DTPpicturefromdate.Value.ToString("yyyy/MM/dd") & definetime
-        enddate = DTPpicturetodate.Value.ToString("yyyy/MM/dd") & definetime
+        datefrom = DTPpicturefromdate.Value.ToString("yyyy/MM/dd", System.Globalization.CultureInfo.InvariantCulture) & definetime
+        enddate = DTPpicturetodate.Value.ToString("yyyy/MM/dd", System.Globalization.CultureInfo.InvariantCulture) & definetime
         Dim RootPath As String
         Dim imgpath As String
         Dim photodate As String
@@ -275,15 +275,15 @@ Partial Public Class Deskinchargeform
 
             'Check Picture Status
             qry = "Select getphotohead(filepath,'" & datefrom & "','" & enddate & "','" & usercentercode & "') as Status,deskcode,photodate from photoinfo where filepath='" & Replace(RootPath, "'", "''") & "'" _
-                & "and photodate>'" & datefrom & "' and photodate<'" & enddate & "'"
+                & "and photodate>='" & datefrom & "' and photodate<='" & enddate & "'"
 
-            ' Both date bounds are strict, so a photo stamped exactly at datefrom or enddate does
-            ' not match.
+            ' Both date bounds are inclusive, as in the grid query, so a listed photo matches.
             qry = convertquery.changequery(qry)
 
             ds1 = conn.getqueryresult(qry)
 
-            ' With no matching row, Rows(0) throws and the handler ends in the catch message.
+            ' With no matching row the handler ends without a message.
+            If ds1.Tables(0).Rows.Count = 0 Then Exit Sub
             status = ds1.Tables(0).Rows(0).ItemArray(0).ToString()
             RecUserName = ds1.Tables(0).Rows(0).Item(1).ToString()
             ' The photo date is put in yyyy/MM/dd HH:mm:ss form, so a text comparison follows date
