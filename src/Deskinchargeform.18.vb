@@ -74,8 +74,18 @@ Partial Public Class Deskinchargeform
                         ' This Replace is case-sensitive on a path that is not uppercased, so it
                         ' redirects only if the target path contains \CENTERSTORIES in exactly
                         ' that case.
-                        System.IO.File.Copy(changepath.pathchnage(changepath.Add_ServerName(agencyPath.Replace("\CENTERSTORIES", "\PICTURES\LARGE"))), changepath.pathchnage(changepath.Add_ServerName(DeskCenterPicturePath).Replace("\CENTERSTORIES", "\PICTURES\LARGE")))
-                        System.IO.File.Copy(changepath.pathchnage(changepath.Add_ServerName(agencyPath.Replace("\CENTERSTORIES", "\PICTURES\THUMB"))), changepath.pathchnage(changepath.Add_ServerName(DeskCenterPicturePath).Replace("\CENTERSTORIES", "\PICTURES\THUMB")))
+                        Dim largecopied As Boolean = False
+                        Try
+                            System.IO.File.Copy(changepath.pathchnage(changepath.Add_ServerName(agencyPath.Replace("\CENTERSTORIES", "\PICTURES\LARGE"))), changepath.pathchnage(changepath.Add_ServerName(DeskCenterPicturePath).Replace("\CENTERSTORIES", "\PICTURES\LARGE")))
+                            largecopied = True
+                            System.IO.File.Copy(changepath.pathchnage(changepath.Add_ServerName(agencyPath.Replace("\CENTERSTORIES", "\PICTURES\THUMB"))), changepath.pathchnage(changepath.Add_ServerName(DeskCenterPicturePath).Replace("\CENTERSTORIES", "\PICTURES\THUMB")))
+                        Catch
+                            If largecopied Then
+                                System.IO.File.Delete(changepath.pathchnage(changepath.Add_ServerName(DeskCenterPicturePath).Replace("\CENTERSTORIES", "\PICTURES\LARGE")))
+                            End If
+                            System.IO.File.Delete(changepath.pathchnage(changepath.Add_ServerName(DeskCenterPicturePath)))
+                            Throw
+                        End Try
                         ' Copies the agency row and overrides the desk, user, time, centre,
                         ' publication and source path. userdeskcode and usercentercode go in
                         ' unquoted, so they must be numeric text. If no
@@ -208,6 +218,8 @@ Partial Public Class Deskinchargeform
                 ' The local i is never assigned, so this is always the first row in description
                 ' order.
                 cmddesk.Text = dsdesk.Tables(0).Rows(i).ItemArray(0).ToString()
+            Else
+                cmddesk.Text = ""
             End If
             ' Shows "Desk" when the lookup leaves the box empty.
             If cmddesk.Text = "" Then cmddesk.Text = "Desk"
