@@ -113,7 +113,7 @@ Partial Public Class Deskinchargeform
             lblcountry.Width = lblcopyright.Width
             txtcountry.Top = lblcountry.Top + 1
             txtcountry.Left = lblcountry.Left + lblcountry.Width + 1
-            txtcountry.Width = txtcity.Width + txtcity.Left + 1
+            txtcountry.Width = txtcopyright.Width
             lblfilesize.Top = lblcity.Top + lblcity.Height + 1
             lblfilesize.Left = lblcity.Left
             lblfilesize.Width = lblcity.Width
@@ -125,7 +125,7 @@ Partial Public Class Deskinchargeform
             lblsource1.Width = lblcountry.Width
             txtsource1.Top = lblsource1.Top + 1
             txtsource1.Left = lblcountry.Left + lblcountry.Width + 1
-            txtsource1.Width = txtfilesize.Width + txtfilesize.Left + 1
+            txtsource1.Width = txtcountry.Width
 
             lbledition.Top = lblfilesize.Top + lblfilesize.Height + 1
             lbledition.Left = lblfilesize.Left
@@ -138,7 +138,7 @@ Partial Public Class Deskinchargeform
             lblpage.Width = lblsource1.Width
             txtpage.Top = lblpage.Top + 1
             txtpage.Left = lblsource1.Left + lblsource1.Width + 1
-            txtpage.Width = txtedition.Width + txtedition.Left + 1
+            txtpage.Width = txtsource1.Width
             lblfilename.Top = lbledition.Top + lbledition.Height + 1
             lblfilename.Left = lbledition.Left
             ' Rows below the edition row span the whole panel width minus 1 px.
@@ -169,8 +169,8 @@ Partial Public Class Deskinchargeform
     ''' </summary>
     Public Function Create_Query_agency(ByVal serchingText As String)
         Try
-            Dim fromDT As String = DTPpicturefromdate.Value.ToString("yyyy/MM/dd") & definetime
-            Dim toDT As String = DTPpicturetodate.Value.ToString("yyyy/MM/dd") & definetime
+            Dim fromDT As String = DTPpicturefromdate.Value.ToString("yyyy/MM/dd", System.Globalization.CultureInfo.InvariantCulture) & definetime
+            Dim toDT As String = DTPpicturetodate.Value.ToString("yyyy/MM/dd", System.Globalization.CultureInfo.InvariantCulture) & definetime
             Dim TempSrch As String = ""
 
             TempSrch = "Select filepath as Filename," & _
