@@ -96,6 +96,14 @@ Partial Public Class Deskinchargeform
                         TSMenuworkflow.Visible = False
                         TSMenuPhLog.Visible = True
                         DataGridViewPicture.ContextMenuStrip = ContextMenuStrip2
+                    Else
+                        PicturePullbackToolStripMenuItem.Visible = False
+                        TSMenuPicPullCDNew.Visible = False
+                        TSMenuPullCDModify.Visible = False
+                        TSMenuPullCDOrignal.Visible = False
+                        TSMenuworkflow.Visible = False
+                        TSMenuPhLog.Visible = True
+                        DataGridViewPicture.ContextMenuStrip = ContextMenuStrip2
                     End If
 
                 Else
@@ -148,6 +156,7 @@ Partial Public Class Deskinchargeform
     End Function
     Private Sub DataGridViewPicture_CellMouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles DataGridViewPicture.CellMouseDown
         Try
+            If e.RowIndex < 0 Then Exit Sub
             rowi = e.RowIndex
             If e.Button = Windows.Forms.MouseButtons.Right Then
                 DataGridViewPicture.ClearSelection()
@@ -180,7 +189,7 @@ Partial Public Class Deskinchargeform
             If DataGridViewPicture.RowCount > 0 Then
                 DataGridViewPicture.Rows(e.RowIndex).Selected = True
                 FilePath = DataGridViewPicture.Rows(rowi).Cells(8).Value
-                vsSql = "Select getphotohead(filepath,'" & datefrom & "','" & enddate & "','" & usercentercode & "') as Status,deskcode,photodate,ISNULL(CAPTION,'') from photoinfo where filepath='" & Replace(FilePath, "'", "''") & "'and photodate>'" & datefrom & "' and photodate<'" & enddate & "'"
+                vsSql = "Select getphotohead(filepath,'" & datefrom & "','" & enddate & "','" & usercentercode & "') as Status,deskcode,photodate,ISNULL(CAPTION,'') from photoinfo where filepath='" & Replace(FilePath, "'", "''") & "'and photodate>='" & datefrom & "' and photodate<='" & enddate & "'"
                 vsSql = convertquery.changequery(vsSql)
                 ds = conn.getqueryresult(vsSql)
                 If ds.Tables(0).Rows.Count > 0 Then
@@ -207,7 +216,7 @@ Partial Public Class Deskinchargeform
                     Exit Sub
                 ElseIf statuspartpic.ToLower = "new" Then
                     str = Replace(FilePath, "CENTERSTORIES", "PICTURES\LARGE")
-                ElseIf Status.ToLower = "scaned" Then
+                ElseIf statuspartpic.ToLower = "scanned" Then
                     str = Replace(FilePath, "CENTERSTORIES", "PROCESSEDIMAGE")
                 Else
                     str = FilePath
@@ -303,9 +312,10 @@ Partial Public Class Deskinchargeform
     Private Sub mnuStrip_SGridHeader_Opening(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles mnuStrip_SGridHeader.Opening
         ' DISABLED FOR THE USER CONVENIENCE
         Try
-            Dim deleteIcon As New Bitmap(Application.StartupPath & filepathspretor & "ProgressSkip.ico")
-            If cavarcode = "Str_Ass" Then
-            End If
+            Using deleteIcon As New Bitmap(Application.StartupPath & filepathspretor & "ProgressSkip.ico")
+                If cavarcode = "Str_Ass" Then
+                End If
+            End Using
         Catch ex As Exception
             MsgBox("mnuStrip_SGridHeader_Opening :" & ex.Message)
             getfunction.createLogFile("mnuStrip_SGridHeader_Opening :" & ex.Message)
