@@ -83,7 +83,7 @@ Partial Public Class Deskinchargeform
     End Function
 
 
-    Private Function LoadThumbnail(ByVal filePath As String) As Image
+    Friend Shared Function LoadThumbnail(ByVal filePath As String) As Image
         Using img As Image = Image.FromFile(filePath)
             Return New Bitmap(img)
         End Using
@@ -199,8 +199,8 @@ Partial Public Class Deskinchargeform
     Public Function Create_Query(ByVal serchingText As String)
         Try
             Dim dsPic As New DataSet
-            Dim fromDT As String = DTPpicturefromdate.Value.ToString("yyyy/MM/dd") & definetime
-            Dim toDT As String = DTPpicturetodate.Value.ToString("yyyy/MM/dd") & definetime
+            Dim fromDT As String = DTPpicturefromdate.Value.ToString("yyyy/MM/dd", System.Globalization.CultureInfo.InvariantCulture) & definetime
+            Dim toDT As String = DTPpicturetodate.Value.ToString("yyyy/MM/dd", System.Globalization.CultureInfo.InvariantCulture) & definetime
             Dim TempSrch As String = ""
 
             TempSrch = "Select filepath as Filename," & _
