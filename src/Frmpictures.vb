@@ -60,10 +60,17 @@ Partial Public Class Frmpictures
 
             strquery = convertquery.changequery(strquery)
             ds = conn.getqueryresult(strquery)
-            ' When the query returns no rows, the grid keeps whatever it showed before.
+            For Each oldRow As DataGridViewRow In DataGridViewPicture.Rows
+                If Not oldRow.IsNewRow Then
+                    Dim oldImage As Image = TryCast(oldRow.Cells(1).Value, Image)
+                    oldRow.Cells(1).Value = Nothing
+                    If oldImage IsNot Nothing Then oldImage.Dispose()
+                End If
+            Next
+            ' When the query returns no rows, the grid is emptied.
+            DataGridViewPicture.DataSource = ds.Tables(0)
             If ds.Tables(0).Rows.Count = 0 Then
             Else
-                DataGridViewPicture.DataSource = ds.Tables(0)
 
                 ' Grid row i is assumed to match table row i, which only holds while the grid is
                 ' unsorted. Cells(1) must be an image cell or the CType throws.
@@ -76,26 +83,25 @@ Partial Public Class Frmpictures
                         phtypath = Path.GetExtension(ds.Tables(0).Rows(i)("filename").ToString)
                         DataGridViewPicture.Rows(i).Height = 50
                         ' Thumbnail path example: ...\SemiProcessedImage\a.tif becomes
-                        ' ...\PICTURES\THUMB\a.JPG. Image.FromFile throws if the file is missing,
-                        ' and the catch then ends the loop, so later rows get no thumbnail. The
-                        ' file also stays locked while the image is held.
-                        CType(DataGridViewPicture.Rows(i).Cells(1), DataGridViewImageCell).Value = Image.FromFile(changepath.pathchnage(changepath.Add_ServerName(ds.Tables(0).Rows(i)("filename").ToString.Replace("SemiProcessedImage", "PICTURES\THUMB").Replace(phtypath, ".JPG"))))
+                        ' ...\PICTURES\THUMB\a.JPG. LoadThumbnail throws if the file is missing,
+                        ' and the catch then ends the loop, so later rows get no thumbnail.
+                        CType(DataGridViewPicture.Rows(i).Cells(1), DataGridViewImageCell).Value = Deskinchargeform.LoadThumbnail(changepath.pathchnage(changepath.Add_ServerName(ds.Tables(0).Rows(i)("filename").ToString.Replace("SemiProcessedImage", "PICTURES\THUMB").Replace(phtypath, ".JPG"))))
                         DataGridViewPicture.Rows(i).Cells(2).Value = Path.GetFileName(ds.Tables(0).Rows(i)("filename").ToString.Replace(phtypath, ".jpg"))
                     ElseIf ds.Tables(0).Rows(i)("Status").ToString = "Scanned" And cmdadvsorting.Text = "Scanned" Or ds.Tables(0).Rows(i)("Status").ToString = "Scanned" And cmdsorting.Text = "Scanned" Then
                         phtypath = Path.GetExtension(ds.Tables(0).Rows(i)("filename").ToString)
                         DataGridViewPicture.Rows(i).Height = 50
-                        CType(DataGridViewPicture.Rows(i).Cells(1), DataGridViewImageCell).Value = Image.FromFile(changepath.pathchnage(changepath.Add_ServerName(ds.Tables(0).Rows(i)("filename").ToString.Replace("PROCESSEDIMAGE", "PICTURES\THUMB").Replace(phtypath, ".JPG"))))
+                        CType(DataGridViewPicture.Rows(i).Cells(1), DataGridViewImageCell).Value = Deskinchargeform.LoadThumbnail(changepath.pathchnage(changepath.Add_ServerName(ds.Tables(0).Rows(i)("filename").ToString.Replace("PROCESSEDIMAGE", "PICTURES\THUMB").Replace(phtypath, ".JPG"))))
                         DataGridViewPicture.Rows(i).Cells(2).Value = Path.GetFileName(ds.Tables(0).Rows(i)("filename").ToString.Replace(phtypath, ".jpg"))
                     ElseIf ds.Tables(0).Rows(i)("Status").ToString = "Attached" And cmdadvsorting.Text = "Attached" Or ds.Tables(0).Rows(i)("Status").ToString = "Attached" And cmdsorting.Text = "Attached" Then
                         phtypath = Path.GetExtension(ds.Tables(0).Rows(i)("filename").ToString)
                         DataGridViewPicture.Rows(i).Height = 50
-                        CType(DataGridViewPicture.Rows(i).Cells(1), DataGridViewImageCell).Value = Image.FromFile(changepath.pathchnage(changepath.Add_ServerName(ds.Tables(0).Rows(i)("filename").ToString.Replace("PROCESSEDIMAGE", "PICTURES\THUMB").Replace(phtypath, ".JPG"))))
+                        CType(DataGridViewPicture.Rows(i).Cells(1), DataGridViewImageCell).Value = Deskinchargeform.LoadThumbnail(changepath.pathchnage(changepath.Add_ServerName(ds.Tables(0).Rows(i)("filename").ToString.Replace("PROCESSEDIMAGE", "PICTURES\THUMB").Replace(phtypath, ".JPG"))))
                         DataGridViewPicture.Rows(i).Cells(2).Value = Path.GetFileName(ds.Tables(0).Rows(i)("filename").ToString.Replace(phtypath, ".jpg"))
                     Else
                         phtypath = Path.GetExtension(ds.Tables(0).Rows(i)("filename").ToString)
                         DataGridViewPicture.Rows(i).Height = 50
                         filepath = ds.Tables(0).Rows(i)("filename").ToString.Replace("CENTERSTORIES", "PICTURES\THUMB").Replace(phtypath, ".JPG")
-                        CType(DataGridViewPicture.Rows(i).Cells(1), DataGridViewImageCell).Value = Image.FromFile(changepath.pathchnage(changepath.Add_ServerName(ds.Tables(0).Rows(i)("filename").ToString.Replace("CENTERSTORIES", "PICTURES\THUMB").Replace(phtypath, ".JPG"))))
+                        CType(DataGridViewPicture.Rows(i).Cells(1), DataGridViewImageCell).Value = Deskinchargeform.LoadThumbnail(changepath.pathchnage(changepath.Add_ServerName(ds.Tables(0).Rows(i)("filename").ToString.Replace("CENTERSTORIES", "PICTURES\THUMB").Replace(phtypath, ".JPG"))))
                         DataGridViewPicture.Rows(i).Cells(2).Value = Path.GetFileName(ds.Tables(0).Rows(i)("filename").ToString)
                     End If
                 Next
