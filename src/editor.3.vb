@@ -66,7 +66,7 @@ Partial Public Class editor
                 ct = txtstory.SelectionStart
                 If ct = 0 Then
                     n = InStr(1, txtstory.Text, vbLf)
-                    If InStr(1, txtstory.Text, " ") < n Or n = 0 Then
+                    If (InStr(1, txtstory.Text, " ") < n And InStr(1, txtstory.Text, " ") > 0) Or n = 0 Then
                         n = InStr(1, txtstory.Text, " ")
                     End If
                 Else
@@ -97,12 +97,12 @@ Partial Public Class editor
 
 
 
+                If InStr(ct + 1, txtstory.Text, vbLf) > 0 And (n <= ct Or InStr(ct + 1, txtstory.Text, vbLf) < n) Then n = InStr(ct + 1, txtstory.Text, vbLf)
                 If n <= 0 And InStr(ct + 1, txtstory.Text, vbLf) = 0 Then
                     n = txtstory.TextLength + 1
                 End If
-                ' When no separator follows the caret but a line break still does, the caret moves
-                ' two characters forward and no word is checked. Otherwise the last word runs to
-                ' the end of the text.
+                ' A line break after the caret ends the word when no nearer separator follows, and
+                ' with neither left the last word runs to the end of the text.
                 If n <= 0 Then
                     st = txtstory.SelectionStart + 2
                     txtstory.SelectionStart = st
@@ -473,12 +473,14 @@ exitcurrentword:
             ' The caret is saved because the Text assignments below move it, and it is restored
             ' afterwards.
             Dim selst As Long = txtstory.SelectionStart
+            Dim savertf As String = txtstory.Rtf
             savefile()
             Dim bb As String = ""
             bb = IsScriptingFont(publicationcode)
             If Trim(bb) = "Y" Then
                 txtstory.Text = txtstory.Text & "ક્કक"
                 txtstory.Text = txtstory.Text.Replace("ક્કक", "")
+                txtstory.Rtf = savertf
 
                 txttopheading.Text = txttopheading.Text & "ક્કक"
                 txttopheading.Text = txttopheading.Text.Replace("ક્કक", "")
