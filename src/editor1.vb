@@ -53,13 +53,14 @@ Partial Public Class editor
             Dim bwQuery As String = "select * from bannedword"
             dsbw = conn.getqueryresult(bwQuery)
             Dim headandstory As String = GetALLHeadings() & vbCrLf & getstory()
-            headandstory = LCase(headandstory)
+            headandstory = " " & LCase(headandstory)
             For index As Integer = 0 To dsbw.Tables(0).Rows.Count - 1
-                ' A banned word only matches with a delimiter on both sides: a space, comma or
-                ' line break before it, and a space, comma, apostrophe or line break after it.
+                ' A banned word only matches with a delimiter on both sides: a space, comma, line
+                ' break or the start of the text before it, and a space, comma, apostrophe, period
+                ' or line break after it.
                 ' Both texts are lower-cased, so the check ignores case. The first match stops the
                 ' save.
-                If InStr(headandstory, " " & LCase(dsbw.Tables(0).Rows(index).ItemArray(0).ToString()) & " ") > 0 Or InStr(headandstory, "," & LCase(dsbw.Tables(0).Rows(index).ItemArray(0).ToString()) & " ") > 0 Or InStr(headandstory, " " & LCase(dsbw.Tables(0).Rows(index).ItemArray(0).ToString()) & ",") > 0 Or InStr(headandstory, " " & LCase(dsbw.Tables(0).Rows(index).ItemArray(0).ToString()) & "'") > 0 Or InStr(headandstory, " " & LCase(dsbw.Tables(0).Rows(index).ItemArray(0).ToString()) & vbCrLf) > 0 Or InStr(headandstory, vbCrLf & LCase(dsbw.Tables(0).Rows(index).ItemArray(0).ToString()) & " ") > 0 Then
+                If InStr(headandstory, " " & LCase(dsbw.Tables(0).Rows(index).ItemArray(0).ToString()) & " ") > 0 Or InStr(headandstory, "," & LCase(dsbw.Tables(0).Rows(index).ItemArray(0).ToString()) & " ") > 0 Or InStr(headandstory, " " & LCase(dsbw.Tables(0).Rows(index).ItemArray(0).ToString()) & ",") > 0 Or InStr(headandstory, " " & LCase(dsbw.Tables(0).Rows(index).ItemArray(0).ToString()) & "'") > 0 Or InStr(headandstory, " " & LCase(dsbw.Tables(0).Rows(index).ItemArray(0).ToString()) & vbCrLf) > 0 Or InStr(headandstory, vbCrLf & LCase(dsbw.Tables(0).Rows(index).ItemArray(0).ToString()) & " ") > 0 Or InStr(headandstory, " " & LCase(dsbw.Tables(0).Rows(index).ItemArray(0).ToString()) & ".") > 0 Then
                     MsgBox("The word " & dsbw.Tables(0).Rows(index).ItemArray(0).ToString() & " is a banned word.Please remove it.", , "Galvevo Banned Words")
                     Exit Sub
                 End If
