@@ -277,13 +277,14 @@ Partial Public Class editor
         Dim text As New System.Text.StringBuilder
         Dim word As New System.Text.StringBuilder
         Dim k As Integer
-        Dim l As Integer
+        Dim l As Integer = -1
         Dim i As New Underline1(sender)
         Dim j As New Underline2(sender)
         Dim pp As String
         pp = System.DateTime.Now.ToString("dd-MM-yyyy mm:hh:ss") & "   "
         Dim start As Integer
         text.Append(sender.text.ToString)
+        text.Append(" ")
         start = 0
 
         For k = start To text.Length - 1
@@ -292,9 +293,9 @@ Partial Public Class editor
                 If l > -1 Then
                     Dim str As String = word.ToString()
                     word.Remove(0, word.Length)
-                    ' A word is checked only when a separator follows it, so a final word with no
-                    ' trailing separator is not marked. Array.IndexOf throws on a null array, so
-                    ' dictinfoarr must be filled before this runs.
+                    ' A word is checked only when a separator follows it, so a trailing space is
+                    ' appended and the final word is marked too. Array.IndexOf throws on a null
+                    ' array, so dictinfoarr must be filled before this runs.
                     If (Array.IndexOf(Of String)(dictinfoarr, str) < 0) Then
                         sender.Select(l, str.Length)
                         ' Any value other than "Window" marks words by colour through Dunderline
