@@ -124,6 +124,7 @@ Partial Public Class editor
             Dim ds As DataSet = conn.getqueryresult("select story from storyinfo where storycode=@p0 and version='1' and languagecode='1'", editorstorycode)
             If ds.Tables(0).Rows.Count > 0 Then
                 txtRomanStory.Text = Replace(ds.Tables(0).Rows(0).Item("story").ToString, "<VBCRLF>", vbCrLf)
+                txtRomanStory.SelectAll()
                 txtRomanStory.SelectionFont = New System.Drawing.Font(englishfont, englishfontsize, FontStyle.Regular)
             End If
             txtRomanStory.ReadOnly = False
