@@ -319,7 +319,7 @@ Partial Public Class editor
 
                     If findBodyText > 0 Then
                         Do Until tempStore.Substring(findBodyText + 6, 1) = "}"
-                            HeadingArray(index) = HeadingArray(index) & tempStore.Substring(findBodyText + 7, 1)
+                            HeadingArray(index) = HeadingArray(index) & tempStore.Substring(findBodyText + 6, 1)
                             findBodyText = findBodyText + 1
                         Loop
                     Else
