@@ -31,10 +31,10 @@ Partial Public Class editortv
         ' The box stays disabled during the walk so the user cannot move the selection it relies
         ' on.
         txtstory.Enabled = False
-        txtstory.SelectionStart = 0
-        ' The caret was just set to 0, so the walk finishes with the caret at the start of the
-        ' story.
         Dim currpos As Long = txtstory.SelectionStart
+        txtstory.SelectionStart = 0
+        ' currpos is read before the caret is set to 0, so the walk finishes with the caret where
+        ' it was before the check.
         ' The ignore list is reset on every run to one empty entry (slot 0), which Ignore All
         ' adds after.
         ignorearr = New String() {""}
@@ -94,9 +94,15 @@ Partial Public Class editortv
                 Else
                     SpacePos = InStr(ChrPos + 1, txtstory.Text, " ")
                 End If
+                If InStr(ChrPos + 1, txtstory.Text, vbLf) > 0 And (SpacePos <= ChrPos Or InStr(ChrPos + 1, txtstory.Text, vbLf) < SpacePos) Then SpacePos = InStr(ChrPos + 1, txtstory.Text, vbLf)
             End If
 
-            ' No boundary is left, so the caret moves ahead by 2 until TREnd reaches endpoint.
+            If SpacePos <= 0 And InStr(ChrPos + 1, txtstory.Text, vbLf) = 0 Then
+                ChrPos = txtstory.SelectionStart
+                SpacePos = txtstory.TextLength + 1
+            End If
+            ' When no boundary follows the caret but a line break still does, the caret moves
+            ' ahead by 2. Otherwise the last word runs to the end of the text.
             If SpacePos <= 0 Then
                 TREnd = txtstory.SelectionStart + 2
                 txtstory.SelectionStart = TREnd
@@ -155,11 +161,12 @@ Partial Public Class editortv
 
                             If dchange = True Then
                                 Dim replaceStart As Integer = txtstory.SelectionStart
-                                txtstory.SelectedText = "" & dchange1 & ""
-                                ' The replacement is selected where it was inserted, so the walk
+                                txtstory.SelectedText = Replace(letter, word, dchange1, 1, 1)
+                                ' Only the word inside the token is replaced, so its punctuation is
+                                ' kept. The token is selected where it was inserted, so the walk
                                 ' resumes after the word just replaced.
                                 txtstory.SelectionStart = replaceStart
-                                txtstory.SelectionLength = dchange1.Length
+                                txtstory.SelectionLength = letter.Length - word.Length + dchange1.Length
                             End If
                         End If
                         'code end for checking the word is valid or not
@@ -404,9 +411,9 @@ ExitSub:
             fl3.Open(FileMode.Open, FileAccess.Read, FileShare.ReadWrite).Close()
             Dim sr As StreamReader
             sr = fl3.OpenText
-            ' Any path containing ".sty", even in a folder name, is parsed as a story file. Other
-            ' files load as plain text.
-            If InStr(1, filepath, ".sty") Then
+            ' Any path containing ".sty" in any case, even in a folder name, is parsed as a story
+            ' file. Other files load as plain text.
+            If InStr(1, LCase(filepath), ".sty") Then
                 OpenSTYFile(sr.ReadToEnd, "", "", "", Empcode, "", "Center", Empcode, "", "", "", "", 0, 0)
             Else
                 txtstory.Text = sr.ReadToEnd
