@@ -240,8 +240,8 @@ Partial Public Class editortv
             End While
             ' Despite its name, this holds the headline count plus one, and the arrays are sized
             ' to it. "\Headlines{2}" gives 3, four slots (0 to 3) and a search for %Headline1 to
-            ' %Headline3. Ha(2) is read further down, so a count of 0 leaves only slots 0 and 1
-            ' and that read throws into the Catch.
+            ' %Headline3. Ha(2) is read further down only when it exists, so a count of 0, which
+            ' leaves only slots 0 and 1, skips the subheading.
             Dim DateOfArrival As String
             DateOfArrival = Val(totalNumberofHeads)
             DateOfArrival += 1
@@ -276,14 +276,14 @@ Partial Public Class editortv
                             Headlines = Headlines + 1
                         End While
 
-                        HCtemplate(x) = headline1
+                        HCtemplate(x) = Val(headline1)
                     Else
                         HCtemplate(x) = 0
                     End If
                     Headlines = InStr(1, HdStrTemp, "\lines", vbTextCompare)
                     If Headlines > 0 Then
                         While Not (HdStrTemp.Substring(Headlines + 6, 1) = "}")
-                            HCline1(x) = HCline1(x) & HdStrTemp.Substring(Headlines + 7, 1)
+                            HCline1(x) = HCline1(x) & HdStrTemp.Substring(Headlines + 6, 1)
                             Headlines = Headlines + 1
                         End While
                     Else
@@ -356,14 +356,14 @@ Partial Public Class editortv
 
 
             ' Body text runs from "%Bodytext" to the end of the story. Without "}EndOfMatter", the
-            ' end falls back to a position taken from the whole story's length.
+            ' end falls back to ten characters before the end of that body text.
             Headlines = InStr(1, Story1, "%Bodytext", vbTextCompare)
             If Headlines > 0 Then
                 HdStr = Story1.Substring(Headlines - 1, Len(Story1) - Headlines + 1)
                 Headlines = InStr(1, HdStr, "\Matter{", vbTextCompare)
-                HeadlineEndPos = InStr(Headlines, HdStr, "}EndOfMatter", vbTextCompare)
+                HeadlineEndPos = InStr(Headlines + 1, HdStr, "}EndOfMatter", vbTextCompare)
                 If HeadlineEndPos = 0 Then
-                    HeadlineEndPos = Len(Story1) - 10
+                    HeadlineEndPos = Len(HdStr) - 10
                 End If
                 If Headlines > 0 Then
                     Headlines = Headlines + 8
@@ -425,7 +425,7 @@ Partial Public Class editortv
             ' index into it. Assigning Text again afterwards would discard the formatting.
             txtstory.Text = STR
             txttopheading.Text = TitleAlign
-            If Not (String.IsNullOrEmpty(Ha(2))) Then
+            If UBound(Ha) >= 2 AndAlso Not (String.IsNullOrEmpty(Ha(2))) Then
                 If Not Ha(2).ToString.Trim = "" Then
 
                     ' Searching from position 3 skips the "Matter" that the leading "\Matter{"
