@@ -76,10 +76,9 @@ Partial Public Class editortv
             os = False
             c1 = False
 
-            ' Caret and zoom are saved here and restored after the scan. CInt rounds a fractional
-            ' zoom, so 1.25 comes back as 1.
+            ' Caret and zoom are saved here and restored after the scan.
             Dim firstSelectionStart As Integer = txtstory.SelectionStart
-            Dim ZoomFactor As Integer = CInt(txtstory.ZoomFactor)
+            Dim ZoomFactor As Single = txtstory.ZoomFactor
 
 
             Dim count As Integer
@@ -125,6 +124,7 @@ sss:
             ' over every character.
             txtstory.Enabled = False
             txtstory.HideSelection = True
+            ri = False
             txtstory.SelectionStart = 0
             txtstory.SelectionLength = Len(txtstory.Text)
             If Not IsDBNull(txtstory.SelectionCharOffset) Then
@@ -323,25 +323,26 @@ a1:
 
 ab1:
 
-            ' A closing marker is appended whenever that style occurred anywhere in the story, not
-            ' only when a run is still open at the end.
-            If ob = True Then
+            ' A bold, italic or Roman run still open after the last character is closed here, and
+            ' its position pair ends at the text length.
+            If bo = True Then
                 RichMatterWithBoldTags = RichMatterWithBoldTags & "\B"
-                BoldPosString = BoldPosString
+                BoldPosString = BoldPosString & pos_bold & "," & Len(txtstory.Text) & ":"
             End If
 
-            If oi = True Then
+            If ri = True Then
                 RichMatterWithBoldTags = RichMatterWithBoldTags & "\I"
-                italicPosString = italicPosString
+                italicPosString = italicPosString & pos_ifbold & "," & Len(txtstory.Text) & ":"
             End If
 
-            If os = True Then
+            If IsVerdana = True Then
                 RichMatterWithBoldTags = RichMatterWithBoldTags & "\S"
-                RomePosString = RomePosString
+                RomePosString = RomePosString & pos_rome_start & "," & Len(txtstory.Text) & ":"
             End If
 
 
             txtstory.SelectionStart = firstSelectionStart
+            txtstory.SelectionLength = 0
             txtstory.ZoomFactor = ZoomFactor
 
             txtstory.HideSelection = False
