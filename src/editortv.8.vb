@@ -301,6 +301,9 @@ Partial Public Class editortv
                 mntscriptmnu.Tag = ctrlname & "~" & actctrlname
                 mntscriptmnu.Text = "Remove " & actctrlname
                 cms.Items.Add(mntscriptmnu)
+                If CType(sender, Label).ContextMenuStrip IsNot Nothing Then
+                    CType(sender, Label).ContextMenuStrip.Dispose()
+                End If
                 CType(sender, Label).ContextMenuStrip = cms
                 AddHandler mntscriptmnu.Click, AddressOf removets_click
             End If
@@ -389,8 +392,12 @@ Partial Public Class editortv
             End If
             ' Removal comes after repositioning because the loops above read the controls being
             ' removed. RemoveByKey matches on Name.
+            Dim lblgone As Control = SplitContainer2.Panel1.Controls(strname)
+            Dim tbgone As Control = SplitContainer2.Panel2.Controls(topheading)
             SplitContainer2.Panel1.Controls.RemoveByKey(strname)
             SplitContainer2.Panel2.Controls.RemoveByKey(topheading)
+            If lblgone IsNot Nothing Then lblgone.Dispose()
+            If tbgone IsNot Nothing Then tbgone.Dispose()
         Catch ex As Exception
             MsgBox("editor_removets_click :" & ex.Message)
             createLogFile("editor_removets_click :" & ex.Message)
