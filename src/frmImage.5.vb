@@ -184,8 +184,8 @@ Partial Public Class frmImage
             Dim fdatetime As String
             Dim Tdatetime As String
             Dim SqlString() As String
-            fdatetime = DTPpicturefromdate.Value.ToString("yyyy/MM/dd") + definetime
-            Tdatetime = DTPpicturetodate.Value.ToString("yyyy/MM/dd") + definetime
+            fdatetime = DTPpicturefromdate.Value.ToString("yyyy/MM/dd", System.Globalization.CultureInfo.InvariantCulture) + definetime
+            Tdatetime = DTPpicturetodate.Value.ToString("yyyy/MM/dd", System.Globalization.CultureInfo.InvariantCulture) + definetime
             Dim Sql As String
             Sql = ""
 
