@@ -208,24 +208,23 @@ Partial Public Class frmImage
             End If
             If DataGridViewPicture.RowCount > 0 Then
                 ' Both bounds are text dates in yyyy/MM/dd form with definetime appended. The
-                ' query compares them with strict > and <, so a photodate equal to either bound is
-                ' not matched.
-                datefrom = DTPpicturefromdate.Value.ToString("yyyy/MM/dd") + definetime
-                enddate = DTPpicturetodate.Value.ToString("yyyy/MM/dd") + definetime
+                ' query compares them with inclusive >= and <=, like the grid query.
+                datefrom = DTPpicturefromdate.Value.ToString("yyyy/MM/dd", System.Globalization.CultureInfo.InvariantCulture) + definetime
+                enddate = DTPpicturetodate.Value.ToString("yyyy/MM/dd", System.Globalization.CultureInfo.InvariantCulture) + definetime
                 Dim photodate As DateTime
                 If DataGridViewPicture.RowCount > 0 Then
                     If db_name = "sql" Then
 
-                        If (cmdcenter.Text = "Agency") Then
+                        If (LCase(cmdcenter.Text) = "agency") Then
                             ' Single quotes in the file path are doubled so the name stays inside
                             ' its SQL string literal.
-                            query = "Select dbo.getphotohead(filepath,'" & datefrom & "','" & enddate & "','" & usercentercode & "') as Status,deskcode,photodate,ISNULL(CAPTION,'') as CAPTION from photoinfo_agency where filepath='" & Replace(filename, "'", "''") & "'and photodate>'" & datefrom & "' and photodate<'" & enddate & "'"
+                            query = "Select dbo.getphotohead(filepath,'" & datefrom & "','" & enddate & "','" & usercentercode & "') as Status,deskcode,photodate,ISNULL(CAPTION,'') as CAPTION from photoinfo_agency where filepath='" & Replace(filename, "'", "''") & "'and photodate>='" & datefrom & "' and photodate<='" & enddate & "'"
                         Else
 
-                            query = "Select dbo.getphotohead(filepath,'" & datefrom & "','" & enddate & "','" & usercentercode & "') as Status,deskcode,photodate,ISNULL(CAPTION,'') as CAPTION from photoinfo where filepath='" & Replace(filename, "'", "''") & "'and photodate>'" & datefrom & "' and photodate<'" & enddate & "'"
+                            query = "Select dbo.getphotohead(filepath,'" & datefrom & "','" & enddate & "','" & usercentercode & "') as Status,deskcode,photodate,ISNULL(CAPTION,'') as CAPTION from photoinfo where filepath='" & Replace(filename, "'", "''") & "'and photodate>='" & datefrom & "' and photodate<='" & enddate & "'"
                         End If
                     Else
-                        query = "Select getphotohead(filepath,'" & datefrom & "','" & enddate & "','" & usercentercode & "') as Status,deskcode,photodate,ISNULL(CAPTION,'') as CAPTION from photoinfo where filepath='" & Replace(filename, "'", "''") & "'and photodate>'" & datefrom & "' and photodate<'" & enddate & "'"
+                        query = "Select getphotohead(filepath,'" & datefrom & "','" & enddate & "','" & usercentercode & "') as Status,deskcode,photodate,ISNULL(CAPTION,'') as CAPTION from photoinfo where filepath='" & Replace(filename, "'", "''") & "'and photodate>='" & datefrom & "' and photodate<='" & enddate & "'"
                     End If
                     query = convertquery.changequery(query)
                     ds = conn.getqueryresult(query)
@@ -241,7 +240,7 @@ Partial Public Class frmImage
                     ' checkbox keeps its old value. The Agency list skips this check. When the
                     ' lookup found no row, templateid is still 0, so the tick is refused unless
                     ' the desk code is 0.
-                    If (templateid <> CDbl(userdeskcode)) And (Not (cmdcenter.Text = "Agency")) Then
+                    If (templateid <> CDbl(userdeskcode)) And (Not (LCase(cmdcenter.Text) = "agency")) Then
                         MsgBox("This picture does not belong to your desk. Switch the desk to transfer this picture", MsgBoxStyle.Information, "Galvevo")
                         Exit Sub
                     End If
