@@ -11,8 +11,8 @@ Partial Public Class frmImage
     Private Sub DataGridViewPicture_CellStateChanged(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellStateChangedEventArgs) Handles DataGridViewPicture.CellStateChanged
         Dim position As String
         Dim ds As New DataSet
-        position = DTPpicturefromdate.Value.ToString("yyyy/MM/dd") + definetime
-        Dim position_to As String = DTPpicturetodate.Value.ToString("yyyy/MM/dd") + definetime
+        position = DTPpicturefromdate.Value.ToString("yyyy/MM/dd", System.Globalization.CultureInfo.InvariantCulture) + definetime
+        Dim position_to As String = DTPpicturetodate.Value.ToString("yyyy/MM/dd", System.Globalization.CultureInfo.InvariantCulture) + definetime
         Try
             Dim row_id As String = getfunction.getgridrowid(Me.DataGridViewPicture)
             If row_id Is Nothing Then
@@ -254,8 +254,8 @@ Partial Public Class frmImage
         Dim fromdte, ifto As String
         Dim ds As New DataSet
 
-        datefrom = DTPpicturefromdate.Value.ToString("yyyy/MM/dd") + definetime
-        enddate = DTPpicturetodate.Value.ToString("yyyy/MM/dd") + definetime
+        datefrom = DTPpicturefromdate.Value.ToString("yyyy/MM/dd", System.Globalization.CultureInfo.InvariantCulture) + definetime
+        enddate = DTPpicturetodate.Value.ToString("yyyy/MM/dd", System.Globalization.CultureInfo.InvariantCulture) + definetime
 
         Try
             path = pbxPreview.Tag
