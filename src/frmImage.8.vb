@@ -19,8 +19,8 @@ Partial Public Class frmImage
                     ' even when several cells are selected.
                     rowIndex = cell.RowIndex
                 Next
-                datefrom = DTPpicturefromdate.Value.ToString("yyyy/MM/dd") + definetime
-                enddate = DTPpicturetodate.Value.ToString("yyyy/MM/dd") + definetime
+                datefrom = DTPpicturefromdate.Value.ToString("yyyy/MM/dd", System.Globalization.CultureInfo.InvariantCulture) + definetime
+                enddate = DTPpicturetodate.Value.ToString("yyyy/MM/dd", System.Globalization.CultureInfo.InvariantCulture) + definetime
                 If DataGridViewPicture.RowCount > 0 Then
                     Dim deskcode As String
                     Dim photopath As String
@@ -28,9 +28,9 @@ Partial Public Class frmImage
                     photopath = DataGridViewPicture.Rows(rowIndex).Cells(8).Value
                     Dim SQL As String
                     If db_name = "sql" Then
-                        SQL = "Select dbo.getphotohead(filepath,'" + datefrom + "','" + enddate + "','" + usercentercode + "') as Status,deskcode,photodate,ISNULL(CAPTION,'') as CAPTION from photoinfo where filepath='" + Replace(photopath, "'", "''") + "'and photodate>'" + datefrom + "' and photodate<'" + enddate + "'"
+                        SQL = "Select dbo.getphotohead(filepath,'" + datefrom + "','" + enddate + "','" + usercentercode + "') as Status,deskcode,photodate,ISNULL(CAPTION,'') as CAPTION from photoinfo where filepath='" + Replace(photopath, "'", "''") + "'and photodate>='" + datefrom + "' and photodate<='" + enddate + "'"
                     Else
-                        SQL = "Select getphotohead(filepath,'" + datefrom + "','" + enddate + "','" + usercentercode + "') as Status,deskcode,photodate,ISNULL(CAPTION,'') as CAPTION from photoinfo where filepath='" + Replace(photopath, "'", "''") + "'and photodate>'" + datefrom + "' and photodate<'" + enddate + "'"
+                        SQL = "Select getphotohead(filepath,'" + datefrom + "','" + enddate + "','" + usercentercode + "') as Status,deskcode,photodate,ISNULL(CAPTION,'') as CAPTION from photoinfo where filepath='" + Replace(photopath, "'", "''") + "'and photodate>='" + datefrom + "' and photodate<='" + enddate + "'"
                     End If
                     SQL = convertquery.changequery(SQL)
                     dstemp = conn.getqueryresult(SQL)
@@ -219,7 +219,7 @@ Partial Public Class frmImage
                     If status1.ToLower = "assigned" Then
                         ' The day is taken to start at 04:00. A story code linked since then means
                         ' the picture is already used, so pull back is not offered.
-                        sql = "select storycode from storypictures where path='" + Replace(photopath, "'", "''") + "' and currentdate>'" + Date.Today.ToString("yyyy/MM/dd 04:00:00") + "'"
+                        sql = "select storycode from storypictures where path='" + Replace(photopath, "'", "''") + "' and currentdate>'" + Date.Now.AddHours(-4).ToString("yyyy/MM/dd 04:00:00") + "'"
                         sql = convertquery.changequery(sql)
                         ds = conn.getqueryresult(sql)
                         If ds.Tables(0).Rows.Count = 0 OrElse ds.Tables(0).Rows(0).Item("storycode").ToString = "" Then
