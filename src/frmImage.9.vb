@@ -269,9 +269,9 @@ Partial Public Class frmImage
                 ' SQL Server needs the schema prefix to call a scalar function. The other form is
                 ' left to changequery.
                 If db_name = "sql" Then
-                    query = "Select dbo.getphotohead(filepath,'" & Replace(datefrom, "'", "''") & "','" & Replace(enddate, "'", "''") & "','" & Replace(usercentercode, "'", "''") & "') as Status,deskcode,photodate,ISNULL(CAPTION,'') as CAPTION from photoinfo where filepath='" & Replace(selpath, "'", "''") & "'and photodate>'" & Replace(datefrom, "'", "''") & "' and photodate<'" & Replace(enddate, "'", "''") & "'"
+                    query = "Select dbo.getphotohead(filepath,'" & Replace(datefrom, "'", "''") & "','" & Replace(enddate, "'", "''") & "','" & Replace(usercentercode, "'", "''") & "') as Status,deskcode,photodate,ISNULL(CAPTION,'') as CAPTION from photoinfo where filepath='" & Replace(selpath, "'", "''") & "'and photodate>='" & Replace(datefrom, "'", "''") & "' and photodate<='" & Replace(enddate, "'", "''") & "'"
                 Else
-                    query = "Select getphotohead(filepath,'" & Replace(datefrom, "'", "''") & "','" & Replace(enddate, "'", "''") & "','" & Replace(usercentercode, "'", "''") & "') as Status,deskcode,photodate,ISNULL(CAPTION,'') as CAPTION from photoinfo where filepath='" & Replace(selpath, "'", "''") & "'and photodate>'" & Replace(datefrom, "'", "''") & "' and photodate<'" & Replace(enddate, "'", "''") & "'"
+                    query = "Select getphotohead(filepath,'" & Replace(datefrom, "'", "''") & "','" & Replace(enddate, "'", "''") & "','" & Replace(usercentercode, "'", "''") & "') as Status,deskcode,photodate,ISNULL(CAPTION,'') as CAPTION from photoinfo where filepath='" & Replace(selpath, "'", "''") & "'and photodate>='" & Replace(datefrom, "'", "''") & "' and photodate<='" & Replace(enddate, "'", "''") & "'"
                 End If
                 query = CStr(convertquery.changequery(query))
                 ds = conn.getqueryresult(query)
