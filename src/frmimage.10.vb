@@ -162,9 +162,9 @@ Partial Public Class frmImage
 
                     ' The file path is put inside a SQL string literal, so each single quote in it
                     ' is doubled. Only the SQL Server form qualifies the function with dbo.
-                    Sql = "Select dbo.getphotohead(filepath,'" & datefrom & "','" & enddate & "','" & usercentercode & "') as Status,deskcode,photodate,ISNULL(CAPTION,'') as CAPTION from photoinfo where filepath='" & Replace(serverpath, "'", "''") & "'and photodate>'" & datefrom & "' and photodate<'" & enddate & "'"
+                    Sql = "Select dbo.getphotohead(filepath,'" & datefrom & "','" & enddate & "','" & usercentercode & "') as Status,deskcode,photodate,ISNULL(CAPTION,'') as CAPTION from photoinfo where filepath='" & Replace(serverpath, "'", "''") & "'and photodate>='" & datefrom & "' and photodate<='" & enddate & "'"
                 Else
-                    Sql = "Select getphotohead(filepath,'" & datefrom & "','" & enddate & "','" & usercentercode & "') as Status,deskcode,photodate,ISNULL(CAPTION,'') as CAPTION from photoinfo where filepath='" & Replace(serverpath, "'", "''") & "'and photodate>'" & datefrom & "' and photodate<'" & enddate & "'"
+                    Sql = "Select getphotohead(filepath,'" & datefrom & "','" & enddate & "','" & usercentercode & "') as Status,deskcode,photodate,ISNULL(CAPTION,'') as CAPTION from photoinfo where filepath='" & Replace(serverpath, "'", "''") & "'and photodate>='" & datefrom & "' and photodate<='" & enddate & "'"
 
                 End If
                 Sql = convertquery.changequery(Sql)
