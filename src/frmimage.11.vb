@@ -106,9 +106,9 @@ Partial Public Class frmImage
                         ' and getdate(). The source path goes into the last column. If no
                         ' photoinfo_agency row has this filepath, no row is inserted, but the
                         ' files are already copied and the log entry is still written.
-                        ' userdeskcode, usercentercode and publicationcode are placed unquoted, so
-                        ' they must be numeric. Text values get their single quotes doubled.
-                        Dim alnewfilename As String() = {"insert into Photoinfo select 100, '", photopathaddress.Replace("'", "''"), "', CAPTION, FILESIZE, FORMAT, ", userdeskcode, ", SUBJECT, '", Replace(EmployeeName, "'", "''"), "', COMMENTS, getdate(), '", Replace(Empcode, "'", "''"), "', REFERENCEINFO, ISMULTIPLECENTER, 'Center', ", usercentercode, ", KEYWORDS, CONVERTED, CAPTION_WRITER, HEADLINE, SPECIAL_INSTRUCTIONS, CATEGORY, URGENCY, BYLINE, BYLINE_TITLE, CREDIT, OBJECT_NAME, DATE_CREATED, CITY, PROVINCE_STATE, COUNTRY_NAME, COPYRIGHT_NOTICE, IMAGE_URL, SUPPLEMENT_CATEGORY, TOSCANNER, photoopen, col, Scanned, ParentDeskcode, languagecode, place, event, personality, copyright, resolution, ", publicationcode, ", ", usercentercode, ", '", imagenamepath.Replace("'", "''"), "' from photoinfo_agency where filepath='", imagenamepath.Replace("'", "''"), "'"}
+                        ' userdeskcode and usercentercode are placed unquoted, so they must be
+                        ' numeric. Text values get their single quotes doubled.
+                        Dim alnewfilename As String() = {"insert into Photoinfo select 100, '", photopathaddress.Replace("'", "''"), "', CAPTION, FILESIZE, FORMAT, ", userdeskcode, ", SUBJECT, '", Replace(EmployeeName, "'", "''"), "', COMMENTS, getdate(), '", Replace(Empcode, "'", "''"), "', REFERENCEINFO, ISMULTIPLECENTER, 'Center', ", usercentercode, ", KEYWORDS, CONVERTED, CAPTION_WRITER, HEADLINE, SPECIAL_INSTRUCTIONS, CATEGORY, URGENCY, BYLINE, BYLINE_TITLE, CREDIT, OBJECT_NAME, DATE_CREATED, CITY, PROVINCE_STATE, COUNTRY_NAME, COPYRIGHT_NOTICE, IMAGE_URL, SUPPLEMENT_CATEGORY, TOSCANNER, photoopen, col, Scanned, ParentDeskcode, languagecode, place, event, personality, copyright, resolution, '", publicationcode.Replace("'", "''"), "', ", usercentercode, ", '", imagenamepath.Replace("'", "''"), "' from photoinfo_agency where filepath='", imagenamepath.Replace("'", "''"), "'"}
 
                         Dim Sqlstmnewfilename As String
                         Sqlstmnewfilename = String.Concat(alnewfilename)
