@@ -285,7 +285,7 @@ Public Class Frm_Centers_News
                 Else
                     sqltext = "Insert into StoryAssignment(Sno,AssignedBy,AssignedDate,CENTERCODE) values(" & assignment_sno & ",'" & Empcode & "',to_date('" & Format(Now, "dd-MMM-yyyy HH:mm:ss") & "','dd-mon-yyyy hh24:mi:ss')," & usercentercode & ")"
                 End If
-                convertquery.changequery(sqltext)
+                sqltext = convertquery.changequery(sqltext)
                 conn.getqueryresult(sqltext)
                 sqltext = "Insert into StoryAssignmentdetails(Sno,AssignedTo,StoryCode,VersionCode,DueDate,InchargePriority) values (" & assignment_sno & ",'" & Trim(Assign_to) & "','" & Trim(story_number) & "',1,'" & Format(DateAdd("h", 2, Now), dformat) & "','Low')"
                 conn.executenonquery1(sqltext)
@@ -350,7 +350,7 @@ stp:
             End If
 
         Catch ex As Exception
-
+            getfunction.createLogFile("DataGridView1_CellStateChanged :" & ex.Message)
         End Try
 
     End Sub
@@ -371,6 +371,9 @@ stp:
     Private Sub DataGridView1_CellMouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles DataGridView1.CellMouseClick
         Dim r As Integer
         Dim cur_Status As String = ""
+        If DataGridView1.CurrentRow Is Nothing Then
+            Exit Sub
+        End If
         r = DataGridView1.CurrentRow.Index
         cur_Status = getfunction.getgridval(DataGridView1, "status", r)
         If cur_Status = "Approved" Then
