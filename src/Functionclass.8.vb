@@ -129,11 +129,11 @@ Partial Public Class functionclass
             check = ""
             If Trim(no_of_story) = "" Then
 
-                check = "Insert into StoryInfo(StoryCode,Heading,Comments,Keywords,Source,Referenceinfo,status,Version,Multiplecenters,Published,Author,Owner,FilePath,DateIntended,Priority,SourceCode,storyDate,Story,LanguageCode,Assigned,DeskCode,DeskPriority,StyFile,slug,pickedby,cols,publicationcode,centercode) values ('" & newstorycode & "','" _
+                check = "Insert into StoryInfo(StoryCode,Heading,Comments,Keywords,Source,Referenceinfo,status,Version,Multiplecenters,Published,Author,Owner,FilePath,DateIntended,Priority,SourceCode,storyDate,Story,LanguageCode,Assigned,DeskCode,DeskPriority,StyFile,slug,pickedby,cols,publicationcode,centercode) values ('" & newstorycode & "',N'" _
                  & Replace(heading, "'", "''") & "', ' ','" & Referenceinfo & "','" & source & "','" & category _
                  & "','" & status & "','" & newversion1 & "','" & oldseriescode & "',' ','" & Replace(ReporterName, "'", "''") _
                  & "','" & os & "','" & Replace(UCase(reporter), "'", "''") & "','" & storyentrydate & "','" _
-                 & prty & "','" & sourcecode1 & "','" & Format(Now, dformat) & "' ,'" & story & "'," & languagecode & ",'Y','" & To_deskcode & " ','" & slug & "','','" & Replace(heading, "'", "''") & "','" & Empcode & "','" & Replace(cols, "'", "''") & "','" & publicationcode & "','" & usercentercode & "')"
+                 & prty & "','" & sourcecode1 & "','" & Format(Now, dformat) & "' ,'" & story.Replace("'", "''") & "'," & languagecode & ",'Y','" & To_deskcode & " ','" & slug & "','',N'" & Replace(heading, "'", "''") & "','" & Empcode & "','" & Replace(cols, "'", "''") & "','" & publicationcode & "','" & usercentercode & "')"
 
             Else
                 check = "Insert into StoryInfo(StoryCode,Heading,Comments,Keywords,Source,Referenceinfo,status,Version,Multiplecenters,Published,Author,Owner,FilePath,DateIntended,Priority,SourceCode,storyDate,Story,LanguageCode,Assigned,DeskCode,DeskPriority,StyFile,slug,no_of_story,pickedby,cols,publicationcode,centercode) values ('" & newstorycode & "',N'" _
