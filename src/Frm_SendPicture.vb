@@ -124,7 +124,7 @@ Public Class Frm_SendPicture
             qur = "Insert into Photoinfo (Photocode,filepath,CAPTION,FILESIZE,Deskcode,PHOTOGRAPHER,EMPLOYEECODE,Source,SourceCode,CONVERTED,CAPTION_WRITER,BYLINE,BYLINE_TITLE,CITY,COUNTRY_NAME,PUBLICATION,centercode,languagecode)"
             qur = qur & "values(" & 100 & ",'" & Replace(Replace(Remove_ServerName(fn.ToUpper), "'", "''"), "\PICTURES\LARGE", "\CENTERSTORIES") & "','" & cap & "',null,'" & SqlText(desk) & "','" & SqlText(EmployeeName) & "','" & SqlText(Empcode) & ""
             qur = qur & "','Center','" & SqlText(usercentercode) & "','0','','','','',''," & _
-                "" & publicationcode & ",'" & SqlText(Cid) & "','" & SqlText(pic_lan_trans) & "')"
+                "'" & SqlText(publicationcode) & "','" & SqlText(Cid) & "','" & SqlText(pic_lan_trans) & "')"
 
             ' The copy is made before any insert. If the photo record insert fails, the copy is
             ' removed so a later resend to this center can run again.
