@@ -113,7 +113,7 @@ Partial Public Class frmpagemanager
         Dim i As Integer
         On Error Resume Next
         desc = ""
-        sqlstring = "select centercode from centers where lower(description)='" & LCase(Cmb_center.Text) & "'"
+        sqlstring = "select centercode from centers where lower(description)='" & Replace(LCase(Cmb_center.Text), "'", "''") & "'"
         ds = conn.getqueryresult(sqlstring)
         If ds.Tables(0).Rows.Count > 0 Then
             centercode = ds.Tables(0).Rows(0).Item(0)
@@ -168,8 +168,8 @@ Partial Public Class frmpagemanager
 
         '*******************To find Machine no and page no.and designer name for a particular edition and page*****************************************
 
-        pagereleasetime = CDate(dtfrom.Value) & " 04:00:00"
-        nextdaypagereleasetime = CDate(dtfrom.Value.AddDays(1)) & " 04:00:00"
+        pagereleasetime = CDate(dtfrom.Value.AddDays(-1)) & " 04:00:00"
+        nextdaypagereleasetime = CDate(dtfrom.Value) & " 04:00:00"
 
         prv_ds = New DataSet
 
@@ -321,9 +321,9 @@ Partial Public Class frmpagemanager
                 prvquery = ""
                 prv_ds = New DataSet
                 If db_name = "sql" Then
-                    prvquery = "Select editioncode,pageno,previewdate,previewimagepath,(select top 1 count(*) from tbl_pageout  where pagedate>='" & Convert.ToDateTime(releasetimes).ToString(dformat) & "' and pagedate<='" & Convert.ToDateTime(nextdatereleasetimes).ToString(dformat) & "' and editioncode=(select editioncode from editions where description='" & Trim(cmbeditions.Text) & "') and pageno= " & pageno & ") as rel from pagepreview where editioncode=(select editioncode from editions where description='" & Trim(cmbeditions.Text) & "' and centercode='" & centercode & "') and pageno= " & pageno & " and previewdate>='" & Convert.ToDateTime(releasetimes).ToString(dformat1) & "' and previewdate<'" & Convert.ToDateTime(nextdatereleasetimes).ToString(dformat1) & "'"
+                    prvquery = "Select editioncode,pageno,previewdate,previewimagepath,(select top 1 count(*) from tbl_pageout  where pagedate>='" & Convert.ToDateTime(releasetimes).ToString(dformat) & "' and pagedate<='" & Convert.ToDateTime(nextdatereleasetimes).ToString(dformat) & "' and editioncode=(select editioncode from editions where description='" & Replace(Trim(cmbeditions.Text), "'", "''") & "') and pageno= " & pageno & ") as rel from pagepreview where editioncode=(select editioncode from editions where description='" & Replace(Trim(cmbeditions.Text), "'", "''") & "' and centercode='" & centercode & "') and pageno= " & pageno & " and previewdate>='" & Convert.ToDateTime(releasetimes).ToString(dformat1) & "' and previewdate<'" & Convert.ToDateTime(nextdatereleasetimes).ToString(dformat1) & "'"
                 Else
-                    prvquery = "Select editioncode,pageno,previewdate,previewimagepath,(select count(*) from tbl_pageout  where pagedate>='" & Format(dtfrom.Value.AddDays(-1) & " 04:00:00", dformat) & "' and pagedate<='" & Format(dtfrom.Value & " 04:00:00", dformat) & "' and editioncode=(select editioncode from editions where description='" & Trim(cmbeditions.Text) & "') and pageno= " & pageno & " limit 1) as rel from pagepreview where editioncode=(select editioncode from editions where description='" & Trim(cmbeditions.Text) & "' and centercode='" & centercode & "') and pageno= " & pageno & "   and previewdate>='" & Format(dtfrom.Value.AddDays(-1), dformat1) & "' and previewdate<'" & Format(dtfrom.Value, dformat1) & "' limit 1"
+                    prvquery = "Select editioncode,pageno,previewdate,previewimagepath,(select count(*) from tbl_pageout  where pagedate>='" & Format(dtfrom.Value.AddDays(-1) & " 04:00:00", dformat) & "' and pagedate<='" & Format(dtfrom.Value & " 04:00:00", dformat) & "' and editioncode=(select editioncode from editions where description='" & Replace(Trim(cmbeditions.Text), "'", "''") & "') and pageno= " & pageno & " limit 1) as rel from pagepreview where editioncode=(select editioncode from editions where description='" & Replace(Trim(cmbeditions.Text), "'", "''") & "' and centercode='" & centercode & "') and pageno= " & pageno & "   and previewdate>='" & Format(dtfrom.Value.AddDays(-1), dformat1) & "' and previewdate<'" & Format(dtfrom.Value, dformat1) & "' limit 1"
                 End If
                 prv_ds = conn.getqueryresult(prvquery)
                 If prv_ds.Tables(0).Rows.Count > 0 Then
