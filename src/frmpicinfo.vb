@@ -812,15 +812,15 @@ a:
 
     ''' <summary>
     ''' Inserts one row per selected file from the caption, filesize, photog, capwri, pcity and
-    ''' pcountry arrays, indexed like filenm. Files already recorded after 04:00 today with
-    ''' sourcecode 1 are skipped.
+    ''' pcountry arrays, indexed like filenm. Files already recorded after 04:00 today (04:00 of
+    ''' yesterday in the early hours) with sourcecode 1 are skipped.
     ''' </summary>
     Private Sub btnsaveall_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnsaveall.Click
         Try
             For i = 0 To UBound(filenm)
 
                 filename = IO.Path.GetFileName(filenm(i))
-                sql = "select * from photoinfo where filepath = '" & Main_Path & "\" & foldername & "\" & Replace(filename, "'", "''") & "' and photodate>'" & Date.Today.ToString("yyyy-MM-dd 04:00:00") & "'  and sourcecode='1'"
+                sql = "select * from photoinfo where filepath = '" & Main_Path & "\" & foldername & "\" & Replace(filename, "'", "''") & "' and photodate>'" & If(Hour(Now) > 4, Date.Today, Date.Today.AddDays(-1)).ToString("yyyy-MM-dd 04:00:00") & "'  and sourcecode='1'"
                 sql = convertquery.changequery(sql)
                 Dss1 = conn.getqueryresult(sql)
                 If Dss1.Tables(0).Rows.Count > 0 Then
