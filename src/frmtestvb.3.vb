@@ -485,7 +485,7 @@ sdf1:
 ddf1:
             ' Same walk for the "Comments" item. The comment box is placed bold, and
             ' CommentBoxDrawn records that it exists.
-            If InStr(1, VB6GetItemString(Combo1.Text), "Comments", CompareMethod.Text) = 0 And Combo1.SelectedIndex < Combo1.Items.Count Then GoTo sdf1
+            If InStr(1, VB6GetItemString(Combo1.Text), "Comments", CompareMethod.Text) = 0 And m < Combo1.Items.Count Then GoTo sdf1
             Combo1.SelectedIndex = m
             PlaceHeadingBox(tempallstring, "Bold", "left", 14, 1, 1)
 
