@@ -35,7 +35,7 @@ Partial Friend Class frmtestvb
         ' A zero (not found) position is taken as one past the other match, so a missing
         ' character does not win; the result is the first of ", ' and %.
         If InStr(1, text1.Text, "'") < IIf(quotestart = 0, InStr(1, text1.Text, "'") + 1, quotestart) And InStr(1, text1.Text, "'") <> 0 Then quotestart = InStr(1, text1.Text, "'")
-        If InStr(1, text1.Text, "%") < Replace(quotestart, 0, InStr(1, text1.Text, "%") + 1) And InStr(1, text1.Text, "%") Then quotestart = InStr(1, text1.Text, "%")
+        If InStr(1, text1.Text, "%") < IIf(quotestart = 0, InStr(1, text1.Text, "%") + 1, quotestart) And InStr(1, text1.Text, "%") Then quotestart = InStr(1, text1.Text, "%")
         While quotestart > 0
             Me.text1.SelectionStart = quotestart - 1
             Me.text1.SelectionLength = 1
@@ -48,11 +48,11 @@ Partial Friend Class frmtestvb
             End If
             ' Each search starts one past the current match, so the loop only moves forward; zero
             ' ends it.
-            If InStr(quotestart + 1, text1.Text, """") < Replace(InStr(quotestart + 1, text1.Text, "'"), 0, InStr(quotestart + 1, text1.Text, """") + 1) And InStr(quotestart + 1, text1.Text, """") < Replace(InStr(quotestart + 1, text1.Text, "%"), 0, InStr(quotestart + 1, text1.Text, """") + 1) And InStr(quotestart + 1, text1.Text, """") <> 0 Then
+            If InStr(quotestart + 1, text1.Text, """") < IIf(InStr(quotestart + 1, text1.Text, "'") = 0, InStr(quotestart + 1, text1.Text, """") + 1, InStr(quotestart + 1, text1.Text, "'")) And InStr(quotestart + 1, text1.Text, """") < IIf(InStr(quotestart + 1, text1.Text, "%") = 0, InStr(quotestart + 1, text1.Text, """") + 1, InStr(quotestart + 1, text1.Text, "%")) And InStr(quotestart + 1, text1.Text, """") <> 0 Then
                 quotestart = InStr(quotestart + 1, text1.Text, """")
-            ElseIf InStr(quotestart + 1, text1.Text, "'") < Replace(InStr(quotestart + 1, text1.Text, """"), 0, InStr(quotestart + 1, text1.Text, "'") + 1) And InStr(quotestart + 1, text1.Text, "'") < Replace(InStr(quotestart + 1, text1.Text, "%"), 0, InStr(quotestart + 1, text1.Text, "'") + 1) And InStr(quotestart + 1, text1.Text, "'") <> 0 Then
+            ElseIf InStr(quotestart + 1, text1.Text, "'") < IIf(InStr(quotestart + 1, text1.Text, """") = 0, InStr(quotestart + 1, text1.Text, "'") + 1, InStr(quotestart + 1, text1.Text, """")) And InStr(quotestart + 1, text1.Text, "'") < IIf(InStr(quotestart + 1, text1.Text, "%") = 0, InStr(quotestart + 1, text1.Text, "'") + 1, InStr(quotestart + 1, text1.Text, "%")) And InStr(quotestart + 1, text1.Text, "'") <> 0 Then
                 quotestart = InStr(quotestart + 1, text1.Text, "'")
-            ElseIf InStr(quotestart + 1, text1.Text, "%") < Replace(InStr(quotestart + 1, text1.Text, """"), 0, InStr(quotestart + 1, text1.Text, "%") + 1) And InStr(quotestart + 1, text1.Text, "%") < Replace(InStr(quotestart + 1, text1.Text, "'"), 0, InStr(quotestart + 1, text1.Text, "%") + 1) And InStr(quotestart + 1, text1.Text, "%") <> 0 Then
+            ElseIf InStr(quotestart + 1, text1.Text, "%") < IIf(InStr(quotestart + 1, text1.Text, """") = 0, InStr(quotestart + 1, text1.Text, "%") + 1, InStr(quotestart + 1, text1.Text, """")) And InStr(quotestart + 1, text1.Text, "%") < IIf(InStr(quotestart + 1, text1.Text, "'") = 0, InStr(quotestart + 1, text1.Text, "%") + 1, InStr(quotestart + 1, text1.Text, "'")) And InStr(quotestart + 1, text1.Text, "%") <> 0 Then
                 quotestart = InStr(quotestart + 1, text1.Text, "%")
             Else
                 quotestart = 0
