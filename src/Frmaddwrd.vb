@@ -125,6 +125,7 @@ Public Class Frmaddwrd
     ''' loads every word. In both cases the first row goes into the text boxes.
     ''' </summary>
     Private Sub btnsrch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnsrch.Click
+        d = 0
         If txtwrd.Text <> "" Then
             ' This is a prefix match: typing क returns every word that begins with क. The text is
             ' trimmed here but not in Save.
@@ -132,15 +133,14 @@ Public Class Frmaddwrd
             dic.Clear()
             dic = conn.getqueryresult(sql)
             If (dic.Tables(0).Rows.Count > 0) Then
-                ' d is not reset here, so Previous and Next move from whatever position d already
-                ' holds. Only Cancel and Delete set it to 0.
                 txtcode.Text = dic.Tables(0).Rows(0).Item("wordid").ToString
                 txtwrd.Text = dic.Tables(0).Rows(0).Item("word").ToString
                 btnpre.Enabled = True
                 btnnxt.Enabled = True
             Else
                 ' dic has already been replaced by the empty result, so Previous and Next, if
-                ' still enabled, find no rows.
+                ' still enabled, find no rows. The previous word's code is cleared.
+                txtcode.Text = ""
                 MsgBox("No such Word exist", MsgBoxStyle.Exclamation, "Dictionary Module")
                 Exit Sub
             End If
@@ -216,8 +216,13 @@ Public Class Frmaddwrd
         ' matched as text.
         Dim sql As String = "delete tbl_word where word='" & txtwrd.Text.Replace("'", "''") & "' and wordid='" & txtcode.Text.Replace("'", "''") & "'"
         dr = conn.getqueryresult(sql)
-        ' This message is shown regardless of how many rows matched. dic is not reloaded, so
-        ' browsing can still show the deleted word until the next Search.
+        ' Drop the deleted word from the loaded results so navigation no longer reaches it.
+        If dic.Tables.Count > 0 Then
+            For Each r As DataRow In dic.Tables(0).Select("word = '" & txtwrd.Text.Replace("'", "''") & "' and Convert(wordid, 'System.String') = '" & txtcode.Text.Replace("'", "''") & "'")
+                dic.Tables(0).Rows.Remove(r)
+            Next
+        End If
+        ' This message is shown regardless of how many rows matched.
         MsgBox("Word Deleted Successfully", MsgBoxStyle.Information, "Dictionary Module")
         txtwrd.Text = ""
         txtcode.Text = ""
