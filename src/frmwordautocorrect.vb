@@ -88,6 +88,7 @@ Public Class frmwordautocorrect
     End Sub
 
     Private Sub btnsrch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnsrch.Click
+        d = 0
         If txtwrd.Text <> "" Then
             Dim query As String = "select word,correctedword from tbl_autocorrect_word where correctedword like '" & txtwrd.Text.Trim.Replace("'", "''") & "%'"
             dic.Clear()
@@ -98,6 +99,7 @@ Public Class frmwordautocorrect
                 btnpre.Enabled = True
                 btnnxt.Enabled = True
             Else
+                txtcode.Text = ""
                 MsgBox("No such Word exist", MsgBoxStyle.Exclamation, "Dictionary Module")
             End If
         Else
@@ -157,6 +159,12 @@ Public Class frmwordautocorrect
         ' Both columns must match, so only the exact pair on screen is removed.
         Dim strs As String = "delete tbl_autocorrect_word where correctedword='" & txtwrd.Text.Replace("'", "''") & "' and word='" & txtcode.Text.Replace("'", "''") & "'"
         Dim dsd As DataSet = conn.getqueryresult(strs)
+        ' Drop the deleted pair from the loaded results so navigation no longer reaches it.
+        If dic.Tables.Count > 0 AndAlso dic.Tables(0).Columns.Contains("correctedword") Then
+            For Each r As DataRow In dic.Tables(0).Select("correctedword = '" & txtwrd.Text.Replace("'", "''") & "' and word = '" & txtcode.Text.Replace("'", "''") & "'")
+                dic.Tables(0).Rows.Remove(r)
+            Next
+        End If
         MsgBox("Word Deleted Successfully", MsgBoxStyle.Information, "Dictionary Module")
 
         txtwrd.Text = ""
