@@ -169,6 +169,8 @@ Public Class DictionaryTests
             f.txtwrd.Text = "budgets"
             f.cmdsearch.PerformClick()
             Assert.Equal("No such Word exist", b.Last)
+            ' The word found before is not shown beside the one not found.
+            Assert.Equal({"", "", "", ""}, {f.txthindi.Text, f.txtgen.Text, f.txtmean.Text, f.txtcom.Text})
         End Using
     End Sub
 
@@ -531,6 +533,14 @@ Public Class DictionaryTests
                 Assert.Equal("तारीखें", f.txtwrd.Text)
                 f.btnsave.PerformClick()
                 Assert.Equal("Word already exist", b.Last)
+                f.Close()
+
+                ' A word on a later line, with no space after it in the story.
+                ed.txtstory.Text = "राज्य आयोग" & vbLf & "नगर" & vbLf & "निगम"
+                ed.txtstory.SelectionStart = ed.txtstory.Text.IndexOf("नगर") + 1
+                ed.AddWordsToolStripMenuItem.PerformClick()
+                f = Galvevo.My.MyProject.Forms.addwords_r_click
+                Assert.Equal("नगर", f.txtwrd.Text)
                 f.Close()
             Finally
                 Module1.savecheck = True

@@ -128,6 +128,7 @@ Public Class EditorTests
     <Fact>
     Public Sub Save_writes_a_TempSave_version_with_the_edited_text()
         Reset("C-1-8801", 1, "N")
+        Module1.conn.getqueryresult("update storyinfo set depth='5' where storycode='C-1-8801'")
         Try
             Dim ed As editor = OpenStory("C-1-8801", "Story Assigner")
             ed.txtstory.AppendText(vbLf & "Students get half fare.")
@@ -136,8 +137,11 @@ Public Class EditorTests
             Assert.Contains("Students get half fare.", Latest("C-1-8801", "story"))
             Assert.Equal("Y", Latest("C-1-8801", "assigned"))
             Assert.Equal(24, Count("select wordcount from wordcount where storycode='C-1-8801'"))
+            ' The story's depth is kept.
+            Assert.Equal("5", Latest("C-1-8801", "depth"))
         Finally
             CloseAll()
+            Module1.conn.getqueryresult("update storyinfo set depth='0' where storycode='C-1-8801'")
             Reset("C-1-8801", 1, "N")
         End Try
     End Sub
@@ -426,6 +430,15 @@ Public Class EditorTests
             Assert.Equal(HorizontalAlignment.Center, ed.txtstory.SelectionAlignment)
             ed.txtstory.Select(0, 3)
             Assert.False(ed.txtstory.SelectionFont.Bold)
+            ' A bold run that reaches the end of the story is bold again when the saved story is
+            ' opened.
+            ed.txtstory.Select(ed.txtstory.TextLength - 6, 6)
+            ed.Bold.PerformClick()
+            ed.cmdsave.PerformClick()
+            CloseAll()
+            ed = OpenStory("C-1-8801", "My Basket")
+            ed.txtstory.Select(ed.txtstory.TextLength - 6, 6)
+            Assert.True(ed.txtstory.SelectionFont IsNot Nothing AndAlso ed.txtstory.SelectionFont.Bold, ed.txtstory.Text)
         Finally
             CloseAll()
             Reset("C-1-8801", 1, "N")

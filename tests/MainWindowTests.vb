@@ -50,6 +50,14 @@ Public Class MainWindowTests
         Throw New Exception(code & " is not listed")
     End Function
 
+    ''' <summary>A copy of a seeded story under a new code, for a job done on two ticked stories.</summary>
+    Private Shared Function CopyStory(ByVal code As String) As String
+        Dim copy As String = "T-" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim cols As String = String.Join(",", Rows("select column_name from information_schema.columns where table_schema=database() and table_name='storyinfo' and column_name<>'storycode'").Rows.Cast(Of DataRow)().Select(Function(r) "`" & r(0).ToString() & "`"))
+        Rows("insert into storyinfo (storycode," & cols & ") select @p1," & cols & " from storyinfo where storycode=@p0", code, copy)
+        Return copy
+    End Function
+
     ''' <summary>Right-clicks a story's heading, as before the grid menu opens.</summary>
     Private Shared Sub RightClick(ByVal f As Deskinchargeform, ByVal code As String)
         Dim row As Integer = RowOf(f, code)
@@ -302,11 +310,15 @@ Public Class MainWindowTests
         Dim f As Deskinchargeform = Open()
         Try
             Assert.Contains("You can't reject this story", Run(f, "TsReject_Click"))
+            ' A second story ticked with it is rejected in the same click.
+            Dim copy As String = CopyStory("C-1-9607")
             SelectTab(f, "For Approval")
             Assert.Equal("For_App", Module1.cavarcode)
             f.DataGridViewStory.Rows(RowOf(f, "C-1-9607")).Cells(0).Value = True
+            f.DataGridViewStory.Rows(RowOf(f, copy)).Cells(0).Value = True
             Run(f, "TsReject_Click")
             Assert.Equal("Reject", Latest("C-1-9607", "status"))
+            Assert.Equal("Reject", Latest(copy, "status"))
             Assert.DoesNotContain("Hospital opens new cancer ward", Headings(f))
 
             SelectTab(f, "Rejected Basket")

@@ -308,6 +308,7 @@ Public Class PictureTests
     Public Sub Page_assign_attaches_the_ticked_photo_to_the_chosen_page()
         Using m As New Messages
         Dim photo As String = NewPhoto("Page assign test photo")
+        Rows("insert into quarkcomposingright (cperson, edutitle, edorsupcode, pageno) values ('E001', 'Metro Edition', '2', '5')")
         Dim f As Deskinchargeform = OpenPictureView()
         Try
                 f.PageAssign.PerformClick()
@@ -317,7 +318,10 @@ Public Class PictureTests
                 f.PageAssign.PerformClick()
                 Dim tool As Frm_Pageassign_Tool = Galvevo.My.MyProject.Forms.Frm_Pageassign_Tool
                 Assert.True(tool.Visible)
+                ' Another edition picked first leaves none of its pages listed.
+                tool.Cmb_page_edition.SelectedItem = "Metro Edition"
                 tool.Cmb_page_edition.SelectedItem = "City Edition"
+                Assert.Equal({"1"}, tool.Cmb_page_no.Items.Cast(Of Object)().Select(Function(o) o.ToString()))
                 tool.Cmb_page_no.SelectedIndex = 0
                 tool.Btn_pageassign_ok.PerformClick()
                 Assert.Equal(New List(Of String) From {"Picture Attached Sucessfully"}, m.Texts)
@@ -336,6 +340,7 @@ Public Class PictureTests
             Assert.Equal(New List(Of String) From {"Picture Attached Sucessfully"}, m.Texts)
             Assert.Equal("Page assign test photo", f.txtheading.Text)
         Finally
+            Rows("delete from quarkcomposingright where edutitle='Metro Edition'")
             f.Dispose()
         End Try
         End Using

@@ -266,6 +266,11 @@ Public Class RundownTests
             Assert.Equal("Run order time not available. check Noon News rundown", Answer(Sub() f.btnsave.PerformClick()))
             f.txtstarttime.Text = "12:15:00"
             Assert.Equal("Run order time not available. check Noon News rundown", Answer(Sub() f.btnsave.PerformClick()))
+            ' Wholly inside it (12:05-12:20).
+            f.txtplanDur.Text = "00:15:00"
+            f.txtstarttime.Text = "12:05:00"
+            Assert.Equal("Run order time not available. check Noon News rundown", Answer(Sub() f.btnsave.PerformClick()))
+            f.txtplanDur.Text = "00:30:00"
             ' Back to back is no clash.
             f.txtstarttime.Text = "12:30:00"
             Assert.Null(Answer(Sub() f.btnsave.PerformClick()))
