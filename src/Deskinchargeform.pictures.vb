@@ -1,5 +1,5 @@
 ' The picture part of the main window keeps its own copies of the photo manager's helpers
-' (frmImage.6.vb setpicturemetadata, frmImage.5.vb Create_Query_agency), working on this form's controls.
+' (frmImage.PictureMetadata.vb setpicturemetadata, frmImage.PictureQuery.vb Create_Query_agency), working on this form's controls.
 Partial Public Class Deskinchargeform
     Inherits System.Windows.Forms.Form
 

@@ -1,5 +1,5 @@
 ''' <summary>
-''' What the colours of the story and picture grids mean (Deskinchargeform.3.vb, deskinchargeform.9.vb).
+''' What the colours of the story and picture grids mean (Deskinchargeform.GridFormatting.vb, Deskinchargeform.FillPictures.vb).
 ''' </summary>
 Public Class frmColorlegend
 

@@ -567,7 +567,7 @@ Public Class PictureTests
         Dim a As Attachpicture = Galvevo.My.MyProject.Forms.Attachpicture
         Dim t As attachPictoStory = Nothing
         Try
-            ' As the story editor opens it (editor.13.vb ToolStripButton13): browse enabled.
+            ' As the story editor opens it (editor.HeadingStyles.vb ToolStripButton13): browse enabled.
             a.Cmdremovepic.Enabled = True
             a.Btnbrowse.Enabled = True
             a.Show()

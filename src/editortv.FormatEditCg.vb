@@ -2,9 +2,10 @@ Imports System.IO
 
 ''' <summary>
 ''' Handlers of the TV-script editor whose controls had no code joined: the formatting, edit,
-''' language, print and backup handlers are the ones of the story editor (editor.4.vb, editor.5.vb,
-''' editor.11.vb, editor.13.vb); the CG / video items of the story's context menu mark segments
-''' in the colours BoldSave reads back (CG Red, media Olive).
+''' language, print and backup handlers are the ones of the story editor (editor.EditFormat.vb,
+''' editor.LanguageBackup.vb, editor.PrintSpellMarks.vb, editor.HeadingStyles.vb); the CG / video
+''' items of the story's context menu mark segments in the colours BoldSave reads back (CG Red,
+''' media Olive).
 ''' </summary>
 Partial Public Class editortv
     Inherits System.Windows.Forms.Form
