@@ -269,7 +269,7 @@ INSERT INTO photoinfo (photocode, filepath, caption, filesize, format, deskcode,
 INSERT INTO storypictures (path, storycode, processimagepath, scan, deskcode, caption, col, currentdate, format, no, parentdeskcode, version) VALUES
   (CONCAT(@pics, 'CRICKET_FINAL_01.JPG'), 'C-1-5263', '', '1', '1', 'The city captain lifts the trophy after the final', '2', @t60, 'JPG', 1, '', 1);
 
--- issue 15: dictionary tools (words, autocorrect pairs, referred words per centre, questions)
+-- dictionary tools (words, autocorrect pairs, referred words per centre, questions)
 -- ---------------------------------------------------------------------------
 INSERT INTO tbl_word (wordid, word) VALUES
   ('1', 'राज्य'), ('2', 'आयोग'), ('3', 'नगर'), ('4', 'निगम'), ('5', 'चुनाव'),
@@ -289,7 +289,7 @@ INSERT INTO tbl_ques (empcode, question, comment, q_flag) VALUES
   ('E001', 'Is तिथियाँ preferred to तारीखें in headlines?', NULL, 'N'),
   ('E002', 'What is the Hindi for cyclone?', NULL, 'N');
 
--- issue 12: TV rundowns (frmtvad, frmCreateRundown, frmimportrundown)
+-- TV rundowns (frmtvad, frmCreateRundown, frmimportrundown)
 -- Approved TV copy on the National desk, dated just after midnight: the rundown console lists the
 -- latest version of today's stories when it is above 1 (C-1-7302's heading has a quote).
 INSERT INTO storyinfo (storycode, version, heading, slug, story, status, author, owner, source, sourcecode,
@@ -317,7 +317,7 @@ INSERT INTO slot_master (slot_id, slot_description, slot_duration, slot_starttim
 INSERT INTO runorder_info (program_id, refrence_id, content_format, description, flag, plan_duration, runorder_date, status, video_id) VALUES
   ('1201', 'C-1-7301', 'STORY', 'Flood relief camps opened in low-lying areas', 'N', '', CURDATE() + INTERVAL 7 HOUR, 'New', NULL);
 
--- issue 13: media (story audio/video, media basket, media status)
+-- media (story audio/video, media basket, media status)
 -- The desk in-charge has the Audio/Video basket (Options menu item and the "Media Files" button).
 INSERT INTO permissioncavar (applicable_to, shortname, cavarname, priorty) VALUES
   ('1', 'Aud_Bas', 'Audio/Video', 6);
@@ -336,7 +336,7 @@ INSERT INTO mediainfo (filepath, thumbpath, filesize, fileduration, format, desk
   (CONCAT('GALVEVO\VIDEO\', DATE_FORMAT(@day, '%d%m%y'), '\Media\mayor_speech.mp3'), CONCAT('GALVEVO\VIDEO\', DATE_FORMAT(@day, '%d%m%y'), '\thumb\mayor_speech.jpg'),
    '1048576', ' 00:02:10.00', '.mp3', '1', '', GREATEST(NOW() - INTERVAL 3 MINUTE, CURDATE()), '1', 'Centers', '1', 'New', 'mayor_speech.mp3', 'Audio', ' 64 kb/s', '', 'The mayor on drainage work');
 
--- issue 9: TV script editor (editortv)
+-- TV script editor (editortv)
 -- Language 5 is a TV script: the story grid opens it in the TV editor (Deskinchargeform.showeditor),
 -- and the TV editor saves its versions with it.
 INSERT INTO language (languagecode, description, fontname, fontsize) VALUES ('5', 'TV Script', 'DejaVu Sans', 14);
@@ -377,7 +377,7 @@ INSERT INTO storyassignmentdetails (storycode, assignedto, versioncode, blocked,
 -- A word a script may not carry: saving it is refused.
 INSERT INTO bannedword (word) VALUES ('gruesome');
 
--- issue 7: pictures (photo manager, picture view of the main window, picture library)
+-- pictures (photo manager, picture view of the main window, picture library)
 -- ---------------------------------------------------------------------------
 -- Photos of today on the City desk, one per job that changes a photo's state: sent to the
 -- scanner (MARKET_FIRE), assigned to a page (BRIDGE_OPENING), new caption (SCHOOL_RESULT).
@@ -397,7 +397,7 @@ INSERT INTO photoinfo (photocode, filepath, caption, filesize, format, deskcode,
    '0', '0', '2', '0', '', '1', 'Model school', '', '300', '1', '1');
 INSERT INTO userpermissions (employeecode, permissioncode, criteria) VALUES ('E001', 'Bo', '1~2');
 
--- issue 8: story editor (editor, MDIEDITOR, Submit, spell check, print, Roman view)
+-- story editor (editor, MDIEDITOR, Submit, spell check, print, Roman view)
 -- C-1-8801: English story, New and not yet assigned, so its heading is white in the Story Assigner
 --           (the only colour a double-click there opens); word limit 100 (StoryLenght).
 -- C-1-8802: Hindi version 2 (TempSave, by the desk in-charge, My Basket) of an English version 1,
@@ -431,7 +431,7 @@ INSERT INTO photoinfo_agency (photocode, filepath, caption, filesize, format, de
   (1, CONCAT('GALVEVO\AGENCY\CENTERSTORIES\', DATE_FORMAT(@day, '%d%m%y'), '\PTI_MONSOON_01.JPG'), 'Monsoon clouds over the coast',
    '3000x2000', 'JPG', '1', 'PTI', @t30, 'E001', 'Agency', '1', '1', '0', '0', '1', 'Mumbai', 'India');
 
--- issue 6: story desk of the main window (Deskinchargeform)
+-- story desk of the main window (Deskinchargeform)
 -- Stories the desk tests act on, one per job that changes a story: C-1-9601 is assigned, C-1-9602
 -- deleted, C-1-9603 (already assigned) moved to another date, C-1-9604 given another category.
 INSERT INTO storyinfo (storycode, version, heading, slug, story, status, author, owner, source, sourcecode,
@@ -461,7 +461,7 @@ INSERT INTO savesearch (empcode, application, deskcode, searchrefrence, serchcat
                 '#$centercode$#', '1'), '#$publicationcode$#', '1'), ' and heading like ''%cricket%''')
   FROM master_queries WHERE name = 'Str_Ass' AND applicable_to = '1';
 
--- issue 14: main window's other forms (story tools, sending, chat, preferences)
+-- main window's other forms (story tools, sending, chat, preferences)
 -- C-1-1401: two versions, a log and comments (story log, versions, compare, comments; read only).
 -- C-1-1402: category change, preview; C-1-1403: move to another date; C-1-1404: comment save;
 -- C-1-1405: send to another centre (centre 3 is a printing centre); C-3-1406: a story of centre 3 (pulled).
@@ -513,7 +513,7 @@ INSERT INTO tbl_newslist (heading, start_date, enddate, deskcode, empcode, langc
 INSERT INTO communicationinfo (storycode, version, centerby, centerto, publicationto, updated, deskby, deskto, filepath, heading, languagecode, publicationby, sendby, storydate) VALUES
   ('C-1-1401', 2, '1', '3', '1', 'Y', '1', '', '', '', '1', '1', 'E001', @t60);
 
--- issue 6: story desk of the main window (continued)
+-- story desk of the main window (continued)
 -- C-1-9605 is transferred to the National desk, C-1-9606 (the desk in-charge's own, My Basket)
 -- marked pending, C-1-9607 (submitted) rejected from For Approval, C-1-9608 (rejected) recovered
 -- from the Rejected Basket, C-1-9609 made private and public again.
@@ -561,7 +561,7 @@ INSERT INTO storyinfo (storycode, version, heading, slug, story, status, author,
    'Power supply to the north zone will be cut from 10 am to 2 pm for repairs.',
    'New', 'E002', 'E002', 'Center', '1', 'Low', @t60, @t60, '1', 'N', '1', '', 'Y', 'N', '2', '0', 'City', 'power', '', '1', '1', NULL);
 
--- issue 11: pages (page manager, page preview, full previews, ad plan)
+-- pages (page manager, page preview, full previews, ad plan)
 -- The desk in-charge has the Page Preview basket (Options menu item, opens the page manager;
 -- it also shows the "Page Progress" button). The page manager's date is the day after the news day:
 -- its thumbnails are the previews of the day before (the news day), its full preview (double-click)
@@ -592,7 +592,7 @@ INSERT INTO ad_ppi_info_image_multiple (editionname, pagedate, pageno, version) 
 INSERT INTO ad_edit_comparison (ad_space, editing_space, editioncode, page_date, pageno) VALUES
   ('40', '60', 'CTY', DATE(@day) + INTERVAL 1 DAY, '1');
 
--- issue 6: main window (session 2)
+-- main window (more rows)
 -- C-1-9611 (submitted, For Approval) is pulled back with "Pull Story"; C-1-9612 (deleted) is
 -- recovered with "Recover". The desk in-charge's bureau right ('Ta') lists North Bureau in the tree.
 INSERT INTO storyinfo (storycode, version, heading, slug, story, status, author, owner, source, sourcecode,
@@ -606,7 +606,7 @@ INSERT INTO storyinfo (storycode, version, heading, slug, story, status, author,
    'Delete', 'E002', 'E002', 'Center', '1', 'Low', @t60, @t60, '1', 'N', '1', '', 'N', 'N', '2', '0', 'City', 'fares', '', '1', '1', NULL);
 INSERT INTO userpermissions (employeecode, permissioncode, criteria) VALUES ('E001', 'Ta', '2');
 
--- issue 7: pictures (session 2)
+-- pictures (more rows)
 -- A desk of the South Printing Centre: "Send To Other Center" sends a photo to it. The library
 -- photo is also in photolibrary (the library's update and delete work on that table).
 INSERT INTO desks (deskcode, centercode, publicationcode, deskincharge, description, default_desk) VALUES

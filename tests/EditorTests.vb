@@ -3,7 +3,7 @@ Imports System.Reflection
 Imports System.Drawing
 
 ''' <summary>
-''' The story editor on its own seeded stories (db/seed.sql, issue 8): opened the way the story grid
+''' The story editor on its own seeded stories (db/seed.sql): opened the way the story grid
 ''' opens it (a double-click on the heading), then each job through the handler the user triggers.
 ''' </summary>
 Public Class EditorTests

@@ -1,7 +1,7 @@
 Imports System.Reflection
 
 ''' <summary>
-''' The story desk of the main window (issue 6) on its own seeded stories (db/seed.sql, issue 6):
+''' The story desk of the main window on its own seeded stories (db/seed.sql):
 ''' the window is opened after the login as the program opens it, then each job runs through the
 ''' handler that the user's tab, button, menu item or grid action triggers.
 ''' </summary>

@@ -3,7 +3,7 @@ Imports System.Reflection
 Imports System.Drawing
 
 ''' <summary>
-''' The main window's other forms (issue 14) on their own seed rows (db/seed.sql, issue 14):
+''' The main window's other forms on their own seed rows (db/seed.sql):
 ''' C-1-1401 (two versions, log, comments; read only), C-1-1402 category, C-1-1403 move date,
 ''' C-1-1404 comment save, C-1-1405 send to centre 3, C-3-1406 a story of centre 3; publication 2
 ''' with default desk 3; a chat of today from Anil to Priya; a news-list item of desk 1.
@@ -102,10 +102,10 @@ Public Class OtherFormsTests
             Click(n, "btncreate_Click")
             Assert.Equal({"Please enter the heading"}, m.Texts)
         End Using
-        n.txtheading.Text = "Issue 14 new story"
+        n.txtheading.Text = "Desk tools new story"
         n.cmbcategory.Text = "Sports"
         Click(n, "btncreate_Click")
-        Dim s As DataTable = Rows("select storycode,version,status,deskcode,author,newstory from storyinfo where heading='Issue 14 new story'")
+        Dim s As DataTable = Rows("select storycode,version,status,deskcode,author,newstory from storyinfo where heading='Desk tools new story'")
         Dim code As String = CStr(s.Rows(0)("storycode"))
         Try
             Assert.Equal(1, s.Rows.Count)
@@ -122,7 +122,7 @@ Public Class OtherFormsTests
                 Application.DoEvents()
             Loop
             Assert.Equal("", Module1.edit.txtstory.Text)
-            Assert.Equal("Issue 14 new story", Module1.edit.txttopheading.Text)
+            Assert.Equal("Desk tools new story", Module1.edit.txttopheading.Text)
         Finally
             Using m As New Modals(DialogResult.No)
                 Galvevo.My.MyProject.Forms.MDIEDITOR.Close()
@@ -540,17 +540,17 @@ Public Class OtherFormsTests
         MainWindow()
         Dim dir As String = changepath.pathchnage(changepath.Add_ServerName(Module1.userfolder) & Module1.filepathspretor & "E001")
         Directory.CreateDirectory(dir)
-        File.WriteAllText(dir & Module1.filepathspretor & "issue14.txt", "Draft of the flyover story", System.Text.Encoding.UTF8)
+        File.WriteAllText(dir & Module1.filepathspretor & "flyover-draft.txt", "Draft of the flyover story", System.Text.Encoding.UTF8)
         Galvevo.My.MyProject.Forms.BackUp = Nothing
         Click(Galvevo.My.MyProject.Forms.Deskinchargeform, "cmdlocalsave_Click")
         Dim b As BackUp = Galvevo.My.MyProject.Forms.BackUp
         Try
             Assert.Equal("Local saved files", b.Text)
-            Assert.Contains("issue14.txt", b.listbackup.Items.Cast(Of String)())
-            b.listbackup.SelectedItem = "issue14.txt"
+            Assert.Contains("flyover-draft.txt", b.listbackup.Items.Cast(Of String)())
+            b.listbackup.SelectedItem = "flyover-draft.txt"
             Assert.Contains("Draft of the flyover story", b.RTBbackup.Text)
         Finally
-            File.Delete(dir & Module1.filepathspretor & "issue14.txt")
+            File.Delete(dir & Module1.filepathspretor & "flyover-draft.txt")
             Done(b)
         End Try
     End Sub
@@ -561,7 +561,7 @@ Public Class OtherFormsTests
         Dim day As String = If(Now.Hour < 4, Date.Today.AddDays(-1), Date.Today).ToString("ddMMyy")
         Dim dir As String = Path.Combine(Application.StartupPath, "stybackup", day, "E001")
         Directory.CreateDirectory(dir)
-        File.WriteAllText(Path.Combine(dir, "issue14.sty"), "Backup of the flyover story", System.Text.Encoding.UTF8)
+        File.WriteAllText(Path.Combine(dir, "flyover-backup.sty"), "Backup of the flyover story", System.Text.Encoding.UTF8)
         ' As the editor's Backup button opens it.
         Dim ed As New editor
         Module1.edit = ed
@@ -570,7 +570,7 @@ Public Class OtherFormsTests
         Try
             b.Show()
             Assert.Equal("Backup", b.Text)
-            b.listbackup.SelectedItem = "issue14.sty"
+            b.listbackup.SelectedItem = "flyover-backup.sty"
             Assert.Contains("Backup of the flyover story", b.RTBbackup.Text)
             Using m As New Modals
                 b.DTPbackup.Value = Date.Today.AddYears(-5)
@@ -580,7 +580,7 @@ Public Class OtherFormsTests
             Assert.True(b.IsDisposed)
             Assert.Equal("Backup of the flyover story", ed.txtstory.Text)
         Finally
-            File.Delete(Path.Combine(dir, "issue14.sty"))
+            File.Delete(Path.Combine(dir, "flyover-backup.sty"))
             Done(b, ed)
         End Try
     End Sub
@@ -798,15 +798,15 @@ Public Class OtherFormsTests
         Dim day As String = If(Now.Hour < 4, Date.Today.AddDays(-1), Date.Today).ToString("ddMMyy")
         Dim dir As String = Path.Combine(Application.StartupPath, "stybackup", day, "E001")
         Directory.CreateDirectory(dir)
-        File.WriteAllText(Path.Combine(dir, "issue14-print.sty"), "Backup of the bridge story", System.Text.Encoding.UTF8)
-        Dim saved As String = Path.Combine(Path.GetTempPath(), "issue14-" & Guid.NewGuid().ToString("N"))
+        File.WriteAllText(Path.Combine(dir, "bridge-backup.sty"), "Backup of the bridge story", System.Text.Encoding.UTF8)
+        Dim saved As String = Path.Combine(Path.GetTempPath(), "bridge-saved-" & Guid.NewGuid().ToString("N"))
         Module1.bal1 = True
         Dim b As New BackUp
         Dim shown As New List(Of String)
         Dim since As Date = Now
         Try
             b.Show()
-            b.listbackup.SelectedItem = "issue14-print.sty"
+            b.listbackup.SelectedItem = "bridge-backup.sty"
             Using m As New Modals
                 m.OnForm = Sub(d As Form)
                                Dim name As String = If(TypeOf d Is PrintPreviewDialog, "PrintPreviewDialog", d.Text)
@@ -831,7 +831,7 @@ Public Class OtherFormsTests
             Assert.Equal("Backup of the bridge story", File.ReadAllText(saved & ".rtf"))
             Assert.Contains("Backup of the bridge story", Printed(since, "Backup of the bridge story"))
         Finally
-            File.Delete(Path.Combine(dir, "issue14-print.sty"))
+            File.Delete(Path.Combine(dir, "bridge-backup.sty"))
             File.Delete(saved & ".rtf")
             Done(b)
         End Try

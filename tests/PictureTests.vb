@@ -895,7 +895,7 @@ Public Class PictureTests
         End Using
     End Sub
 
-    ' ---------------------------------------------------------------- session 2: main window
+    ' ---------------------------------------------------------------- main window
 
     ''' <summary>Selects a row's tick cell (Save and "Pull Current Date" act on it).</summary>
     Private Shared Sub SelectTickCell(ByVal grid As DataGridView, ByVal registerPath As String)
@@ -1017,7 +1017,7 @@ Public Class PictureTests
         End Using
     End Sub
 
-    ' ---------------------------------------------------------------- session 2: photo manager
+    ' ---------------------------------------------------------------- photo manager
 
     ''' <summary>A JPEG of the given size in a folder of its own.</summary>
     Private Shared Function MakeJpeg(ByVal name As String, ByVal width As Integer, ByVal height As Integer) As String
@@ -1161,7 +1161,7 @@ Public Class PictureTests
         End Using
     End Sub
 
-    ' ---------------------------------------------------------------- session 2: crop window
+    ' ---------------------------------------------------------------- crop window
 
     ''' <summary>The crop window of a new photo, opened by a double click in the picture view.</summary>
     Private Shared Function OpenCropWindow(ByVal main As Deskinchargeform, ByVal photo As String) As frmtoscanner
@@ -1271,7 +1271,7 @@ Public Class PictureTests
         End Using
     End Sub
 
-    ' ---------------------------------------------------------------- session 2: photo library
+    ' ---------------------------------------------------------------- photo library
 
     ''' <summary>A library photo of its own (tbl_asset_general_details and photolibrary); returns its path.</summary>
     Private Shared Function LibraryPhoto(ByVal headline As String) As String
@@ -1412,7 +1412,7 @@ Public Class PictureTests
         End Using
     End Sub
 
-    ' ---------------------------------------------------------------- session 2: photo library files
+    ' ---------------------------------------------------------------- photo library files
 
     '''<summary>A JPEG of the given width where the library share path maps to (changepath.pathchnage).</summary>
     Private Shared Function LibraryFile(ByVal sharePath As String, ByVal width As Integer) As String
@@ -1484,7 +1484,7 @@ Public Class PictureTests
         End Using
     End Sub
 
-    ' ---------------------------------------------------------------- session 2: library pages and thumbnail menu
+    ' ---------------------------------------------------------------- library pages and thumbnail menu
 
     <Fact>
     Public Sub Library_second_page_shows_its_thumbnails_and_a_click_shows_its_details()

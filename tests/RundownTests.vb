@@ -4,7 +4,7 @@ Imports System.Reflection
 
 ''' <summary>
 ''' The TV rundown console (frmtvad) opened from the main window's RunDown menu, its rundown panels
-''' (getslot), and the Create / Import Run Order dialogs, on the issue 12 seed rows (slots 1201-1204,
+''' (getslot), and the Create / Import Run Order dialogs, on their seed rows (slots 1201-1204,
 ''' stories C-1-7301..7303 on the National desk, C-1-7301 in slot 1201).
 ''' </summary>
 Public Class RundownTests
