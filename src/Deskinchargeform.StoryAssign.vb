@@ -112,9 +112,8 @@ Partial Public Class Deskinchargeform
                                 If DataGridViewStory.Rows(i).Cells(0).Value = True And DataGridViewStory.Rows(i).Cells("Status").Value <> "Transfer" And DataGridViewStory.Rows(i).Cells("Assigned").Value = "Y" Then
                                     Dim mss As Integer
                                     mss = MsgBox("Do you want to reassign this story?", MsgBoxStyle.YesNo, "Galvevo")
-                                    ' 7 is the No result of MsgBox, so the story is left as it is.
-                                    ' 6 is Yes.
-                                    If mss = 7 Then
+                                    ' No leaves the story as it is.
+                                    If mss = MsgBoxResult.No Then
                                     Else
                                         storycode = getfunction.getgridval(DataGridViewStory, "Storycode", i)
                                         If msg <> "" And msg <> "Priority" Then
@@ -238,16 +237,16 @@ Partial Public Class Deskinchargeform
                             ' With a priority chosen, the merge question is asked only once per
                             ' click, on the first ticked wire row, even when only one row is
                             ' ticked.
-                            If mergeans = 6 Or mergeans = 7 Then
+                            If mergeans = MsgBoxResult.Yes Or mergeans = MsgBoxResult.No Then
 
-                            ElseIf mergeans <> 6 Then
+                            ElseIf mergeans <> MsgBoxResult.Yes Then
                                 mergeans = MsgBox("Do you want to merge assign the story", MsgBoxStyle.YesNo, "Galvevo Merge")
                             End If
-                            ' A "yes" (6) assigns every collected code in one call, reloads the
+                            ' A "yes" assigns every collected code in one call, reloads the
                             ' grid and ends the click. This skips the notification and any
                             ' remaining rows.
                             If counts > 1 Then
-                                If mergeans = 6 Then
+                                If mergeans = MsgBoxResult.Yes Then
                                     getfunction.assignstory_Wire_New_take(ret, assignid, "Low")
                                     comgo_Click(sender, e)
                                     Exit Sub
@@ -262,7 +261,7 @@ Partial Public Class Deskinchargeform
                             If counts > 1 Then
                                 Dim mss As Integer
                                 mss = MsgBox("Do you want to merge-assign the story", MsgBoxStyle.YesNo, "Galvevo Merge")
-                                If mss = 6 Then
+                                If mss = MsgBoxResult.Yes Then
                                     getfunction.assignstory_Wire_New_take(ret, assignid, "Low")
                                     comgo_Click(sender, e)
                                     Exit Sub
