@@ -76,7 +76,7 @@ Partial Public Class editor
         Dim checin As String
         checin = "~~~" & Empcode & "~" & lastversion & "~" & ds1.Tables(0).Rows(0)("source").ToString & "~" & lastautor & "~" & datestory & "~" & editorstorycode & "~~~~~" & cols & "~" & depth & "~"
         If InStr(1, checin, "~") = 0 Then
-            MsgBox("Due to an environmental setback the data could not be saved. Please contact the administrator.", 16, "Err")
+            MsgBox("Due to an environmental setback the data could not be saved. Please contact the administrator.", MsgBoxStyle.Critical, "Err")
             Exit Sub
         End If
 
@@ -147,7 +147,7 @@ Partial Public Class editor
         End If
         Exit Sub
 SaveFailed:
-        MsgBox("Due to an environmental setback the data could not be saved. Please contact the administrator.", 16, "Err")
+        MsgBox("Due to an environmental setback the data could not be saved. Please contact the administrator.", MsgBoxStyle.Critical, "Err")
     End Sub
 #End Region
 End Class
