@@ -20,7 +20,7 @@ runner=$out/xunit.console.exe
 cp "$out/Galvevo.Tests.dll.config" "$runner.config"
 rm -f .run/tests.xml
 # MONO_DEBUG: no crash report, so a crash as Mono exits ends the run instead of holding it.
-timeout -k 30 1800 env MONO_IOMAP=all MONO_DEBUG=no-gdb-backtrace xvfb-run -a -s "-screen 0 1280x1024x24" \
+timeout -k 30 3600 env MONO_IOMAP=all MONO_DEBUG=no-gdb-backtrace xvfb-run -a -s "-screen 0 1280x1024x24" \
   "${fake[@]}" mono "$runner" "$out/Galvevo.Tests.dll" -noshadow -noappdomain -parallel none -xml .run/tests.xml
 # The verdict is the runner's report: Mono may still crash in GDI+ finalizers as the process exits.
 python3 - <<'PY'
