@@ -12,6 +12,8 @@ Public Class frmspellcheck
     ''' </summary>
     Dim prevwrd As Integer = 1
     Dim dictinfo As String
+    ' dictinfo as whole lines (dictlines), made once per load or Add, not for every word checked.
+    Dim dictwordlines As String
     Dim dictpath As String = Application.StartupPath & filepathspretor & "dicthindi1.txt"
 
     ''' <summary>
@@ -33,6 +35,7 @@ Public Class frmspellcheck
         Dim sr As StreamReader = New StreamReader(dictpath)
         dictinfo = sr.ReadToEnd()
         dictwords = Split(dictinfo, vbLf)
+        dictwordlines = dictlines(dictinfo)
         sr.Close()
         sr.Dispose()
 
@@ -82,7 +85,7 @@ Public Class frmspellcheck
 
             ' The match is against whole lines of the dictionary, ignoring CR and a trailing space.
             ' Words set to Ignore All are passed over.
-            If gettextwrd <> "" AndAlso Array.IndexOf(ignorearr, gettextwrd) < 0 AndAlso Not isdictword(dictinfo, gettextwrd, CompareMethod.Binary) Then
+            If gettextwrd <> "" AndAlso Array.IndexOf(ignorearr, gettextwrd) < 0 AndAlso Not isdictword(dictwordlines, gettextwrd, CompareMethod.Binary) Then
                 TxtWordto.Text = gettextwrd
                 selpos = prevpos
                 edit.txtstory().SelectionStart = selpos
@@ -133,8 +136,12 @@ Public Class frmspellcheck
         cutword = Mid(replaceword, 1, replaceword.Length - 1)
         edit.txtstory().SelectedText = "" & cutword & ""
     End Sub
-    Private Function isdictword(ByVal dict As String, ByVal wrd As String, ByVal cmp As CompareMethod) As Boolean
-        Return InStr(1, Replace(vbLf & Replace(dict, vbCr, "") & vbLf, " " & vbLf, vbLf), vbLf & wrd & vbLf, cmp) > 0
+    ' The dictionary text with every line between line feeds, without CR or a trailing space.
+    Private Function dictlines(ByVal dict As String) As String
+        Return Replace(vbLf & Replace(dict, vbCr, "") & vbLf, " " & vbLf, vbLf)
+    End Function
+    Private Function isdictword(ByVal lines As String, ByVal wrd As String, ByVal cmp As CompareMethod) As Boolean
+        Return InStr(1, lines, vbLf & wrd & vbLf, cmp) > 0
     End Function
     Sub wordignour()
         If strt >= UBound(words) Then
@@ -195,7 +202,7 @@ Public Class frmspellcheck
         sr.Dispose()
         ' The check looks for the word as a whole line, with or without a trailing space;
         ' CompareMethod.Text ignores case.
-        If isdictword(strread, TxtWordto.Text, CompareMethod.Text) Then
+        If isdictword(dictlines(strread), TxtWordto.Text, CompareMethod.Text) Then
             MsgBox("Word is already exists", MsgBoxStyle.Exclamation, "Editor")
             checkword(False)
             Exit Sub
@@ -205,6 +212,7 @@ Public Class frmspellcheck
         objwriter.Close()
         dictinfo = strread & vbCrLf & TxtWordto.Text & vbCrLf
         dictwords = Split(dictinfo, vbLf)
+        dictwordlines = dictlines(dictinfo)
         checkword(True)
     End Sub
 
