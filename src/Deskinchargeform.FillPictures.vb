@@ -89,6 +89,17 @@ Partial Public Class Deskinchargeform
         End Using
     End Function
 
+    ' Releases the thumbnails a picture grid shows in column 1, before the grid is filled again.
+    Friend Shared Sub DisposeThumbnails(ByVal grid As DataGridView)
+        For Each oldRow As DataGridViewRow In grid.Rows
+            If Not oldRow.IsNewRow Then
+                Dim oldImage As Image = TryCast(oldRow.Cells(1).Value, Image)
+                oldRow.Cells(1).Value = Nothing
+                If oldImage IsNot Nothing Then oldImage.Dispose()
+            End If
+        Next
+    End Sub
+
 #Region "Fill All Picture in Grid"
     Public Function fillpictures(ByVal srchTxt As String)
 
@@ -106,13 +117,7 @@ Partial Public Class Deskinchargeform
 
         pictureDS = conn.getqueryresult(sql)
 
-        For Each oldRow As DataGridViewRow In DataGridViewPicture.Rows
-            If Not oldRow.IsNewRow Then
-                Dim oldImage As Image = TryCast(oldRow.Cells(1).Value, Image)
-                oldRow.Cells(1).Value = Nothing
-                If oldImage IsNot Nothing Then oldImage.Dispose()
-            End If
-        Next
+        DisposeThumbnails(DataGridViewPicture)
 
 
         If Not pictureDS.Tables(0).Rows.Count > 0 Then

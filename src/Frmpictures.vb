@@ -60,13 +60,7 @@ Partial Public Class Frmpictures
 
             strquery = convertquery.changequery(strquery)
             ds = conn.getqueryresult(strquery)
-            For Each oldRow As DataGridViewRow In DataGridViewPicture.Rows
-                If Not oldRow.IsNewRow Then
-                    Dim oldImage As Image = TryCast(oldRow.Cells(1).Value, Image)
-                    oldRow.Cells(1).Value = Nothing
-                    If oldImage IsNot Nothing Then oldImage.Dispose()
-                End If
-            Next
+            Deskinchargeform.DisposeThumbnails(DataGridViewPicture)
             ' When the query returns no rows, the grid is emptied.
             DataGridViewPicture.DataSource = ds.Tables(0)
             If ds.Tables(0).Rows.Count = 0 Then

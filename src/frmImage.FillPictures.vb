@@ -98,10 +98,7 @@ Partial Public Class frmImage
 
         ds = conn.getqueryresult(queryString)
 
-        For Each oldRow As DataGridViewRow In DataGridViewPicture.Rows
-            Dim oldImage As Drawing.Image = TryCast(oldRow.Cells(1).Value, Drawing.Image)
-            If oldImage IsNot Nothing Then oldImage.Dispose()
-        Next
+        Deskinchargeform.DisposeThumbnails(DataGridViewPicture)
 
         If ds.Tables(0).Rows.Count <= 0 Then
             DataGridViewPicture.DataSource = Nothing
