@@ -1,4 +1,4 @@
-Public Class clsXML
+﻿Public Class clsXML
     Public Function CreateXml(ByVal filename As String, ByVal tableName As String)
         Dim ds As New DataSet
         Dim obj As Class1
@@ -40,9 +40,8 @@ Public Class clsXML
         Try
 
             Dim query As String = "select FirstName,MiddleName,LastName,displayname, EmployeeCode,DesignationCode," & _
-                 "DeskCode,CenterCode,GroupCode,usercode,mobile,email,publicationcode from employee where usercode ='" & _
-                 usercode & "' and password='" & password & "'"
-            ds = obj.getqueryresult(query)
+                 "DeskCode,CenterCode,GroupCode,usercode,mobile,email,publicationcode from employee where usercode =@p0 and password=@p1"
+            ds = obj.getqueryresult(query, usercode, password)
             Return ds
         Catch ex As Exception
             MsgBox("CreateXmlEmployee" & ex.Message)
