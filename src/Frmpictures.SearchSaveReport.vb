@@ -26,7 +26,7 @@ Partial Public Class Frmpictures
 
             ds = conn.getqueryresult(query)
             If ds.Tables(0).Rows.Count > 0 Then
-                For i = 0 To ds.Tables.Count - 1
+                For i = 0 To ds.Tables(0).Rows.Count - 1
                     cmdadvsource.Items.Add(ds.Tables(0).Rows(i).ItemArray(0).ToString)
                 Next
             End If
@@ -146,13 +146,13 @@ Partial Public Class Frmpictures
                 query1 = query1 & " and (p.deskcode=(select deskcode from desks where description='" & sqltext(Trim(cmddesk.Text)) & "') or p.parentdeskcode=(select deskcode from desks where description='" & sqltext(Trim(cmddesk.Text)) & "'))"
             ElseIf cmdadvdesk.Text = "All" Then
                 ' With desk All, rows are limited to the desk codes in the user's Bo permission
-                ' CRITERIA, with '~' prefixed to both sides. For CRITERIA "3~7" the searched text
-                ' is "~3~7": desk 7 looks for "~7", finds it and is kept, while desk 5 gets 0 and
-                ' is dropped. If the user has no such permission row, the subquery is NULL,
+                ' CRITERIA, with '~' around both sides. For CRITERIA "3~7" the searched text is
+                ' "~3~7~": desk 7 looks for "~7~", finds it and is kept, while desk 5 (and desk 1
+                ' against CRITERIA "13") gets 0 and is dropped. If the user has no such permission row, the subquery is NULL,
                 ' charindex returns NULL, and no rows pass.
-                query1 = query1 & " and charindex('~' + convert(varchar(255),p.deskcode) ,(select ('~'+ CRITERIA) as CRITERIA from userpermissions where EMPLOYEECODE='" & Empcode & "' and PERMISSIONCODE='Bo'))>0"
+                query1 = query1 & " and charindex('~' + convert(varchar(255),p.deskcode) + '~' ,(select ('~'+ CRITERIA + '~') as CRITERIA from userpermissions where EMPLOYEECODE='" & Empcode & "' and PERMISSIONCODE='Bo'))>0"
             ElseIf cmddesk.Text = "All" Then
-                query1 = query1 & " and charindex('~' + convert(varchar(255),p.deskcode) ,(select ('~'+ CRITERIA) as CRITERIA from userpermissions where EMPLOYEECODE='" & Empcode & "' and PERMISSIONCODE='Bo'))>0"
+                query1 = query1 & " and charindex('~' + convert(varchar(255),p.deskcode) + '~' ,(select ('~'+ CRITERIA + '~') as CRITERIA from userpermissions where EMPLOYEECODE='" & Empcode & "' and PERMISSIONCODE='Bo'))>0"
             End If
             ' Toolbar search text takes priority over the advanced box. It matches a substring of
             ' Filepath or the exact Caption.
