@@ -19,8 +19,8 @@ Partial Public Class functionclass
 
             'Check Story Working with another user or not
             sql = "select (select displayname from employee where employee.EMPLOYEECODE=employeework.empcode) as name,storycode" & _
-            " from employeework where storycode='" & Storycode & "'"
-            ds = conn.getqueryresult(sql)
+            " from employeework where storycode=@p0"
+            ds = conn.getqueryresult(sql, Storycode)
             If ds.Tables(0).Rows.Count > 0 Then
                 MsgBox(takeby & " has opend and working by " & ds.Tables(0).Rows(0).Item("name").ToString(), MsgBoxStyle.Critical, "Galvevo")
                 Exit Function
@@ -31,8 +31,8 @@ Partial Public Class functionclass
             ds.Dispose()
             ds = Nothing
             sql = ""
-            sql = "Select (select description from editions where editioncode=edsupcode) as editionname,pageno from storypageassignmentdetails where storycode='" & Storycode & "' and flow='Y'"
-            ds = conn.getqueryresult(sql)
+            sql = "Select (select description from editions where editioncode=edsupcode) as editionname,pageno from storypageassignmentdetails where storycode=@p0 and flow='Y'"
+            ds = conn.getqueryresult(sql, Storycode)
             If ds.Tables(0).Rows.Count > 0 Then
                 MsgBox("This story is already flowed on " & ds.Tables(0).Rows(0).Item("editionname").ToString & " page no  " & ds.Tables(0).Rows(0).Item("pageno").ToString & " Kindly remove first and reassign", MsgBoxStyle.Information, "Galvevo")
                 Exit Function
@@ -42,8 +42,8 @@ Partial Public Class functionclass
             ds.Dispose()
             ds = Nothing
             sql = ""
-            sql = "select count(*) from StoryAssignmentDetails where  Blocked<>'Y' and StoryCode='" & takeby & "' and ASSIGNEDTO='" & empname & "' and duedate>'" & DateTime.Now.ToString(dformat) & "'"
-            ds = conn.getqueryresult(sql)
+            sql = "select count(*) from StoryAssignmentDetails where  Blocked<>'Y' and StoryCode=@p0 and ASSIGNEDTO=@p1 and duedate>'" & DateTime.Now.ToString(dformat) & "'"
+            ds = conn.getqueryresult(sql, takeby, empname)
             If ds.Tables(0).Rows(0).ItemArray(0) <> 0 Then
                 MsgBox(takeby & "is already assigned to same user")
                 Exit Function
@@ -53,16 +53,16 @@ Partial Public Class functionclass
             ds = Nothing
 
 
-            sql = "select count(*) from employeework where StoryCode='" & takeby & "'"
-            ds = conn.getqueryresult(sql)
+            sql = "select count(*) from employeework where StoryCode=@p0"
+            ds = conn.getqueryresult(sql, takeby)
             If ds.Tables(0).Rows(0).ItemArray(0) <> 0 Then
                 MsgBox(takeby & "story is already in use")
                 Exit Function
             End If
             ds.Dispose()
 
-            sql = "select max(version) from storyinfo where storycode='" & takeby & "'"
-            ds = conn.getqueryresult(sql)
+            sql = "select max(version) from storyinfo where storycode=@p0"
+            ds = conn.getqueryresult(sql, takeby)
             If ds.Tables(0).Rows.Count > 0 Then
                 versionno = ds.Tables(0).Rows(0).ItemArray(0).ToString()
             Else
@@ -80,8 +80,8 @@ Partial Public Class functionclass
             End If
             ds.Dispose()
             ds = Nothing
-            sql = "select stcodemain  from multitakeassignment where (stcodemain='" & Storycode & "' or charindex('" & Storycode & "',stcodes)>0 ) and  tdate='" & str & "" & definetime & "' "
-            ds = conn.getqueryresult(sql)
+            sql = "select stcodemain  from multitakeassignment where (stcodemain=@p0 or charindex(@p1,stcodes)>0 ) and  tdate='" & str & "" & definetime & "' "
+            ds = conn.getqueryresult(sql, Storycode, Storycode)
             If ds.Tables(0).Rows.Count > 0 Then
                 takeby = ds.Tables(0).Rows(0).Item("stcodemain").ToString()
             Else
@@ -97,25 +97,25 @@ Partial Public Class functionclass
 
             conn.executenonquery1(sql)
 
-            sql = "UpDate StoryAssignmentDetails Set Blocked='Y' where StoryCode='" & takeby & "'"
-            conn.executenonquery1(sql)
+            sql = "UpDate StoryAssignmentDetails Set Blocked='Y' where StoryCode=@p0"
+            conn.getqueryresult(sql, takeby)
             sql = "UpDate StoryInfo Set " _
-                                                & "Status='Temp-New',action_takenby='" & bybymultitake & "',PRIORITY='" & Priority & "' Where StoryCode='" & takeby & "' and Version='" & versionno & "'"
-            conn.executenonquery1(sql)
+                                                & "Status='Temp-New',action_takenby='" & bybymultitake & "',PRIORITY=@p0 Where StoryCode=@p1 and Version='" & versionno & "'"
+            conn.getqueryresult(sql, Priority, takeby)
 
             sql = "insert into storyinfo(STORYCODE,	HEADING,	COMMENTS,	KEYWORDS,	SOURCE,	REFERENCEINFO,	STATUS,	VERSION,	MULTIPLECENTERS,	PUBLISHED,	AUTHOR,	OWNER,	FILEPATH,	DATEINTENDED,	PRIORITY,	SOURCECODE,	STORYDATE,	STORY,	LANGUAGECODE,	ASSIGNED,	DESKCODE,	DESKPRIORITY,	STYFILE,	NEWSTORY,	TEXTFILE,	TDATE,	SLUG,	COLS,	DEPTH,	ISPRESSRELEASE,	NO_OF_STORY,	MARKER,	ArchiveStoryCode,	TransferStoryCode,	Pickedby,	mergecoode,	category,	Publicationcode,	Manual_Filename,	Article_type,	Email_Reference,	Reference_Filename,	Mail_To,	Action_TakenBy,	Is_Reference,	Is_Accepted,	Is_Hardcopy,	Page_Acquired,	Article_Reference_Number,	Acknowledgement_Sent,	ProofReadBy,	Original_Author,	Wire_Id,	CenterCode,	ASSIGNEDFILENAME)" _
-            & " select STORYCODE,HEADING,COMMENTS,KEYWORDS,SOURCE,REFERENCEINFO,'New'," & CInt(versionno) + 1 & ",MULTIPLECENTERS,PUBLISHED,Author,'" & Empcode & "',FILEPATH,DATEINTENDED,'" & Priority & "',SOURCECODE,getdate(),STORY,LANGUAGECODE,ASSIGNED,DESKCODE,DESKPRIORITY,STYFILE,NEWSTORY,TEXTFILE,getdate(),SLUG,COLS,DEPTH,ISPRESSRELEASE,NO_OF_STORY,MARKER,ArchiveStoryCode,TransferStoryCode,Pickedby,mergecoode,category,publicationcode,manual_filename,article_type,email_reference,reference_filename,mail_to,'',Is_Reference,Is_Accepted as Is_Acpt,Is_Hardcopy,Page_Acquired as Pg_Aq,Article_Reference_Number as Ref_No,Acknowledgement_Sent,ProofReadBy,original_author,wire_id,centercode,ASSIGNEDFILENAME  from storyinfo where storycode='" & Trim(takeby) & "'" _
+            & " select STORYCODE,HEADING,COMMENTS,KEYWORDS,SOURCE,REFERENCEINFO,'New'," & CInt(versionno) + 1 & ",MULTIPLECENTERS,PUBLISHED,Author,'" & Empcode & "',FILEPATH,DATEINTENDED,@p0,SOURCECODE,getdate(),STORY,LANGUAGECODE,ASSIGNED,DESKCODE,DESKPRIORITY,STYFILE,NEWSTORY,TEXTFILE,getdate(),SLUG,COLS,DEPTH,ISPRESSRELEASE,NO_OF_STORY,MARKER,ArchiveStoryCode,TransferStoryCode,Pickedby,mergecoode,category,publicationcode,manual_filename,article_type,email_reference,reference_filename,mail_to,'',Is_Reference,Is_Accepted as Is_Acpt,Is_Hardcopy,Page_Acquired as Pg_Aq,Article_Reference_Number as Ref_No,Acknowledgement_Sent,ProofReadBy,original_author,wire_id,centercode,ASSIGNEDFILENAME  from storyinfo where storycode=@p1" _
             & " AND VERSION=(select max(version) from storyinfo b where b.storycode=storyinfo.storycode)"
 
             sql = convertquery.changequery(sql)
 
-            conn.getqueryresult(sql)
+            conn.getqueryresult(sql, Priority, Trim(takeby))
 
-            sql = "Insert into StoryAssignmentDetails(Sno,Assignedto,StoryCode,VersionCode,DueDate,InchargePriority,Comments) values ('" & count & "','" & empname & "','" & takeby & "','" & CInt(versionno) + 1 & "','" & DateTime.Now.ToString(dformat) & "','" & Priority & "','" & status & "')"
-            conn.executenonquery1(sql)
+            sql = "Insert into StoryAssignmentDetails(Sno,Assignedto,StoryCode,VersionCode,DueDate,InchargePriority,Comments) values ('" & count & "',@p0,@p1,'" & CInt(versionno) + 1 & "','" & DateTime.Now.ToString(dformat) & "',@p2,'" & status & "')"
+            conn.getqueryresult(sql, empname, takeby, Priority)
             Dim empyname As String
             Dim log As String
-            conn.executenonquery1("delete from approvedstory where storycode='" & Storycode & "'")
+            conn.getqueryresult("delete from approvedstory where storycode=@p0", Storycode)
             empyname = getemployeename(empname)
 
             log = "-> Story reassign from approved basket by " & EmployeeName & " to " & empyname & " at " & Date.Now.ToLongTimeString & vbNewLine
@@ -150,8 +150,8 @@ Partial Public Class functionclass
             takeby = Storycode
 
 
-            sql = "Select StoryCode from TempStoryAssignment where StoryCode='" & takeby & "'"
-            ds = conn.getqueryresult(sql)
+            sql = "Select StoryCode from TempStoryAssignment where StoryCode=@p0"
+            ds = conn.getqueryresult(sql, takeby)
 
             If ds.Tables(0).Rows.Count > 0 Then
                 flag1 = True
@@ -163,8 +163,8 @@ Partial Public Class functionclass
             ds = Nothing
 
 
-            sql = "Select StoryCode from storyinfo where Wire_Id='" & takeby & "' and centercode='" & usercentercode & "' and publicationcode='" & publicationcode & "'"
-            ds = conn.getqueryresult(sql)
+            sql = "Select StoryCode from storyinfo where Wire_Id=@p0 and centercode='" & usercentercode & "' and publicationcode='" & publicationcode & "'"
+            ds = conn.getqueryresult(sql, takeby)
 
             If ds.Tables(0).Rows.Count > 0 Then
                 flag1 = True
@@ -174,8 +174,8 @@ Partial Public Class functionclass
             ds = Nothing
 
 
-            sql = "Select StoryCode from storyinfo where StoryCode='" & takeby & "' and status='Transfer'"
-            ds = conn.getqueryresult(sql)
+            sql = "Select StoryCode from storyinfo where StoryCode=@p0 and status='Transfer'"
+            ds = conn.getqueryresult(sql, takeby)
 
             If ds.Tables(0).Rows.Count > 0 Then
                 flag1 = True
@@ -183,9 +183,9 @@ Partial Public Class functionclass
 
             ds.Dispose()
             ds = Nothing
-            sql = "Select StoryCode from storyinfo where StoryCode='" & takeby & "' and isnull(assigned,'N')='Y'"
+            sql = "Select StoryCode from storyinfo where StoryCode=@p0 and isnull(assigned,'N')='Y'"
             sql = convertquery.changequery(sql)
-            ds = conn.getqueryresult(sql)
+            ds = conn.getqueryresult(sql, takeby)
 
 
             If ds.Tables(0).Rows.Count > 0 Then
@@ -238,8 +238,8 @@ Partial Public Class functionclass
             takeby = Storycode
 
             'CHeck Story Already Assigned
-            sql = "select count(*) from StoryAssignmentDetails where  Blocked<>'Y' and StoryCode='" & takeby & "' and ASSIGNEDTO='" & empname & "'"
-            ds = conn.getqueryresult(sql)
+            sql = "select count(*) from StoryAssignmentDetails where  Blocked<>'Y' and StoryCode=@p0 and ASSIGNEDTO=@p1"
+            ds = conn.getqueryresult(sql, takeby, empname)
             If ds.Tables(0).Rows(0).ItemArray(0) <> 0 Then
                 MsgBox(takeby & "is already assigned to same user")
                 Exit Function
@@ -249,8 +249,8 @@ Partial Public Class functionclass
             ds = Nothing
 
 
-            sql = "select count(*) from employeework where StoryCode='" & takeby & "'"
-            ds = conn.getqueryresult(sql)
+            sql = "select count(*) from employeework where StoryCode=@p0"
+            ds = conn.getqueryresult(sql, takeby)
             If ds.Tables(0).Rows(0).ItemArray(0) <> 0 Then
                 MsgBox(takeby & "story is already in use")
                 Exit Function
@@ -279,17 +279,17 @@ Partial Public Class functionclass
             End If
             ds.Clear()
             Dim dsn As String = ""
-            sql = "select deskcode from storyinfo where storycode='" & Storycode & "' "
-            ds = conn.getqueryresult(sql)
+            sql = "select deskcode from storyinfo where storycode=@p0 "
+            ds = conn.getqueryresult(sql, Storycode)
             If ds.Tables(0).Rows.Count > 0 Then
                 dsn = ds.Tables(0).Rows(0).ItemArray(0).ToString
             End If
             ds.Clear()
 
-            conn.executenonquery1("insert into storypull(storycode,pulledby,sno,publicationcode,centercode,deskcode) values('" & takeby & "','" & Empcode & "','" & sno & "','" & publicationcode & "','" & usercentercode & "','" & dsn & "')")
+            conn.getqueryresult("insert into storypull(storycode,pulledby,sno,publicationcode,centercode,deskcode) values(@p0,'" & Empcode & "','" & sno & "','" & publicationcode & "','" & usercentercode & "','" & dsn & "')", takeby)
 
-            sql = "select stcodemain  from multitakeassignment where (stcodemain='" & Storycode & "' or charindex('" & Storycode & "',stcodes)>0 ) and  tdate='" & str & "" & definetime & "' "
-            ds = conn.getqueryresult(sql)
+            sql = "select stcodemain  from multitakeassignment where (stcodemain=@p0 or charindex(@p1,stcodes)>0 ) and  tdate='" & str & "" & definetime & "' "
+            ds = conn.getqueryresult(sql, Storycode, Storycode)
             If ds.Tables(0).Rows.Count > 0 Then
                 takeby = ds.Tables(0).Rows(0).Item("stcodemain").ToString()
             Else
@@ -304,14 +304,14 @@ Partial Public Class functionclass
             End If
             conn.executenonquery1(sql)
 
-            sql = "UpDate StoryAssignmentDetails Set Blocked='Y' where StoryCode='" & takeby & "'"
-            conn.executenonquery1(sql)
+            sql = "UpDate StoryAssignmentDetails Set Blocked='Y' where StoryCode=@p0"
+            conn.getqueryresult(sql, takeby)
             sql = "UpDate StoryInfo Set " _
-                   & "Status='New' , assigned= 'Y', deskcode='" & deskcod & "',owner='" & empname & "' Where StoryCode='" & takeby & "' and Version=" & 1 & ""
-            conn.executenonquery1(sql)
+                   & "Status='New' , assigned= 'Y', deskcode='" & deskcod & "',owner=@p0 Where StoryCode=@p1 and Version=" & 1 & ""
+            conn.getqueryresult(sql, empname, takeby)
 
-            sql = "Insert into StoryAssignmentDetails(Sno,Assignedto,StoryCode,VersionCode,DueDate,InchargePriority,Comments) values ('" & count & "','" & empname & "','" & takeby & "',1,'" & Format(Now(), dformat) & "','Low','" & status & "')"
-            conn.executenonquery1(sql)
+            sql = "Insert into StoryAssignmentDetails(Sno,Assignedto,StoryCode,VersionCode,DueDate,InchargePriority,Comments) values ('" & count & "',@p0,@p1,1,'" & Format(Now(), dformat) & "','Low','" & status & "')"
+            conn.getqueryresult(sql, empname, takeby)
             Dim empyname As String
             Dim log As String
 
@@ -350,8 +350,8 @@ Partial Public Class functionclass
             takeby = Storycode
 
 
-            sql = "Select StoryCode from TempStoryAssignment where StoryCode='" & takeby & "'"
-            ds = conn.getqueryresult(sql)
+            sql = "Select StoryCode from TempStoryAssignment where StoryCode=@p0"
+            ds = conn.getqueryresult(sql, takeby)
 
             If ds.Tables(0).Rows.Count > 0 Then
                 flag1 = True
@@ -363,8 +363,8 @@ Partial Public Class functionclass
             ds = Nothing
 
 
-            sql = "Select StoryCode from storyinfo where Wire_Id='" & takeby & "' and centercode='" & usercentercode & "' and publicationcode='" & publicationcode & "'"
-            ds = conn.getqueryresult(sql)
+            sql = "Select StoryCode from storyinfo where Wire_Id=@p0 and centercode='" & usercentercode & "' and publicationcode='" & publicationcode & "'"
+            ds = conn.getqueryresult(sql, takeby)
 
             If ds.Tables(0).Rows.Count > 0 Then
                 flag1 = True
@@ -374,8 +374,8 @@ Partial Public Class functionclass
             ds = Nothing
 
 
-            sql = "Select StoryCode from storyinfo where StoryCode='" & takeby & "' and status='Transfer'"
-            ds = conn.getqueryresult(sql)
+            sql = "Select StoryCode from storyinfo where StoryCode=@p0 and status='Transfer'"
+            ds = conn.getqueryresult(sql, takeby)
 
             If ds.Tables(0).Rows.Count > 0 Then
                 flag1 = True
@@ -383,9 +383,9 @@ Partial Public Class functionclass
 
             ds.Dispose()
             ds = Nothing
-            sql = "Select StoryCode from storyinfo where StoryCode='" & takeby & "' and isnull(assigned,'N')='Y'"
+            sql = "Select StoryCode from storyinfo where StoryCode=@p0 and isnull(assigned,'N')='Y'"
             sql = convertquery.changequery(sql)
-            ds = conn.getqueryresult(sql)
+            ds = conn.getqueryresult(sql, takeby)
 
 
             If ds.Tables(0).Rows.Count > 0 Then
@@ -424,11 +424,11 @@ Partial Public Class functionclass
         Try
             Dim sql As String
 
-            sql = "Select (firstname + ' ' + middlename + ' ' + lastname) as Employeefullname from  employee where employeecode='" & empid & "'"
+            sql = "Select (firstname + ' ' + middlename + ' ' + lastname) as Employeefullname from  employee where employeecode=@p0"
             sql = convertquery.changequery(sql)
 
 
-            ds = conn.getqueryresult(sql)
+            ds = conn.getqueryresult(sql, empid)
             If ds.Tables(0).Rows.Count > 0 Then
                 str = ds.Tables(0).Rows(0).Item("Employeefullname").ToString
 
@@ -450,11 +450,11 @@ Partial Public Class functionclass
         Try
             Dim sql As String
 
-            sql = "Select description from  desks where deskcode='" & deskid & "'"
+            sql = "Select description from  desks where deskcode=@p0"
             sql = convertquery.changequery(sql)
 
 
-            ds = conn.getqueryresult(sql)
+            ds = conn.getqueryresult(sql, deskid)
             If ds.Tables(0).Rows.Count > 0 Then
                 str = ds.Tables(0).Rows(0).Item("description").ToString
 
@@ -475,11 +475,11 @@ Partial Public Class functionclass
         Try
             Dim sql As String
 
-            sql = "Select deskcode from  desks where description='" & deskname & "'"
+            sql = "Select deskcode from  desks where description=@p0"
             sql = convertquery.changequery(sql)
 
 
-            ds = conn.getqueryresult(sql)
+            ds = conn.getqueryresult(sql, deskname)
             If ds.Tables(0).Rows.Count > 0 Then
                 str = ds.Tables(0).Rows(0).Item("deskcode").ToString
 
