@@ -273,8 +273,9 @@ BHv:        str = "Select firstname + ' ' + lastname as name,employeecode,dbo.Lo
         mRowv = 0
         PrintDialog2.Document = PrintDocument2
 
-        PrintDialog2.ShowDialog()
-        PrintDocument2.Print()
+        If PrintDialog2.ShowDialog() = Windows.Forms.DialogResult.OK Then
+            PrintDocument2.Print()
+        End If
     End Sub
     Private Sub PrintDocument2_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument2.PrintPage
         ' Mono draws a printer's text in points whatever the page unit: points, scaled to hundredths of an inch.
