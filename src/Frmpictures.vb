@@ -233,7 +233,7 @@ Partial Public Class Frmpictures
             If Format(DTPtotime.Value, " hh:mm:ss") = definetime And Format(DTPfromtime.Value, " hh:mm:ss") = definetime Then
                 newtime = Format(DTPfromdate.Value, dformat1 + definetime)
             Else
-                newtime = Format(Date.Today, dformat1 + " " + Format(DTPtotime.Value, "HH:mm:ss"))
+                newtime = Format(Date.Today, dformat1 + " " + Format(DTPfromtime.Value, "HH:mm:ss"))
             End If
             Return newtime
         Catch ex As Exception
