@@ -41,7 +41,7 @@ Public Class VersionCompare
             RichTextBox2.Text = ds.Tables(0).Rows(0).ItemArray(0).ToString
             ' The stored story holds markers in place of line breaks and quotes. Line breaks
             ' become spaces, so the word split below sees line ends as ordinary gaps.
-            RichTextBox2.Text = (RichTextBox2.Text).Replace("<VBCRLF>", " ").Replace("<DBLQUOTES>", Chr(34))
+            RichTextBox2.Text = (RichTextBox2.Text).Replace("<VBCRLF>", " ").Replace("<DBL-QTS>", Chr(34))
         End If
     End Sub
     ''' <summary>
