@@ -283,6 +283,7 @@ Partial Public Class editor
             End If
             If ToolStripComboBox1.Text = "Roman" Then
                 fsize = fsize - 4
+                txtstory.SelectionFont = New Font(englishfont, fsize, FontStyle.Regular)
             Else
                 ' Any choice other than "Roman" sets the selection to the regional font at the
                 ' regional size in Regular style, so bold, italic and underline on it are removed.
