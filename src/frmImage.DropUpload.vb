@@ -45,8 +45,8 @@ Partial Public Class frmImage
                         IO.Directory.CreateDirectory(pathchnage("C:\Galvevo\Bellevan"))
                     End If
                     ' The staging name is upper-cased because server file names and the duplicate
-                    ' check use the upper-case name.
-                    fpath1 = pathchnage("C:\Galvevo\Bellevan\" & fi1.Name.ToUpper)
+                    ' check use the upper-case name; a .JPEG is staged as .JPG, as the upload reads it.
+                    fpath1 = pathchnage("C:\Galvevo\Bellevan\" & fi1.Name.ToUpper.Replace(".JPEG", ".JPG"))
                     Application.DoEvents()
                     fi1.CopyTo(fpath1, True)
                     ' A BMP is saved as a JPEG beside the copy, and the path then points at that
