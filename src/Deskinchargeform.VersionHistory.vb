@@ -204,8 +204,8 @@ Partial Public Class Deskinchargeform
                                 For i = 0 To ds123.Tables(0).Rows.Count - 1
                                     name = ""
 
-                                    If (ds.Tables(0).Rows(k).Item("Version").ToString = 1) And (Trim(ds.Tables(0).Rows(k).Item("Author").ToString) <> "") And Trim(ds.Tables(0).Rows(k).Item("Sourcecode").ToString) Then
-                                        sql = "select displayname from employee where employeecode='" & Replace(Trim(ds.Tables(0).Rows(k).Item("Author").ToString), "'", "''") & "'"
+                                    If (ds123.Tables(0).Rows(i).Item("Version").ToString = 1) And (Trim(ds123.Tables(0).Rows(i).Item("Author").ToString) <> "") And Trim(ds123.Tables(0).Rows(i).Item("Sourcecode").ToString) Then
+                                        sql = "select displayname from employee where employeecode='" & Replace(Trim(ds123.Tables(0).Rows(i).Item("Author").ToString), "'", "''") & "'"
                                         ds1 = conn.getqueryresult(sql)
                                         If ds1.Tables(0).Rows.Count > 0 Then
                                             name = name & "  AUTHOR :  " & ds1.Tables(0).Rows(0).Item("displayname").ToString
@@ -213,18 +213,18 @@ Partial Public Class Deskinchargeform
                                         ds1.Dispose()
                                         ds1 = Nothing
                                     Else
-                                        If ds.Tables(0).Rows(0).Item("Version").ToString = 1 Then
+                                        If ds123.Tables(0).Rows(i).Item("Version").ToString = 1 Then
 
-                                            If Trim(ds.Tables(0).Rows(k).Item("Source").ToString) = "Agency" Then
-                                                sql = "select description from agency where agencycode=" & Val(Trim(ds.Tables(0).Rows(0).Item("Sourcecode").ToString))
+                                            If Trim(ds123.Tables(0).Rows(i).Item("Source").ToString) = "Agency" Then
+                                                sql = "select description from agency where agencycode=" & Val(Trim(ds123.Tables(0).Rows(i).Item("Sourcecode").ToString))
                                                 ds1 = conn.getqueryresult(sql)
                                                 If ds1.Tables(0).Rows.Count > 0 Then
                                                     name = name & " SOURCE : " & ds1.Tables(0).Rows(0).Item("description").ToString
                                                 End If
                                                 ds1.Dispose()
                                                 ds1 = Nothing
-                                            ElseIf Trim(ds.Tables(0).Rows(k).Item("Source").ToString) = "Center" Then
-                                                sql = "select description from centers where centercode=" & Val(Trim(ds.Tables(0).Rows(0).Item("Sourcecode").ToString))
+                                            ElseIf Trim(ds123.Tables(0).Rows(i).Item("Source").ToString) = "Center" Then
+                                                sql = "select description from centers where centercode=" & Val(Trim(ds123.Tables(0).Rows(i).Item("Sourcecode").ToString))
                                                 ds1 = conn.getqueryresult(sql)
                                                 If ds1.Tables(0).Rows.Count > 0 Then
                                                     name = name & " SOURCE : " & ds1.Tables(0).Rows(0).Item("description").ToString
@@ -235,7 +235,7 @@ Partial Public Class Deskinchargeform
 
                                         Else
 
-                                            sql = "select displayname from employee where employeecode='" & Replace(Trim(ds.Tables(0).Rows(0).Item("owner").ToString), "'", "''") & "'"
+                                            sql = "select displayname from employee where employeecode='" & Replace(Trim(ds123.Tables(0).Rows(i).Item("owner").ToString), "'", "''") & "'"
                                             ds1 = conn.getqueryresult(sql)
                                             If ds1.Tables(0).Rows.Count > 0 Then
                                                 name = name & " EDITED BY :  " & ds1.Tables(0).Rows(0).Item("displayname").ToString
@@ -247,13 +247,13 @@ Partial Public Class Deskinchargeform
                                             ds1.Dispose()
                                             ds1 = Nothing
 
-                                            If Trim(ds.Tables(0).Rows(0).Item("Status").ToString) = "Approved" Then
+                                            If Trim(ds123.Tables(0).Rows(i).Item("Status").ToString) = "Approved" Then
 
                                                 ' When the approver differs from the owner, name is
                                                 ' reset so the entry shows only APPROVED BY, and the
                                                 ' EDITED BY text is dropped.
-                                                If Trim(ds.Tables(0).Rows(0).Item("Owner").ToString) <> Trim(ds.Tables(0).Rows(0).Item("Author").ToString) Then
-                                                    sql = "select displayname from employee where employeecode='" & Replace(Trim(ds.Tables(0).Rows(0).Item("Author").ToString), "'", "''") & "'"
+                                                If Trim(ds123.Tables(0).Rows(i).Item("Owner").ToString) <> Trim(ds123.Tables(0).Rows(i).Item("Author").ToString) Then
+                                                    sql = "select displayname from employee where employeecode='" & Replace(Trim(ds123.Tables(0).Rows(i).Item("Author").ToString), "'", "''") & "'"
                                                     ds1 = conn.getqueryresult(sql)
                                                     If ds1.Tables(0).Rows.Count > 0 Then
                                                         name = ""
@@ -272,21 +272,21 @@ Partial Public Class Deskinchargeform
                                     ' A transfer record is looked up only for the statuses
                                     ' Transfer, New, Submit and Approved. Other statuses add no
                                     ' transfer or desk lines here.
-                                    If ds.Tables(0).Rows(0).Item("status").ToString = "Transfer" Or ds.Tables(0).Rows(0).Item("status").ToString = "New" Or ds.Tables(0).Rows(0).Item("status").ToString = "Submit" Or ds.Tables(0).Rows(0).Item("status").ToString = "Approved" Then
+                                    If ds123.Tables(0).Rows(i).Item("status").ToString = "Transfer" Or ds123.Tables(0).Rows(i).Item("status").ToString = "New" Or ds123.Tables(0).Rows(i).Item("status").ToString = "Submit" Or ds123.Tables(0).Rows(i).Item("status").ToString = "Approved" Then
                                         ' The scalar subqueries need storytransfer to hold at most
                                         ' one row per storycode. With more, the database rejects
                                         ' the query and the catch below reports it. ItemArray
                                         ' indexes 0 to 4 below follow this select order:
                                         ' transferred-by name, from desk, to desk, transferdate,
                                         ' version.
-                                        ds2 = conn.getqueryresult("SELECT (SELECT  displayname FROM employee WHERE employeecode =(SELECT transferredby FROM storytransfer WHERE storycode = '" & Replace(ds.Tables(0).Rows(0).Item("TransferStoryCode").ToString, "'", "''") & "')), (select  description from desks where deskcode=(select fromdeskcode from  storytransfer where storycode='" & Replace(ds.Tables(0).Rows(0).Item("TransferStoryCode").ToString, "'", "''") & "')),(select  description from desks where deskcode=(select todeskcode from  storytransfer where storycode='" & Replace(ds.Tables(0).Rows(0).Item("TransferStoryCode").ToString, "'", "''") & "')),transferdate,version FROM storytransfer WHERE storycode = '" & Replace(ds.Tables(0).Rows(0).Item("TransferStoryCode").ToString, "'", "''") & "'")
+                                        ds2 = conn.getqueryresult("SELECT (SELECT  displayname FROM employee WHERE employeecode =(SELECT transferredby FROM storytransfer WHERE storycode = '" & Replace(ds123.Tables(0).Rows(i).Item("TransferStoryCode").ToString, "'", "''") & "')), (select  description from desks where deskcode=(select fromdeskcode from  storytransfer where storycode='" & Replace(ds123.Tables(0).Rows(i).Item("TransferStoryCode").ToString, "'", "''") & "')),(select  description from desks where deskcode=(select todeskcode from  storytransfer where storycode='" & Replace(ds123.Tables(0).Rows(i).Item("TransferStoryCode").ToString, "'", "''") & "')),transferdate,version FROM storytransfer WHERE storycode = '" & Replace(ds123.Tables(0).Rows(i).Item("TransferStoryCode").ToString, "'", "''") & "'")
 
                                         ' A desk/status line is added only when pickedby is
                                         ' non-empty and not the text "true".
-                                        If (Not IsDBNull(ds123.Tables(0).Rows(0).Item("pickedby").ToString)) And (ds123.Tables(0).Rows(0).Item("pickedby").ToString <> "") And ds123.Tables(0).Rows(0).Item("pickedby").ToString <> "true" Then
-                                            name = name & "  STATUS  : " & ds.Tables(0).Rows(0).Item("status").ToString
-                                            name = name & "  DESK    : " & ds.Tables(0).Rows(0).Item("desk").ToString
-                                            name = name & "      VERSION :     " & ds.Tables(0).Rows(0).Item("version").ToString
+                                        If (Not IsDBNull(ds123.Tables(0).Rows(i).Item("pickedby").ToString)) And (ds123.Tables(0).Rows(i).Item("pickedby").ToString <> "") And ds123.Tables(0).Rows(i).Item("pickedby").ToString <> "true" Then
+                                            name = name & "  STATUS  : " & ds123.Tables(0).Rows(i).Item("status").ToString
+                                            name = name & "  DESK    : " & ds123.Tables(0).Rows(i).Item("desk").ToString
+                                            name = name & "      VERSION :     " & ds123.Tables(0).Rows(i).Item("version").ToString
                                             .lstversionhistory.Items.Add(name)
                                             name = ""
                                         End If
@@ -333,15 +333,15 @@ Partial Public Class Deskinchargeform
                                             ' status, desk and version stay pending in name and
                                             ' are flushed by the assignment block or the final
                                             ' non-empty check.
-                                            name = name & "  DATETIME : " & ds.Tables(0).Rows(0).Item("storydate").ToString
+                                            name = name & "  DATETIME : " & ds123.Tables(0).Rows(i).Item("storydate").ToString
 
-                                            name = name & "  STATUS  : " & ds.Tables(0).Rows(0).Item("status").ToString
-                                            name = name & "  DESK    : " & ds.Tables(0).Rows(0).Item("desk").ToString
-                                            name = name & "      VERSION :     " & ds.Tables(0).Rows(0).Item("version").ToString
+                                            name = name & "  STATUS  : " & ds123.Tables(0).Rows(i).Item("status").ToString
+                                            name = name & "  DESK    : " & ds123.Tables(0).Rows(i).Item("desk").ToString
+                                            name = name & "      VERSION :     " & ds123.Tables(0).Rows(i).Item("version").ToString
 
                                         End If
                                     End If
-                                    sql = "Select assigneddate,assignedby,sad.assignedto from storyassignment sa, storyassignmentdetails sad where sad.storycode='" & Replace(ds.Tables(0).Rows(k).Item("Storycode").ToString, "'", "''") & "' and sad.versioncode = '" & Replace(ds.Tables(0).Rows(k).Item("version").ToString, "'", "''") & "' and sa.sno=sad.sno"
+                                    sql = "Select assigneddate,assignedby,sad.assignedto from storyassignment sa, storyassignmentdetails sad where sad.storycode='" & Replace(ds123.Tables(0).Rows(i).Item("Storycode").ToString, "'", "''") & "' and sad.versioncode = '" & Replace(ds123.Tables(0).Rows(i).Item("version").ToString, "'", "''") & "' and sa.sno=sad.sno"
                                     ds1 = conn.getqueryresult(sql)
                                     If ds1.Tables(0).Rows.Count > 0 Then
 

@@ -169,8 +169,8 @@ Partial Public Class frmImage
                                 For k = 0 To transdst.Tables(0).Rows.Count - 1
                                     versiono = ""
                                     .lstversionhistory1.Items.Add(transdst.Tables(0).Rows(k)("storycode").ToString)
-                                    If dsverstory.Tables(0).Rows(j).Item("Version").ToString = 1 And Trim(dsverstory.Tables(0).Rows(j).Item("Author").ToString) <> "" And Trim(dsverstory.Tables(0).Rows(j).Item("Sourcecode").ToString) Then
-                                        selectquery = "select displayname from employee where employeecode='" + Trim(dsverstory.Tables(0).Rows(j).Item("Author").ToString) + "'"
+                                    If transdst.Tables(0).Rows(k).Item("Version").ToString = 1 And Trim(transdst.Tables(0).Rows(k).Item("Author").ToString) <> "" And Trim(transdst.Tables(0).Rows(k).Item("Sourcecode").ToString) Then
+                                        selectquery = "select displayname from employee where employeecode='" + Trim(transdst.Tables(0).Rows(k).Item("Author").ToString) + "'"
                                         dsagency = conn.getqueryresult(selectquery)
                                         If dsagency.Tables(0).Rows.Count > 0 Then
                                             versiono = versiono + "  AUTHOR :  " + dsagency.Tables(0).Rows(0)("displayname").ToString
@@ -179,18 +179,18 @@ Partial Public Class frmImage
                                         dsagency.Dispose()
                                         dsagency = Nothing
                                     Else
-                                        If dsverstory.Tables(0).Rows(0).Item("Version").ToString = 1 Then
-                                            If Trim(dsverstory.Tables(0).Rows(j).Item("Source").ToString) = "Agency" Then
+                                        If transdst.Tables(0).Rows(k).Item("Version").ToString = 1 Then
+                                            If Trim(transdst.Tables(0).Rows(k).Item("Source").ToString) = "Agency" Then
 
-                                                selectquery = "select description from agency where agencycode=" + Trim(dsverstory.Tables(0).Rows(0)("Sourcecode").ToString)
+                                                selectquery = "select description from agency where agencycode=" + Trim(transdst.Tables(0).Rows(k)("Sourcecode").ToString)
                                                 dsagency = conn.getqueryresult(selectquery)
                                                 If dsagency.Tables(0).Rows.Count > 0 Then
                                                     versiono = versiono + " SOURCE : " + dsagency.Tables(0).Rows(0)("description").ToString
                                                 End If
                                                 dsagency.Dispose()
                                                 dsagency = Nothing
-                                            ElseIf Trim(dsverstory.Tables(0).Rows(j).Item("Source").ToString) = "Center" Then
-                                                selectquery = "select description from centers where centercode=" + Trim(dsverstory.Tables(0).Rows(0)("Sourcecode").ToString)
+                                            ElseIf Trim(transdst.Tables(0).Rows(k).Item("Source").ToString) = "Center" Then
+                                                selectquery = "select description from centers where centercode=" + Trim(transdst.Tables(0).Rows(k)("Sourcecode").ToString)
                                                 dsagency = conn.getqueryresult(selectquery)
                                                 If dsagency.Tables(0).Rows.Count > 0 Then
                                                     versiono = versiono + " SOURCE : " + dsagency.Tables(0).Rows(0)("description").ToString
@@ -199,7 +199,7 @@ Partial Public Class frmImage
                                                 dsagency = Nothing
                                             End If
                                         Else
-                                            selectquery = "select displayname from employee where employeecode='" + Trim(dsverstory.Tables(0).Rows(0)("owner").ToString) + "'"
+                                            selectquery = "select displayname from employee where employeecode='" + Trim(transdst.Tables(0).Rows(k)("owner").ToString) + "'"
 
                                             dsagency = conn.getqueryresult(selectquery)
                                             If dsagency.Tables(0).Rows.Count > 0 Then
@@ -208,9 +208,9 @@ Partial Public Class frmImage
                                             End If
                                             dsagency.Dispose()
                                             dsagency = Nothing
-                                            If Trim(dsverstory.Tables(0).Rows(0)("Status").ToString) = "Approved" Then
-                                                If Trim(dsverstory.Tables(0).Rows(0)("Owner").ToString) <> Trim(dsverstory.Tables(0).Rows(0)("Author").ToString) Then
-                                                    selectquery = "select displayname from employee where employeecode='" + Trim(dsverstory.Tables(0).Rows(0)("Author").ToString) + "'"
+                                            If Trim(transdst.Tables(0).Rows(k)("Status").ToString) = "Approved" Then
+                                                If Trim(transdst.Tables(0).Rows(k)("Owner").ToString) <> Trim(transdst.Tables(0).Rows(k)("Author").ToString) Then
+                                                    selectquery = "select displayname from employee where employeecode='" + Trim(transdst.Tables(0).Rows(k)("Author").ToString) + "'"
 
                                                     dsagency = conn.getqueryresult(selectquery)
                                                     If dsagency.Tables(0).Rows.Count > 0 Then
@@ -228,12 +228,12 @@ Partial Public Class frmImage
                                     End If
 
 
-                                    If (dsverstory.Tables(0).Rows(0).Item("status").ToString = "Transfer" Or dsverstory.Tables(0).Rows(0).Item("status").ToString = "New" Or dsverstory.Tables(0).Rows(0).Item("status").ToString = "Submit" Or dsverstory.Tables(0).Rows(0).Item("status").ToString = "Approved") Then
-                                        transferds = conn.getqueryresult("SELECT (SELECT  displayname FROM employee WHERE employeecode =(SELECT transferredby FROM storytransfer WHERE storycode = '" + dsverstory.Tables(0).Rows(0).Item("TransferStoryCode").ToString + "')), (select  description from desks where deskcode=(select fromdeskcode from  storytransfer where storycode='" + dsverstory.Tables(0).Rows(0).Item("TransferStoryCode").ToString + "')),(select  description from desks where deskcode=(select todeskcode from  storytransfer where storycode='" + dsverstory.Tables(0).Rows(0).Item("TransferStoryCode").ToString + "')),transferdate,version FROM storytransfer WHERE storycode = '" & dsverstory.Tables(0).Rows(0).Item("TransferStoryCode").ToString & "'")
-                                        If Not IsDBNull(transdst.Tables(0).Rows(0).Item("pickedby").ToString) And transdst.Tables(0).Rows(0).Item("pickedby").ToString <> "" And transdst.Tables(0).Rows(0).Item("pickedby").ToString <> "true" Then
-                                            versiono = versiono + "  STATUS  : " + dsverstory.Tables(0).Rows(0).Item("status").ToString
-                                            versiono = versiono + "  DESK    : " + dsverstory.Tables(0).Rows(0).Item("desk").ToString
-                                            versiono = versiono + "      VERSION :     " + dsverstory.Tables(0).Rows(0).Item("version").ToString
+                                    If (transdst.Tables(0).Rows(k).Item("status").ToString = "Transfer" Or transdst.Tables(0).Rows(k).Item("status").ToString = "New" Or transdst.Tables(0).Rows(k).Item("status").ToString = "Submit" Or transdst.Tables(0).Rows(k).Item("status").ToString = "Approved") Then
+                                        transferds = conn.getqueryresult("SELECT (SELECT  displayname FROM employee WHERE employeecode =(SELECT transferredby FROM storytransfer WHERE storycode = '" + transdst.Tables(0).Rows(k).Item("TransferStoryCode").ToString + "')), (select  description from desks where deskcode=(select fromdeskcode from  storytransfer where storycode='" + transdst.Tables(0).Rows(k).Item("TransferStoryCode").ToString + "')),(select  description from desks where deskcode=(select todeskcode from  storytransfer where storycode='" + transdst.Tables(0).Rows(k).Item("TransferStoryCode").ToString + "')),transferdate,version FROM storytransfer WHERE storycode = '" & transdst.Tables(0).Rows(k).Item("TransferStoryCode").ToString & "'")
+                                        If Not IsDBNull(transdst.Tables(0).Rows(k).Item("pickedby").ToString) And transdst.Tables(0).Rows(k).Item("pickedby").ToString <> "" And transdst.Tables(0).Rows(k).Item("pickedby").ToString <> "true" Then
+                                            versiono = versiono + "  STATUS  : " + transdst.Tables(0).Rows(k).Item("status").ToString
+                                            versiono = versiono + "  DESK    : " + transdst.Tables(0).Rows(k).Item("desk").ToString
+                                            versiono = versiono + "      VERSION :     " + transdst.Tables(0).Rows(k).Item("version").ToString
                                             .lstversionhistory.Items.Add(versiono)
                                             versiono = ""
                                         End If
@@ -267,16 +267,16 @@ Partial Public Class frmImage
 
                                             End If
                                         Else
-                                            versiono = versiono + "  DATETIME : " + dsverstory.Tables(0).Rows(0).Item("storydate").ToString
-                                            versiono = versiono + "  STATUS  : " + dsverstory.Tables(0).Rows(0).Item("status").ToString
-                                            versiono = versiono + "  DESK    : " + dsverstory.Tables(0).Rows(0).Item("desk").ToString
-                                            versiono = versiono + "      VERSION :     " + dsverstory.Tables(0).Rows(0).Item("version").ToString
+                                            versiono = versiono + "  DATETIME : " + transdst.Tables(0).Rows(k).Item("storydate").ToString
+                                            versiono = versiono + "  STATUS  : " + transdst.Tables(0).Rows(k).Item("status").ToString
+                                            versiono = versiono + "  DESK    : " + transdst.Tables(0).Rows(k).Item("desk").ToString
+                                            versiono = versiono + "      VERSION :     " + transdst.Tables(0).Rows(k).Item("version").ToString
                                         End If
 
 
 
                                     End If
-                                    selectquery = "Select assigneddate,assignedby,sad.assignedto from storyassignment sa, storyassignmentdetails sad where sad.storycode='" + dsverstory.Tables(0).Rows(j).Item("Storycode").ToString + "' and sad.versioncode = '" + dsverstory.Tables(0).Rows(j).Item("version").ToString + "' and sa.sno=sad.sno"
+                                    selectquery = "Select assigneddate,assignedby,sad.assignedto from storyassignment sa, storyassignmentdetails sad where sad.storycode='" + transdst.Tables(0).Rows(k).Item("Storycode").ToString + "' and sad.versioncode = '" + transdst.Tables(0).Rows(k).Item("version").ToString + "' and sa.sno=sad.sno"
                                     dsagency = conn.getqueryresult(selectquery)
                                     If dsagency.Tables(0).Rows.Count > 0 Then
                                         .lstversionhistory.Items.Add(versiono)
