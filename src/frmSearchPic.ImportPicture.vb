@@ -86,7 +86,7 @@ Partial Public Class frmSearchPic
                     ' The thumbnail and large copies keep a .JPG name even when the main picture
                     ' is a TIF.
                     System.IO.File.Copy(Filename, changepath.pathchnage(changepath.Add_ServerName(Thumb_path) & filepathspretor & storyfolder & filepathspretor & fname.ToUpper.Replace(".TIF", ".JPG")), True)
-                    System.IO.File.Copy(Filename, changepath.pathchnage(changepath.Add_ServerName(Large_Path) & filepathspretor & storyfolder & filepathspretor & fname.ToUpper.Replace(".TIF", ".JPG")), True)
+                    System.IO.File.Copy(lfilepath, changepath.pathchnage(changepath.Add_ServerName(Large_Path) & filepathspretor & storyfolder & filepathspretor & fname.ToUpper.Replace(".TIF", ".JPG")), True)
                 End If
             Else
                 MsgBox("File is not exist on the server.")
