@@ -30,9 +30,9 @@ Public Class frmimageprint
             ' caption's window style. Mono's GetWindowLong is a stub giving 0 (and its ZoomFactor does not zoom).
             Dim hasScrolls As Boolean = (GetWindowLong(rtfcaption.Handle, GWL_STYLE) And WS_VSCROLL) = WS_VSCROLL
             If hasScrolls = True Then
-                ' At most 11 passes of 0.1 each, so zoom drops by up to 1.1; if the bar remains,
-                ' the page prints anyway.
-                For x As Integer = 0 To 10
+                ' At most 9 passes of 0.1 each, so zoom drops from 1.0 to no less than 0.1 (the box
+                ' refuses a zoom of zero); if the bar remains, the page prints anyway.
+                For x As Integer = 0 To 8
                     rtfcaption.ZoomFactor = rtfcaption.ZoomFactor - 0.1
                     hasScrolls = (GetWindowLong(rtfcaption.Handle, GWL_STYLE) And WS_VSCROLL) = WS_VSCROLL
                     If hasScrolls = False Then
