@@ -374,8 +374,8 @@ Hell:
 					text1.Focus()
 				End If
 			End If
-			' Ctrl+E exits before the toggle at the end. That leaves CtrlEPressed set, so a
-			' following Ctrl+D deletes this box.
+			' Ctrl+E exits before the line at the end that clears CtrlEPressed. That leaves it set,
+			' so a following Ctrl+D deletes this box.
 			If KeyCode = System.Windows.Forms.Keys.E Then
 				CtrlEPressed = True
 				Exit Sub
@@ -416,9 +416,9 @@ Hell:
 			GoTo Hell
 		End If
 Hell:
-		' Every key-down that reaches this point flips CtrlEPressed. Ctrl+E and successful focus
-		' shortcuts return before this line.
-		CtrlEPressed = Not CtrlEPressed
+		' Every other key-down that reaches this point clears CtrlEPressed, so only a Ctrl+D right
+		' after Ctrl+E deletes. Ctrl+E and successful focus shortcuts return before this line.
+		CtrlEPressed = False
 	End Sub
 	Private Function CheckForFocusShiftToDiffBoxs(ByRef KeyCode As Short) As Boolean
 		If KeyCode = System.Windows.Forms.Keys.D1 Then
