@@ -144,10 +144,13 @@ Public Class frmtoscanner
             Dim cropImage As Drawing.Image = PB_image.Image.Clone
             Dim newsize As New Drawing.Size
             Dim startpoint As New Drawing.Point
-            newsize.Width = rect.Width
-            newsize.Height = rect.Height
-            startpoint.X = rect.X
-            startpoint.Y = rect.Y
+            ' The box shows the picture zoomed (resizepb): the selection, in the box's points, is
+            ' scaled and shifted to the picture's pixels.
+            Dim scale As Double = Math.Min(PB_image.Width / cropImage.Width, PB_image.Height / cropImage.Height)
+            newsize.Width = rect.Width / scale
+            newsize.Height = rect.Height / scale
+            startpoint.X = (rect.X - (PB_image.Width - cropImage.Width * scale) / 2) / scale
+            startpoint.Y = (rect.Y - (PB_image.Height - cropImage.Height * scale) / 2) / scale
             ccc = CropImageing(cropImage, newsize, startpoint)
             ccc.Save(newPicpath)
             PB_image.LoadAsync(newPicpath)
