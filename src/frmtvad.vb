@@ -370,7 +370,7 @@ Public Class frmtvad
                                 Dim fromdtime As Date = dtpfrom.Value.AddDays(j)
                                 Dim todtime As Date = dtpfrom.Value.AddDays(j + 1)
 
-                                Desktrview.Nodes(0).Nodes(j).Nodes.Add("treenode" & dsst.Tables(0).Rows(l)(1).ToString(), dsst.Tables(0).Rows(l)(0).ToString())
+                                Desktrview.Nodes(0).Nodes(k * i + j).Nodes.Add("treenode" & dsst.Tables(0).Rows(l)(1).ToString(), dsst.Tables(0).Rows(l)(0).ToString())
 
                                 'GET STORY
                                 If cmbstatus.Text = "" Or cmbstatus.Text = "All" Then
@@ -397,9 +397,9 @@ Public Class frmtvad
                                             ' "¶~". The key stays storycode, which getrefreshnode
                                             ' and Desktrview_AfterSelect read.
                                             If dr(2).ToString() <> "" Then
-                                                Desktrview.Nodes(0).Nodes(j).Nodes(l).Nodes.Add(dr(0).ToString, "¶" & "~" & dr(1).ToString)
+                                                Desktrview.Nodes(0).Nodes(k * i + j).Nodes(l).Nodes.Add(dr(0).ToString, "¶" & "~" & dr(1).ToString)
                                             Else
-                                                Desktrview.Nodes(0).Nodes(j).Nodes(l).Nodes.Add(dr(0).ToString, dr(1).ToString)
+                                                Desktrview.Nodes(0).Nodes(k * i + j).Nodes(l).Nodes.Add(dr(0).ToString, dr(1).ToString)
                                             End If
 
                                         Next
