@@ -552,6 +552,8 @@ Public Class EditorTests
             ed.ToolStripComboBox1.Text = "Remington"
             Invoke(ed, "editor_KeyDown", ed, New KeyEventArgs(Keys.Control Or Keys.T))
             Assert.Equal("Roman", ed.ToolStripComboBox1.Text)
+            ' Roman writes in the English font.
+            Assert.Equal(Module1.englishfont, ed.txtstory.SelectionFont.Name)
         Finally
             CloseAll()
             Reset("C-1-8801", 1, "N")

@@ -364,6 +364,13 @@ Public Class MainWindowTests
     Public Sub Print_story_list_prints_the_listed_stories()
         Dim f As Deskinchargeform = Open()
         Try
+            ' Cancel in the print dialog prints nothing.
+            Dim prints As Integer = 0
+            AddHandler f.PrintDocument2.BeginPrint, Sub() prints += 1
+            Using m As New Modals
+                f.ToolStripprint.PerformClick()
+            End Using
+            Assert.Equal(0, prints)
             Dim since As Date = Now
             Using m As New Modals With {.PrintOK = True}
                 f.ToolStripprint.PerformClick()
@@ -517,7 +524,16 @@ Public Class MainWindowTests
                 Assert.Equal("2", Module1.userdeskcode)
                 Assert.Empty(m.Texts)
             End Using
+            ' A desk whose name holds a quote switches as well.
+            Module1.conn.getqueryresult("update desks set description=@p0 where deskcode='2'", "Nation's")
+            f.Dispose()
+            f = Open()
+            Module1.userdeskcode = "1"
+            f.lefttreeview.SelectedNode = f.lefttreeview.Nodes(1).Nodes.Cast(Of TreeNode)().First(Function(n) n.Text = "Nation's")
+            Application.DoEvents()
+            Assert.Equal("2", Module1.userdeskcode)
         Finally
+            Module1.conn.getqueryresult("update desks set description='National' where deskcode='2'")
             Module1.userdeskcode = "1"
             f.Dispose()
         End Try
@@ -647,7 +663,16 @@ Public Class MainWindowTests
             Assert.Equal("2", vc.comversion.Text)
             vc.Close()
             vd.Close()
+            ' A story transferred from the City desk to National lists each desk's own story.
+            Module1.conn.getqueryresult("insert into storyinfo (storycode,version,heading,author,status,source,sourcecode,deskcode,transferstorycode,storydate) values ('C-1-TRB1',1,'Moved','E001','New','Center','1','1','',now()),('C-1-TRB2',1,'Moved','E001','New','Center','1','2','C-1-TRB1',now())")
+            f.versionhistory("C-1-TRB2")
+            vd = Application.OpenForms.OfType(Of versiondetails)().Last()
+            lines = vd.lstversionhistory.Items.Cast(Of Object).Select(Function(o) o.ToString).ToList()
+            vd.Close()
+            Assert.Contains(lines, Function(l) l.Contains("DESK    : National"))
+            Assert.Contains(lines, Function(l) l.Contains("DESK    : City"))
         Finally
+            Module1.conn.getqueryresult("delete from storyinfo where storycode in ('C-1-TRB1','C-1-TRB2')")
             f.Dispose()
         End Try
     End Sub

@@ -443,7 +443,17 @@ Public Class OtherFormsTests
             Assert.Equal(Color.Red, c.RichTextBox2.SelectionColor)
             c.RichTextBox2.Select(c.RichTextBox2.Text.IndexOf("flyover"), 7)
             Assert.NotEqual(Color.Red, c.RichTextBox2.SelectionColor)
+            ' A quote stored in both versions shows as a quote mark in both panes.
+            Module1.conn.getqueryresult("insert into storyinfo (storycode,version,heading,story,author,status) values (@p0,1,'Quote',@p1,'E001','New'),(@p2,2,'Quote',@p3,'E001','New')", "C-1-QUOTE", "He said <DBL-QTS>yes<DBL-QTS> today", "C-1-QUOTE", "He said <DBL-QTS>yes<DBL-QTS> today")
+            c.lblstoryCode.Text = "C-1-QUOTE"
+            c.cmbVersion1.SelectedIndex = -1
+            c.cmbVersion1.SelectedItem = "1"
+            c.cmbVersion2.SelectedIndex = -1
+            c.cmbVersion2.SelectedItem = "2"
+            Assert.Equal("He said ""yes"" today", c.RichTextBox1.Text)
+            Assert.Equal("He said ""yes"" today", c.RichTextBox2.Text)
         Finally
+            Module1.conn.getqueryresult("delete from storyinfo where storycode='C-1-QUOTE'")
             Done(c)
         End Try
     End Sub

@@ -828,7 +828,12 @@ Public Class PictureTests
             ' ... and previews its large picture.
             Pump(Function() p.pbxPreview.Image IsNot Nothing AndAlso p.pbxPreview.Image.Width = 160)
             Assert.Equal(160, p.pbxPreview.Image.Width)
+            ' A user allowed desk 13 alone does not see the photos of desk 1.
+            Module1.conn.getqueryresult("update userpermissions set criteria='13' where employeecode='E001' and permissioncode='Bo'")
+            p.Search.PerformClick()
+            Assert.DoesNotContain(p.DataGridViewPicture.Rows.Cast(Of DataGridViewRow), Function(r) CStr(r.Cells("Filename").Value).EndsWith("WATER_TANK_01.JPG"))
         Finally
+            Module1.conn.getqueryresult("update userpermissions set criteria='1~2' where employeecode='E001' and permissioncode='Bo'")
             If p IsNot Nothing Then p.Dispose()
             f.Dispose()
         End Try
@@ -847,6 +852,9 @@ Public Class PictureTests
             p = Galvevo.My.MyProject.Forms.Frmpictures
             Application.DoEvents()
             p.DTPfromdate.Value = NewsDay()
+            ' Times of the day's own choosing (the photo came in at noon): from 10:00 to 13:00.
+            p.DTPfromtime.Value = Date.Today.AddHours(10)
+            p.DTPtotime.Value = Date.Today.AddHours(13)
             p.Search.PerformClick()
             Dim row As DataGridViewRow = p.DataGridViewPicture.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("Filename").Value) = Path.GetFileName(photo.Replace("\", "/")))
             p.DataGridViewPicture.ClearSelection()
@@ -1050,7 +1058,16 @@ Public Class PictureTests
             Dim text As String = String.Join("|", vd.lstversionhistory.Items.Cast(Of Object))
             vd.Close()
             Assert.Contains(" DATETIME :  " & Rows("select storydate from storyinfo where storycode='C-1-2348' and version=2").Rows(0)(0).ToString & " STATUS", text)
+            ' A story transferred from the City desk to National lists each desk's own story.
+            Module1.conn.getqueryresult("insert into storyinfo (storycode,version,heading,author,status,source,sourcecode,deskcode,transferstorycode,storydate) values ('C-1-TRA1',1,'Moved','E001','New','Center','1','1','',now()),('C-1-TRA2',1,'Moved','E001','New','Center','1','2','C-1-TRA1',now())")
+            f.versionhistory("C-1-TRA2")
+            vd = Application.OpenForms.OfType(Of versiondetails)().Last()
+            text = String.Join("|", vd.lstversionhistory.Items.Cast(Of Object))
+            vd.Close()
+            Assert.Contains("DESK    : National", text)
+            Assert.Contains("DESK    : City", text)
         Finally
+            Module1.conn.getqueryresult("delete from storyinfo where storycode in ('C-1-TRA1','C-1-TRA2')")
             f.Dispose()
         End Try
     End Sub
@@ -1080,6 +1097,12 @@ Public Class PictureTests
             enter.Invoke(f, New Object() {f.DataGridViewPicture, drop})
             Assert.Equal(New List(Of String) From {"This photo already exists"}, d.Texts)
             Assert.Equal(1, Rows("select * from photoinfo where filepath like @p0", "%" & name).Rows.Count)
+            ' A .jpeg is uploaded too, under a .JPG name.
+            d.Texts.Clear()
+            Dim jpeg As String = MakeJpeg(name.Replace(".JPG", "_B.jpeg"), 600, 400)
+            enter.Invoke(f, New Object() {f.DataGridViewPicture, New DragEventArgs(New DataObject(DataFormats.FileDrop, New String() {jpeg}), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.None)})
+            Assert.Empty(d.Texts)
+            Assert.Equal(1, Rows("select * from photoinfo where filepath like @p0", "%" & name.Replace(".JPG", "_B.JPG")).Rows.Count)
         Finally
             f.Dispose()
         End Try
@@ -1180,6 +1203,7 @@ Public Class PictureTests
     <Fact>
     Public Sub Crop_window_crops_the_part_dragged_over_after_select()
         Dim photo As String = NewPhoto("Photo to crop")
+        Dim large As String = NewPhoto("Large photo to crop")
         Using d As New Dialogs
         Dim f As Deskinchargeform = OpenPictureView()
         Try
@@ -1201,6 +1225,27 @@ Public Class PictureTests
             Pump(Function() t.PB_image.Image IsNot Nothing AndAlso t.PB_image.Image.Width = 80)
             Assert.Equal(80, t.PB_image.Image.Width)
             Assert.Contains("Image cropped by", Rows("select description from photolog where filepath=@p0", photo).Rows(0)(0).ToString())
+            t.Dispose()
+            ' A picture larger than the box (1400x800, shown in 700x400) is cut at its own scale:
+            ' the same drag takes twice the size.
+            Using big As New Bitmap(1400, 800)
+                big.Save(ServerFile(large.Replace("CENTERSTORIES", "PICTURES\LARGE")), ImageFormat.Jpeg)
+            End Using
+            SelectRow(f.DataGridViewPicture, large)
+            Pump(Function() f.pbxPreview.Image IsNot Nothing AndAlso f.pbxPreview.Image.Width = 1400)
+            DoubleClickRow(f.DataGridViewPicture, large)
+            t = Galvevo.My.MyProject.Forms.frmtoscanner
+            Pump(Function() t.PB_image.Image IsNot Nothing AndAlso t.PB_image.Image.Width = 1400)
+            Assert.Equal(1400, t.PB_image.Image.Width)
+            t.TSSelect.PerformClick()
+            Mouse(t.PB_image, "Down", 20, 10)
+            Mouse(t.PB_image, "Move", 100, 70)
+            Mouse(t.PB_image, "Up", 100, 70)
+            t.TSCrop.PerformClick()
+            Assert.Empty(d.Texts)
+            Using img As Image = Image.FromStream(New MemoryStream(IO.File.ReadAllBytes(ServerFile(large.Replace("CENTERSTORIES", "SEMIPROCESSEDIMAGE")))))
+                Assert.Equal(New Size(160, 120), img.Size)
+            End Using
             t.Dispose()
         Finally
             f.Dispose()

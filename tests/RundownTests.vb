@@ -81,6 +81,8 @@ Public Class RundownTests
         Assert.Equal(Color.Red, f.Desktrview.Nodes.Find("C-1-7301", True)(0).ForeColor)
         Assert.Equal(Color.Black, f.Desktrview.Nodes.Find("C-1-7303", True)(0).ForeColor)
         Assert.Empty(f.Desktrview.Nodes.Find("C-1-1120", True))
+        ' Each publication's date nodes hold its own desks.
+        Assert.All(f.Desktrview.Nodes(0).Nodes.Cast(Of TreeNode)(), Sub(n) Assert.NotEmpty(n.Nodes))
         Assert.Empty(Panels(f))
         f.Dispose()
     End Sub

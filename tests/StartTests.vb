@@ -27,6 +27,16 @@ Public Class StartTests
 
     <Fact>
     Public Sub Login_with_the_right_password_sets_the_session()
+        ' A password may hold a quote.
+        Module1.conn.getqueryresult("update employee set password=@p0 where usercode='priya'", "priya's")
+        Try
+            Using f As New FrmLogin
+                Assert.Equal("", f.Login("priya", "priya's"))
+            End Using
+            Assert.Equal("E002", Module1.Empcode)
+        Finally
+            Module1.conn.getqueryresult("update employee set password='priya' where usercode='priya'")
+        End Try
         Using f As New FrmLogin
             Assert.Equal("", f.Login("admin", "admin"))
         End Using

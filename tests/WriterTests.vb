@@ -135,6 +135,15 @@ Public Class WriterTests
                 Assert.True(w.RichHeading.Count = 2, String.Join("|", m.Texts))
                 Assert.Equal("Flood waters recede", Trim(Replace(w.RichHeading(1).Text, vbLf, "")))
                 Assert.DoesNotContain("Flood waters recede", w.text1.Text)
+                ' Two letters typed in the box, then Ctrl+D, leave it; Ctrl+E, then Ctrl+D, removes it.
+                For Each k As Keys In New Keys() {Keys.A, Keys.B, Keys.ControlKey Or Keys.Control, Keys.D Or Keys.Control}
+                    Call_(w, "RichHeading_KeyDown", w.RichHeading(1), New KeyEventArgs(k))
+                Next
+                Assert.True(w.RichHeading(1).Visible)
+                For Each k As Keys In New Keys() {Keys.E Or Keys.Control, Keys.D Or Keys.Control}
+                    Call_(w, "RichHeading_KeyDown", w.RichHeading(1), New KeyEventArgs(k))
+                Next
+                Assert.False(w.RichHeading(1).Visible)
             Finally
                 CloseWriter()
             End Try
