@@ -175,7 +175,6 @@ Partial Public Class Deskinchargeform
                         versionform.Show()
                     End With
                 Else
-                    Dim k As Integer = 0
                     Dim versionform As New versiondetails
                     Dim ds123 As New DataSet
                     Dim version As String

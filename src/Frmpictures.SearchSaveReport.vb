@@ -148,8 +148,8 @@ Partial Public Class Frmpictures
                 ' With desk All, rows are limited to the desk codes in the user's Bo permission
                 ' CRITERIA, with '~' around both sides. For CRITERIA "3~7" the searched text is
                 ' "~3~7~": desk 7 looks for "~7~", finds it and is kept, while desk 5 (and desk 1
-                ' against CRITERIA "13") gets 0 and is dropped. If the user has no such permission row, the subquery is NULL,
-                ' charindex returns NULL, and no rows pass.
+                ' against CRITERIA "13") gets 0 and is dropped. If the user has no such permission
+                ' row, the subquery is NULL, charindex returns NULL, and no rows pass.
                 query1 = query1 & " and charindex('~' + convert(varchar(255),p.deskcode) + '~' ,(select ('~'+ CRITERIA + '~') as CRITERIA from userpermissions where EMPLOYEECODE='" & Empcode & "' and PERMISSIONCODE='Bo'))>0"
             ElseIf cmddesk.Text = "All" Then
                 query1 = query1 & " and charindex('~' + convert(varchar(255),p.deskcode) + '~' ,(select ('~'+ CRITERIA + '~') as CRITERIA from userpermissions where EMPLOYEECODE='" & Empcode & "' and PERMISSIONCODE='Bo'))>0"

@@ -1,4 +1,4 @@
-﻿Public Class clsXML
+Public Class clsXML
     Public Function CreateXml(ByVal filename As String, ByVal tableName As String)
         Dim ds As New DataSet
         Dim obj As Class1

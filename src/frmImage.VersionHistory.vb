@@ -24,7 +24,6 @@ Partial Public Class frmImage
             Dim dst As DataSet
             Dim transdst As DataSet
             Dim transferform As versiondetails
-            Dim j As Object
             Dim dsreceived As DataSet
             If storycodea <> "" Then
                 storycode = storycodea
@@ -150,7 +149,6 @@ Partial Public Class frmImage
                         versionform.Show()
                     End With
                 Else
-                    j = 0
                     transferform = New versiondetails
                     transdst = New DataSet
                     With transferform

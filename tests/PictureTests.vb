@@ -1186,15 +1186,28 @@ Public Class PictureTests
 
     ' ---------------------------------------------------------------- crop window
 
-    ''' <summary>The crop window of a new photo, opened by a double click in the picture view.</summary>
-    Private Shared Function OpenCropWindow(ByVal main As Deskinchargeform, ByVal photo As String) As frmtoscanner
+    ''' <summary>
+    ''' The crop window of a new photo, opened by a double click in the picture view once the
+    ''' preview shows its large picture (width pixels wide).
+    ''' </summary>
+    Private Shared Function OpenCropWindow(ByVal main As Deskinchargeform, ByVal photo As String, Optional ByVal width As Integer = 160) As frmtoscanner
         SelectRow(main.DataGridViewPicture, photo)
+        Pump(Function() main.pbxPreview.Image IsNot Nothing AndAlso main.pbxPreview.Image.Width = width)
         DoubleClickRow(main.DataGridViewPicture, photo)
         Dim t As frmtoscanner = Galvevo.My.MyProject.Forms.frmtoscanner
-        Pump(Function() t.PB_image.Image IsNot Nothing AndAlso t.PB_image.Image.Width = 160)
-        Assert.Equal(160, t.PB_image.Image.Width)
+        Pump(Function() t.PB_image.Image IsNot Nothing AndAlso t.PB_image.Image.Width = width)
+        Assert.Equal(width, t.PB_image.Image.Width)
         Return t
     End Function
+
+    ''' <summary>Select, a drag from (20, 10) to (100, 70) in the box, then Crop.</summary>
+    Private Shared Sub DragAndCrop(ByVal t As frmtoscanner)
+        t.TSSelect.PerformClick()
+        Mouse(t.PB_image, "Down", 20, 10)
+        Mouse(t.PB_image, "Move", 100, 70)
+        Mouse(t.PB_image, "Up", 100, 70)
+        t.TSCrop.PerformClick()
+    End Sub
 
     Private Shared Sub Mouse(ByVal box As PictureBox, ByVal what As String, ByVal x As Integer, ByVal y As Integer)
         GetType(Control).GetMethod("OnMouse" & what, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(box, New Object() {New MouseEventArgs(MouseButtons.Left, 1, x, y, 0)})
@@ -1211,11 +1224,7 @@ Public Class PictureTests
             t.TSCrop.PerformClick()
             Assert.Equal(New List(Of String) From {"First select part of picture that you want to crop"}, d.Texts)
             d.Texts.Clear()
-            t.TSSelect.PerformClick()
-            Mouse(t.PB_image, "Down", 20, 10)
-            Mouse(t.PB_image, "Move", 100, 70)
-            Mouse(t.PB_image, "Up", 100, 70)
-            t.TSCrop.PerformClick()
+            DragAndCrop(t)
             Assert.Empty(d.Texts)
             Dim cropped As String = ServerFile(photo.Replace("CENTERSTORIES", "SEMIPROCESSEDIMAGE"))
             Using img As Image = Image.FromStream(New MemoryStream(IO.File.ReadAllBytes(cropped)))
@@ -1231,17 +1240,8 @@ Public Class PictureTests
             Using big As New Bitmap(1400, 800)
                 big.Save(ServerFile(large.Replace("CENTERSTORIES", "PICTURES\LARGE")), ImageFormat.Jpeg)
             End Using
-            SelectRow(f.DataGridViewPicture, large)
-            Pump(Function() f.pbxPreview.Image IsNot Nothing AndAlso f.pbxPreview.Image.Width = 1400)
-            DoubleClickRow(f.DataGridViewPicture, large)
-            t = Galvevo.My.MyProject.Forms.frmtoscanner
-            Pump(Function() t.PB_image.Image IsNot Nothing AndAlso t.PB_image.Image.Width = 1400)
-            Assert.Equal(1400, t.PB_image.Image.Width)
-            t.TSSelect.PerformClick()
-            Mouse(t.PB_image, "Down", 20, 10)
-            Mouse(t.PB_image, "Move", 100, 70)
-            Mouse(t.PB_image, "Up", 100, 70)
-            t.TSCrop.PerformClick()
+            t = OpenCropWindow(f, large, 1400)
+            DragAndCrop(t)
             Assert.Empty(d.Texts)
             Using img As Image = Image.FromStream(New MemoryStream(IO.File.ReadAllBytes(ServerFile(large.Replace("CENTERSTORIES", "SEMIPROCESSEDIMAGE")))))
                 Assert.Equal(New Size(160, 120), img.Size)
