@@ -50,7 +50,7 @@ Partial Public Class Deskinchargeform
                         ' lstversionhistory gets the descriptive lines, which can be several per
                         ' version. lstversionhistory1 gets "storycode~version" once per line.
                         For i = 0 To ds.Tables(0).Rows.Count - 1
-                            If (ds.Tables(0).Rows(i).Item("Version").ToString = 1) And (Trim(ds.Tables(0).Rows(i).Item("Author").ToString) <> "") And Trim(ds.Tables(0).Rows(i).Item("Sourcecode").ToString) Then
+                            If (ds.Tables(0).Rows(i).Item("Version").ToString = 1) And (Trim(ds.Tables(0).Rows(i).Item("Author").ToString) <> "") And Val(Trim(ds.Tables(0).Rows(i).Item("Sourcecode").ToString)) <> 0 Then
                                 sql = "select displayname from employee where employeecode='" & Replace(Trim(ds.Tables(0).Rows(i).Item("Author").ToString), "'", "''") & "'"
                                 ds1 = conn.getqueryresult(sql)
                                 If ds1.Tables(0).Rows.Count > 0 Then
@@ -97,15 +97,15 @@ Partial Public Class Deskinchargeform
                                     ds1.Dispose()
                                     ds1 = Nothing
 
-                                    If Trim(ds.Tables(0).Rows(0).Item("Status").ToString) = "Approved" Then
+                                    If Trim(ds.Tables(0).Rows(i).Item("Status").ToString) = "Approved" Then
 
                                         ' Same rule as the chain branch: a different author
                                         ' replaces the pending text with APPROVED BY alone.
                                         ' Otherwise the editor name found just above is appended.
                                         ' If that lookup found no row, displayname is Nothing and
                                         ' adds an empty string.
-                                        If Trim(ds.Tables(0).Rows(0).Item("Owner").ToString) <> Trim(ds.Tables(0).Rows(0).Item("Author").ToString) Then
-                                            sql = "select displayname from employee where employeecode='" & Replace(Trim(ds.Tables(0).Rows(0).Item("Author").ToString), "'", "''") & "'"
+                                        If Trim(ds.Tables(0).Rows(i).Item("Owner").ToString) <> Trim(ds.Tables(0).Rows(i).Item("Author").ToString) Then
+                                            sql = "select displayname from employee where employeecode='" & Replace(Trim(ds.Tables(0).Rows(i).Item("Author").ToString), "'", "''") & "'"
                                             ds1 = conn.getqueryresult(sql)
                                             If ds1.Tables(0).Rows.Count > 0 Then
                                                 name = ""
@@ -203,7 +203,7 @@ Partial Public Class Deskinchargeform
                                 For i = 0 To ds123.Tables(0).Rows.Count - 1
                                     name = ""
 
-                                    If (ds123.Tables(0).Rows(i).Item("Version").ToString = 1) And (Trim(ds123.Tables(0).Rows(i).Item("Author").ToString) <> "") And Trim(ds123.Tables(0).Rows(i).Item("Sourcecode").ToString) Then
+                                    If (ds123.Tables(0).Rows(i).Item("Version").ToString = 1) And (Trim(ds123.Tables(0).Rows(i).Item("Author").ToString) <> "") And Val(Trim(ds123.Tables(0).Rows(i).Item("Sourcecode").ToString)) <> 0 Then
                                         sql = "select displayname from employee where employeecode='" & Replace(Trim(ds123.Tables(0).Rows(i).Item("Author").ToString), "'", "''") & "'"
                                         ds1 = conn.getqueryresult(sql)
                                         If ds1.Tables(0).Rows.Count > 0 Then

@@ -52,7 +52,7 @@ Partial Public Class frmImage
                     With versionform
                         For i = 0 To dsverstory.Tables(0).Rows.Count - 1
                             .lstversionhistory1.Items.Add(dsverstory.Tables(0).Rows(i).ItemArray(0).ToString)
-                            If dsverstory.Tables(0).Rows(i).Item("Version").ToString = 1 And Trim(dsverstory.Tables(0).Rows(i).Item("Author").ToString) <> "" And Trim(dsverstory.Tables(0).Rows(i).Item("Sourcecode").ToString) Then
+                            If dsverstory.Tables(0).Rows(i).Item("Version").ToString = 1 And Trim(dsverstory.Tables(0).Rows(i).Item("Author").ToString) <> "" And Val(Trim(dsverstory.Tables(0).Rows(i).Item("Sourcecode").ToString)) <> 0 Then
                                 selectquery = "select displayname from employee where employeecode='" + Trim(dsverstory.Tables(0).Rows(i).Item("Author").ToString) + "'"
                                 dsagency = conn.getqueryresult(selectquery)
                                 If dsagency.Tables(0).Rows.Count > 0 Then
@@ -90,11 +90,11 @@ Partial Public Class frmImage
                                     End If
                                     dsagency.Dispose()
                                     dsagency = Nothing
-                                    If Trim(dsverstory.Tables(0).Rows(0)("Status").ToString) = "Approved" Then
+                                    If Trim(dsverstory.Tables(0).Rows(i)("Status").ToString) = "Approved" Then
 
-                                        If Trim(dsverstory.Tables(0).Rows(0)("Owner").ToString) <> Trim(dsverstory.Tables(0).Rows(0)("Author").ToString) Then
+                                        If Trim(dsverstory.Tables(0).Rows(i)("Owner").ToString) <> Trim(dsverstory.Tables(0).Rows(i)("Author").ToString) Then
 
-                                            selectquery = "select displayname from employee where employeecode='" + Trim(dsverstory.Tables(0).Rows(0)("Author").ToString) + "'"
+                                            selectquery = "select displayname from employee where employeecode='" + Trim(dsverstory.Tables(0).Rows(i)("Author").ToString) + "'"
                                             dsagency = conn.getqueryresult(selectquery)
                                             If dsagency.Tables(0).Rows.Count > 0 Then
                                                 versiono = ""
@@ -167,7 +167,7 @@ Partial Public Class frmImage
                                 For k = 0 To transdst.Tables(0).Rows.Count - 1
                                     versiono = ""
                                     .lstversionhistory1.Items.Add(transdst.Tables(0).Rows(k)("storycode").ToString)
-                                    If transdst.Tables(0).Rows(k).Item("Version").ToString = 1 And Trim(transdst.Tables(0).Rows(k).Item("Author").ToString) <> "" And Trim(transdst.Tables(0).Rows(k).Item("Sourcecode").ToString) Then
+                                    If transdst.Tables(0).Rows(k).Item("Version").ToString = 1 And Trim(transdst.Tables(0).Rows(k).Item("Author").ToString) <> "" And Val(Trim(transdst.Tables(0).Rows(k).Item("Sourcecode").ToString)) <> 0 Then
                                         selectquery = "select displayname from employee where employeecode='" + Trim(transdst.Tables(0).Rows(k).Item("Author").ToString) + "'"
                                         dsagency = conn.getqueryresult(selectquery)
                                         If dsagency.Tables(0).Rows.Count > 0 Then
