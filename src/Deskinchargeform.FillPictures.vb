@@ -84,6 +84,8 @@ Partial Public Class Deskinchargeform
 
 
     Friend Shared Function LoadThumbnail(ByVal filePath As String) As Image
+        ' A missing thumbnail leaves its cell empty, so the rows after it still get theirs.
+        If Not File.Exists(filePath) Then Return Nothing
         Using img As Image = Image.FromFile(filePath)
             Return New Bitmap(img)
         End Using

@@ -77,8 +77,7 @@ Partial Public Class Frmpictures
                         phtypath = Path.GetExtension(ds.Tables(0).Rows(i)("filename").ToString)
                         DataGridViewPicture.Rows(i).Height = 50
                         ' Thumbnail path example: ...\SemiProcessedImage\a.tif becomes
-                        ' ...\PICTURES\THUMB\a.JPG. LoadThumbnail throws if the file is missing,
-                        ' and the catch then ends the loop, so later rows get no thumbnail.
+                        ' ...\PICTURES\THUMB\a.JPG. A missing file leaves the cell empty.
                         CType(DataGridViewPicture.Rows(i).Cells(1), DataGridViewImageCell).Value = Deskinchargeform.LoadThumbnail(changepath.pathchnage(changepath.Add_ServerName(ds.Tables(0).Rows(i)("filename").ToString.Replace("SemiProcessedImage", "PICTURES\THUMB").Replace(phtypath, ".JPG"))))
                         DataGridViewPicture.Rows(i).Cells(2).Value = Path.GetFileName(ds.Tables(0).Rows(i)("filename").ToString.Replace(phtypath, ".jpg"))
                     ElseIf ds.Tables(0).Rows(i)("Status").ToString = "Scanned" And cmdadvsorting.Text = "Scanned" Or ds.Tables(0).Rows(i)("Status").ToString = "Scanned" And cmdsorting.Text = "Scanned" Then
