@@ -318,8 +318,8 @@ Partial Public Class editortv
             Next
 
             ' Crossers holds only two entries (0 and 1), and crosserNo advances once per
-            ' "\Template{Crosser}" match. A third crosser block indexes past the array and the
-            ' Catch ends the load. Only Crossers(0) is shown, as the intro.
+            ' "\Template{Crosser}" match; the loop stops after the second, so a third block is
+            ' left out. Only Crossers(0) is shown, as the intro.
             Dim crosserNo As Integer = 0
             Dim StartCrossPosition As Integer = 1
             Headlines = InStr(1, Story1, "\Template{Crosser}", vbTextCompare)
@@ -352,6 +352,7 @@ Partial Public Class editortv
                 Headlines = InStr(StartCrossPosition + 1, Story1, "\Template{Crosser}", vbTextCompare)
                 StartCrossPosition = InStr(StartCrossPosition + 1, Story1, "\Template{Crosser}", vbTextCompare)
                 crosserNo = crosserNo + 1
+                If crosserNo > 1 Then Exit While
             End While
 
 
