@@ -161,13 +161,13 @@ sss:
                         e = False
 
                         CG_PosString = CG_PosString & CG_start & "," & CG_end & ":"
-                        ' For example, a red run recorded as "5,9:" removes 3 characters starting
-                        ' at 4 - change.
-                        news_text = news_text.Remove(CG_start - 1 - change, CG_end - CG_start - 1)
+                        ' For example, a red run recorded as "5,9:" removes 4 characters starting
+                        ' at 4 - change, the characters OpenSTYFile colours from it.
+                        news_text = news_text.Remove(CG_start - 1 - change, CG_end - CG_start)
                         ' change totals every character removed so far, so later start positions,
                         ' which count from the full text, still land correctly in the shrinking
                         ' news_text.
-                        change = CG_end - CG_start - 1 + change
+                        change = CG_end - CG_start + change
 
                     End If
                 End If
@@ -187,10 +187,10 @@ sss:
                         ' Each voiceover run is copied into voiceovertext, after a line break,
                         ' before it is cut from news_text; these two steps must stay in this
                         ' order.
-                        voiceovertext = voiceovertext & vbCrLf & news_text.Substring(VO_start - 1 - change, VO_end - VO_start - 1)
-                        news_text = news_text.Remove(VO_start - 1 - change, VO_end - VO_start - 1)
+                        voiceovertext = voiceovertext & vbCrLf & news_text.Substring(VO_start - 1 - change, VO_end - VO_start)
+                        news_text = news_text.Remove(VO_start - 1 - change, VO_end - VO_start)
 
-                        change = VO_end - VO_start - 1 + change
+                        change = VO_end - VO_start + change
 
                     End If
                 End If
@@ -205,8 +205,8 @@ sss:
                         COM_end = index
                         g = False
                         COM_PosString = COM_PosString & COM_start & "," & COM_end & ":"
-                        news_text = news_text.Remove(COM_start - 1 - change, COM_end - COM_start - 1)
-                        change = COM_end - COM_start - 1 + change
+                        news_text = news_text.Remove(COM_start - 1 - change, COM_end - COM_start)
+                        change = COM_end - COM_start + change
                     End If
                 End If
 
@@ -221,8 +221,8 @@ sss:
                         d = False
                         MED_PosString = MED_PosString & MED_start & "," & MED_end & ":"
 
-                        news_text = news_text.Remove(MED_start - 1 - change, MED_end - MED_start - 1)
-                        change = MED_end - MED_start - 1 + change
+                        news_text = news_text.Remove(MED_start - 1 - change, MED_end - MED_start)
+                        change = MED_end - MED_start + change
                     End If
                 End If
 
