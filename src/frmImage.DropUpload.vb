@@ -23,10 +23,13 @@ Partial Public Class frmImage
         Dim resolutiony As Integer
     End Structure
     ''' <summary>
-    ''' Uploading starts on DragEnter, so files are processed as soon as they are dragged over the
-    ''' grid.
+    ''' Files dragged over the grid are taken as a copy; they are uploaded when dropped.
     ''' </summary>
     Private Sub DataGridViewPicture_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles DataGridViewPicture.DragEnter
+        If e.Data.GetDataPresent(DataFormats.FileDrop, False) Then e.Effect = DragDropEffects.Copy
+    End Sub
+
+    Private Sub DataGridViewPicture_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles DataGridViewPicture.DragDrop
         If e.Data.GetDataPresent(DataFormats.FileDrop, False) = True Then
 
             Dim fpath1 As String
