@@ -279,61 +279,61 @@ newerror:
 		On Error Resume Next
 		Dim s As Integer : s = Text1.SelectionStart
 		Text1.Enabled = False : Text1.SelectionStart = 0 : Text1.SelectionLength = Len(Text1.Text)
-		Text1.SelectionFont = VB6.FontChangeSize(Text1.SelectionFont, 28) : Text1.SelectionStart = s : Text1.Enabled = True
+		Text1.SelectionFont = VB6.FontChangeSize(Text1.SelectionFont, 28) : Text1.SelectionStart = s : Text1.SelectionLength = 0 : Text1.Enabled = True
 	End Sub
 	Public Sub mnu30_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnu30.Click
 		On Error Resume Next
 		Dim s As Integer : s = Text1.SelectionStart
 		Text1.Enabled = False : Text1.SelectionStart = 0 : Text1.SelectionLength = Len(Text1.Text)
-		Text1.SelectionFont = VB6.FontChangeSize(Text1.SelectionFont, 30) : Text1.SelectionStart = s : Text1.Enabled = True
+		Text1.SelectionFont = VB6.FontChangeSize(Text1.SelectionFont, 30) : Text1.SelectionStart = s : Text1.SelectionLength = 0 : Text1.Enabled = True
 	End Sub
 	Public Sub mnu12_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnu12.Click
 		On Error Resume Next
 		Dim s As Integer : s = Text1.SelectionStart
 		Text1.Enabled = False : Text1.SelectionStart = 0 : Text1.SelectionLength = Len(Text1.Text)
-		Text1.SelectionFont = VB6.FontChangeSize(Text1.SelectionFont, 12) : Text1.SelectionStart = s : Text1.Enabled = True
+		Text1.SelectionFont = VB6.FontChangeSize(Text1.SelectionFont, 12) : Text1.SelectionStart = s : Text1.SelectionLength = 0 : Text1.Enabled = True
 	End Sub
 	Public Sub mnu14_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnu14.Click
 		On Error Resume Next
 		Dim s As Integer : s = Text1.SelectionStart
 		Text1.Enabled = False : Text1.SelectionStart = 0 : Text1.SelectionLength = Len(Text1.Text)
-		Text1.SelectionFont = VB6.FontChangeSize(Text1.SelectionFont, 14) : Text1.SelectionStart = s : Text1.Enabled = True
+		Text1.SelectionFont = VB6.FontChangeSize(Text1.SelectionFont, 14) : Text1.SelectionStart = s : Text1.SelectionLength = 0 : Text1.Enabled = True
 	End Sub
 	Public Sub mnu16_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnu16.Click
 		On Error Resume Next
 		Dim s As Integer : s = Text1.SelectionStart
 		Text1.Enabled = False : Text1.SelectionStart = 0 : Text1.SelectionLength = Len(Text1.Text)
-		Text1.SelectionFont = VB6.FontChangeSize(Text1.SelectionFont, 16) : Text1.SelectionStart = s : Text1.Enabled = True
+		Text1.SelectionFont = VB6.FontChangeSize(Text1.SelectionFont, 16) : Text1.SelectionStart = s : Text1.SelectionLength = 0 : Text1.Enabled = True
 	End Sub
 	Public Sub mnu18_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnu18.Click
 		On Error Resume Next
 		Dim s As Integer : s = Text1.SelectionStart
 		Text1.Enabled = False : Text1.SelectionStart = 0 : Text1.SelectionLength = Len(Text1.Text)
-		Text1.SelectionFont = VB6.FontChangeSize(Text1.SelectionFont, 18) : Text1.SelectionStart = s : Text1.Enabled = True
+		Text1.SelectionFont = VB6.FontChangeSize(Text1.SelectionFont, 18) : Text1.SelectionStart = s : Text1.SelectionLength = 0 : Text1.Enabled = True
 	End Sub
 	Public Sub mnu20_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnu20.Click
 		On Error Resume Next
 		Dim s As Integer : s = Text1.SelectionStart
 		Text1.Enabled = False : Text1.SelectionStart = 0 : Text1.SelectionLength = Len(Text1.Text)
-		Text1.SelectionFont = VB6.FontChangeSize(Text1.SelectionFont, 20) : Text1.SelectionStart = s : Text1.Enabled = True
+		Text1.SelectionFont = VB6.FontChangeSize(Text1.SelectionFont, 20) : Text1.SelectionStart = s : Text1.SelectionLength = 0 : Text1.Enabled = True
 	End Sub
 	Public Sub mnu22_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnu22.Click
 		On Error Resume Next
 		Dim s As Integer : s = Text1.SelectionStart
 		Text1.Enabled = False : Text1.SelectionStart = 0 : Text1.SelectionLength = Len(Text1.Text)
-		Text1.SelectionFont = VB6.FontChangeSize(Text1.SelectionFont, 22) : Text1.SelectionStart = s : Text1.Enabled = True
+		Text1.SelectionFont = VB6.FontChangeSize(Text1.SelectionFont, 22) : Text1.SelectionStart = s : Text1.SelectionLength = 0 : Text1.Enabled = True
 	End Sub
 	Public Sub mnu24_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnu24.Click
 		On Error Resume Next
 		Dim s As Integer : s = Text1.SelectionStart
 		Text1.Enabled = False : Text1.SelectionStart = 0 : Text1.SelectionLength = Len(Text1.Text)
-		Text1.SelectionFont = VB6.FontChangeSize(Text1.SelectionFont, 24) : Text1.SelectionStart = s : Text1.Enabled = True
+		Text1.SelectionFont = VB6.FontChangeSize(Text1.SelectionFont, 24) : Text1.SelectionStart = s : Text1.SelectionLength = 0 : Text1.Enabled = True
 	End Sub
 	Public Sub mnu26_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnu26.Click
 		On Error Resume Next
 		Dim s As Integer : s = Text1.SelectionStart
 		Text1.Enabled = False : Text1.SelectionStart = 0 : Text1.SelectionLength = Len(Text1.Text)
-		Text1.SelectionFont = VB6.FontChangeSize(Text1.SelectionFont, 26) : Text1.SelectionStart = s : Text1.Enabled = True
+		Text1.SelectionFont = VB6.FontChangeSize(Text1.SelectionFont, 26) : Text1.SelectionStart = s : Text1.SelectionLength = 0 : Text1.Enabled = True
 	End Sub
 
 	Private Sub cmdqprint_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdqprint.Click
