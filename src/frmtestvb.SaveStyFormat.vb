@@ -474,7 +474,7 @@ err1:
         Dim loaded, strtitle, suno, sfcheck, SavedSTY, SelectedDate As Object
         loaded = False
         strtitle = ""
-        suno = ""
+        suno = False
         sfcheck = SavedSTYString
         SavedSTY = False
         ' Empty the values
