@@ -219,6 +219,7 @@ Public Class uplodevedio
         Catch ex As Exception
             MsgBox("savevedio_uploadvideo" & ex.Message)
             getfunction.createLogFile("uplodevedio_savevedio :" & ex.Message)
+            Me.Enabled = True
         End Try
     End Sub
 
