@@ -303,7 +303,7 @@ BHv:        str = "Select firstname + ' ' + lastname as name,employeecode,dbo.Lo
                 Dim colIdx As Integer = 0
                 For Each dgvCell As DataGridViewCell In dR.Cells
                     Dim width As Integer
-                    If values IsNot Nothing AndAlso (colIdx <= values.Length - 1) Then
+                    If values IsNot Nothing AndAlso (colIdx <= values.Length - 1) AndAlso IsNumeric(values(colIdx)) Then
                         width = values(colIdx)
                     Else
                         width = dgvCell.Size.Width
