@@ -135,7 +135,7 @@ Partial Public Class editor
                     Save1(editorstorycode, version, Saveast)
                 Else
                     ds = conn.getqueryresult("SELECT Storycode,Version,Story,Author,heading,cols,owner,source,depth,storydate,status  FROM storyinfo where storycode='" & storycodesql & "' and version=(Select max(version) from storyinfo where storycode='" & storycodesql & "')")
-                    Saveast = Savestyfile_New(editorstorycode, ds.Tables(0).Rows(0)("AUTHOR").ToString, GetALLHeadings(), getstory(), ds.Tables(0).Rows(0)("Version"), ds.Tables(0).Rows(0)("cols"), ds.Tables(0).Rows(0)("owner").ToString, count, txtstory.TextLength, ds.Tables(0).Rows(0)("Storydate").ToString, ds.Tables(0).Rows(0)("source").ToString, GetSubHead(), GetIntro(), Getcomment, ds.Tables(0).Rows(0)("depth").ToString, txtstory.Lines.Length)
+                    Saveast = Savestyfile_New(editorstorycode, ds.Tables(0).Rows(0)("AUTHOR").ToString, GetALLHeadings(), getstory(), ds.Tables(0).Rows(0)("Version"), columnsize, ds.Tables(0).Rows(0)("owner").ToString, count, txtstory.TextLength, ds.Tables(0).Rows(0)("Storydate").ToString, ds.Tables(0).Rows(0)("source").ToString, GetSubHead(), GetIntro(), Getcomment, ds.Tables(0).Rows(0)("depth").ToString, txtstory.Lines.Length)
                     save_as_matter = Saveast
                     ' The in-place update runs only for MySQL or when db_name is "sql". Otherwise
                     ' the layout is kept only in save_as_matter.
