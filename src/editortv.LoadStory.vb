@@ -175,7 +175,7 @@ locoption:              Dim strde As String
                         dst3 = conn.getqueryresult(strq1)
 
 
-                        If dst3.Tables(0).Rows.Count > 1 Then
+                        If dst3.Tables(0).Rows.Count > 0 Then
                             Dim vadd As Integer
 
                             For vadd = 0 To dst3.Tables(0).Rows.Count - 1
