@@ -332,15 +332,15 @@ Partial Public Class editortv
             Dim secondlastctrl As Control
             Dim firstlastctrl As Control
             Dim thirdlastctrl As Control
-            ' After the loop, ctrl holds the last label. The other three variables take only the
-            ' first few labels, because thirdlastctrl is set once and then kept.
+            ' After the loop, ctrl holds the last label; secondlastctrl, firstlastctrl and
+            ' thirdlastctrl hold the last three, from the last back.
             For Each ctrl In SplitContainer2.Panel1.Controls
                 If secondlastctrl Is Nothing Then
                     secondlastctrl = ctrl
                 ElseIf firstlastctrl Is Nothing Then
                     firstlastctrl = secondlastctrl
                     secondlastctrl = ctrl
-                ElseIf thirdlastctrl Is Nothing Then
+                Else
                     thirdlastctrl = firstlastctrl
                     firstlastctrl = secondlastctrl
                     secondlastctrl = ctrl
@@ -367,7 +367,7 @@ Partial Public Class editortv
                 ElseIf firstlastctrl Is Nothing Then
                     firstlastctrl = secondlastctrl
                     secondlastctrl = ctrl
-                ElseIf thirdlastctrl Is Nothing Then
+                Else
                     thirdlastctrl = firstlastctrl
                     firstlastctrl = secondlastctrl
                     secondlastctrl = ctrl
