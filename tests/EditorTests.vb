@@ -853,6 +853,7 @@ Public Class EditorTests
             ed.btnstorypreview.PerformClick()
             Dim p As frmstorypreview = Galvevo.My.MyProject.Forms.frmstorypreview
             Assert.Equal("3", Latest("C-1-8803", "cols"))
+            Assert.Contains("\columns{3}", Latest("C-1-8803", "styfile"))
             Dim html As String = File.ReadAllText(Path.Combine(Application.StartupPath, "PreviewStory", "samples", "preview.html"))
             Assert.Contains("column-count:3", html)
             Assert.Contains("<div class=""wide"">The mayor's office moved", html)

@@ -112,6 +112,17 @@ Public Class EditorTvTests
         Finally
             CloseScript(ed)
         End Try
+        ' A script with three crosser blocks opens, the first as its intro.
+        Dim crossers As String = String.Concat(Enumerable.Repeat("%Crosser1<VBCRLF>\Template{Crosser}\Matter{Boats reach twelve villages}EndOfMatter<VBCRLF>", 3))
+        Module1.conn.getqueryresult("update storyinfo set styfile=replace(styfile,'%Bodytext',@p0) where storycode='C-1-7912'", crossers & "%Bodytext")
+        ed = OpenScript("C-1-7912")
+        Try
+            Assert.StartsWith("FLOOD RELIEF REACHES VILLAGES", ed.txtstory.Text)
+            Assert.Equal("Boats reach twelve villages", ed.SplitContainer2.Panel2.Controls("txtIntro").Text)
+        Finally
+            CloseScript(ed)
+            Module1.conn.getqueryresult("update storyinfo set styfile=replace(styfile,@p0,'') where storycode='C-1-7912'", crossers)
+        End Try
     End Sub
 
     <Fact>
@@ -284,6 +295,27 @@ Public Class EditorTvTests
                 Assert.Equal("You have alredy added this style", d.Texts(0))
             End Using
             Assert.Equal("The metro", box.Text)
+            ' With five boxes, removing the fourth moves the fifth and its label into its place.
+            ed.ToolStripComboBox2.Items.AddRange(New Object() {"Place", "Time"})
+            Using d As New Dialogs()
+                For Each style As String In {"Intro", "Place", "Time"}
+                    ed.txtstory.Select(1, 3)
+                    Invoke(ed, "txtstory_Click", EventArgs.Empty)
+                    ed.ToolStripComboBox2.SelectedIndex = ed.ToolStripComboBox2.Items.IndexOf(style)
+                Next
+                Assert.Empty(d.Texts)
+            End Using
+            Dim place As Control = ed.SplitContainer2.Panel2.Controls("Place")
+            Dim placeLabel As Control = ed.SplitContainer2.Panel1.Controls("Lbl_Place")
+            Dim time As Control = ed.SplitContainer2.Panel2.Controls("Time")
+            Dim timeLabel As Control = ed.SplitContainer2.Panel1.Controls("Lbl_Time")
+            Dim tops As Integer() = {place.Top, placeLabel.Top}
+            Using d As New Dialogs()
+                GetType(editortv).GetMethod("removets_click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(ed, New Object() {New ToolStripMenuItem With {.Tag = "Lbl_Place~Place"}, EventArgs.Empty})
+                Assert.Empty(d.Texts)
+            End Using
+            Assert.Null(ed.SplitContainer2.Panel2.Controls("Place"))
+            Assert.Equal(tops, {time.Top, timeLabel.Top})
         Finally
             CloseScript(ed)
         End Try
@@ -316,6 +348,15 @@ Public Class EditorTvTests
         Try
             ed.txtstory.Text = "one two" & vbLf & "three"
             Assert.EndsWith("/3} ", ed.wordtool.Text)
+            Using d As New Dialogs()
+                ed.cmdsave.PerformClick()
+                Assert.Empty(d.Texts)
+            End Using
+            Assert.Equal("3", Cell("select wordcount from wordcount where storycode='C-1-7911'"))
+            ' A voice-over passage is left out of the story's count, its last letter too.
+            ed.txtstory.Text = "one two three four"
+            ed.txtstory.Select(8, 5)
+            ed.txtstory.SelectionColor = Color.DarkBlue
             Using d As New Dialogs()
                 ed.cmdsave.PerformClick()
                 Assert.Empty(d.Texts)

@@ -382,7 +382,17 @@ Public Class MainWindowTests
             For Each r As DataGridViewRow In f.DataGridViewStory.Rows
                 Assert.Contains(Left(r.Cells("StoryCode").Value.ToString, 8), text)
             Next
+            ' A basket without saved column sizes prints its columns at their widths in the grid.
+            Assert.Equal("Str_Ass", Module1.cavarcode)
+            Module1.conn.getqueryresult("update gridprep set colsizes=null where employeecode='default' and cavar='Str_Ass'")
+            Threading.Thread.Sleep(1100)
+            since = Now
+            Using m As New Modals With {.PrintOK = True}
+                f.ToolStripprint.PerformClick()
+            End Using
+            Assert.Contains("Night market gets new rules", Printed(since, "Night market gets new rules"))
         Finally
+            Module1.conn.getqueryresult("update gridprep set colsizes='40,25,25,0,0,0,0,30,330,50,85,110,110,0,90,0,80,50,70,35,0,0,0,90' where employeecode='default' and cavar='Str_Ass'")
             f.Dispose()
         End Try
     End Sub
@@ -671,8 +681,16 @@ Public Class MainWindowTests
             vd.Close()
             Assert.Contains(lines, Function(l) l.Contains("DESK    : National"))
             Assert.Contains(lines, Function(l) l.Contains("DESK    : City"))
+            ' A story without a source code lists its versions; the second, approved by another
+            ' editor, names its author.
+            Module1.conn.getqueryresult("insert into storyinfo (storycode,version,heading,author,owner,status,source,sourcecode,deskcode,transferstorycode,storydate) values ('C-1-TRB3',1,'Kept','E001','E001','New','Center','','1','',now()),('C-1-TRB3',2,'Kept','E001','E002','Approved','Center','','1','',now())")
+            f.versionhistory("C-1-TRB3")
+            vd = Application.OpenForms.OfType(Of versiondetails)().Last()
+            lines = vd.lstversionhistory.Items.Cast(Of Object).Select(Function(o) o.ToString).ToList()
+            vd.Close()
+            Assert.Contains(lines, Function(l) l.Contains("APPROVED BY :  Anil Mehta") And l.Contains("VERSION :    2"))
         Finally
-            Module1.conn.getqueryresult("delete from storyinfo where storycode in ('C-1-TRB1','C-1-TRB2')")
+            Module1.conn.getqueryresult("delete from storyinfo where storycode in ('C-1-TRB1','C-1-TRB2','C-1-TRB3')")
             f.Dispose()
         End Try
     End Sub

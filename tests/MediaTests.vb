@@ -330,6 +330,20 @@ Public Class MediaTests
         Assert.Equal(1, t.Rows.Count)
         Assert.Equal(New Object() {"march.avi", "media/" & story & "_march.avi", "Students' march", "00:00:01", ".avi", Module1.EmployeeName}, t.Rows(0).ItemArray)
         Assert.Equal(New FileInfo(clip).Length, New FileInfo(changepath.Add_ServerName("media/" & story & "_march.avi")).Length)
+        ' A copy that fails (the chosen file is gone) gives the form back after its message.
+        Using d As New Dialogs
+            Dim up As New uplodevedio
+            up.Show()
+            d.FileDialog = up.vediofilediloge
+            d.FileToOpen = clip
+            up.OpenFileToolStripMenuItem.PerformClick()
+            File.Delete(clip)
+            up.btnsave.PerformClick()
+            Dim enabled As Boolean = up.Enabled
+            up.Dispose()
+            Assert.StartsWith("savevedio_uploadvideo", d.Messages.Single())
+            Assert.True(enabled)
+        End Using
     End Sub
 
     <Fact>

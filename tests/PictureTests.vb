@@ -828,6 +828,13 @@ Public Class PictureTests
             ' ... and previews its large picture.
             Pump(Function() p.pbxPreview.Image IsNot Nothing AndAlso p.pbxPreview.Image.Width = 160)
             Assert.Equal(160, p.pbxPreview.Image.Width)
+            ' A photo whose thumbnail is missing is listed without one; the others keep theirs.
+            Dim bare As String = NewPhoto("Story library photo without its thumbnail")
+            File.Delete(ServerFile(bare.Replace("CENTERSTORIES", "PICTURES\THUMB")))
+            p.Search.PerformClick()
+            Assert.Empty(m.Texts)
+            Assert.Contains(p.DataGridViewPicture.Rows.Cast(Of DataGridViewRow), Function(r) CStr(r.Cells("Filename").Value).EndsWith(Path.GetFileName(bare)))
+            Assert.True(p.DataGridViewPicture.Rows.Cast(Of DataGridViewRow).All(Function(r) CStr(r.Cells("Filename").Value).EndsWith(Path.GetFileName(bare)) Or r.Cells(1).Value IsNot Nothing))
             ' A user allowed desk 13 alone does not see the photos of desk 1.
             Module1.conn.getqueryresult("update userpermissions set criteria='13' where employeecode='E001' and permissioncode='Bo'")
             p.Search.PerformClick()
@@ -1066,8 +1073,16 @@ Public Class PictureTests
             vd.Close()
             Assert.Contains("DESK    : National", text)
             Assert.Contains("DESK    : City", text)
+            ' A story without a source code lists its versions; the second, approved by another
+            ' editor, names its author.
+            Module1.conn.getqueryresult("insert into storyinfo (storycode,version,heading,author,owner,status,source,sourcecode,deskcode,transferstorycode,storydate) values ('C-1-TRA3',1,'Kept','E001','E001','New','Center','','1','',now()),('C-1-TRA3',2,'Kept','E001','E002','Approved','Center','','1','',now())")
+            f.versionhistory("C-1-TRA3")
+            vd = Application.OpenForms.OfType(Of versiondetails)().Last()
+            text = String.Join("|", vd.lstversionhistory.Items.Cast(Of Object))
+            vd.Close()
+            Assert.Matches("APPROVED BY :  Anil Mehta[^|]*VERSION :    2", text)
         Finally
-            Module1.conn.getqueryresult("delete from storyinfo where storycode in ('C-1-TRA1','C-1-TRA2')")
+            Module1.conn.getqueryresult("delete from storyinfo where storycode in ('C-1-TRA1','C-1-TRA2','C-1-TRA3')")
             f.Dispose()
         End Try
     End Sub
@@ -1080,8 +1095,12 @@ Public Class PictureTests
         Dim f As frmImage = OpenPhotoManager()
         Try
             Dim drop As New DragEventArgs(New DataObject(DataFormats.FileDrop, New String() {file}), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.None)
-            Dim enter As MethodInfo = GetType(frmImage).GetMethod("DataGridViewPicture_DragEnter", BindingFlags.Instance Or BindingFlags.NonPublic)
-            enter.Invoke(f, New Object() {f.DataGridViewPicture, drop})
+            ' Dragged over the grid, the photo is taken as a copy and nothing is uploaded yet.
+            GetType(frmImage).GetMethod("DataGridViewPicture_DragEnter", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, New Object() {f.DataGridViewPicture, drop})
+            Assert.Equal(DragDropEffects.Copy, drop.Effect)
+            Assert.Equal(0, Rows("select * from photoinfo where filepath like @p0", "%" & name).Rows.Count)
+            Dim onDrop As MethodInfo = GetType(frmImage).GetMethod("DataGridViewPicture_DragDrop", BindingFlags.Instance Or BindingFlags.NonPublic)
+            onDrop.Invoke(f, New Object() {f.DataGridViewPicture, drop})
             Assert.Empty(d.Texts)
             Dim r As DataTable = Rows("select filepath, filesize, deskcode from photoinfo where filepath like @p0", "%" & name)
             Assert.Equal(1, r.Rows.Count)
@@ -1094,13 +1113,13 @@ Public Class PictureTests
             Assert.Contains("Upload", Rows("select description from photolog where filepath=@p0", registerPath).Rows(0)(0).ToString())
             Assert.NotEqual(-1, RowOf(f.DataGridViewPicture, registerPath))
             ' The same photo dropped again the same day is refused.
-            enter.Invoke(f, New Object() {f.DataGridViewPicture, drop})
+            onDrop.Invoke(f, New Object() {f.DataGridViewPicture, drop})
             Assert.Equal(New List(Of String) From {"This photo already exists"}, d.Texts)
             Assert.Equal(1, Rows("select * from photoinfo where filepath like @p0", "%" & name).Rows.Count)
             ' A .jpeg is uploaded too, under a .JPG name.
             d.Texts.Clear()
             Dim jpeg As String = MakeJpeg(name.Replace(".JPG", "_B.jpeg"), 600, 400)
-            enter.Invoke(f, New Object() {f.DataGridViewPicture, New DragEventArgs(New DataObject(DataFormats.FileDrop, New String() {jpeg}), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.None)})
+            onDrop.Invoke(f, New Object() {f.DataGridViewPicture, New DragEventArgs(New DataObject(DataFormats.FileDrop, New String() {jpeg}), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.None)})
             Assert.Empty(d.Texts)
             Assert.Equal(1, Rows("select * from photoinfo where filepath like @p0", "%" & name.Replace(".JPG", "_B.JPG")).Rows.Count)
         Finally

@@ -457,6 +457,24 @@ Public Class WriterTests
         End Using
     End Sub
     <Fact>
+    Public Sub Font_size_menu_sizes_the_story_and_leaves_the_caret_where_it_was()
+        Using m As New Modals
+            Dim w As frmtestvb = OpenWriter()
+            Try
+                w.text1.Enabled = True
+                w.text1.Text = "one two three"
+                w.text1.Select(4, 0)
+                w.mnu14.PerformClick()
+                Assert.Equal({4, 0}, {w.text1.SelectionStart, w.text1.SelectionLength})
+                w.text1.Select(0, w.text1.TextLength)
+                Assert.Equal(14.0!, w.text1.SelectionFont.Size)
+                Assert.Empty(m.Texts)
+            Finally
+                CloseWriter()
+            End Try
+        End Using
+    End Sub
+    <Fact>
     Public Sub Local_Open_puts_a_rich_text_story_file_into_the_story_box()
         Dim f As String = Path.Combine(Path.GetTempPath(), "writer-test-local.rtf")
         Using r As New RichTextBox
