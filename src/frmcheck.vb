@@ -199,8 +199,8 @@ ListAlternatesError:
 
     ''' <summary>
     ''' Routes the word by its lower-case first letter to one of eight in-memory lists and their
-    ''' files; a word starting outside a to z is not stored. Each file is rewritten in full from its
-    ''' list, so the list must already hold the file's words before a word is added.
+    ''' files; a word starting outside a to z is not stored. The word is added at the end of its
+    ''' file, so the words already there stay; the list is only the duplicate check.
     ''' </summary>
     Public Function AddItem(ByRef strWord As String, ByRef bShowMessage As Boolean) As Boolean
         ' With On Error Resume Next a failed open or write is silent, and by then the in-memory
@@ -220,8 +220,8 @@ ListAlternatesError:
             End If
             ad = ad & LCase(strWord) & vbCrLf
 
-            Microsoft.VisualBasic.FileOpen(1, inipath & "\dictatoc.txt", OpenMode.Output)
-            PrintLine(1, ad)
+            Microsoft.VisualBasic.FileOpen(1, inipath & "\dictatoc.txt", OpenMode.Append)
+            PrintLine(1, LCase(strWord))
             FileClose(1)
 
         ElseIf VBLEFT(LCase(strWord), 1) Like "[d-f]" Then
@@ -231,8 +231,8 @@ ListAlternatesError:
                 Exit Function
             End If
             adt1 = adt1 & LCase(strWord) & vbCrLf
-            Microsoft.VisualBasic.FileOpen(1, inipath & "\dictdtof.txt", OpenMode.Output)
-            PrintLine(1, adt1)
+            Microsoft.VisualBasic.FileOpen(1, inipath & "\dictdtof.txt", OpenMode.Append)
+            PrintLine(1, LCase(strWord))
             FileClose(1)
         ElseIf VBLEFT(LCase(strWord), 1) Like "[g-i]" Then
 
@@ -241,8 +241,8 @@ ListAlternatesError:
                 Exit Function
             End If
             adt2 = adt2 & LCase(strWord) & vbCrLf
-            Microsoft.VisualBasic.FileOpen(1, inipath & "\dictgtoi.txt", OpenMode.Output)
-            PrintLine(1, adt2)
+            Microsoft.VisualBasic.FileOpen(1, inipath & "\dictgtoi.txt", OpenMode.Append)
+            PrintLine(1, LCase(strWord))
             FileClose(1)
 
 
@@ -253,8 +253,8 @@ ListAlternatesError:
                 Exit Function
             End If
             adt3 = adt3 & LCase(strWord) & vbCrLf
-            Microsoft.VisualBasic.FileOpen(1, inipath & "\dictjtol.txt", OpenMode.Output)
-            PrintLine(1, adt3)
+            Microsoft.VisualBasic.FileOpen(1, inipath & "\dictjtol.txt", OpenMode.Append)
+            PrintLine(1, LCase(strWord))
             FileClose(1)
 
         ElseIf VBLEFT(LCase(strWord), 1) Like "[m-o]" Then
@@ -264,8 +264,8 @@ ListAlternatesError:
                 Exit Function
             End If
             adt4 = adt4 & LCase(strWord) & vbCrLf
-            Microsoft.VisualBasic.FileOpen(1, inipath & "\dictmtoo.txt", OpenMode.Output)
-            PrintLine(1, adt4)
+            Microsoft.VisualBasic.FileOpen(1, inipath & "\dictmtoo.txt", OpenMode.Append)
+            PrintLine(1, LCase(strWord))
             FileClose(1)
 
         ElseIf VBLEFT(LCase(strWord), 1) Like "[p-r]" Then
@@ -275,8 +275,8 @@ ListAlternatesError:
                 Exit Function
             End If
             adt5 = adt5 & LCase(strWord) & vbCrLf
-            Microsoft.VisualBasic.FileOpen(1, inipath & "\dictptor.txt", OpenMode.Output)
-            PrintLine(1, adt5)
+            Microsoft.VisualBasic.FileOpen(1, inipath & "\dictptor.txt", OpenMode.Append)
+            PrintLine(1, LCase(strWord))
             FileClose(1)
 
         ElseIf VBLEFT(LCase(strWord), 1) Like "[s-u]" Then
@@ -286,8 +286,8 @@ ListAlternatesError:
                 Exit Function
             End If
             adt6 = adt6 & LCase(strWord) & vbCrLf
-            Microsoft.VisualBasic.FileOpen(1, inipath & "\dictstou.txt", OpenMode.Output)
-            PrintLine(1, adt6)
+            Microsoft.VisualBasic.FileOpen(1, inipath & "\dictstou.txt", OpenMode.Append)
+            PrintLine(1, LCase(strWord))
             FileClose(1)
 
 
@@ -298,8 +298,8 @@ ListAlternatesError:
                 Exit Function
             End If
             adt7 = adt7 & LCase(strWord) & vbCrLf
-            Microsoft.VisualBasic.FileOpen(1, inipath & "\dictvtow.txt", OpenMode.Output)
-            PrintLine(1, adt7)
+            Microsoft.VisualBasic.FileOpen(1, inipath & "\dictvtow.txt", OpenMode.Append)
+            PrintLine(1, LCase(strWord))
             FileClose(1)
         ElseIf VBLEFT(LCase(strWord), 1) Like "[x-z]" Then
 
@@ -308,8 +308,8 @@ ListAlternatesError:
                 Exit Function
             End If
             adt8 = adt8 & LCase(strWord) & vbCrLf
-            Microsoft.VisualBasic.FileOpen(1, inipath & "\dictxtoz.txt", OpenMode.Output)
-            PrintLine(1, adt8)
+            Microsoft.VisualBasic.FileOpen(1, inipath & "\dictxtoz.txt", OpenMode.Append)
+            PrintLine(1, LCase(strWord))
             FileClose(1)
         End If
 
