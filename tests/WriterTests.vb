@@ -242,6 +242,28 @@ Public Class WriterTests
         End Using
     End Sub
     <Fact>
+    Public Sub Spell_check_add_puts_the_word_after_those_already_in_its_file()
+        Using m As New Modals
+            Dim w As frmtestvb = OpenWriter()
+            Dim file As String = Module1.inipath & "dictdtof.txt"
+            Try
+                IO.File.WriteAllText(file, "dam" & vbCrLf)
+                w.text1.Enabled = True
+                w.text1.Text = "the flod waters recede"
+                m.OnForm = Sub(dlg)
+                               Dim c As frmCheck = DirectCast(dlg, frmCheck)
+                               c.txtWord.Text = w.text1.SelectedText
+                               c.BeginInvoke(New Action(Sub() Press(c.cmdAdd)))
+                           End Sub
+                w.cmdOnRequest.PerformClick()
+                Assert.Equal({"dam", "flod"}, IO.File.ReadAllLines(file).Where(Function(l) l <> "").ToArray())
+            Finally
+                CloseWriter()
+                IO.File.Delete(file)
+            End Try
+        End Using
+    End Sub
+    <Fact>
     Public Sub New_story_clears_and_opens_the_story_box()
         Using m As New Modals
             Dim w As frmtestvb = OpenWriter()
