@@ -382,7 +382,8 @@ Public Class MainWindowTests
             For Each r As DataGridViewRow In f.DataGridViewStory.Rows
                 Assert.Contains(Left(r.Cells("StoryCode").Value.ToString, 8), text)
             Next
-            ' A basket without saved column sizes prints its columns at their widths in the grid.
+            ' A basket without saved column sizes prints its columns at their widths in the grid, the
+            ' ones its sizes hide (Flow) too.
             Assert.Equal("Str_Ass", Module1.cavarcode)
             Module1.conn.getqueryresult("update gridprep set colsizes=null where employeecode='default' and cavar='Str_Ass'")
             Threading.Thread.Sleep(1100)
@@ -390,7 +391,7 @@ Public Class MainWindowTests
             Using m As New Modals With {.PrintOK = True}
                 f.ToolStripprint.PerformClick()
             End Using
-            Assert.Contains("Night market gets new rules", Printed(since, "Night market gets new rules"))
+            Assert.Contains("Flow", Printed(since, "Flow"))
         Finally
             Module1.conn.getqueryresult("update gridprep set colsizes='40,25,25,0,0,0,0,30,330,50,85,110,110,0,90,0,80,50,70,35,0,0,0,90' where employeecode='default' and cavar='Str_Ass'")
             f.Dispose()
