@@ -1060,32 +1060,32 @@ Public Class PictureTests
     Public Sub Photo_manager_version_history_dates_each_version()
         Dim f As frmImage = OpenPhotoManager()
         Try
-            f.versionhistory("C-1-2348")
-            Dim vd As versiondetails = Application.OpenForms.OfType(Of versiondetails)().Last()
-            Dim text As String = String.Join("|", vd.lstversionhistory.Items.Cast(Of Object))
-            vd.Close()
+            Dim text As String = HistoryText(f, "C-1-2348")
             Assert.Contains(" DATETIME :  " & Rows("select storydate from storyinfo where storycode='C-1-2348' and version=2").Rows(0)(0).ToString & " STATUS", text)
             ' A story transferred from the City desk to National lists each desk's own story.
             Module1.conn.getqueryresult("insert into storyinfo (storycode,version,heading,author,status,source,sourcecode,deskcode,transferstorycode,storydate) values ('C-1-TRA1',1,'Moved','E001','New','Center','1','1','',now()),('C-1-TRA2',1,'Moved','E001','New','Center','1','2','C-1-TRA1',now())")
-            f.versionhistory("C-1-TRA2")
-            vd = Application.OpenForms.OfType(Of versiondetails)().Last()
-            text = String.Join("|", vd.lstversionhistory.Items.Cast(Of Object))
-            vd.Close()
+            text = HistoryText(f, "C-1-TRA2")
             Assert.Contains("DESK    : National", text)
             Assert.Contains("DESK    : City", text)
             ' A story without a source code lists its versions; the second, approved by another
             ' editor, names its author.
             Module1.conn.getqueryresult("insert into storyinfo (storycode,version,heading,author,owner,status,source,sourcecode,deskcode,transferstorycode,storydate) values ('C-1-TRA3',1,'Kept','E001','E001','New','Center','','1','',now()),('C-1-TRA3',2,'Kept','E001','E002','Approved','Center','','1','',now())")
-            f.versionhistory("C-1-TRA3")
-            vd = Application.OpenForms.OfType(Of versiondetails)().Last()
-            text = String.Join("|", vd.lstversionhistory.Items.Cast(Of Object))
-            vd.Close()
+            text = HistoryText(f, "C-1-TRA3")
             Assert.Matches("APPROVED BY :  Anil Mehta[^|]*VERSION :    2", text)
         Finally
             Module1.conn.getqueryresult("delete from storyinfo where storycode in ('C-1-TRA1','C-1-TRA2','C-1-TRA3')")
             f.Dispose()
         End Try
     End Sub
+
+    ''' <summary>The lines of the version history the photo manager opens for a story, joined by "|".</summary>
+    Private Shared Function HistoryText(ByVal f As frmImage, ByVal code As String) As String
+        f.versionhistory(code)
+        Dim vd As versiondetails = Application.OpenForms.OfType(Of versiondetails)().Last()
+        Dim text As String = String.Join("|", vd.lstversionhistory.Items.Cast(Of Object))
+        vd.Close()
+        Return text
+    End Function
 
     <Fact>
     Public Sub Photo_manager_drop_uploads_the_dropped_photo_once()
