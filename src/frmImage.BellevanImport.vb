@@ -110,6 +110,7 @@ Private Sub ToolStripButton1_Click(ByVal sender As System.Object, ByVal e As Sys
             Query1 = Query1 & "','Center','" & usercentercode & "','1','','','','" & Replace(pictureinfiostr(li_cnt).City, "'", "''") & "','" & Replace(pictureinfiostr(li_cnt).COUNTRY_NAME, "'", "''") & "','','" & publicationcode & "','1','" & usercentercode & "','')"
             Dim obj As New Class1
             obj.executenonquery1(Query1)
+            If obj.err1 <> "" Then Throw New Exception(obj.err1)
 
             Dim queryphotolog As String = "-> Image uploaded by: " & EmployeeName & " at :" & Now.ToLongTimeString
             getfunction.photolog(Replace(MAIN_PATH & "\" & mypath & "\" & photoname.ToUpper, "'", "''"), "Upload")
@@ -117,6 +118,8 @@ Private Sub ToolStripButton1_Click(ByVal sender As System.Object, ByVal e As Sys
             File.Delete(mytgtfile)
         Catch ex As Exception
             Me.Cursor = Cursors.Arrow
+            MsgBox("ToolStripButton1_Click :" & ex.Message)
+            getfunction.createLogFile("ToolStripButton1_Click :" & ex.Message)
         End Try
         Me.Cursor = Cursors.Arrow
         ' The two early Exit Sub paths skip this refresh and the cursor reset.
