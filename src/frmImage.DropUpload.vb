@@ -150,6 +150,7 @@ Partial Public Class frmImage
                                                                                   Replace(pictureinfiostr(count).COUNTRY_NAME, "'", "''") & "','','" & Replace(publicationcode, "'", "''") & "','1','" & Replace(usercentercode, "'", "''") & "','')"
                         Dim obj As New Class1
                         obj.executenonquery1(inserquery)
+                        If obj.err1 <> "" Then Throw New Exception(obj.err1)
                         Dim uploadedtmsg As String = "-> Image uploaded by: " & EmployeeName & " at :" & Now.ToLongTimeString
                         getfunction.photolog(Replace(MAIN_PATH & "\" & tommorwate & "\" & tpath2.ToUpper, "'", "''"), "Upload")
                         ' The staging copy is deleted only after the insert and the log entry
@@ -158,6 +159,8 @@ Partial Public Class frmImage
                         ProgressBar1.Value = ProgressBar1.Value + 10
                     Catch ex As Exception
                         Me.Cursor = Cursors.Arrow
+                        MsgBox("DataGridViewPicture_DragDrop :" & ex.Message)
+                        getfunction.createLogFile("DataGridViewPicture_DragDrop :" & ex.Message)
                     End Try
                     Me.Cursor = Cursors.Arrow
                 End If
