@@ -70,8 +70,9 @@ Public Class Frmaddwrd
             MsgBox("Word Inserted Successfully", MsgBoxStyle.Information, "Dictionary Module")
             txtwrd.Text = ""
             txtcode.Text = ""
-            ' New turned Search off; a completed save turns it back on.
+            ' New turned Search off; a completed save turns it back on, and Save off until the next New.
             btnsrch.Enabled = True
+            btnsave.Enabled = False
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Dictionary Module")
         End Try
