@@ -61,7 +61,7 @@ Friend Class frmSaveParam
             Me.DTPickerSubmit.Value = DateAndTime.Today
         End If
 
-        Me.DTPickerSubmit.MinDate = DateAndTime.Today
+        Me.DTPickerSubmit.MinDate = Me.DTPickerSubmit.Value
 
         If Trim(DeskList) <> "" Then
             desk1.Text = "select a desk"
