@@ -189,6 +189,7 @@ ListAlternatesError:
     Private Sub cmdadd_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdAdd.Click
         Try
             Call AddItem(txtWord.Text, False)
+            adhindi = adhindi & txtWord.Text & vbCrLf
             Call cmdignore_Click(cmdIgnore, New System.EventArgs())
         Catch ex As Exception
             MsgBox("cmdadd_Click" & ex.Message)
@@ -866,9 +867,9 @@ ListAlternatesError:
             If lgth <> 0 And word <> "" And Val(word) = 0 Then
                 ansTFAL = False
                 blnChanged = False
-                ' A word counts as known only when a line break follows it in dicthindi.txt, so
-                ' the last line needs a trailing CrLf. Any line that merely ends with the word
-                ' also counts as a match.
+                ' A word counts as known only when a line break follows it in dicthindi.txt (or a
+                ' word added with Add during this check), so the file's last line needs a trailing
+                ' CrLf. Any line that merely ends with the word also counts as a match.
                 If InStr(adhindi, word & vbCrLf, CompareMethod.Binary) > 0 Then
                     ansTFAL = True
                     blnChanged = True
