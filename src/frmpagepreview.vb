@@ -342,8 +342,8 @@ Public Class frmpagepreview
                 For itrage As Integer = 0 To dss.Tables(0).Rows.Count - 1
                     ' Preview images are matched over the calendar day of the edition date,
                     ' midnight to midnight, unlike the 04:00 window used for stories.
-                    str = "select previewimagepath,pageno from pagepreview where pageno='" & dss.Tables(0).Rows(itrage).Item(0) & "' and editioncode=(select editioncode from editions where description ='" & Replace(cmbedition.Text, "'", "''") & "' ) and previewdate between '" & Format(dtpeddate.Value.AddDays(0), "yyyy-MM-dd 00:00:00") & "' and '" & Format(dtpeddate.Value.AddDays(1), "yyyy-MM-dd 00:00:00") & "'"
-                    dss4 = conn.getqueryresult(str)
+                    str = "select previewimagepath,pageno from pagepreview where pageno='" & dss.Tables(0).Rows(itrage).Item(0) & "' and editioncode=@p0 and previewdate between '" & Format(dtpeddate.Value.AddDays(0), "yyyy-MM-dd 00:00:00") & "' and '" & Format(dtpeddate.Value.AddDays(1), "yyyy-MM-dd 00:00:00") & "'"
+                    dss4 = conn.getqueryresult(str, editioncode)
                     If dss4.Tables(0).Rows.Count > 0 Then
                         nsource = dss4.Tables(0).Rows(0).Item(0)
                         pgstr = System.IO.Path.GetFileName(nsource)
