@@ -47,7 +47,7 @@ Partial Public Class Frmpictures
 
     End Sub
     ''' <summary>
-    ''' Fills cmdadvcenter, not cmdadvsource, using the first column of each returned row.
+    ''' Refills cmdadvcenter ("All" first), not cmdadvsource, using the first column of each returned row.
     ''' </summary>
     Private Sub cmdsource_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
@@ -62,6 +62,8 @@ Partial Public Class Frmpictures
 
 
             ds = conn.getqueryresult(query)
+            cmdadvcenter.Items.Clear()
+            cmdadvcenter.Items.Add("All")
             If ds.Tables(0).Rows.Count > 0 Then
                 For i = 0 To ds.Tables(0).Rows.Count - 1
                     cmdadvcenter.Items.Add(ds.Tables(0).Rows(i).ItemArray(0).ToString)
