@@ -294,8 +294,8 @@ L0:
                 Dim I As Short
 
                 For I = 0 To 100
-                    If InStr(1, VB6GetItemString(Combo1.Text), "Comments", CompareMethod.Text) <> 0 Then Exit For
-                    If Not (Combo1.SelectedIndex < Combo1.Items.Count) Then Exit For
+                    If InStr(1, VB6.GetItemString(Combo1, I), "Comments", CompareMethod.Text) <> 0 Then Exit For
+                    If Not (I < Combo1.Items.Count) Then Exit For
                 Next I
 
                 Combo1.SelectedIndex = I
