@@ -407,10 +407,9 @@ err1:
 
         FinalFileSaved = True
 
-        If IsDBNull(text1.SelectionFont.Name) Then
+        If text1.SelectionFont Is Nothing Then
             rtfarial = True
-        End If
-        If text1.SelectionFont.Name = "Times New Roman" Or text1.SelectionFont.Name = "MS Sans Serif" Then   ' Checking for Default Fonts
+        ElseIf text1.SelectionFont.Name = "Times New Roman" Or text1.SelectionFont.Name = "MS Sans Serif" Then   ' Checking for Default Fonts
             rtfarial = True
 
         End If
