@@ -429,7 +429,7 @@ Public Class frmtoscanner
             End If
 
             If TSCEdition.Text <> "" And TSCPagenno.Text <> "" Then
-                If Format(dtfrom.Value, "MM/dd/yyyy") <> timecheckdate Then
+                If dtfrom.Value.Date <> timecheckdate Then
                     fso.CopyFile(Replace(pathchnage(Add_ServerName(oldImage)), "\CENTERSTORIES", "\PICTURES\LARGE", 1, -1, CompareMethod.Binary), pathchnage(Add_ServerName(Processed_Image_path)) & "\" & Format(timecheckdate, "ddMMyy") & "\thumb\" & fso.GetFileName(pathchnage(Add_ServerName(oldImage))), True)
                     fso.CopyFile(Replace(pathchnage(Add_ServerName(oldImage)), "\PICTURES\LARGE", "\CENTERSTORIES", 1, -1, CompareMethod.Binary), pathchnage(Add_ServerName(Processed_Image_path)) & "\" & Format(timecheckdate, "ddMMyy") & "\" & fso.GetFileName(pathchnage(Add_ServerName(oldImage))), True)
                     fso.CopyFile(Replace(pathchnage(Add_ServerName(oldImage)), "\CENTERSTORIES", "\PICTURES\LARGE", 1, -1, CompareMethod.Binary), pathchnage(Add_ServerName(Processed_Image_path)) & "\" & Format(dtfrom.Value, "ddMMyy") & "\thumb\" & fso.GetFileName(pathchnage(Add_ServerName(oldImage))), True)
