@@ -557,7 +557,8 @@ Public Class frmtvad
     End Sub
 
     Private Sub ToolStripButton4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton4.Click
-        For Each no As TreeNode In lststlot.Nodes(0).Nodes
+        For Each dn As TreeNode In lststlot.Nodes(0).Nodes
+        For Each no As TreeNode In dn.Nodes
             If no.Checked Then
 
                 ' Unchecking and then checking raises AfterCheck twice. The first call closes the
@@ -565,6 +566,7 @@ Public Class frmtvad
                 no.Checked = False
                 no.Checked = True
             End If
+        Next
         Next
         getrefresh()
     End Sub
