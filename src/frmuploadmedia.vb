@@ -230,8 +230,8 @@ Public Class frmuploadmedia
                 '2nd  
                 If (Not System.IO.File.Exists(changepath.Add_ServerName(sPath) & "\" & System.DateTime.Now.ToString("ddMMyy") & "\" & "Media" & "\" & fFileInfo.Name)) Then
                     System.IO.File.Copy(filepath, changepath.Add_ServerName(sPath) & "\" & System.DateTime.Now.ToString("ddMMyy") & "\" & "Media" & "\" & fFileInfo.Name, True)
-                    txtfilepath.Text = sPath & "\" & System.DateTime.Now.ToString("ddMMyy") & "\Media\" & fFileInfo.Name
                 End If
+                txtfilepath.Text = sPath & "\" & System.DateTime.Now.ToString("ddMMyy") & "\Media\" & fFileInfo.Name
                 '3    
                 If (Not System.IO.File.Exists(changepath.Add_ServerName(sPath) & "\" & System.DateTime.Now.ToString("ddMMyy") & "\" & "ORIGNAL" & "\" & fFileInfo.Name)) Then
                     System.IO.File.Copy(filepath, changepath.Add_ServerName(sPath) & "\" & System.DateTime.Now.ToString("ddMMyy") & "\" & "ORIGNAL" & "\" & fFileInfo.Name, True)
