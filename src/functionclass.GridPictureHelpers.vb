@@ -339,17 +339,16 @@ Partial Public Class functionclass
                 conn.executenonquery1(sql)
                 ' With a story found, both toscanner and scanned are reset. Without one, only
                 ' toscanner is.
-                sql = "update photoinfo set toscanner='0',scanned='0' where filepath='" & Replace(picturepath, "'", "''") & "'and photodate>'" & strFromdate & "' and photodate<'" & strTodate & "'"
+                sql = "update photoinfo set toscanner='0',scanned='0' where filepath='" & Replace(Replace(picturepath, "SEMIPROCESSEDIMAGE", "CENTERSTORIES"), "'", "''") & "'and photodate>'" & strFromdate & "' and photodate<'" & strTodate & "'"
                 conn.executenonquery1(sql)
 
             Else
-                sql = "update photoinfo set toscanner='0' where filepath='" & Replace(picturepath, "'", "''") & "'and photodate>'" & strFromdate & "' and photodate<'" & strTodate & "'"
+                sql = "update photoinfo set toscanner='0' where filepath='" & Replace(Replace(picturepath, "SEMIPROCESSEDIMAGE", "CENTERSTORIES"), "'", "''") & "'and photodate>'" & strFromdate & "' and photodate<'" & strTodate & "'"
                 conn.executenonquery1(sql)
 
             End If
-            ' This delete matches picturepath as passed, not the CENTERSTORIES form used in the
-            ' lookup.
-            sql = "delete from storypictures where path='" & Replace(picturepath, "'", "''") & "' and currentdate>='" & strFromdate & "'"
+            ' Like the lookup, this delete matches the CENTERSTORIES form of the path.
+            sql = "delete from storypictures where path='" & Replace(Replace(picturepath, "SEMIPROCESSEDIMAGE", "CENTERSTORIES"), "'", "''") & "' and currentdate>='" & strFromdate & "'"
             conn.executenonquery1(sql)
 
             ' Returns False when every statement ran and Nothing when an error was caught.
@@ -386,7 +385,7 @@ Partial Public Class functionclass
                 conn.executenonquery1(sql)
                 ' Release keeps the storypictures row but clears its storycode, and leaves
                 ' photoinfo untouched.
-                sql = "update storypictures set storycode='' where path='" & Replace(picturepath, "'", "''") & "' and currentdate>='" & strFromdate & "'"
+                sql = "update storypictures set storycode='' where path='" & Replace(Replace(picturepath, "SEMIPROCESSEDIMAGE", "CENTERSTORIES"), "'", "''") & "' and currentdate>='" & strFromdate & "'"
                 conn.executenonquery2(sql)
             End If
             Return False
