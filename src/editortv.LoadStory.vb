@@ -208,7 +208,7 @@ locoption:              Dim strde As String
 
                 If rn1 <> "" Then
                     rn1 = Replace(rn1, "<VBCRLF>", vbCrLf)
-                    rn1 = Replace(rn1, "<DBL-QTS>", " ")
+                    rn1 = Replace(rn1, "<DBL-QTS>", """")
                     rn1 = Replace(rn1, "<SNG-QTS>", "'")
                     bycode = dst2.Tables(0).Rows(0).Item("languagecode").ToString
                     If IsDBNull(dst2.Tables(0).Rows(0).Item("source").ToString) = False And Trim(dst2.Tables(0).Rows(0).Item("source").ToString) <> "" Then
