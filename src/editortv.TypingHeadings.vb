@@ -505,6 +505,7 @@ Partial Public Class editortv
                         controlstrname = "txtIntro"
                     ElseIf ToolStripComboBox2.Text = "CG" Or ToolStripComboBox2.Text = "VoiceHover" Or ToolStripComboBox2.Text = "Comment" Then
                         cretecgandvoiceover()
+                        txtstory_Click(txtstory, EventArgs.Empty)
                         Exit Sub
                     Else
                         ' Any other style text is trimmed and used as the box name, so each custom
