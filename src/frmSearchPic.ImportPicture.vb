@@ -77,7 +77,7 @@ Partial Public Class frmSearchPic
                 decideoffilename = strfilename
                 s = New System.IO.FileInfo(changepath.pathchnage(strfilename))
                 fname = s.Name
-                If (System.IO.File.Exists(changepath.pathchnage(changepath.Add_ServerName(Thumb_path) & filepathspretor & storyfolder & filepathspretor & fname))) = True Then
+                If (System.IO.File.Exists(changepath.pathchnage(changepath.Add_ServerName(Thumb_path) & filepathspretor & storyfolder & filepathspretor & fname.ToUpper.Replace(".TIF", ".JPG")))) = True Then
                     MsgBox("File already exists", MsgBoxStyle.Information, "GalveVo")
 
                     Exit Sub
