@@ -867,10 +867,10 @@ ListAlternatesError:
             If lgth <> 0 And word <> "" And Val(word) = 0 Then
                 ansTFAL = False
                 blnChanged = False
-                ' A word counts as known only when a line break follows it in dicthindi.txt (or a
+                ' A word counts as known only when it is a whole line of dicthindi.txt (or a
                 ' word added with Add during this check), so the file's last line needs a trailing
-                ' CrLf. Any line that merely ends with the word also counts as a match.
-                If InStr(adhindi, word & vbCrLf, CompareMethod.Binary) > 0 Then
+                ' CrLf.
+                If InStr(vbCrLf & adhindi, vbCrLf & word & vbCrLf, CompareMethod.Binary) > 0 Then
                     ansTFAL = True
                     blnChanged = True
                 End If
