@@ -274,7 +274,7 @@ Hell:
 		If result = 0 Then result = 1
 		' A heading may only be placed while no line break precedes the caret, that is, on the
 		' first line.
-		If InStrRev(text1.Text, vbNewLine, result) > 0 Then
+		If InStrRev(text1.Text, vbLf, result) > 0 Then
 			CanUPlaceHeading = False
 		Else
 			CanUPlaceHeading = True
