@@ -378,6 +378,8 @@ Public Class DictionaryTests
                 Assert.Equal("Word Inserted Successfully", b.Last)
                 Assert.Equal(CStr(nextid), Rows("select wordid from tbl_word where word='मतपेटी'").Rows(0)(0).ToString)
                 Assert.Equal(1, Rows("select * from tbl_wordadd_log where word='मतपेटी' and empcode='E001' and typeofmodification='Add'").Rows.Count)
+                ' The next word waits for New: no second save under the same or an empty id.
+                Assert.False(f.btnsave.Enabled)
 
                 f.btnnw.PerformClick()
                 f.txtwrd.Text = "मतपेटी"

@@ -123,6 +123,15 @@ Public Class EditorTvTests
             CloseScript(ed)
             Module1.conn.getqueryresult("update storyinfo set styfile=replace(styfile,@p0,'') where storycode='C-1-7912'", crossers)
         End Try
+        ' A plain script's stored double quotes open as double quotes.
+        Module1.conn.getqueryresult("update storyinfo set story=replace(story,'first trial','<DBL-QTS>first trial<DBL-QTS>') where storycode='C-1-7911'")
+        ed = OpenScript("C-1-7911")
+        Try
+            Assert.Contains("""first trial""", ed.txtstory.Text)
+        Finally
+            CloseScript(ed)
+            Module1.conn.getqueryresult("update storyinfo set story=replace(story,'<DBL-QTS>','') where storycode='C-1-7911'")
+        End Try
     End Sub
 
     <Fact>
@@ -227,6 +236,11 @@ Public Class EditorTvTests
             DragSelect(ed.txtstory, last, 9)
             ed.ToolStripComboBox2.SelectedItem = "VoiceHover"
             ed.txtstory.Select(ed.txtstory.Text.LastIndexOf("Passenger"), 9)
+            Assert.Equal(Color.DarkBlue.ToArgb, ed.txtstory.SelectionColor.ToArgb)
+            ' Picked again for a run selected with the keys (no click), it marks too.
+            ed.txtstory.Select(ed.txtstory.Text.IndexOf("first trial"), 11)
+            ed.ToolStripComboBox2.SelectedItem = "VoiceHover"
+            ed.txtstory.Select(ed.txtstory.Text.IndexOf("first trial"), 11)
             Assert.Equal(Color.DarkBlue.ToArgb, ed.txtstory.SelectionColor.ToArgb)
         Finally
             CloseScript(ed)

@@ -369,6 +369,9 @@ Public Class MediaTests
         Dim clip As String = MakeClip(name, 2)
         Dim day As String = Date.Now.ToString("ddMMyy")
         Dim folder As String = changepath.pathchnage(changepath.Add_ServerName("GALVEVO\VIDEO\" & day))
+        ' A copy already in today's Media folder (browsed before, not saved) is saved with its path.
+        Directory.CreateDirectory(Path.Combine(folder, "Media"))
+        System.IO.File.Copy(clip, Path.Combine(folder, "Media", name))
         Using d As New Dialogs
             Dim f As New frmuploadmedia
             f.Show()

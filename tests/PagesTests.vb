@@ -417,6 +417,8 @@ Public Class PagesTests
         Dim pp As frmpagepreview = Nothing
         Using m As New Messages
             Try
+                ' Another centre's edition of the same name does not hide this one's pages.
+                Module1.conn.getqueryresult("insert into editions (description,centercode,publicationcode,editioncode) values ('City Edition','2','2','99')")
                 pp = PageProgress(f, Today)
                 Dim thumbs As Func(Of Integer) = Function() pp.Panelpage.Controls.OfType(Of PictureBox)().Count(Function(p) p.Name.StartsWith("picturebox0"))
                 Assert.Equal(1, thumbs())
@@ -427,6 +429,7 @@ Public Class PagesTests
                 Assert.Equal(1, thumbs())
                 Assert.Empty(m.Texts)
             Finally
+                Module1.conn.getqueryresult("delete from editions where editioncode='99'")
                 CloseAll(pp, f)
             End Try
         End Using

@@ -1122,6 +1122,12 @@ Public Class PictureTests
             onDrop.Invoke(f, New Object() {f.DataGridViewPicture, New DragEventArgs(New DataObject(DataFormats.FileDrop, New String() {jpeg}), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.None)})
             Assert.Empty(d.Texts)
             Assert.Equal(1, Rows("select * from photoinfo where filepath like @p0", "%" & name.Replace(".JPG", "_B.JPG")).Rows.Count)
+            ' A file that is no picture is not uploaded, and the user is told.
+            Dim bad As String = jpeg.Replace("_B.jpeg", "_C.JPG")
+            IO.File.WriteAllText(bad, "no picture")
+            onDrop.Invoke(f, New Object() {f.DataGridViewPicture, New DragEventArgs(New DataObject(DataFormats.FileDrop, New String() {bad}), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.None)})
+            Assert.StartsWith("DataGridViewPicture_DragDrop :", d.Texts.Single())
+            Assert.Equal(0, Rows("select * from photoinfo where filepath like @p0", "%" & name.Replace(".JPG", "_C.JPG")).Rows.Count)
         Finally
             f.Dispose()
         End Try
@@ -1142,6 +1148,11 @@ Public Class PictureTests
             Clipboard.SetText("no picture here")
             f.ToolStripButton1.PerformClick()
             Assert.Equal(New List(Of String) From {"Please enter the proper image path"}, d.Texts)
+            d.Texts.Clear()
+            ' An address that can't be reached is told, not dropped.
+            Clipboard.SetText(New Uri(file & ".gone.jpg").AbsoluteUri)
+            f.ToolStripButton1.PerformClick()
+            Assert.StartsWith("ToolStripButton1_Click :", d.Texts.Single())
             d.Texts.Clear()
             Dim before As Integer = Rows("select * from photoinfo where filepath like '%BELLEVAN-%'").Rows.Count
             Clipboard.SetText(New Uri(file).AbsoluteUri)
@@ -1310,8 +1321,9 @@ Public Class PictureTests
     <Fact>
     Public Sub Crop_window_sends_the_photo_to_the_scanner_with_its_column()
         Dim photo As String = NewPhoto("Photo sent from the crop window")
+        Dim paged As String = NewPhoto("Photo sent to a page")
         ' The size of a seeded photo.
-        Module1.conn.getqueryresult("update photoinfo set filesize=@p1 where filepath=@p0", photo, Rows("select filesize from photoinfo where filepath like '%MARKET_FIRE_01.JPG'").Rows(0)(0))
+        Module1.conn.getqueryresult("update photoinfo set filesize=@p2 where filepath in (@p0, @p1)", photo, paged, Rows("select filesize from photoinfo where filepath like '%MARKET_FIRE_01.JPG'").Rows(0)(0))
         Using d As New Dialogs
         Dim f As Deskinchargeform = OpenPictureView()
         Try
@@ -1329,6 +1341,21 @@ Public Class PictureTests
             Assert.Equal("1", Rows("select toscanner from photoinfo where filepath=@p0", photo).Rows(0)(0).ToString())
             Assert.True(IO.File.Exists(ServerFile(photo.Replace("CENTERSTORIES", "SEMIPROCESSEDIMAGE"))))
             Assert.True(t.IsDisposed OrElse Not t.Visible)
+            ' A page assignment on a day-first regional setting goes through.
+            d.Texts.Clear()
+            Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+            Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-GB")
+            Try
+                t = OpenCropWindow(f, paged)
+                t.TSComb_col.Text = "2.0"
+                t.TSCEdition.Text = "City Edition"
+                t.TSCPagenno.Text = "1"
+                t.TSScaner.PerformClick()
+            Finally
+                Threading.Thread.CurrentThread.CurrentCulture = culture
+            End Try
+            Assert.Equal(New List(Of String) From {"Are you sure do you want to send this picture", "Picture assigned sucessfully"}, d.Texts)
+            Assert.Equal("City Edition-1", Rows("select urgency from photoinfo where filepath=@p0", paged).Rows(0)(0).ToString())
         Finally
             f.Dispose()
         End Try
@@ -1338,8 +1365,8 @@ Public Class PictureTests
     ' ---------------------------------------------------------------- photo library
 
     ''' <summary>A library photo of its own (tbl_asset_general_details and photolibrary); returns its path.</summary>
-    Private Shared Function LibraryPhoto(ByVal headline As String) As String
-        Dim asset As String = "LIBRARY\PHOTOS\T\L_" & Guid.NewGuid().ToString("N").Substring(0, 8).ToUpper() & ".JPG"
+    Private Shared Function LibraryPhoto(ByVal headline As String, Optional ByVal folder As String = "T") As String
+        Dim asset As String = "LIBRARY\PHOTOS\" & folder & "\L_" & Guid.NewGuid().ToString("N").Substring(0, 8).ToUpper() & ".JPG"
         Module1.conn.getqueryresult("insert into tbl_asset_general_details (asset_physical_location_path, asset_type_unique_id, asset_category_name, asset_event, asset_filename, asset_headline, asset_keywords, asset_place) values (@p0, '2', 'City', '', @p1, @p2, '', '')", asset, Path.GetFileName(asset.Replace("\", "/")), headline)
         Module1.conn.getqueryresult("insert into photolibrary (filepath, caption, category, filename) values (@p0, @p1, 'City', @p2)", "\\" & Module1.LibraryServer & "\" & asset, headline, Path.GetFileName(asset.Replace("\", "/")))
         Return "\\" & Module1.LibraryServer & "\" & asset
@@ -1672,6 +1699,20 @@ Public Class PictureTests
             s.CreateMyMenu().MenuItems(1).PerformClick()
             Assert.Equal(New List(Of String) From {"File already exists"}, d.Texts)
             Assert.Equal(1, Rows("select * from photoinfo where filepath like @p0", "%" & name).Rows.Count)
+            s.Dispose()
+            ' A TIF picture (its thumbnail and large copy are JPGs) is imported once too.
+            Dim tif As String = LibraryPhoto(tag & " tif", "centerstories")
+            LibraryFile(tif.Replace("centerstories", "pictures\thumb"), 45)
+            LibraryFile(tif.ToUpper.Replace("\CENTERSTORIES", "\PICTURES\LARGE"), 45)
+            LibraryFile(tif.ToUpper.Replace(".JPG", ".TIF"), 45)
+            d.Texts.Clear()
+            s = SearchLibrary(f, tag & " tif")
+            For n As Integer = 1 To 2
+                GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(s.AxImagN, New Object() {EventArgs.Empty})
+                s.CreateMyMenu().MenuItems(1).PerformClick()
+            Next
+            Assert.Equal(New List(Of String) From {"Save Successfully", "File already exists"}, d.Texts)
+            Assert.Equal(1, Rows("select * from photoinfo where filepath like @p0", "%" & Path.GetFileName(tif.Replace("\", "/")).Replace(".JPG", ".TIF")).Rows.Count)
             s.Dispose()
         Finally
             f.Dispose()

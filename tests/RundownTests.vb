@@ -122,6 +122,12 @@ Public Class RundownTests
         Dim p As getslot = Assert.Single(Panels(f))
         Assert.Equal("Morning Bulletin-" & Date.Today.ToShortDateString, p.lblslotname.Text)
         Assert.Equal({"C-1-7301"}, Codes(p).ToArray())
+        ' Refresh rebuilds the open panel with the rundown's rows as they are now.
+        Module1.conn.getqueryresult("insert into runorder_info (program_id,refrence_id,content_format,description,flag,plan_duration,runorder_date,status) values ('1201','C-1-7303','STORY','x','N','',CURDATE() + INTERVAL 8 HOUR,'New')")
+        f.ToolStripButton4.PerformClick()
+        Application.DoEvents()
+        Module1.conn.getqueryresult("delete from runorder_info where program_id='1201' and refrence_id='C-1-7303'")
+        Assert.Equal({"C-1-7301", "C-1-7303"}, Codes(Assert.Single(Panels(f))).ToArray())
         ' The rundown tree is rebuilt (new nodes, unchecked); checking again keeps the one panel.
         f.btnRefreshRunorder.PerformClick()
         Slot(f, "1201").Checked = True

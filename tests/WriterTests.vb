@@ -131,6 +131,12 @@ Public Class WriterTests
                 w.Combo1.SelectedIndex = w.Combo1.Items.IndexOf("Heading")
                 Application.DoEvents()
                 Assert.Contains("Please select some text, to make your preference clear!", m.Texts)
+                ' A selection on a later line gets no heading box.
+                w.Combo1.SelectedIndex = 0
+                w.text1.Text = "first line" & vbLf & "second line"
+                w.text1.Select(11, 6)
+                w.Combo1.SelectedIndex = w.Combo1.Items.IndexOf("Heading")
+                Assert.Contains("Heading cannot be placed here.", m.Texts)
                 PlaceHeading(w, "Flood waters recede", "Relief camps close in three districts as the river falls.")
                 Assert.True(w.RichHeading.Count = 2, String.Join("|", m.Texts))
                 Assert.Equal("Flood waters recede", Trim(Replace(w.RichHeading(1).Text, vbLf, "")))
@@ -144,6 +150,10 @@ Public Class WriterTests
                     Call_(w, "RichHeading_KeyDown", w.RichHeading(1), New KeyEventArgs(k))
                 Next
                 Assert.False(w.RichHeading(1).Visible)
+                ' Ctrl+K picks the Comments style for the selection.
+                w.text1.Select(0, 6)
+                Call_(w, "Text1_KeyDown", w.text1, New KeyEventArgs(Keys.Control Or Keys.K))
+                Assert.Equal("Comments", w.Combo1.Text)
             Finally
                 CloseWriter()
             End Try
@@ -160,6 +170,11 @@ Public Class WriterTests
                 w.cmdsave1.PerformClick()
                 Assert.Contains("You have to make a story", m.Texts)
                 PlaceHeading(w, "Metro line opens", "The first trains ran on the new line this morning.")
+                ' A selection of two fonts (one word bolded) is saved too.
+                Dim b As Integer = w.text1.Text.IndexOf("morning")
+                w.text1.Select(b, 7)
+                Call_(w, "Text1_KeyDown", w.text1, New KeyEventArgs(Keys.Control Or Keys.B))
+                w.text1.Select(b - 5, 12)
                 Dim centre As String = ""
                 m.OnForm = Sub(dlg)
                                Dim p As frmSaveParam = DirectCast(dlg, frmSaveParam)
@@ -223,7 +238,7 @@ Public Class WriterTests
             Dim w As frmtestvb = OpenWriter()
             Try
                 w.text1.Enabled = True
-                w.text1.Text = "the rivr rivr citty"
+                w.text1.Text = "the rivr rivr ews citty"
                 Dim words As New List(Of String)
                 m.OnForm = Sub(dlg)
                                Dim c As frmCheck = DirectCast(dlg, frmCheck)
@@ -235,7 +250,8 @@ Public Class WriterTests
                                                         End Sub))
                            End Sub
                 w.cmdOnRequest.PerformClick()
-                Assert.True(words.SequenceEqual({"rivr", "citty"}), String.Join("|", words) & "|" & String.Join("|", m.Texts))
+                ' "ews", only the tail of the dictionary's "news", is unknown.
+                Assert.True(words.SequenceEqual({"rivr", "ews"}), String.Join("|", words) & "|" & String.Join("|", m.Texts))
             Finally
                 CloseWriter()
             End Try
@@ -249,13 +265,18 @@ Public Class WriterTests
             Try
                 IO.File.WriteAllText(file, "dam" & vbCrLf)
                 w.text1.Enabled = True
-                w.text1.Text = "the flod waters recede"
+                w.text1.Text = "the flod waters flod recede"
                 m.OnForm = Sub(dlg)
                                Dim c As frmCheck = DirectCast(dlg, frmCheck)
                                c.txtWord.Text = w.text1.SelectedText
-                               c.BeginInvoke(New Action(Sub() Press(c.cmdAdd)))
+                               c.BeginInvoke(New Action(Sub()
+                                                            Press(c.cmdAdd)
+                                                            If c.Visible Then Press(c.cmdClose)
+                                                        End Sub))
                            End Sub
                 w.cmdOnRequest.PerformClick()
+                ' The added word is not flagged again later in the text.
+                Assert.Contains("Spell check complete", m.Texts)
                 Assert.Equal({"dam", "flod"}, IO.File.ReadAllLines(file).Where(Function(l) l <> "").ToArray())
             Finally
                 CloseWriter()
