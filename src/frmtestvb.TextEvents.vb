@@ -411,32 +411,32 @@ L0:
         ' Paragraph breaks are swapped for the marker "Þ" first, so the single-break passes that
         ' follow cannot merge paragraphs. Any "Þ" already in the story will also become a line
         ' break at the end.
-        Do While Not (text1.Find(vbNewLine & vbNewLine, i, RichTextBoxFinds.None) = -1) And (i < txtlen)
+        Do While (i < txtlen) AndAlso Not (text1.Find(vbNewLine & vbNewLine, i, RichTextBoxFinds.None) = -1)
             text1.SelectedText = "Þ"
             ' The search resumes just past the inserted text, so a replacement is never matched
             ' again.
             i = text1.SelectionStart + Len(text1.SelectedText) + 1
         Loop
         i = 1
-        Do While Not (text1.Find(vbCr & vbCr, i, RichTextBoxFinds.None) = -1) And (i < txtlen)
+        Do While (i < txtlen) AndAlso Not (text1.Find(vbCr & vbCr, i, RichTextBoxFinds.None) = -1)
             text1.SelectedText = "Þ"
             i = text1.SelectionStart + Len(text1.SelectedText) + 1
         Loop
         i = 1
         ' Each remaining line break inside a paragraph becomes a space.
-        Do While Not (text1.Find(Trim(vbNewLine), i, RichTextBoxFinds.None) = -1) And (i < txtlen)
+        Do While (i < txtlen) AndAlso Not (text1.Find(Trim(vbNewLine), i, RichTextBoxFinds.None) = -1)
             text1.SelectedText = " "
             i = text1.SelectionStart + Len(text1.SelectedText) + 1
         Loop
         i = 1
-        Do While Not (text1.Find(vbCr, i, RichTextBoxFinds.None) = -1) And (i < txtlen)
+        Do While (i < txtlen) AndAlso Not (text1.Find(vbCr, i, RichTextBoxFinds.None) = -1)
             text1.SelectedText = " "
             i = text1.SelectionStart + Len(text1.SelectedText) + 1
         Loop
         i = 1
         ' The markers are turned back into single line breaks. For example, "a" CRLF "b" CRLF CRLF
         ' "c" becomes "a b", a line break, then "c".
-        Do While Not (text1.Find("Þ", i, RichTextBoxFinds.MatchCase) = -1) And (i < txtlen)
+        Do While (i < txtlen) AndAlso Not (text1.Find("Þ", i, RichTextBoxFinds.MatchCase) = -1)
             text1.SelectedText = vbNewLine
             i = text1.SelectionStart + Len(text1.SelectedText) + 1
         Loop
