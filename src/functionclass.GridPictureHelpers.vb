@@ -314,7 +314,8 @@ Partial Public Class functionclass
         Dim strFromdate As String = fromdate()
         Dim strTodate As String = dateend()
         Try
-
+            ' Every statement below matches the CENTERSTORIES form of the path.
+            picturepath = Replace(picturepath, "SEMIPROCESSEDIMAGE", "CENTERSTORIES")
 
             ' The lookup uses the CENTERSTORIES form of the path, so a SEMIPROCESSEDIMAGE path
             ' still finds its story. Only the first matching row's story is used.
@@ -339,16 +340,16 @@ Partial Public Class functionclass
                 conn.executenonquery1(sql)
                 ' With a story found, both toscanner and scanned are reset. Without one, only
                 ' toscanner is.
-                sql = "update photoinfo set toscanner='0',scanned='0' where filepath='" & Replace(Replace(picturepath, "SEMIPROCESSEDIMAGE", "CENTERSTORIES"), "'", "''") & "'and photodate>'" & strFromdate & "' and photodate<'" & strTodate & "'"
+                sql = "update photoinfo set toscanner='0',scanned='0' where filepath='" & Replace(picturepath, "'", "''") & "'and photodate>'" & strFromdate & "' and photodate<'" & strTodate & "'"
                 conn.executenonquery1(sql)
 
             Else
-                sql = "update photoinfo set toscanner='0' where filepath='" & Replace(Replace(picturepath, "SEMIPROCESSEDIMAGE", "CENTERSTORIES"), "'", "''") & "'and photodate>'" & strFromdate & "' and photodate<'" & strTodate & "'"
+                sql = "update photoinfo set toscanner='0' where filepath='" & Replace(picturepath, "'", "''") & "'and photodate>'" & strFromdate & "' and photodate<'" & strTodate & "'"
                 conn.executenonquery1(sql)
 
             End If
             ' Like the lookup, this delete matches the CENTERSTORIES form of the path.
-            sql = "delete from storypictures where path='" & Replace(Replace(picturepath, "SEMIPROCESSEDIMAGE", "CENTERSTORIES"), "'", "''") & "' and currentdate>='" & strFromdate & "'"
+            sql = "delete from storypictures where path='" & Replace(picturepath, "'", "''") & "' and currentdate>='" & strFromdate & "'"
             conn.executenonquery1(sql)
 
             ' Returns False when every statement ran and Nothing when an error was caught.
@@ -368,6 +369,8 @@ Partial Public Class functionclass
         Dim strFromdate As String = fromdate()
         Dim strTodate As String = dateend()
         Try
+            ' Every statement below matches the CENTERSTORIES form of the path.
+            picturepath = Replace(picturepath, "SEMIPROCESSEDIMAGE", "CENTERSTORIES")
             sql = "select storycode,version from storypictures where path='" & Replace(Replace(picturepath, "SEMIPROCESSEDIMAGE", "CENTERSTORIES"), "'", "''") & "' and currentdate>='" & strFromdate & "'"
             sql = convertquery.changequery(sql)
             dst = conn.getqueryresult(sql)
@@ -385,7 +388,7 @@ Partial Public Class functionclass
                 conn.executenonquery1(sql)
                 ' Release keeps the storypictures row but clears its storycode, and leaves
                 ' photoinfo untouched.
-                sql = "update storypictures set storycode='' where path='" & Replace(Replace(picturepath, "SEMIPROCESSEDIMAGE", "CENTERSTORIES"), "'", "''") & "' and currentdate>='" & strFromdate & "'"
+                sql = "update storypictures set storycode='' where path='" & Replace(picturepath, "'", "''") & "' and currentdate>='" & strFromdate & "'"
                 conn.executenonquery2(sql)
             End If
             Return False
