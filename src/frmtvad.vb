@@ -20,8 +20,8 @@ Public Class frmtvad
 
     Private Sub frmtvad_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         GetSlotObj = New getslot
-        ' While startflag is True, lststlot_AfterCheck ignores check changes, so nodes checked
-        ' during loading open no panels.
+        ' While startflag is True, lststlot_AfterCheck ignores check changes. gettree clears it
+        ' before fill_slot, so the current slot that getdefaultslot checks opens its panel.
         startflag = True
        
         dtpfrom.Value = Date.Today
@@ -111,14 +111,16 @@ Public Class frmtvad
             nextroup = CDate(Date.Today.ToShortDateString & " " & lblroup.Text).AddMinutes(30)
         End If
         lblrodown.Text = Format(nextroup, "HH:mm:ss")
-        For Each no As TreeNode In lststlot.Nodes(0).Nodes
+        For Each dn As TreeNode In lststlot.Nodes(0).Nodes
+        For Each no As TreeNode In dn.Nodes
 
-            If no.Text = slottime Then
+            If no.Text = slottime And dn.Text = Date.Today.ToShortDateString Then
                 no.Checked = True
                 lststlot.SelectedNode = no
                 Exit For
             End If
 
+        Next
         Next
 
 
