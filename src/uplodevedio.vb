@@ -199,9 +199,8 @@ Public Class uplodevedio
             ' The insert has no column list, so the values must stay in the media table's column
             ' order.
             str = "insert into media values('" & SqlText(file_name) & "','" & SqlText(file_path) & "','" & SqlText(EmployeeName) & "','" & File_size & "','" & SqlText(status) & "','" & version & "','Y','" & SqlText(source) & "','" & SqlText(sourcecode) & "','" & Date.Today.ToString(dformat) & "','" & SqlText(deskcod) & "','Medium','" & SqlText(storycode) & "','" & SqlText(Textcomment.Text) & "','" & SqlText(txttime.Text) & "','" & SqlText(file_ext) & "')"
-            conn.executenonquery1(str)
-            ' The row is inserted even when no file was chosen. The copy runs only when a path is
-            ' set.
+            ' The row is inserted after the copy, and also when no file was chosen. The copy runs
+            ' only when a path is set.
             If strvedio = "" Then
             Else
                 ' The form stays disabled while the copy runs, so another save cannot start until
@@ -215,6 +214,7 @@ Public Class uplodevedio
                 MessageBox.Show("Vedio Successfully Saved On Server", "Vedio Save", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Me.Enabled = True
             End If
+            conn.executenonquery1(str)
 
         Catch ex As Exception
             MsgBox("savevedio_uploadvideo" & ex.Message)
