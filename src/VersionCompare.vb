@@ -103,7 +103,7 @@ Public Class VersionCompare
                 Else
                     where12 = RichTextBox2.Find(arr1(letter))
                 End If
-                Do While where12 > 0
+                Do While where12 >= 0
                     If InStr(where12 + 1, RichTextBox2.Text, vbCrLf) > InStr(where12 + 1, RichTextBox2.Text, vbCrLf) Then
                         char1 = New Char() {" "c}
                         where1 = RichTextBox1.Find(char1, RichTextBox1.SelectionStart)
@@ -198,7 +198,7 @@ Public Class VersionCompare
                 Else
                     where12 = RichTextBox2.Find(arr1(letter))
                 End If
-                Do While where12 > 0
+                Do While where12 >= 0
                     If InStr(where12 + 1, RichTextBox2.Text, vbCrLf) > InStr(where12 + 1, RichTextBox2.Text, vbCrLf) Then
                         char1 = New Char() {" "c}
                         where1 = RichTextBox1.Find(char1, RichTextBox1.SelectionStart)
