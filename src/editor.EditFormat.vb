@@ -199,10 +199,10 @@ Partial Public Class editor
             ' No selection recolours the whole story; a selection recolours only the selected
             ' text.
             If txtstory.SelectedText = "" Then
-                cd.ShowDialog()
+                If cd.ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
                 txtstory.ForeColor = cd.Color
             Else
-                cd.ShowDialog()
+                If cd.ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
                 txtstory.SelectionColor = cd.Color
             End If
         Catch ex As Exception

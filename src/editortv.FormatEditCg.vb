@@ -76,10 +76,10 @@ Partial Public Class editortv
     Private Sub ToolStripButton5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton5.Click
         Try
             If txtstory.SelectedText = "" Then
-                cd.ShowDialog()
+                If cd.ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
                 txtstory.ForeColor = cd.Color
             Else
-                cd.ShowDialog()
+                If cd.ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
                 txtstory.SelectionColor = cd.Color
             End If
         Catch ex As Exception
