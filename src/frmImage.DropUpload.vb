@@ -113,12 +113,12 @@ Partial Public Class frmImage
                         qutry = "select * from photoinfo where filepath= '" & Replace(MAIN_PATH & "\" & tommorwate & "\" & Path.GetFileName(tpath).ToUpper, "'", "''") & "' and photodate>='" & If(Hour(Now) > 4, Date.Today.ToString("yyyy-MM-dd 04:00:00"), Date.Today.AddDays(-1).ToString("yyyy-MM-dd 04:00:00")) & "'"
                         qutry = convertquery.changequery(qutry)
                         ds1 = conn.getqueryresult(qutry)
-                        ' Exit Sub leaves the whole drop, so later files in the same drop are not
+                        ' Continue For skips only this file; the rest of the drop is still
                         ' uploaded.
                         If ds1.Tables(0).Rows.Count > 0 Then
                             MsgBox("This photo already exists", MsgBoxStyle.Exclamation, "Galvevo")
                             Me.Cursor = Cursors.Arrow
-                            Exit Sub
+                            Continue For
                         End If
                         ds1.Clear()
                         Dim tpath2 As String = Path.GetFileName(tpath)
