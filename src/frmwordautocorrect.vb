@@ -39,6 +39,7 @@ Public Class frmwordautocorrect
                 ' same wrong word is refused.
                 Dim sql As String = "select word from tbl_autocorrect_word where word=N'" & txtcode.Text.Replace("'", "''") & "'"
                 Dim dscheck As DataSet = conn.getqueryresult(sql)
+                If conn.err1 <> "" Then Throw New Exception(conn.err1)
                 If dscheck.Tables(0).Rows.Count > 0 Then
                     MsgBox("Word already exist", MsgBoxStyle.Exclamation, "Dictionary Module")
                     ' Only the corrected word is cleared, so the wrong word stays for another try.
@@ -47,6 +48,7 @@ Public Class frmwordautocorrect
                 End If
                 sql = "insert into tbl_autocorrect_word(word,correctedword)values(N'" & txtcode.Text.Replace("'", "''") & "',N'" & txtwrd.Text.Replace("'", "''") & "')"
                 conn.executenonquery1(sql)
+                If conn.err1 <> "" Then Throw New Exception(conn.err1)
                 ' The log records the wrong word and the employee code, not the correction.
                 conn.executenonquery1("insert into tbl_wordadd_log (word,empcode,typeofmodification)values(N'" + txtcode.Text.Replace("'", "''") + "','" + Replace(Empcode, "'", "''") + "','Add Auto')")
                 MsgBox("Word Inserted Successfully", MsgBoxStyle.Information, "Dictionary Module")
@@ -55,7 +57,7 @@ Public Class frmwordautocorrect
                 btnsrch.Enabled = True
 
             Catch ex As Exception
-
+                MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Dictionary Module")
             End Try
         End If
     End Sub
