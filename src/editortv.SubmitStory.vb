@@ -97,7 +97,7 @@ Partial Public Class editortv
             If count = 0 Then
                 count = 1
             End If
-            ' c1 is set as soon as any "\b" appears from count onward.
+            ' c1 is set as soon as any "\b" appears from count onward, or any "\i" below.
             While InStr(count, txtstory.Rtf, "\b", CompareMethod.Binary) > 0
 
                 If (InStr(count, txtstory.Rtf, "\b", CompareMethod.Binary) - 1) = InStr(count, txtstory.Rtf, "\b", CompareMethod.Binary) Then
@@ -117,7 +117,7 @@ sss:
             End If
 
             If InStr(txtstory.Rtf, "\i") > 0 Then
-                ri = True
+                c1 = True
             End If
 
             ' The box is disabled and its selection hidden because the scan moves the selection
@@ -130,8 +130,8 @@ sss:
             If Not IsDBNull(txtstory.SelectionCharOffset) Then
                 ' in order to save bold, italics, cap and color 
                 If ri = False And c1 = False And c2 = False Then GoTo a1
-                ' Without a "\b" in the RTF the scan is skipped and only the plain text is stored,
-                ' leaving every position string empty.
+                ' Without a "\b" or "\i" in the RTF the scan is skipped and only the plain text is
+                ' stored, leaving every position string empty.
                 If c1 = False Then GoTo a1
             End If
 
