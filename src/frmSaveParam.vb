@@ -910,7 +910,7 @@ dep:
         If (Item Is Nothing) Then
             Exit Sub
         End If
-        s = Item.Key
+        s = Item.Text
 
         'IF PAGE-GROUP IS A SINGLE ONE THEN PUT THE RECORD IN PAGE-GROUP
         'LIST(LISTVIEW 3) FROM PAGE-DETAIL LIST
