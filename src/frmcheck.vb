@@ -73,7 +73,7 @@ Friend Class frmCheck
         Static h As Integer
         Static k As Boolean
         Try
-            Dim intS1 As Short
+            Dim intS1 As Integer
             Dim lLimit As String
             Dim myChar As String
             lLimit = Len(strText)
@@ -81,8 +81,8 @@ Friend Class frmCheck
             If lStartPos = 0 Then
                 lStartPos = 1
             End If
-            ' intS1 is a Short, so a start position above 32767 overflows here; the exception is
-            ' logged and the function returns Len(strText) + 1.
+            ' intS1 is an Integer like lStartPos, so a start position above 32767 is copied
+            ' without overflow.
             intS1 = lStartPos
             For lStartPos = intS1 To lLimit
                 myChar = Mid(strText, lStartPos, 1)
