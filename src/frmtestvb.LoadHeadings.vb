@@ -355,12 +355,12 @@ Hell:
 		End If
 		If eventArgs.Control Then
 			If KeyCode = System.Windows.Forms.Keys.Oemcomma Then
-				' Each press changes condensing by 5. The limit is checked before the change is
-				' made.
-				If Math.Abs(condencehead(Index)) <= maxlimitcodence Then condencehead(Index) = condencehead(Index) - 5
+				' Each press changes condensing by 5. The new value is checked against the limit
+				' before the change is made.
+				If Math.Abs(condencehead(Index) - 5) <= maxlimitcodence Then condencehead(Index) = condencehead(Index) - 5
 			End If
 			If KeyCode = System.Windows.Forms.Keys.OemPeriod Then
-				If Math.Abs(condencehead(Index)) <= maxlimitcodence Then condencehead(Index) = condencehead(Index) + 5
+				If Math.Abs(condencehead(Index) + 5) <= maxlimitcodence Then condencehead(Index) = condencehead(Index) + 5
 			End If
 			' Ctrl+1, 2, 3 or T moves focus and ends handling of the key here.
 			If CheckForFocusShiftToDiffBoxs(CShort(KeyCode)) Then
