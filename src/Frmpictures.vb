@@ -294,9 +294,9 @@ Partial Public Class Frmpictures
             If cmdadvsource.SelectedIndex = 1 Then
                 strquery = "Select Description,centercode from Agency order by description"
             Else
-                ' Centres are limited to the first desk in description order, not to the selected
-                ' desk. With no desks, Rows(0) throws and the remaining lists stay empty.
-                strquery = "Select a.Description,a.centercode from centers a,centerstorycodes b where b.deskcode='" & ds.Tables(0).Rows(0)("deskcode").ToString.Replace("'", "''") & "' and a.centercode=b.centercode order by a.description"
+                ' The desks are at All when the form loads, so the centres of every desk are
+                ' listed, each once.
+                strquery = "Select distinct a.Description,a.centercode from centers a,centerstorycodes b where a.centercode=b.centercode order by a.description"
             End If
 
             ds1 = conn.getqueryresult(strquery)
