@@ -914,7 +914,7 @@ dep:
 
         'IF PAGE-GROUP IS A SINGLE ONE THEN PUT THE RECORD IN PAGE-GROUP
         'LIST(LISTVIEW 3) FROM PAGE-DETAIL LIST
-        For k = 1 To ListView2.Items.Count
+        For k = 0 To ListView1.Items.Count - 1
             ' A row matches when its name, minus the last "~" part, is followed by a comma in s or
             ' ends s. Example: for s = "X~Y,X~Z", the row "X~Z~3" gives "X~Z", found at position
             ' 5; 5 + 3 - 1 = 7 = Len(s), so it matches.
