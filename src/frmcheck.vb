@@ -473,8 +473,8 @@ ListAlternatesError:
             ' occurrences are replaced automatically by SpellCheckFrom.
             ReDim Preserve Replacearr(UBound(Replacearr) + 1)
             ReDim Preserve Replacewitharr(UBound(Replacewitharr) + 1)
-            Replacearr(UBound(Replacearr)) = Trim(LCase(txtWord.Text))
-            Replacewitharr(UBound(Replacewitharr)) = Trim(LCase(txtChangeTo.Text))
+            Replacearr(UBound(Replacearr)) = Trim(txtWord.Text)
+            Replacewitharr(UBound(Replacewitharr)) = Trim(txtChangeTo.Text)
             Call cmdchange_Click(cmdChange, New System.EventArgs())
         Catch ex As Exception
             MsgBox("Command1_Click" & ex.Message)
