@@ -180,15 +180,15 @@ L0:
                 ' Mid is 1-based, so position i + 1 is the character right after the caret and
                 ' position i is the one before it.
                 If Mid(text1.Text, i + 1, 1) = " " Then
-                    text1.Find(" ", RichTextBoxFinds.Reverse)
+                    text1.Find(" ", 0, i, RichTextBoxFinds.Reverse)
                 Else
                     If Mid(text1.Text, i, 1) = " " Then
-                        text1.Find(" ")
+                        text1.Find(" ", i, RichTextBoxFinds.None)
                     Else
                         txt1 = VBLEFT(text1.Text, i)
                         i = InStrRev(txt1, " ")
                         text1.SelectionStart() = i
-                        text1.Find(" ")
+                        text1.Find(" ", i, RichTextBoxFinds.None)
                     End If
                 End If
             End If
