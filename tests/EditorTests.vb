@@ -430,6 +430,14 @@ Public Class EditorTests
             Assert.Equal(HorizontalAlignment.Center, ed.txtstory.SelectionAlignment)
             ed.txtstory.Select(0, 3)
             Assert.False(ed.txtstory.SelectionFont.Bold)
+            ' A colour picked and then cancelled leaves the selection's colour.
+            Dim before As Color = ed.txtstory.SelectionColor
+            ed.cd.Color = Color.Red
+            Using m As New Modals
+                ed.ToolStripButton5.PerformClick()
+            End Using
+            ed.txtstory.Select(0, 3)
+            Assert.Equal(before.ToArgb, ed.txtstory.SelectionColor.ToArgb)
             ' A bold run that reaches the end of the story is bold again when the saved story is
             ' opened.
             ed.txtstory.Select(ed.txtstory.TextLength - 6, 6)

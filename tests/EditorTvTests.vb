@@ -452,6 +452,22 @@ Public Class EditorTvTests
             Assert.True(ed.txtstory.SelectionFont.Bold And ed.txtstory.SelectionFont.Italic)
             ed.Bold.PerformClick()
             Assert.False(ed.txtstory.SelectionFont.Bold)
+            ' A colour picked and then cancelled leaves the selection's colour.
+            Dim before As Color = ed.txtstory.SelectionColor
+            ed.cd.Color = Color.Red
+            Using d As New Dialogs(DialogResult.Cancel)
+                ed.ToolStripButton5.PerformClick()
+            End Using
+            ed.txtstory.Select(4, 5)
+            Assert.Equal(before.ToArgb, ed.txtstory.SelectionColor.ToArgb)
+            ' Italic alone (no bold, no colour) is kept when the script is saved.
+            ed.txtstory.Text = "The metro runs on the east line today."
+            ed.txtstory.Select(4, 5)
+            ed.Itelic.PerformClick()
+            Using d As New Dialogs()
+                ed.cmdsave.PerformClick()
+            End Using
+            Assert.DoesNotContain("\ItalicPos{}", Cell("select styfile from storyinfo where storycode='C-1-7911' and version=2"))
             ed.txtstory.Select(0, 0)
             Dim headbold As Boolean = ed.txttopheading.Font.Bold
             ed.Bold.PerformClick()

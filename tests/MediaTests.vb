@@ -330,7 +330,8 @@ Public Class MediaTests
         Assert.Equal(1, t.Rows.Count)
         Assert.Equal(New Object() {"march.avi", "media/" & story & "_march.avi", "Students' march", "00:00:01", ".avi", Module1.EmployeeName}, t.Rows(0).ItemArray)
         Assert.Equal(New FileInfo(clip).Length, New FileInfo(changepath.Add_ServerName("media/" & story & "_march.avi")).Length)
-        ' A copy that fails (the chosen file is gone) gives the form back after its message.
+        ' A copy that fails (the chosen file is gone) gives the form back after its message, and
+        ' adds no version.
         Using d As New Dialogs
             Dim up As New uplodevedio
             up.Show()
@@ -343,6 +344,7 @@ Public Class MediaTests
             up.Dispose()
             Assert.StartsWith("savevedio_uploadvideo", d.Messages.Single())
             Assert.True(enabled)
+            Assert.Equal(0, Rows("select * from media where storycode=@p0 and version=5", story).Rows.Count)
         End Using
     End Sub
 

@@ -452,6 +452,13 @@ Public Class OtherFormsTests
             c.cmbVersion2.SelectedItem = "2"
             Assert.Equal("He said ""yes"" today", c.RichTextBox1.Text)
             Assert.Equal("He said ""yes"" today", c.RichTextBox2.Text)
+            ' A new word at the start of the second version is marked too.
+            Module1.conn.getqueryresult("update storyinfo set story=@p0 where storycode='C-1-QUOTE' and version=2", "Now he said <DBL-QTS>yes<DBL-QTS> today")
+            c.cmbVersion2.SelectedIndex = -1
+            c.cmbVersion2.SelectedItem = "2"
+            Click(c, "btnok_Click")
+            c.RichTextBox2.Select(0, 3)
+            Assert.Equal(Color.Red, c.RichTextBox2.SelectionColor)
         Finally
             Module1.conn.getqueryresult("delete from storyinfo where storycode='C-1-QUOTE'")
             Done(c)

@@ -806,9 +806,12 @@ Public Class PictureTests
         Dim f As Deskinchargeform = OpenPictureView()
         Dim p As Frmpictures = Nothing
         Try
+                ' The centre lists hold the centres of every desk, each once.
+                Module1.conn.getqueryresult("insert into centerstorycodes (deskcode, centercode) values ('1','1'),('2','1'),('2','2')")
                 Invoke(f, "btnstorylibrary_Click")
                 p = Galvevo.My.MyProject.Forms.Frmpictures
                 Application.DoEvents()
+                Assert.Equal({"All", "Head Office", "North Bureau"}, p.cmdadvcenter.Items.Cast(Of String)().ToArray())
                 ' A night user searches from the news day.
                 p.DTPfromdate.Value = NewsDay()
                 p.Search.PerformClick()
@@ -841,6 +844,7 @@ Public Class PictureTests
             Assert.DoesNotContain(p.DataGridViewPicture.Rows.Cast(Of DataGridViewRow), Function(r) CStr(r.Cells("Filename").Value).EndsWith("WATER_TANK_01.JPG"))
         Finally
             Module1.conn.getqueryresult("update userpermissions set criteria='1~2' where employeecode='E001' and permissioncode='Bo'")
+            Module1.conn.getqueryresult("delete from centerstorycodes")
             If p IsNot Nothing Then p.Dispose()
             f.Dispose()
         End Try
@@ -1116,6 +1120,13 @@ Public Class PictureTests
             onDrop.Invoke(f, New Object() {f.DataGridViewPicture, drop})
             Assert.Equal(New List(Of String) From {"This photo already exists"}, d.Texts)
             Assert.Equal(1, Rows("select * from photoinfo where filepath like @p0", "%" & name).Rows.Count)
+            ' Dropped with another photo, only the recorded one is refused.
+            d.Texts.Clear()
+            Dim second As String = MakeJpeg(name.Replace(".JPG", "_D.JPG"), 600, 400)
+            onDrop.Invoke(f, New Object() {f.DataGridViewPicture, New DragEventArgs(New DataObject(DataFormats.FileDrop, New String() {file, second}), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.None)})
+            Assert.Equal(New List(Of String) From {"This photo already exists"}, d.Texts)
+            Assert.Equal(1, Rows("select * from photoinfo where filepath like @p0", "%" & name.Replace(".JPG", "_D.JPG")).Rows.Count)
+            Assert.False(f.ProgressBar1.Visible)
             ' A .jpeg is uploaded too, under a .JPG name.
             d.Texts.Clear()
             Dim jpeg As String = MakeJpeg(name.Replace(".JPG", "_B.jpeg"), 600, 400)

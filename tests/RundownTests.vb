@@ -134,6 +134,18 @@ Public Class RundownTests
         Assert.Single(Panels(f))
         Slot(f, "1201").Checked = False
         Assert.Empty(Panels(f))
+        ' The rundown titled with the current half hour is checked, and its panel opened.
+        Dim t As String = Now.ToString("HH:") & If(Now.Minute >= 30, "30", "00")
+        Module1.conn.getqueryresult("insert into slot_master(slot_description,slot_duration,slot_starttime,slot_endtime) values(@p0,'30',@p1,@p2)", t, Date.Today.AddHours(23), Date.Today.AddHours(23).AddMinutes(30))
+        Try
+            f.btnRefreshRunorder.PerformClick()
+            Application.DoEvents()
+            Assert.True(f.lststlot.SelectedNode IsNot Nothing AndAlso f.lststlot.SelectedNode.Checked)
+            Assert.Equal(t, f.lststlot.SelectedNode.Text)
+            Assert.Equal(t & "-" & Date.Today.ToShortDateString, Assert.Single(Panels(f)).lblslotname.Text)
+        Finally
+            Module1.conn.getqueryresult("delete from slot_master where slot_description=@p0", t)
+        End Try
         f.Dispose()
     End Sub
 

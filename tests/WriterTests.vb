@@ -141,6 +141,15 @@ Public Class WriterTests
                 Assert.True(w.RichHeading.Count = 2, String.Join("|", m.Texts))
                 Assert.Equal("Flood waters recede", Trim(Replace(w.RichHeading(1).Text, vbLf, "")))
                 Assert.DoesNotContain("Flood waters recede", w.text1.Text)
+                ' With a second heading below (placed back in the story), Backspace in the first
+                ' restacks both boxes and their labels; removing the first moves the second's
+                ' label up with it.
+                Call_(w, "text1_Enter1", w.text1, EventArgs.Empty)
+                PlaceHeading(w, "Camps close", "Schools reopen on Monday.")
+                Assert.True(w.RichHeading.Count = 3, String.Join("|", m.Texts))
+                Call_(w, "RichHeading_KeyDown", w.RichHeading(1), New KeyEventArgs(Keys.Back))
+                Assert.Equal(w.RichHeading(1).Height, w.lblHeading(1).Height)
+                Assert.Equal(w.RichHeading(2).Top, w.lblHeading(2).Top)
                 ' Two letters typed in the box, then Ctrl+D, leave it; Ctrl+E, then Ctrl+D, removes it.
                 For Each k As Keys In New Keys() {Keys.A, Keys.B, Keys.ControlKey Or Keys.Control, Keys.D Or Keys.Control}
                     Call_(w, "RichHeading_KeyDown", w.RichHeading(1), New KeyEventArgs(k))
@@ -150,6 +159,7 @@ Public Class WriterTests
                     Call_(w, "RichHeading_KeyDown", w.RichHeading(1), New KeyEventArgs(k))
                 Next
                 Assert.False(w.RichHeading(1).Visible)
+                Assert.Equal(w.RichHeading(2).Top, w.lblHeading(2).Top)
                 ' Ctrl+K picks the Comments style for the selection.
                 w.text1.Select(0, 6)
                 Call_(w, "Text1_KeyDown", w.text1, New KeyEventArgs(Keys.Control Or Keys.K))
@@ -227,6 +237,15 @@ Public Class WriterTests
                 Assert.Contains("Spell check complete", m.Texts)
                 Assert.DoesNotContain(m.Texts, Function(t) t.StartsWith("Err"))
                 Assert.True(w.Enabled)
+                ' Past the 32767th character a word is still checked on its own.
+                word = ""
+                m.OnForm = Sub(dlg)
+                               word = w.text1.SelectedText
+                               dlg.BeginInvoke(New Action(Sub() Press(DirectCast(dlg, frmCheck).cmdClose)))
+                           End Sub
+                w.text1.Text = String.Concat(Enumerable.Repeat("the ", 8200)) & "flod"
+                w.cmdOnRequest.PerformClick()
+                Assert.True(word = "flod", word.Length & "|" & String.Join("|", m.Texts))
             Finally
                 CloseWriter()
             End Try
@@ -252,7 +271,21 @@ Public Class WriterTests
                 w.cmdOnRequest.PerformClick()
                 ' "ews", only the tail of the dictionary's "news", is unknown.
                 Assert.True(words.SequenceEqual({"rivr", "ews"}), String.Join("|", words) & "|" & String.Join("|", m.Texts))
+                ' Change All puts the replacement, as typed, where the word comes again.
+                w.text1.Text = "the Flod waters Flod recede"
+                m.OnForm = Sub(dlg)
+                               Dim c As frmCheck = DirectCast(dlg, frmCheck)
+                               c.txtWord.Text = w.text1.SelectedText
+                               c.txtChangeTo.Text = "Flood"
+                               ' Its Click, as .NET runs it before the button's Cancel closes the
+                               ' dialog (Mono closes it first, and the close clears the selection).
+                               c.BeginInvoke(New Action(Sub() Call_(c, "Command1_Click", c.Command1, EventArgs.Empty)))
+                           End Sub
+                w.cmdOnRequest.PerformClick()
+                Assert.Equal("the Flood waters Flood recede", w.text1.Text)
             Finally
+                Module1.Replacearr = New String(0) {}
+                Module1.Replacewitharr = New String(0) {}
                 CloseWriter()
             End Try
         End Using
