@@ -394,7 +394,7 @@ Hell:
 								' pixel. Each box below the deleted one moves up by the deleted
 								' box's height.
 								RichHeading(b).Top = VB6.ToPixelsUserY(VB6.FromPixelsUserY(CDbl(RichHeading(b).Top), 0, 9630, 642) - VB6.FromPixelsUserHeight(CDbl(RichHeading(Index).Height), 9630, 642), 0, 9630, 642)
-								lblHeading(b).Top = VB6.ToPixelsUserY(VB6.FromPixelsUserY(CDbl(RichHeading(b).Top), 0, 9630, 642), 0, 9630, 642)
+								lblHeading(b).Top = RichHeading(b).Top
 							Next
 						End If
 						' DeletedRichHeadings starts as "," in Load, so every index is wrapped in

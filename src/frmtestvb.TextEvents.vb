@@ -85,10 +85,10 @@ L0:
             ' example, a 3-line heading is counted as 4 lines, giving 4 × box-0 height − 160, with
             ' heights measured in the form's user scale.
             RichHeading(Index).Height = VB6.ToPixelsUserHeight((RichHeight * VB6.FromPixelsUserHeight(RichHeading(CShort(0)).Height, 9630, 642)) - 160, 9630, 642)
-            lblHeading(Index).Height = VB6.ToPixelsUserHeight(VB6.FromPixelsUserHeight(RichHeading(Index).Height, 9630, 642), 9630, 642)
+            lblHeading(Index).Height = RichHeading(Index).Height
         Else
             RichHeading(Index).Height = VB6.ToPixelsUserHeight(RichHeight * VB6.FromPixelsUserHeight(RichHeading(CShort(0)).Height, 9630, 642), 9630, 642)
-            lblHeading(Index).Height = VB6.ToPixelsUserHeight(VB6.FromPixelsUserHeight(RichHeading(Index).Height, 9630, 642), 9630, 642)
+            lblHeading(Index).Height = RichHeading(Index).Height
         End If
         Dim TotTop As Short
         If Index < NoOfHeadlineBoxes Then
@@ -99,7 +99,7 @@ L0:
                 ' "," & ii & "," keeps box 1 from matching inside ",11,".
                 If InStr(1, DeletedRichHeadings, "," & ii & ",") = 0 Then
                     RichHeading(ii).Top = VB6.ToPixelsUserY(VB6.FromPixelsUserY(RichHeading(ii - 1).Top, 0, 9630, 642) + VB6.FromPixelsUserHeight(RichHeading(ii - 1).Height, 9630, 642), 0, 9630, 642)
-                    lblHeading(ii).Top = VB6.ToPixelsUserY(VB6.FromPixelsUserY(RichHeading(ii).Top, 0, 9630, 642), 0, 9630, 642)
+                    lblHeading(ii).Top = RichHeading(ii).Top
                     TotTop = TotTop + VB6.FromPixelsUserHeight(RichHeading(ii).Height, 9630, 642)
                 Else
                     ' A deleted box is collapsed to height 0 and tucked 30 units up under the box
